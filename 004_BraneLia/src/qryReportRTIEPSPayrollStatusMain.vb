@@ -1,0 +1,6 @@
+Partial Class qryReportRTIEPSPayrollStatusMain
+    Partial Class qryReportRTIEPSPayrollStatusMainDataTable
+
+    End Class
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmDefaultCompanyTemplate
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents lblQuarterlyTaxText As System.Windows.Forms.Label
+    Public WithEvents chkPayDirect As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Public WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Public WithEvents cboMonthly As System.Windows.Forms.ComboBox
+    Public WithEvents cboFourWeeks As System.Windows.Forms.ComboBox
+    Public WithEvents cboTwoWeeks As System.Windows.Forms.ComboBox
+    Public WithEvents cboWeeks As System.Windows.Forms.ComboBox
+    Public WithEvents Label33 As System.Windows.Forms.Label
+    Public WithEvents Label32 As System.Windows.Forms.Label
+    Public WithEvents Label31 As System.Windows.Forms.Label
+    Public WithEvents Label29 As System.Windows.Forms.Label
+    Public WithEvents cboPaidTaxMonth As System.Windows.Forms.ComboBox
+    Friend WithEvents optAnnual As System.Windows.Forms.RadioButton
+    Public WithEvents chkOnePageCalcAuditReport As System.Windows.Forms.CheckBox
+    Public WithEvents cboSection As System.Windows.Forms.ComboBox
+    Public WithEvents lblSection As System.Windows.Forms.Label
+    Public WithEvents rad24to29 As System.Windows.Forms.RadioButton
+    Public WithEvents GroupBox12 As System.Windows.Forms.GroupBox
+    Public WithEvents radEffectiveDateDayBefore As System.Windows.Forms.RadioButton
+    Public WithEvents radEffectiveDateStartDate As System.Windows.Forms.RadioButton
+    Public WithEvents radEffectiveDateStartOfPayPeriod As System.Windows.Forms.RadioButton
+    Friend WithEvents btnEmailConfigureMessage As System.Windows.Forms.Button
+    Friend WithEvents btnConfigureCompanyMessage As System.Windows.Forms.Button
+    Friend WithEvents radLastDayOfMonth As System.Windows.Forms.RadioButton
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Public WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Public WithEvents chkAdditionTax As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionPension As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionNI As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionUmbrellaExpense As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionCISDeduction As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionHolidayCredit As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionHoliday As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionGrossUp As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionQualifyingEarnings As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionAttachableEarnings As System.Windows.Forms.CheckBox
+    Public WithEvents chkAdditionVariableRate As System.Windows.Forms.CheckBox
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents cboPaymentType As System.Windows.Forms.ComboBox
+    Public WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Public WithEvents chkDeductionQualifyingEarnings As System.Windows.Forms.CheckBox
+    Public WithEvents chkDeductionHolidayCredit As System.Windows.Forms.CheckBox
+    Public WithEvents chkDeductionHoliday As System.Windows.Forms.CheckBox
+    Public WithEvents chkDeductionPension As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,13 @@
+Partial Class frmDivDepLoc
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents txtGLCode As System.Windows.Forms.TextBox
+    Public WithEvents txtGLCodeDescription As System.Windows.Forms.TextBox
+    Public WithEvents fraGLCode As System.Windows.Forms.Panel
+    Public WithEvents _lblFormLabel_4 As System.Windows.Forms.Label
+    Public WithEvents _lblFormLabel_3 As System.Windows.Forms.Label
+    Public WithEvents _tabDivDepLocGL_TabPage3 As System.Windows.Forms.TabPage
+    Public WithEvents tabDivDepLocGL As System.Windows.Forms.TabControl
+    Public WithEvents lblFormLabel As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+#End Region 
+End Class

@@ -1,0 +1,63 @@
+Partial Class frmMDI
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _mnuCompany_13 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_14 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_15 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuCompanyIR_17 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompanyIR_18 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompanyIR_20 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_16 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_21 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuCompany_23 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuCompany_24 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompanySections_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompanySections_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompanySections_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompanySections_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_25 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_26 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuCompany_27 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_28 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuCompany_29 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuCompany_30 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuCompanyMenu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuBatchMaintenance_9 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuBureau As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuEmployeeMaintenance_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuEmployeeMaintenance_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_9 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_11 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_12 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _mnuEmployeeMaintenance_13 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _mnuEmployeeMaintenance_14 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEmployee As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyCompany As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanySeparator0 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuReportsCompanyDepartment As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyLocation As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyDivision As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyGLCode As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyEmployeeStatus As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyEmployeeList As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanySubcontratorDetails As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanySeparator1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuReportsCompanyAddsanddeds As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReportsCompanyPension As System.Windows.Forms.ToolStripMenuItem
+
+End Class

@@ -1,0 +1,43 @@
+using System;
+using System.Collections.Generic;
+using DORVAVO;
+using DORVAVO.Datasets.Standard;
+using System.Data.SqlClient;
+using GalneRen;
+
+namespace BRASAVEL
+{
+    /// <summary>
+    /// Validation hook for report rows before they are saved.
+    /// </summary>
+    public class clsReportValidate
+    {
+		#region Methods   
+
+        /// <summary>
+        /// Applies no rules, so the result is true unless an exception is thrown.
+        /// </summary>
+        public bool ValidateReport(dstReport.tblReportRow vdrReport, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnFunctionReturn = true;
+
+            try
+            {
+                
+            }
+            catch (SqlException exceptionSQL)
+            {
+                blnFunctionReturn = false;
+                throw exceptionSQL;
+            }
+            catch (Exception exception)
+            {
+                blnFunctionReturn = false;
+                throw exception;
+            }
+
+            return blnFunctionReturn;
+        }
+        #endregion
+    }
+}

@@ -1,0 +1,132 @@
+namespace VALRAVAN.Functions.FPS1617 {
+    using System.Xml.Serialization;
+
+    /// <remarks/>
+    [System.CodeDom.Compiler.GeneratedCodeAttribute("xsd", "4.0.30319.33440")]
+    [System.SerializableAttribute()]
+    [System.Diagnostics.DebuggerStepThroughAttribute()]
+    [System.ComponentModel.DesignerCategoryAttribute("code")]
+    [System.Xml.Serialization.XmlTypeAttribute(AnonymousType=true, Namespace="http://www.govtalk.gov.uk/taxation/PAYE/RTI/FullPaymentSubmission/16-17/2")]
+    public partial class FullPaymentSubmissionEmployeeEmploymentNIlettersAndValues {
+        
+        private FullPaymentSubmissionEmployeeEmploymentNIlettersAndValuesNIletter nIletterField;
+        
+        private decimal grossEarningsForNICsInPdField;
+        
+        private decimal grossEarningsForNICsYTDField;
+        
+        private decimal atLELYTDField;
+        
+        private decimal lELtoPTYTDField;
+        
+        private decimal pTtoUELYTDField;
+        
+        private decimal totalEmpNICInPdField;
+        
+        private decimal totalEmpNICYTDField;
+        
+        private decimal empeeContribnsInPdField;
+        
+        private decimal empeeContribnsYTDField;
+        
+        /// <remarks/>
+        public FullPaymentSubmissionEmployeeEmploymentNIlettersAndValuesNIletter NIletter {
+            get {
+                return this.nIletterField;
+            }
+            set {
+                this.nIletterField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal GrossEarningsForNICsInPd {
+            get {
+                return this.grossEarningsForNICsInPdField;
+            }
+            set {
+                this.grossEarningsForNICsInPdField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal GrossEarningsForNICsYTD {
+            get {
+                return this.grossEarningsForNICsYTDField;
+            }
+            set {
+                this.grossEarningsForNICsYTDField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal AtLELYTD {
+            get {
+                return this.atLELYTDField;
+            }
+            set {
+                this.atLELYTDField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal LELtoPTYTD {
+            get {
+                return this.lELtoPTYTDField;
+            }
+            set {
+                this.lELtoPTYTDField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal PTtoUELYTD {
+            get {
+                return this.pTtoUELYTDField;
+            }
+            set {
+                this.pTtoUELYTDField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal TotalEmpNICInPd {
+            get {
+                return this.totalEmpNICInPdField;
+            }
+            set {
+                this.totalEmpNICInPdField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal TotalEmpNICYTD {
+            get {
+                return this.totalEmpNICYTDField;
+            }
+            set {
+                this.totalEmpNICYTDField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal EmpeeContribnsInPd {
+            get {
+                return this.empeeContribnsInPdField;
+            }
+            set {
+                this.empeeContribnsInPdField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal EmpeeContribnsYTD {
+            get {
+                return this.empeeContribnsYTDField;
+            }
+            set {
+                this.empeeContribnsYTDField = value;
+            }
+        }
+    }
+}

@@ -1,0 +1,65 @@
+using System;
+using GalneRen.Portal.Enums;
+using IXVENOR.Datasets.Extended;
+using IXVENOR.Datasets.Standard;
+using QPAYE1819.Data.Standard;
+using QPAYE1819.Data.Portal;
+using System.Collections.Generic;
+using QPAYE1819.Properties;
+using QPAYE1819.Portal.Logic;
+using QPAYE1819.Portal.Bundling.Logic;
+using QPAYE1819.Staging.Portal.Import.Logic;
+using System.Windows.Forms;
+using QPAYE1819.Portal.Base;
+using QPAYE1819.Portal.Webservice.Methods;
+using QPAYE1819.Portal.Webservice.Methods.Interfaces;
+using QPAYE1819.Portal.Webservice.Methods.Parameters;
+using QPAYE1819.Portal.Webservice.Methods.Responses;
+using QPAYE1819.Portal.Base.Converter.EnumMapping;
+using QPAYE1819.Portal.Bundling.Base;
+using QPAYE1819.ServiceReference;
+using VALRAVAN.Classes.WebAPI.Responses;
+
+namespace VALRAVAN
+{
+    /// <summary>
+    /// Pension fund records synced with the portal. This contract combines local read and save with
+    /// portal result handling.
+    /// </summary>
+    public interface IPortalPensionFund
+    {
+        bool GetPortalPensionFundRow(int vintPK, ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+        bool GetPortalPensionFundRows(ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+
+        /// <summary>
+        /// Applies the portal's results to local rows and adds problems to the message list.
+        /// </summary>
+        void ProcessPensionFundResults(List<clsResult> lsResults, ref List<clsBLLMessage> lsBLLMessage);
+        bool UpdatePensionFundWPK(clsResult objResult, ref List<clsBLLMessage> lsBLLMessage);
+
+        bool SavePortalPensionFund(dstxPortalPensionFund.vwPortalPensionFundRow vdrPortalPensionFund, ref List<clsBLLMessage> rlsBLLMessage);
+        bool SetDefaultsForNewPensionFund(ref dstPensionFund.tblPensionFundRow rdrPensionFund);
+        /// <summary>
+        /// Marks a row as sent. The portal key is a long, while the local key is an int.
+        /// </summary>
+        bool SetPortalPensionFundAsSubmitted(int vlngPK, long vlngWPK, ref List<clsBLLMessage> rlsBLLMessage);
+        bool GetPortalPensionFundRowsPendingUpload(PortalRowStatus enmPortalRowStatus, ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+        /// <summary>
+        /// Only rows whose parent has already been sent, which keeps the upload order parent first.
+        /// </summary>
+        bool GetPortalPensionFundRowsPendingUploadWhereParentSent(PortalRowStatus enmPortalRowStatus, ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+        /// <summary>
+        /// Filters by the company's portal-side key, an Int64, rather than the local company key.
+        /// </summary>
+        bool GetPortalPensionFundRowsPendingUploadByWFKCompany(PortalRowStatus enmPortalRowStatus, Int64 vlngWFKCompany, ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+        /// <summary>
+        /// Filters by the local int company key.
+        /// </summary>
+        bool GetPortalPensionFundRowsPendingUploadByCompany(PortalRowStatus enmPortalRowStatus, int vlngFKCompany, ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+        bool GetPortalPensionFundRowsByCompany(int vlngFKCompany, ref dstxPortalPensionFund.vwPortalPensionFundDataTable rdtPortalPensionFund);
+        /// <summary>
+        /// Company rows awaiting upload, excluding those flagged do-nothing.
+        /// </summary>
+        dstxPortalPensionFund.vwPortalPensionFundDataTable GetPortalPensionFundRowsPendingUploadByCompanyWhereNotDoNothing(int vlngFKCompany);
+    }
+}

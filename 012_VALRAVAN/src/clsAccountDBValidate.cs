@@ -1,0 +1,72 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+using IXVENOR.Datasets.Standard.dstAccountDBTableAdapters;
+using IXVENOR.Datasets.Standard;
+using IXVENOR.Lists.Table;
+
+namespace VALRAVAN
+{
+    public class clsAccountDBValidate
+    {
+        /// <summary>
+        /// Adds no messages and nothing in the try body can throw, so any account database row is
+        /// accepted and true is returned.
+        /// </summary>
+        public bool ValidateAccountDB(dstAccountDB.tblAccountDBRow vdrAccountDB,
+                                         ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnAccept = true;
+
+            try
+            {
+                
+            }
+            catch (SqlException sqlError)
+            {
+                blnAccept = false;
+                throw (sqlError);
+            }
+            catch (Exception ex)
+            {
+                blnAccept = false;
+                throw (ex);
+            }
+
+            return blnAccept;
+        }
+
+
+        /// <summary>
+        /// The result depends only on the shared message list, so messages already in it from
+        /// earlier checks cause false.
+        /// </summary>
+        public bool ValidateAccountDB(AccountDB vobjAccountDB,
+                                         ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnAccept = true;
+
+            try
+            {                
+
+                if (rlsBLLMessage.Count > 0)
+                    blnAccept = false;
+
+
+            }
+            catch (SqlException sqlError)
+            {
+                // Exceptions are rethrown to the caller rather than giving false.
+                blnAccept = false;
+                throw (sqlError);
+            }
+            catch (Exception ex)
+            {
+                blnAccept = false;
+                throw (ex);
+            }
+
+            return blnAccept;
+        }
+    }
+}

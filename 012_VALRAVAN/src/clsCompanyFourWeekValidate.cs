@@ -1,0 +1,68 @@
+using System;
+using System.Collections.Generic;
+using System.Data.SqlClient;
+
+namespace VALRAVAN
+{
+    /// <summary>
+    /// Validation for company four week data, with one overload for a single row and one for a
+    /// list.
+    /// </summary>
+    public class clsCompanyFourWeekValidate
+    {
+        /// <summary>
+        /// Checks no fields, so it returns true for any row, including null; messages already in
+        /// the list do not affect the result.
+        /// </summary>
+        public bool ValidateCompanyFourWeek(IXVENOR.Datasets.Standard.dstCompanyFourWeek.tblCompanyFourWeekRow vdrCompanyFourWeek
+            , ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            Boolean blnValid = true;
+
+            try
+            {
+            }
+            catch (SqlException ex)
+            {
+                blnValid = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                blnValid = false;
+                throw ex;
+            }
+            return blnValid;
+
+        }
+
+        /// <summary>
+        /// Adds no messages of its own and only returns false when earlier checks have left
+        /// messages in the list; a null list throws.
+        /// </summary>
+        public bool ValidateCompanyFourWeek(IXVENOR.Lists.Table.CompanyFourWeek vobjCompanyFourWeek
+            , ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            Boolean blnValid = true;
+            try
+            {
+                if (rlsBLLMessage.Count > 0)
+                {
+                    blnValid = false;
+                }
+            }
+            catch (SqlException ex)
+            {
+                blnValid = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                blnValid = false;
+                throw ex;
+            }
+            return blnValid;
+
+        }
+    }
+}

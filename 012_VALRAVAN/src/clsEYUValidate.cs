@@ -1,0 +1,68 @@
+using IXVENOR;
+using GalneRen.Definitions;
+using System;
+using System.Collections.Generic;
+
+namespace VALRAVAN
+{
+    /// <summary>
+    /// Offers two ValidateEYU overloads, one taking a dataset row and one taking a list object.
+    /// </summary>
+    public class clsEYUValidate
+    {
+
+        public bool ValidateEYU(IXVENOR.Datasets.Standard.dstEYU.tblEYURow vdrEYU, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool functionReturnValue = true;
+            try
+            {
+            }
+            catch (System.Data.SqlClient.SqlException sqlEx)
+            {
+                functionReturnValue = false;
+                throw;
+            }
+            catch (Exception generalEx)
+            {
+                functionReturnValue = false;
+                throw;
+            }
+
+            return functionReturnValue;
+        }
+
+        /// <summary>
+        /// Returns false when rlsBLLMessage already holds any message, and true when it is empty.
+        /// </summary>
+        public bool ValidateEYU(IXVENOR.Lists.Table.EYU vobjEYU, ref System.Collections.Generic.List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool functionReturnValue = true;
+
+            try
+            {
+                // If any messages are added it is assumed there is an error and
+                // no records are upadated.
+                if (rlsBLLMessage.Count > 0)
+                {
+                    // Only the count is checked, so an Information message fails validation too. A
+                    // null list throws.
+                    functionReturnValue = false;
+                }
+            }
+            catch (System.Data.SqlClient.SqlException sqlEx)
+            {
+                functionReturnValue = false;
+                // Exceptions are rethrown, so callers must handle them apart from false.
+                throw;
+            }
+            catch (Exception generalEx)
+            {
+                functionReturnValue = false;
+                throw;
+            }
+
+            return functionReturnValue;
+        }
+
+    }
+}

@@ -1,0 +1,103 @@
+using System;
+using System.Collections.Generic;
+using IXVENOR.Datasets.Standard;
+using IXVENOR.Lists.Table;
+
+namespace VALRAVAN
+{
+    /// <summary>
+    /// Business rules object used to ensure that a PersonalRep Datasets.Standrad 
+    /// object, or Lists.Table object does not break any predefined business rules
+    /// 
+    /// </summary>
+    public class clsPersonalRepValidate
+    {
+        /// <summary>
+        /// Validate a PersonalRep Datasets.Standard object
+        /// </summary>
+        /// <param name="vdrPersonalRep">The Datasets.Standard object to be validated</param>
+        /// <param name="rlsBLLMessage">A list of rules that the Datasets.Standard object broke when it was validated</param>
+        /// <returns></returns>
+        public bool ValidatePersonalRep(
+            dstPersonalRep.tblPersonalRepRow vdrPersonalRep, 
+            ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            // The try block below is empty, so this overload always returns true.
+            bool blnReturn = true;
+
+            #region Exception Handling
+            // Neither argument is read, so a null row or null list passes without an exception.
+            try
+            {
+
+            }
+            catch (System.Data.SqlClient.SqlException ex)
+            {
+                //Add to return value and then attach the exception
+                blnReturn = false;
+
+                //Re-throw it which will be caught by SQL Exception Manager Application Block
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                //Add to return value and then attach the exception
+                blnReturn = false;
+
+                //Re-throw it which will be caught by Exception Manager Application Block
+                throw ex;
+            }
+            #endregion
+
+            // Always true, even when earlier messages exist. This differs from the list overload.
+            return blnReturn;
+        }
+
+        /// <summary>
+        /// Validate a PersonalRep Lists.Table object
+        /// </summary>
+        /// <param name="vobjPersonalRep">The Lists.Table object to be validated</param>
+        /// <param name="rlsBLLMessage">A list of rules that the Lists.Table object broke when it was validated</param>
+        /// <returns></returns>
+        public bool ValidatePersonalRep(
+            PersonalRep vobjPersonalRep, 
+            ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            // The result starts as passed, and only the message check below can change it.
+            bool blnReturn = true;
+
+            #region Exception Handling
+            try
+            {
+                // Fails only when messages were recorded before this call. The PersonalRep object
+                // itself is not checked.
+                if (rlsBLLMessage.Count > 0)
+                {
+                    blnReturn = false;
+                }
+
+            }
+            catch (System.Data.SqlClient.SqlException ex)
+            {
+                //Add to return value and then attach the exception
+                blnReturn = false;
+
+                //Re-throw it which will be caught by SQL Exception Manager Application Block
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                //Add to return value and then attach the exception
+                blnReturn = false;
+
+                //Re-throw it which will be caught by Exception Manager Application Block
+                throw ex;
+            }
+            #endregion
+
+            // A null message list never reaches here: the Count read throws and the catch rethrows
+            // it.
+            return blnReturn;
+        }
+    }
+}

@@ -1,0 +1,80 @@
+using System;
+using System.Collections.Generic;
+using IXVENOR;
+
+using IXVENOR.Datasets.Standard;
+using IXVENOR.Lists.Table;
+using System.Data.SqlClient;
+using VALRAVAN.Classes.Calc.Table;
+using GalneRen.Portal.Enums;
+
+namespace VALRAVAN
+{
+    /// <summary>
+    /// Checks for department, division and location report records; neither overload adds messages.
+    /// </summary>
+    public class clsReportDeptDivLocValidate
+    {
+
+        /// <summary>
+        /// Returns true for any row and leaves the message list as it was.
+        /// </summary>
+        public bool ValidateReportDeptDivLoc(dstReportDeptDivLoc.tblReportDeptDivLocRow vdrReportDeptDivLoc,
+                                           ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnIsValid = true;
+
+            try
+            {
+
+            }
+            catch (SqlException ex)
+            {
+                blnIsValid = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                blnIsValid = false;
+                throw ex;
+            }
+
+            return blnIsValid;
+        }
+
+        /// <summary>
+        /// The result depends only on messages already in the list, not on the object passed in.
+        /// </summary>
+        public bool ValidateReportDeptDivLoc(ReportDeptDivLoc vobjReportDeptDivLoc,
+                                           ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            bool blnIsValid = true;
+
+            try
+            {
+
+                // Any earlier message, even one from another record, makes this check fail. A null
+                // list throws, and the exception is passed on to the caller.
+                if (rlsBLLMessage.Count > 0)
+                {
+                    blnIsValid = false;
+                }
+
+            }
+            catch (SqlException ex)
+            {
+                blnIsValid = false;
+                throw ex;
+            }
+            catch (Exception ex)
+            {
+                blnIsValid = false;
+                throw ex;
+            }
+
+            return blnIsValid;
+        }
+    }
+
+
+}

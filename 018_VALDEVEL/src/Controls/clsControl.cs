@@ -1,0 +1,9 @@
+namespace VALDEVEL.Controls
+{
+    /// <summary>
+    /// An empty class with no members.
+    /// </summary>
+    public class clsControl
+    {
+    }
+}

@@ -1,0 +1,9 @@
+namespace VALDEVEL
+{
+    /// <summary>
+    /// An empty class with no members.
+    /// </summary>
+    public class clsEnum
+    {
+    }
+}

@@ -1,0 +1,4 @@
+namespace IxneRex.Datasets.Standard {
+    partial class dstPortalPay {
+    }
+}

@@ -1,0 +1,15 @@
+namespace GalneRen.Generic.Enums
+{
+    /// <summary>
+    /// Implicitly numbered from None = 0, so reordering changes stored values.
+    /// </summary>
+    public enum ContactType
+    {
+        None,
+        Primary,
+        AutoEnrolment,
+        HMRC,
+        Payroll,
+        Invoice
+    }
+}

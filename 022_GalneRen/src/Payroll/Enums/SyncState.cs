@@ -1,0 +1,13 @@
+namespace GalneRen.Payroll.Enums
+{
+    public enum SyncState
+    {
+        /// <summary>
+        /// None is zero; Pending, Accept and Reject are the codes 1 to 3.
+        /// </summary>
+        None = 0,   
+        Pending = 1,   
+        Accept = 2,   
+        Reject = 3   
+    }
+}

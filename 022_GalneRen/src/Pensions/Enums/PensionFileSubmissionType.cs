@@ -1,0 +1,16 @@
+namespace GalneRen.Pensions.Enums
+{
+    public enum PensionFileSubmissionType
+    {
+        /// <summary>
+        /// None is zero; PayPeriodMembershipAndContributions (6) combines codes 3 and 5.
+        /// </summary>
+        None = 0,
+        PreStagingAssessment = 1, 
+        FullMembership = 2, 
+        PayPeriodMemberShip = 3, 
+        FullContributions = 4, 
+        PayPeriodContributions = 5, 
+        PayPeriodMembershipAndContributions = 6 
+    }
+}

@@ -1,0 +1,13 @@
+namespace GalneRen.Portal.Enums
+{
+    public enum PortalProcessState
+    {
+        /// <summary>
+        /// Unprocessed is zero, so new rows start unprocessed.
+        /// </summary>
+        Unprocessed = 0,
+        Downloaded = 1,
+        Processed = 2,
+        Rejected = 3
+    }
+}

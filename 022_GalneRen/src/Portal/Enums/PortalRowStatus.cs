@@ -1,0 +1,12 @@
+namespace GalneRen.Portal.Enums
+{
+    /// <summary>
+    /// Same codes as the AutoEnrolment PortalRowStatus: 0 to 2.
+    /// </summary>
+    public enum PortalRowStatus
+    {
+        SendAndCreate = 0,
+        Sent = 1,
+        SendAndUpdate = 2
+    }
+}

@@ -1,0 +1,11 @@
+namespace GalneRen.Reports.Enums
+{
+    public enum AutomatedReportsExportFolderStructure
+    {
+        /// <summary>
+        /// Default is zero; ExportAllFilesToOneFolder is 1.
+        /// </summary>
+        Default = 0,  
+        ExportAllFilesToOneFolder = 1    
+    }
+}

@@ -1,0 +1,6 @@
+namespace GalneRen.WorkManagement.Validate
+{
+    class clsValidate
+    {
+    }
+}
