@@ -78,7 +78,7 @@ ErrLabel:
 
     Public Function HasPensionBeenEnded(ByVal vlngEmployePK As Long) As Boolean
         Dim collAutoEnrolHistorys As clsAutoEnrolHistorys
-        Dim objAutoEnrolHistory As clsAutoEnrolHistory
+        Dim objAutoEnrolHistory As CYRITO.clsAutoEnrolHistory
 
         HasPensionBeenEnded = False
 
@@ -107,7 +107,7 @@ ErrLabel:
 
     Public Function JobHolderHasBeenPostponened(ByVal vlngEmployePK As Long) As Boolean
         Dim collAutoEnrolHistorys As clsAutoEnrolHistorys
-        Dim objAutoEnrolHistory As clsAutoEnrolHistory
+        Dim objAutoEnrolHistory As CYRITO.clsAutoEnrolHistory
 
         JobHolderHasBeenPostponened = False
 
@@ -134,7 +134,7 @@ ErrLabel:
 
     Public Function PensionHasBeenOptedOut(ByVal vlngEmployePK As Long, ByRef rdtmDateOPtedOut As DateTime) As Boolean
         Dim collAutoEnrolHistorys As clsAutoEnrolHistorys
-        Dim objAutoEnrolHistory As clsAutoEnrolHistory
+        Dim objAutoEnrolHistory As CYRITO.clsAutoEnrolHistory
 
         PensionHasBeenOptedOut = False
 
@@ -163,7 +163,7 @@ ErrLabel:
 
     Public Function EmployeHasBeenEnroled(ByVal vlngEmployePK As Long) As Boolean
         Dim collAutoEnrolHistorys As clsAutoEnrolHistorys
-        Dim objAutoEnrolHistory As clsAutoEnrolHistory
+        Dim objAutoEnrolHistory As CYRITO.clsAutoEnrolHistory
 
         EmployeHasBeenEnroled = False
 

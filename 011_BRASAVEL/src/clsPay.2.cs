@@ -1,7 +1,7 @@
 using System;
 using System.Windows.Forms;
 using DORVAVO;
-using GalneRen1718;
+using GalneRen;
 
 namespace BRASAVEL
 {

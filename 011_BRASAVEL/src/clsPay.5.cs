@@ -5,11 +5,8 @@ using DORVAVO;
 using DORVAVO.Datasets.Standard;
 using GalneRen.Generic.Constants;
 using System.Windows.Forms;
-using BRASAVEL.Reports;
 using GalneRen.Generic.Enums;
 using DORVAVO.Datasets;
-using GalneRen.Enums;
-using GalneRen.Database;
 using GalneRen.Generic;
 using GalneRen.Payroll;
 
@@ -96,7 +93,7 @@ namespace BRASAVEL
                   lblnReturn = this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate, 
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
-                     GalneRen.Payroll.Enums.PayFrequency.Weekly, 
+                     GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, 
                      ref intTemp);
                   if (lblnReturn)
                   {
@@ -130,7 +127,7 @@ namespace BRASAVEL
                   lblnReturn = this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate,
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
-                     GalneRen.Payroll.Enums.PayFrequency.TwoWeekly, 
+                     GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly, 
                      ref intTemp);
                   if (lblnReturn)
                   {
@@ -163,7 +160,7 @@ namespace BRASAVEL
                   lblnReturn = this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate,
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
-                     GalneRen.Payroll.Enums.PayFrequency.FourWeekly, 
+                     GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly, 
                      ref intTemp);
                   if (lblnReturn)
                   {
@@ -352,15 +349,15 @@ namespace BRASAVEL
             switch (venmPayFrequency)
             {
                // 1-week
-               case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+               case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                   lintNumberofWeeksPayMultiplier = vintNumberOfWeeksPay;
                   break;
                // 2-weeks
-               case GalneRen.Payroll.Enums.PayFrequency.TwoWeekly:
+               case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                   lintNumberofWeeksPayMultiplier = (vintNumberOfWeeksPay / 2);
                   break;
                // 4-weeks
-               case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+               case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                   lintNumberofWeeksPayMultiplier = (vintNumberOfWeeksPay / 4);
                   break;
             }
@@ -683,14 +680,14 @@ namespace BRASAVEL
             // add nothing.
             foreach (GalneRen.Payroll.Enums.PayFrequency lenmPayFrequency in System.Enum.GetValues(typeof(GalneRen.Payroll.Enums.PayFrequency)))
             {
-               if (lenmPayFrequency != GalneRen.Payroll.Enums.PayFrequency.Null)
+               if (lenmPayFrequency != GalneRen.Payroll.Enums.PayFrequency.PayFrequencyNone)
                {
                   if (this.GetLatestPayslipDateByFKCompanyByenmPayFrequency(vintFKCompany, lenmPayFrequency, ref dtmLatestPayDate))
                   {
                      switch (lenmPayFrequency)
                      {
                         // Weekly
-                        case GalneRen.Payroll.Enums.PayFrequency.Weekly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly:
                            if (lclsCompanyWeek.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmPayPeriodEndDateTemp))
                            {
                               // Only the date parts are compared, so two end dates on the same day
@@ -702,7 +699,7 @@ namespace BRASAVEL
                            }
                            break;
                         // 2-Weekly
-                        case GalneRen.Payroll.Enums.PayFrequency.TwoWeekly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly:
                            if (lclsCompanyTwoWeek.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmPayPeriodEndDateTemp))
                            {
                               if (dtmPayPeriodEndDateTemp.Date > dtmPayPeriodEndDateReport.Date)
@@ -712,7 +709,7 @@ namespace BRASAVEL
                            }
                            break;
                         // 4-Weekly
-                        case GalneRen.Payroll.Enums.PayFrequency.FourWeekly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly:
                            if (lclsCompanyFourWeek.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmPayPeriodEndDateTemp))
                            {
                               if (dtmPayPeriodEndDateTemp.Date > dtmPayPeriodEndDateReport.Date)
@@ -725,10 +722,10 @@ namespace BRASAVEL
                         // Quarterly
                         // Half-Yearly
                         // Annual
-                        case GalneRen.Payroll.Enums.PayFrequency.Monthly:
-                        case GalneRen.Payroll.Enums.PayFrequency.Quarterly:
-                        case GalneRen.Payroll.Enums.PayFrequency.HalfYearly:
-                        case GalneRen.Payroll.Enums.PayFrequency.Annually:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyQuarterly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyHalfYearly:
+                        case GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually:
                            if (lclsCompanyMonth.GetPayPeriodEndDateFromDateWithinPeriod(vintFKCompany, dtmLatestPayDate, ref dtmPayPeriodEndDateTemp))
                            {
                               if (dtmPayPeriodEndDateTemp.Date > dtmPayPeriodEndDateReport.Date)

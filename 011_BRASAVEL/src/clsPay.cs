@@ -9,7 +9,7 @@ namespace BRASAVEL
         /// <summary>
         /// Gives every column of a new pay row a starting value so the row can be validated and
         /// saved without unset fields. Keys and counters become 0, amounts 0.0, flags false, text
-        /// "", and dates the shared default from DORVAVO.clsDefaultColumnValues. A column added
+        /// "", and dates the shared default from GalneRen.Generic.Constants.clsDefaultColumnValues. A column added
         /// to tblPay needs a line here, or new rows will carry whatever the dataset leaves in it.
         /// </summary>
         public bool SetRowDefaults(ref DORVAVO.Datasets.Standard.dstPay.tblPayRow rdrPay)
@@ -47,7 +47,7 @@ namespace BRASAVEL
                 rdrPay.lngPayWM = 0; 
                 // The pay date uses the shared default date constant rather than a literal. Code
                 // that treats that constant as "no date" sees a new row as undated.
-                rdrPay.dtmPayDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
+                rdrPay.dtmPayDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
                 // The tax code starts as an empty string rather than null, so string checks on it
                 // do not have to handle null for new rows.
                 rdrPay.strTaxCode = ""; 
@@ -55,7 +55,7 @@ namespace BRASAVEL
                 rdrPay.blnDirector = false; 
                 // The director date takes the same default date constant as the pay date, to match
                 // blnDirector starting at false.
-                rdrPay.dtmDirectorDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
+                rdrPay.dtmDirectorDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
                 // The brought-forward (BF) amounts all start at 0.0. A new row carries nothing
                 // forward from an earlier period until the caller fills these in.
                 rdrPay.dblBFNIEarnings = 0.0; 
@@ -134,7 +134,7 @@ namespace BRASAVEL
                 rdrPay.lngFKPayBackProcessNext = 0; 
                 // The creation date is not set to the current time here. It holds the default
                 // constant until something else assigns it.
-                rdrPay.dtmCreationDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
+                rdrPay.dtmCreationDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
                 rdrPay.blnPrintAssistantRecord = false; 
                 rdrPay.dblSPPReclaim = 0.0; 
                 rdrPay.dblSAPReclaim = 0.0; 
@@ -187,14 +187,14 @@ namespace BRASAVEL
                 rdrPay.blnLeaverInPeriod = false; 
                 // The PRP start and end dates both take the default date constant together, so a
                 // range check on a new row compares two equal default dates.
-                rdrPay.dtmPRPStartDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
-                rdrPay.dtmPRPEndDate = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrPay.dtmPRPStartDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE; 
+                rdrPay.dtmPRPEndDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 rdrPay.dblSharedPL = 0.0;
                 rdrPay.dblBFSharedPL = 0.0;
                 rdrPay.dblSharedPLReclaim = 0.0;
                 // The payslip-emailed date takes the default constant, so a new row is treated as
                 // not yet emailed.
-                rdrPay.dtmDatePayslipEmailed = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrPay.dtmDatePayslipEmailed = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 // lngWPKPay and the other W-prefixed keys start at 0. They are kept apart from the
                 // FK columns and, where read by key, are looked up as long values.
                 rdrPay.lngWPKPay = 0;
@@ -203,7 +203,7 @@ namespace BRASAVEL
                 rdrPay.lngenmPortalRowStatus = 0;
                 // The contribution submissions date takes the default date constant, in line with
                 // the other unset dates.
-                rdrPay.dtmUpdateContributionSubmissionsSent = DORVAVO.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
+                rdrPay.dtmUpdateContributionSubmissionsSent = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE;
                 rdrPay.lngenmPRPDefinition = 0;
                 rdrPay.dblPensionablePay = 0.0;
                 rdrPay.lngenmContributionSubmissionMethod = 0;

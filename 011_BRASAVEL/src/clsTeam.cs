@@ -3,7 +3,7 @@ using System.Data.SqlClient;
 using DORVAVO;
 
 using DORVAVO.Datasets.Standard;
-using GalneRen1718;
+using GalneRen;
 
 namespace BRASAVEL
 {

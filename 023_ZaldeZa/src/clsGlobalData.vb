@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports TALMEVIK1718BLEOY
+Imports QTAC1718BLEOY
 Imports DORVAVO.Datasets.Standard.dstLUActivityGroup
 Imports DORVAVO.Datasets.Standard.dstLUActivityType
 Imports DORVAVO.Datasets.Standard.dstLURegularCharge
@@ -122,12 +122,12 @@ Friend Class clsGlobalData
     Dim mcolSourceContacts As clsContacts
     Dim mcolSourceFBIRegistration As clsFBIRegistrations
     ''' <summary>
-    ''' The source bank accounts use the class from TALMEVIK1718BLEOY and the target ones the
+    ''' The source bank accounts use the class from QTAC1718BLEOY and the target ones the
     ''' same-named class from CYRITO. Both are fully qualified because the names would
     ''' otherwise clash. They are different types, so one side's collection cannot stand in for the
     ''' other's.
     ''' </summary>
-    Dim mcolSourceBankAccounts As TALMEVIK1718BLEOY.clsBankAccounts
+    Dim mcolSourceBankAccounts As QTAC1718BLEOY.clsBankAccounts
     Dim mcolTargetBankAccounts As CYRITO.clsBankAccounts
     Dim mcolSourceLUBanks As clsLUBanks
     ' Employee dependant collections : for normal Supplemental Payments.
@@ -516,13 +516,13 @@ Friend Class clsGlobalData
     End Property
 
     ''' <summary>
-    ''' Returns the source-side type from TALMEVIK1718BLEOY, not the target class of the same name.
+    ''' Returns the source-side type from QTAC1718BLEOY, not the target class of the same name.
     ''' </summary>
-    Property SourceBankAccounts() As TALMEVIK1718BLEOY.clsBankAccounts
+    Property SourceBankAccounts() As QTAC1718BLEOY.clsBankAccounts
         Get
             Return mcolSourceBankAccounts
         End Get
-        Set(ByVal Value As TALMEVIK1718BLEOY.clsBankAccounts)
+        Set(ByVal Value As QTAC1718BLEOY.clsBankAccounts)
             mcolSourceBankAccounts = Value
         End Set
     End Property

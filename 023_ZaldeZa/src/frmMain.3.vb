@@ -42,7 +42,7 @@ Partial Friend Class frmMain
         On Error GoTo ErrorTrap
 
         'Check source payroll.ini file still exists
-        If CInt(FrameIndex) + 1 = modEnums.QFrameIndex.QFrameSourceData Then
+        If CInt(FrameIndex) + 1 = modEnums.QFrameIndex.QFrameSourceFolder Then
             Dim CheckIniFile As String = txtSourceFolder.Text & "\payroll.ini"
             If Not File.Exists(CheckIniFile) Then
                 DisplayWarningMessage(gobjGlobalData.SourceINIFolder & "payroll.ini is missing. Please restore this file or select another folder.")
@@ -53,11 +53,11 @@ Partial Friend Class frmMain
         ' FrameIndexNew (None to EmploymentAllowance, then to PensionUplift) and exits without
         ' advancing FrameIndex. Only a click made while FrameIndexNew is PensionUplift falls
         ' through and moves on.
-        If CInt(FrameIndex) + 1 = modEnums.QFrameIndex.QFrameCompanySelect And FrameIndexNew = modEnums.FrameIndexNew.None Then
+        If CInt(FrameIndex) + 1 = modEnums.QFrameIndex.QFrameTaxCodeUplift And FrameIndexNew = modEnums.FrameIndexNew.None Then
             FrameIndexNew = modEnums.FrameIndexNew.EmploymentAllowance
             EnableFrames()
             Exit Sub
-        ElseIf CInt(FrameIndex) + 1 = modEnums.QFrameIndex.QFrameCompanySelect And FrameIndexNew = modEnums.FrameIndexNew.EmploymentAllowance Then
+        ElseIf CInt(FrameIndex) + 1 = modEnums.QFrameIndex.QFrameTaxCodeUplift And FrameIndexNew = modEnums.FrameIndexNew.EmploymentAllowance Then
             FrameIndexNew = modEnums.FrameIndexNew.PensionUplift
             EnableFrames()
             Exit Sub
@@ -68,10 +68,10 @@ Partial Friend Class frmMain
         FrameIndex = CType(CInt(FrameIndex) + 1, modEnums.QFrameIndex)
 
         Select Case FrameIndex
-            Case modEnums.QFrameIndex.QFrameWelcome
+            Case modEnums.QFrameIndex.QFrameWarning
                 gobjGlobalData.CompaniesSelected = False
 
-            Case modEnums.QFrameIndex.QFrameSourceData
+            Case modEnums.QFrameIndex.QFrameSourceFolder
                 gobjGlobalData.CompaniesSelected = False
 
                 lblLastYearsData1.Text = "If you run a running a standalone system and did not change any of the default settings during the installation, you do not need to alter this path."
@@ -194,7 +194,7 @@ Partial Friend Class frmMain
 
                     ' This opens the source connection that the employee query below runs on.
                     OpenSourceConnection()
-                    If gobjQTACBLSource.TorteTecSelectCompanyCount(True, TALMEVIK1718BLEOY.clsCompany.FieldNames.Company, TALMEVIK1718BLEOY.clsCompany.FieldNames.HRProCoNo_8, False, 1) > 0 Then
+                    If gobjQTACBLSource.TorteTecSelectCompanyCount(True, QTAC1718BLEOY.clsCompany.FieldNames.Company, QTAC1718BLEOY.clsCompany.FieldNames.HRProCoNo_8, False, 1) > 0 Then
                     End If
 
 

@@ -252,7 +252,7 @@ Public Function SetSectionDescription(ByVal vlngSection As Long, ByRef rstrDescr
 
 	On Error GoTo ErrHandler
 	
-	Dim robjClass As TALMEVIK1718BLEOY.clsSections
+	Dim robjClass As QTAC1718BLEOY.clsSections
 	
 	
 	ShowControlColourTextBox(txtDescription, qgControlTypeEnum.qgControlTypedisplay)
@@ -262,7 +262,7 @@ Public Function SetSectionDescription(ByVal vlngSection As Long, ByRef rstrDescr
 	If vlngSection = 999999 Then
 		rstrDescription = "ALL"
 	Else
-		robjClass = New TALMEVIK1718BLEOY.clsSections
+		robjClass = New QTAC1718BLEOY.clsSections
 		' If the select finds nothing, rstrDescription keeps the value the caller passed in. Item
 		' is 1-based.
 		If gobjQTACBLSource.TorteTecSelectEntity("Section", vlngSection, robjClass) Then
@@ -293,10 +293,10 @@ Private Function PopulateSections(ByRef rlngSection As Long) As Boolean
 
 	On Error GoTo ErrHandler
 	
-	Dim robjCollection As New TALMEVIK1718BLEOY.clsSections
+	Dim robjCollection As New QTAC1718BLEOY.clsSections
 	Dim rcolField As Collection
 	Dim rcolFieldName As Collection
-	Dim robjSection As TALMEVIK1718BLEOY.clsSection
+	Dim robjSection As QTAC1718BLEOY.clsSection
 	
 	PopulateSections = False
 	
@@ -304,10 +304,10 @@ Private Function PopulateSections(ByRef rlngSection As Long) As Boolean
 	rcolFieldName.Add("strSection")
 	
 	rcolField = New Collection
-	robjSection = New TALMEVIK1718BLEOY.clsSection
+	robjSection = New QTAC1718BLEOY.clsSection
 	rcolField.Add(robjSection.Description)
 	
-    PopulateSections = gobjQTACBLSource.TorteTecSelectEntities("Section", TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgsngFieldsSpecified, robjCollection, rcolFieldName, TALMEVIK1718BLEOY.clsQTACBL.TorteTecSortOrderEnum.qgsngSortAscending)
+    PopulateSections = gobjQTACBLSource.TorteTecSelectEntities("Section", QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgsngFieldsSpecified, robjCollection, rcolFieldName, QTAC1718BLEOY.clsQTACBL.TorteTecSortOrderEnum.qgsngSortAscending)
     With cboSection
         .Items.Clear()
         ' Add to list

@@ -5,7 +5,7 @@ Imports BRASAVEL
 Imports VALRAVAN
 Imports DORVAVO
 Imports IXVENOR
-Imports GalneRen1819
+Imports GalneRen
 Imports GalneRen.AutoEnrolment.Enums
 Imports ZaldeZa.modDeclarations
 Imports ZaldeZa.modEnums

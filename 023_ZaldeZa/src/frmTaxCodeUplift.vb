@@ -75,7 +75,7 @@ PROC_ERR:
 		strTaxYear = ""
 
 		' Set source tax year
-		Select Case PreviousTaxYear
+		Select Case GalneRen.Payroll.clsConstTaxYear.clsDates.intPreviousTaxYear
 			Case 2001
 				strSourceTaxYear = "2001-2002"
 			Case 2002
@@ -95,7 +95,7 @@ PROC_ERR:
 				Resume Next
 		End Select
 		' Set target tax year
-		Select Case CurrentTaxYear
+		Select Case GalneRen.Payroll.clsConstTaxYear.clsDates.intCurrentTaxYear
 			Case 2002
 				strTargetTaxYear = "2002-2003"
 				strTaxYear = "2002"

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports TALMEVIK1718BLEOY
+Imports QTAC1718BLEOY
 Imports CYRITO
 
 Module modDeclarations
@@ -19,7 +19,7 @@ Module modDeclarations
     ''' Source and target are distinct types from separate year libraries, so neither can be
     ''' assigned to the other.
     ''' </summary>
-    Public gobjQTACBLSource As TALMEVIK1718BLEOY.clsQTACBL
+    Public gobjQTACBLSource As QTAC1718BLEOY.clsQTACBL
     Public gobjQTACBLTarget As CYRITO.clsQTACBL
 
     Public gfrmMainObject As frmMain

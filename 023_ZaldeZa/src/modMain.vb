@@ -18,7 +18,7 @@ Module modMain
 		gfrmMainObject = New frmMain
 
 		gobjGlobalData = New clsGlobalData
-		gobjQTACBLSource = New TALMEVIK1718BLEOY.clsQTACBL
+		gobjQTACBLSource = New QTAC1718BLEOY.clsQTACBL
 		gobjQTACBLTarget = New CYRITO.clsQTACBL
 
 		Dim lstrAppName As String
@@ -205,14 +205,14 @@ ERROR_TRAP:
 			.SourceConnectionString = lstrConnectstring
 			.SourceDBProvider = "Microsoft.Jet.OLEDB.4.0"
 			.SourceFiles = .SourceAppName
-			.SourceFileCo = TALMEVIK1718BLEOY.ModuleConstants.cgstrCO_TABLE_NAME & ".MDB"
-			.SourceFileEmp = TALMEVIK1718BLEOY.ModuleConstants.cgstrEMP_TABLE_NAME & ".MDB"
-			.SourceFilePay = TALMEVIK1718BLEOY.ModuleConstants.cgstrPAY_TABLE_NAME & ".MDB"
-			.SourceFileUsr = TALMEVIK1718BLEOY.ModuleConstants.cgstrUSR_TABLE_NAME & ".MDB"
-			.SourceFilePD = TALMEVIK1718BLEOY.ModuleConstants.cgstrPD_TABLE_NAME & ".MDB"
-			.SourceFilePF = TALMEVIK1718BLEOY.ModuleConstants.cgstrPF_TABLE_NAME & ".MDB"
-			.SourceFileGL = TALMEVIK1718BLEOY.ModuleConstants.cgstrGL_TABLE_NAME & ".MDB"
-			.SourceFileINI = TALMEVIK1718BLEOY.ModuleConstants.cgstrINI_FILE_NAME
+			.SourceFileCo = QTAC1718BLEOY.ModuleConstants.cgstrCO_TABLE_NAME & ".MDB"
+			.SourceFileEmp = QTAC1718BLEOY.ModuleConstants.cgstrEMP_TABLE_NAME & ".MDB"
+			.SourceFilePay = QTAC1718BLEOY.ModuleConstants.cgstrPAY_TABLE_NAME & ".MDB"
+			.SourceFileUsr = QTAC1718BLEOY.ModuleConstants.cgstrUSR_TABLE_NAME & ".MDB"
+			.SourceFilePD = QTAC1718BLEOY.ModuleConstants.cgstrPD_TABLE_NAME & ".MDB"
+			.SourceFilePF = QTAC1718BLEOY.ModuleConstants.cgstrPF_TABLE_NAME & ".MDB"
+			.SourceFileGL = QTAC1718BLEOY.ModuleConstants.cgstrGL_TABLE_NAME & ".MDB"
+			.SourceFileINI = QTAC1718BLEOY.ModuleConstants.cgstrINI_FILE_NAME
 
 			.SourceDepartmentQty = -1
 			.SourceDivisionQty = -1
@@ -502,7 +502,7 @@ ERR_TRAP:
 
 	End Function
 
-	Public Function MakeSourceEmployeeIdentification(vobjEmployee As TALMEVIK1718BLEOY.clsEmployee) As String
+	Public Function MakeSourceEmployeeIdentification(vobjEmployee As QTAC1718BLEOY.clsEmployee) As String
 
 		'* Declare error handling
 		On Error GoTo ERR_TRAP
@@ -636,23 +636,23 @@ ERR_TRAP:
 
 	End Function
 
-	Public Function PopulateCompanyListBox(ByRef robjListBox As System.Windows.Forms.ListBox, vcolCompanys As TALMEVIK1718BLEOY.clsCompanys, vblnListAll As Boolean, vlngSection As Long) As Boolean
+	Public Function PopulateCompanyListBox(ByRef robjListBox As System.Windows.Forms.ListBox, vcolCompanys As QTAC1718BLEOY.clsCompanys, vblnListAll As Boolean, vlngSection As Long) As Boolean
 
 		'* Declare error handling
 		On Error GoTo ERR_TRAP
 
 		'* Declare variables
 		Dim lintCount As Long
-		Dim lobjConfiguration As New TALMEVIK1718BLEOY.clsConfigurations
-		Dim lobjConfig As TALMEVIK1718BLEOY.clsConfiguration
+		Dim lobjConfiguration As New QTAC1718BLEOY.clsConfigurations
+		Dim lobjConfig As QTAC1718BLEOY.clsConfiguration
 		Dim lblnOK As Boolean
-		Dim lobjCompany As TALMEVIK1718BLEOY.clsCompany
+		Dim lobjCompany As QTAC1718BLEOY.clsCompany
 		Dim lstrClientNameNumber As String
 
 		With gobjQTACBLSource
 			' Only the first Configuration row is used. Its ClientCodeSet decides whether the
 			' label is the client number alone or the number and name.
-			lblnOK = .TorteTecSelectEntities("Configuration", TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectAll,
+			lblnOK = .TorteTecSelectEntities("Configuration", QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectAll,
 										  lobjConfiguration, Nothing, 0)
 		End With
 
@@ -725,14 +725,14 @@ ERR_TRAP:
 
 	End Function
 
-	Public Function PopulateCompanyListBoxOld(ByRef robjListBox As System.Windows.Forms.ListBox, vcolCompanys As TALMEVIK1718BLEOY.clsCompanys, vblnListAll As Boolean) As Boolean
+	Public Function PopulateCompanyListBoxOld(ByRef robjListBox As System.Windows.Forms.ListBox, vcolCompanys As QTAC1718BLEOY.clsCompanys, vblnListAll As Boolean) As Boolean
 
 		'* Declare error handling
 		On Error GoTo ERR_TRAP
 
 		'* Declare variables
 		Dim lintCount As Integer
-		Dim lobjCompany As TALMEVIK1718BLEOY.clsCompany
+		Dim lobjCompany As QTAC1718BLEOY.clsCompany
 		Dim lstrClientNameNumber As String
 
 		With robjListBox

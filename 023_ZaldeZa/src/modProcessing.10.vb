@@ -10,8 +10,8 @@ Partial Module modProcessing
 	''' </summary>
 	Public Function ProcessEmployeeSMPs(ByVal vlngSourcePKEmployee As Integer, ByVal vlngTargetPKEmployee As Integer) As Boolean
 
-		Dim objSourceCollection As TALMEVIK1718BLEOY.clsEmployeeSMPs
-		Dim objSourceItem As TALMEVIK1718BLEOY.clsEmployeeSMP
+		Dim objSourceCollection As QTAC1718BLEOY.clsEmployeeSMPs
+		Dim objSourceItem As QTAC1718BLEOY.clsEmployeeSMP
 
 		Dim objTargetItem As CYRITO.clsEmployeeSMP
 
@@ -22,7 +22,7 @@ Partial Module modProcessing
 		On Error GoTo ERROR_HANDLER
 
 		'Get Source Collection
-		objSourceCollection = New TALMEVIK1718BLEOY.clsEmployeeSMPs
+		objSourceCollection = New QTAC1718BLEOY.clsEmployeeSMPs
 		' The result is overwritten by each insert, so the caller sees the last insert's result,
 		' or the select's result when no record qualifies.
 		ProcessEmployeeSMPs = gobjQTACBLSource.TorteTecSelectEntityByFK("EmployeeSMP", "Employee", vlngSourcePKEmployee, objSourceCollection, "")
@@ -426,8 +426,8 @@ ERROR_HANDLER:
 	''' </summary>
 	Public Function ProcessEmployeeSPPs(ByVal vlngSourcePKEmployee As Integer, ByVal vlngTargetPKEmployee As Integer) As Boolean
 
-		Dim objSourceCollection As TALMEVIK1718BLEOY.clsEmployeeSPPs
-		Dim objSourceItem As TALMEVIK1718BLEOY.clsEmployeeSPP
+		Dim objSourceCollection As QTAC1718BLEOY.clsEmployeeSPPs
+		Dim objSourceItem As QTAC1718BLEOY.clsEmployeeSPP
 
 		Dim objTargetItem As CYRITO.clsEmployeeSPP
 
@@ -436,7 +436,7 @@ ERROR_HANDLER:
 		On Error GoTo ERROR_HANDLER
 
 		'Get Source Collection
-		objSourceCollection = New TALMEVIK1718BLEOY.clsEmployeeSPPs
+		objSourceCollection = New QTAC1718BLEOY.clsEmployeeSPPs
 		ProcessEmployeeSPPs = gobjQTACBLSource.TorteTecSelectEntityByFK("EmployeeSPP", "Employee", vlngSourcePKEmployee, objSourceCollection, "")
 
 
@@ -492,8 +492,8 @@ DISPOSE_OF_OBJECTS:
 	''' </summary>
 	Public Function ProcessEmployeeSharedPL(ByVal vlngSourcePKEmployee As Integer, ByVal vlngTargetPKEmployee As Integer) As Boolean
 
-		Dim objSourceCollection As TALMEVIK1718BLEOY.clsEmployeeSharedPLs
-		Dim objSourceItem As TALMEVIK1718BLEOY.clsEmployeeSharedPL
+		Dim objSourceCollection As QTAC1718BLEOY.clsEmployeeSharedPLs
+		Dim objSourceItem As QTAC1718BLEOY.clsEmployeeSharedPL
 
 		Dim objTargetCollection As CYRITO.clsEmployeeSharedPLs
 		Dim objTargetItem As CYRITO.clsEmployeeSharedPL
@@ -505,7 +505,7 @@ DISPOSE_OF_OBJECTS:
 		On Error GoTo ERROR_HANDLER
 
 		'Get Source Collection
-		objSourceCollection = New TALMEVIK1718BLEOY.clsEmployeeSharedPLs
+		objSourceCollection = New QTAC1718BLEOY.clsEmployeeSharedPLs
 		ProcessEmployeeSharedPL = gobjQTACBLSource.TorteTecSelectEntityByFK("EmployeeSharedPL", "Employee", vlngSourcePKEmployee, objSourceCollection, "")
 
 		'Get Target Collection

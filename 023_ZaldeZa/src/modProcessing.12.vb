@@ -600,7 +600,7 @@ ProcessLastYearPay_ERROR:
         On Error GoTo ReturnStatutoryAbsenceEnumInFinalPeriod_ERROR
 
         ' The checks run in a fixed order and each type found overwrites the last. Precedence is
-        ' therefore Shared, then ShPILorH, then AdoptionPay, then MaternityPay. None is returned
+        ' therefore SharedParentalPay, then PaternityPay, then AdoptionPay, then MaternityPay. None is returned
         ' when the pay has no rows in any of the four tables.
         If objPaySMPs.GetRowsByFKPay(lngPKPay, rsSMP) Then
             If rsSMP.Count > 0 Then
@@ -616,13 +616,13 @@ ProcessLastYearPay_ERROR:
 
         If objPayPaySPP.GetRowsByFKPay(lngPKPay, rsSPP) Then
             If rsSPP.Count > 0 Then
-                enmTypeOfLeave = AbsenceType.ShPILorH
+                enmTypeOfLeave = AbsenceType.PaternityPay
             End If
         End If
 
         If objPayPaySharedPL.GetRowsByFKPay(lngPKPay, rsSharedPL) Then
             If rsSharedPL.Count > 0 Then
-                enmTypeOfLeave = AbsenceType.Shared
+                enmTypeOfLeave = AbsenceType.SharedParentalPay
             End If
         End If
 

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports TALMEVIK1718BLEOY
+Imports QTAC1718BLEOY
 Imports CYRITO
 Imports IXVENOR
 Imports GalneRen.Generic.Constants
@@ -10,7 +10,7 @@ Imports VB = Microsoft.VisualBasic
 
 Partial Module modProcessing
 
-    Public Function ProcessConfiguration(ByVal vcolSourceVariants As TALMEVIK1718BLEOY.clsVariants, ByVal vcolTargetVariants As CYRITO.clsVariants, ByVal vstrVariantName As String, ByRef rblnRTIEnabled As Boolean) As Boolean
+    Public Function ProcessConfiguration(ByVal vcolSourceVariants As QTAC1718BLEOY.clsVariants, ByVal vcolTargetVariants As CYRITO.clsVariants, ByVal vstrVariantName As String, ByRef rblnRTIEnabled As Boolean) As Boolean
         '---------------------------------------------------------------------------------------------------------------------------------
         ' Procedure: ProcessConfiguration
         ' Description: Copy Source Configuration record to target - update any table references
@@ -18,16 +18,16 @@ Partial Module modProcessing
         On Error GoTo ErrorHandler
 
         Dim blnOK As Boolean
-        Dim colSourceConfigurations As New TALMEVIK1718BLEOY.clsConfigurations
+        Dim colSourceConfigurations As New QTAC1718BLEOY.clsConfigurations
         Dim colTargetConfigurations As CYRITO.clsConfigurations
-        Dim objSourceConfiguration As TALMEVIK1718BLEOY.clsConfiguration
+        Dim objSourceConfiguration As QTAC1718BLEOY.clsConfiguration
         Dim objTargetConfiguration As CYRITO.clsConfiguration
-        Dim colSourceVariants As TALMEVIK1718BLEOY.clsVariants
+        Dim colSourceVariants As QTAC1718BLEOY.clsVariants
         Dim enmVariantType As qgVariantEnum
         Dim objTargetVariant As CYRITO.clsVariant
         Dim lngVariantPK As Integer
 
-        blnOK = gobjQTACBLSource.TorteTecSelectEntities("Configuration", TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colSourceConfigurations)
+        blnOK = gobjQTACBLSource.TorteTecSelectEntities("Configuration", QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colSourceConfigurations)
         ' Only the row at index 1 is read from each side's configuration table.
         objSourceConfiguration = colSourceConfigurations(1)
 
@@ -35,7 +35,7 @@ Partial Module modProcessing
         blnOK = gobjQTACBLTarget.TorteTecSelectEntities("Configuration", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colTargetConfigurations)
         objTargetConfiguration = colTargetConfigurations(1)
 
-        colSourceVariants = New TALMEVIK1718BLEOY.clsVariants
+        colSourceVariants = New QTAC1718BLEOY.clsVariants
         blnOK = gobjQTACBLSource.TorteTecSelectEntity("Variant", objSourceConfiguration.FKVariant, colSourceVariants)
         gobjGlobalData.UmbrellaCompany = objSourceConfiguration.UmbrellaCompany
         rblnRTIEnabled = objSourceConfiguration.RTIEnabled
@@ -44,7 +44,7 @@ Partial Module modProcessing
 
         ' Maps the older variant types onto their current equivalents so the search below can find
         ' a matching target variant.
-        If enmVariantType = qgVariantEnum.qgVariantOldMamut Then enmVariantType = qgVariantEnum.qgVariantMamut
+        If enmVariantType = qgVariantEnum.qgVariantOldGalralia Then enmVariantType = qgVariantEnum.qgVariantGalralia
         If enmVariantType = qgVariantEnum.qgVariantDiamond Then enmVariantType = qgVariantEnum.qgVariantTalmevik
 
         For Each objTargetVariant In vcolTargetVariants.CollectionObj
@@ -208,10 +208,10 @@ ErrorHandler:
         ' Description: Copy Source Registration record to target - update any table references
         '---------------------------------------------------------------------------------------------------------------------------------
         Dim blnOK As Boolean
-        Dim colSourceRegistrations As TALMEVIK1718BLEOY.clsRegistrations
+        Dim colSourceRegistrations As QTAC1718BLEOY.clsRegistrations
         Dim colTargetRegistrations As CYRITO.clsRegistrations
         Dim objTargetRegistration As CYRITO.clsRegistration
-        Dim objSourceRegistration As TALMEVIK1718BLEOY.clsRegistration
+        Dim objSourceRegistration As QTAC1718BLEOY.clsRegistration
         Dim rs As ADODB.Recordset
         Dim strEntityName As String
         Dim strFullPin As String = ""
@@ -233,8 +233,8 @@ ErrorHandler:
         ' the source row inserted.
         If colTargetRegistrations.Count > 0 Then
             lngPKRegistration = colTargetRegistrations(1).PKRegistration
-            colSourceRegistrations = New TALMEVIK1718BLEOY.clsRegistrations
-            blnOK = gobjQTACBLSource.TorteTecSelectEntities(strEntityName, TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colSourceRegistrations)
+            colSourceRegistrations = New QTAC1718BLEOY.clsRegistrations
+            blnOK = gobjQTACBLSource.TorteTecSelectEntities(strEntityName, QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colSourceRegistrations)
             objSourceRegistration = colSourceRegistrations(1)
             objTargetRegistration = New CYRITO.clsRegistration
             ' The source registration is copied only while the target row has no PIN group 1, so a
@@ -258,8 +258,8 @@ ErrorHandler:
                 blnOK = UpdateRegistrationRecord(objTargetRegistration)
             End If
         Else
-            colSourceRegistrations = New TALMEVIK1718BLEOY.clsRegistrations
-            blnOK = gobjQTACBLSource.TorteTecSelectEntities(strEntityName, TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colSourceRegistrations)
+            colSourceRegistrations = New QTAC1718BLEOY.clsRegistrations
+            blnOK = gobjQTACBLSource.TorteTecSelectEntities(strEntityName, QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, colSourceRegistrations)
 
             If colSourceRegistrations.Count > 0 Then
                 objSourceRegistration = colSourceRegistrations(1)
@@ -309,7 +309,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim blnOK As Boolean
-        Dim objSourceErrorLogs As TALMEVIK1718BLEOY.clsErrorLogs
+        Dim objSourceErrorLogs As QTAC1718BLEOY.clsErrorLogs
         Dim objTargetErrorLogs As CYRITO.clsErrorLogs
         Dim objTargetErrorLog As CYRITO.clsErrorLog
         Dim strEntityName As String = "ErrorLog"
@@ -319,8 +319,8 @@ ErrorHandler:
         ' Logs are copied only into an empty target table, so a rerun does not add them a second
         ' time.
         If objTargetErrorLogs.Count = 0 Then
-            objSourceErrorLogs = New TALMEVIK1718BLEOY.clsErrorLogs
-            blnOK = gobjQTACBLSource.TorteTecSelectEntities(strEntityName, TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, objSourceErrorLogs)
+            objSourceErrorLogs = New QTAC1718BLEOY.clsErrorLogs
+            blnOK = gobjQTACBLSource.TorteTecSelectEntities(strEntityName, QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldSelectionAllFields, objSourceErrorLogs)
 
             If objSourceErrorLogs.Count > 0 Then
                 For Each objTargetErrorLog In objSourceErrorLogs.CollectionObj
@@ -344,14 +344,14 @@ ErrorHandler:
         End With
     End Function
 
-    Public Function ProcessCompanyAELetters(ByVal vlngSourcePKCompany As Long, ByVal vlngTargetPKCompany As Long, ByVal vblnAlreadyMigrated As Boolean, ByVal vcolTargetAEContacts As CYRITO.clsAEContacts, ByVal vcolSourceAEContacts As TALMEVIK1718BLEOY.clsAEContacts) As Boolean
+    Public Function ProcessCompanyAELetters(ByVal vlngSourcePKCompany As Long, ByVal vlngTargetPKCompany As Long, ByVal vblnAlreadyMigrated As Boolean, ByVal vcolTargetAEContacts As CYRITO.clsAEContacts, ByVal vcolSourceAEContacts As QTAC1718BLEOY.clsAEContacts) As Boolean
         '---------------------------------------------------------------------------------------------------------------------------------
         ' Procedure: ProcessCompanyAELetters
         ' Description: Copy Source CompanyAELetters record to target - update any table references
         '---------------------------------------------------------------------------------------------------------------------------------
         Dim blnOK As Boolean
-        Dim colSourceCompanyAELetterss As TALMEVIK1718BLEOY.clsCompanyAELetterss
-        Dim objSourceCompanyAELetters As TALMEVIK1718BLEOY.clsCompanyAELetters
+        Dim colSourceCompanyAELetterss As QTAC1718BLEOY.clsCompanyAELetterss
+        Dim objSourceCompanyAELetters As QTAC1718BLEOY.clsCompanyAELetters
         Dim objTargetCompanyAELetters As New CYRITO.clsCompanyAELetters
         Dim colTargetCompanyAELetterss As New CYRITO.clsCompanyAELetterss
         Dim colTargetAEContacts As New CYRITO.clsAEContacts
@@ -376,7 +376,7 @@ ErrorHandler:
             ' Letters are copied only when the target company has none yet, so rerunning for a
             ' company does not duplicate them.
             If colTargetCompanyAELetterss.Count = 0 Then
-                colSourceCompanyAELetterss = New TALMEVIK1718BLEOY.clsCompanyAELetterss
+                colSourceCompanyAELetterss = New QTAC1718BLEOY.clsCompanyAELetterss
                 blnOK = gobjQTACBLSource.TorteTecSelectEntityByFK("CompanyAELetters", "Company", vlngSourcePKCompany, colSourceCompanyAELetterss)
                 If colSourceCompanyAELetterss.Count > 0 Then
 
@@ -437,13 +437,13 @@ ErrorHandler:
 
     End Function
 
-    Public Function ProcessCompanyAEContacts(ByVal vlngSourcePKCompany As Long, ByVal vlngTargetPKCompany As Long, ByVal vblnAlreadyMigrated As Boolean, ByRef rcolTargetAEContacts As CYRITO.clsAEContacts, ByRef rcolSourceAEContacts As TALMEVIK1718BLEOY.clsAEContacts) As Boolean
+    Public Function ProcessCompanyAEContacts(ByVal vlngSourcePKCompany As Long, ByVal vlngTargetPKCompany As Long, ByVal vblnAlreadyMigrated As Boolean, ByRef rcolTargetAEContacts As CYRITO.clsAEContacts, ByRef rcolSourceAEContacts As QTAC1718BLEOY.clsAEContacts) As Boolean
         '---------------------------------------------------------------------------------------------------------------------------------
         ' Procedure: ProcessCompanyAEContacts
         ' Description: Copy Source AEContacts record to target - update any table reference
         '---------------------------------------------------------------------------------------------------------------------------------
         Dim blnOK As Boolean
-        Dim objSourceAEContact As TALMEVIK1718BLEOY.clsAEContact
+        Dim objSourceAEContact As QTAC1718BLEOY.clsAEContact
         Dim objTargetAEContact As New CYRITO.clsAEContact
         Dim lngNewPK As Integer
         Dim lngLUTitlePK As Long
@@ -455,7 +455,7 @@ ErrorHandler:
         If rcolTargetAEContacts.Count = 0 Then
             ' The source collection is replaced and handed back to the caller through this ByRef
             ' argument.
-            rcolSourceAEContacts = New TALMEVIK1718BLEOY.clsAEContacts
+            rcolSourceAEContacts = New QTAC1718BLEOY.clsAEContacts
             blnOK = gobjQTACBLSource.TorteTecSelectEntityByFK("AEContact", "Company", vlngSourcePKCompany, rcolSourceAEContacts)
             If rcolSourceAEContacts.Count > 0 Then
                 For Each objSourceAEContact In rcolSourceAEContacts.CollectionObj

@@ -10,7 +10,7 @@ Partial Module modProcessing
   ''' A user or section is only added when no target row already points back to its source key, so a
   ''' rerun does not duplicate them.
   ''' </summary>
-  Public Function ProcessUsers(ByVal vcolSourceUsers As TALMEVIK1718BLEOY.clsUsers, _
+  Public Function ProcessUsers(ByVal vcolSourceUsers As QTAC1718BLEOY.clsUsers, _
                                ByVal vblnRTIEnabled As Boolean) As Boolean
 
     Const THIS_PROC As String = "ProcessUsers"
@@ -28,9 +28,9 @@ Partial Module modProcessing
     Dim lngTargetPKSection As Integer
     Dim lngPKTargetSection As Long
     Dim lngPKTargetUser As Long
-    Dim mobjSourceSection As TALMEVIK1718BLEOY.clsSection
+    Dim mobjSourceSection As QTAC1718BLEOY.clsSection
     Dim mobjTargetSection1819 As VALRAVAN.clsSection = New VALRAVAN.clsSection
-    Dim mobjSourceUser As TALMEVIK1718BLEOY.clsUser
+    Dim mobjSourceUser As QTAC1718BLEOY.clsUser
     Dim mobjTargetUser1819 As VALRAVAN.clsUser = New VALRAVAN.clsUser
     Dim mdstTargetSection As IXVENOR.Datasets.Standard.dstSection.tblSectionDataTable
     Dim mdstTargetUser As IXVENOR.Datasets.Standard.dstUser.tblUserDataTable
@@ -120,12 +120,12 @@ Partial Module modProcessing
 
           mobjTargetUser.FKEmployee = 1
 
-          Dim objSourceConfigurations As TALMEVIK1718BLEOY.clsConfigurations
-          objSourceConfigurations = New TALMEVIK1718BLEOY.clsConfigurations
+          Dim objSourceConfigurations As QTAC1718BLEOY.clsConfigurations
+          objSourceConfigurations = New QTAC1718BLEOY.clsConfigurations
           If gobjQTACBLSource.TorteTecSelectEntities("Configuration", _
-                                                  TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.TorteTecAllFields, _
+                                                  QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.TorteTecAllFields, _
                                                   objSourceConfigurations, Nothing, _
-                                                  TALMEVIK1718BLEOY.clsQTACBL.TorteTecSortOrderEnum.TorteTecNoSortOrder) = True Then
+                                                  QTAC1718BLEOY.clsQTACBL.TorteTecSortOrderEnum.TorteTecNoSortOrder) = True Then
             ' The setting comes from the first source configuration row only. If the select fails,
             ' the value copied from the source user is kept.
             mobjTargetUser.SelectNumberOfCompanies = objSourceConfigurations(1).SelectNumberofCompanies
@@ -228,19 +228,19 @@ ProcessUsers_Error:
     ' Purpose   : Migrates the Company Employees of a Selected Company
     '             from the Selected Client from the current year to the new year.
 
-    Dim mcolEmployees As New TALMEVIK1718BLEOY.clsEmployees
-    Dim mcolEmployeesForCompany As New TALMEVIK1718BLEOY.clsEmployeesForCompanys
-    Dim mobjEmployeeForCompany As TALMEVIK1718BLEOY.clsEmployeesForCompany
-    Dim mobjSourceEmployee As New TALMEVIK1718BLEOY.clsEmployee
+    Dim mcolEmployees As New QTAC1718BLEOY.clsEmployees
+    Dim mcolEmployeesForCompany As New QTAC1718BLEOY.clsEmployeesForCompanys
+    Dim mobjEmployeeForCompany As QTAC1718BLEOY.clsEmployeesForCompany
+    Dim mobjSourceEmployee As New QTAC1718BLEOY.clsEmployee
     Dim mblnSuccess As Boolean
     Dim mblnEmployeeOK As Boolean
     Dim mblnPayFrequencyOK As Boolean = False
-    Dim mcolSourceLUPayrollStatuss As TALMEVIK1718BLEOY.clsLUPayrollStatuss
-    Dim mobjSourceLUPayrollStatus As TALMEVIK1718BLEOY.clsLUPayrollStatus
+    Dim mcolSourceLUPayrollStatuss As QTAC1718BLEOY.clsLUPayrollStatuss
+    Dim mobjSourceLUPayrollStatus As QTAC1718BLEOY.clsLUPayrollStatus
     Dim mlngPKLeaver As Integer
     Dim mlngPKDeceased As Integer
     Dim mlngPKDueToLeave As Integer
-    Dim mobjSourceLUNICode As TALMEVIK1718BLEOY.clsLUNICodes
+    Dim mobjSourceLUNICode As QTAC1718BLEOY.clsLUNICodes
 
     Dim mfsoCheckForFolder As Scripting.FileSystemObject
 
@@ -270,11 +270,11 @@ ProcessUsers_Error:
     End If
     mblnSuccess = SelectSourceEmployeesForCompany(vlngSourcePKCompany, mblnEmployeeOK, mcolEmployeesForCompany)
 
-    mcolSourceLUPayrollStatuss = New TALMEVIK1718BLEOY.clsLUPayrollStatuss
+    mcolSourceLUPayrollStatuss = New QTAC1718BLEOY.clsLUPayrollStatuss
     gobjQTACBLSource.TorteTecSelectEntities("LUPayrollStatus", _
-                                         TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.TorteTecAllFields, _
+                                         QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.TorteTecAllFields, _
                                          mcolSourceLUPayrollStatuss, Nothing, _
-                                         TALMEVIK1718BLEOY.clsQTACBL.TorteTecSortOrderEnum.TorteTecNoSortOrder)
+                                         QTAC1718BLEOY.clsQTACBL.TorteTecSortOrderEnum.TorteTecNoSortOrder)
 
     ' Status keys are found by their description, without regard to case. A status that is not
     ' found leaves its key at 0.
@@ -375,7 +375,7 @@ ProcessUsers_Error:
                       MsgBox(".LeaveDate = gdtm_NOT_DEFINED", vbInformation, "In ProcessCompanyEmployees")
                     End If
 
-                    mobjSourceLUNICode = New TALMEVIK1718BLEOY.clsLUNICodes
+                    mobjSourceLUNICode = New QTAC1718BLEOY.clsLUNICodes
                     mblnSuccess = gobjQTACBLSource.TorteTecSelectEntity("LUNICode", _
                                                                      .FKLUNICode, _
                                                                      mobjSourceLUNICode)

@@ -21,7 +21,7 @@ Partial Module modProcessing
     ''' key. It returns only the insert result. Any error is re-raised to the caller, so processing
     ''' of this employee stops part-way with no local recovery.
     ''' </summary>
-    Function ProcessEmployee(ByVal vlngSourcePKCompany As Integer, ByVal vlngTargetPKCompany As Integer, ByVal vobjEmployee As TALMEVIK1718BLEOY.clsEmployee, ByVal vstrCompanyName As String, ByVal vblnReset3YearReenrolment As Boolean) As Boolean
+    Function ProcessEmployee(ByVal vlngSourcePKCompany As Integer, ByVal vlngTargetPKCompany As Integer, ByVal vobjEmployee As QTAC1718BLEOY.clsEmployee, ByVal vstrCompanyName As String, ByVal vblnReset3YearReenrolment As Boolean) As Boolean
 
         Dim lblnOK As Boolean
         Dim lstrFilter As String
@@ -40,9 +40,9 @@ Partial Module modProcessing
         Dim llngCurTaxCode As Integer
         Dim llngNewTaxCode As Integer
         Dim llngCurTaxCodePending As Integer
-        Dim lobjPays As New TALMEVIK1718BLEOY.clsPays
+        Dim lobjPays As New QTAC1718BLEOY.clsPays
         Dim llngTargetPKEmployee As Integer
-        Dim lobjQPayEmployee As TALMEVIK1718BLEOY.clsEmployee
+        Dim lobjQPayEmployee As QTAC1718BLEOY.clsEmployee
         Dim lobjCExRTI As QPAYE1819.PAYEX
         Dim lobjTargetEmployee As New CYRITO.clsEmployee
         Dim llngTargetPKDivision As Integer

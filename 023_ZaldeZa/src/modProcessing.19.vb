@@ -149,9 +149,9 @@ ErrLabel:
         ' 3,000,000. A total of exactly 3,000,000 gives no row and NO; 3,000,000.01 gives a row
         ' and YES. The status depends only on whether a row came back, not on blnOK.
         If dtb.Rows.Count > 0 Then
-            result = Enums.ApprenticeLevyClaimStatus.YES
+            result = Enums.ApprenticeLevyClaimStatus.Set
         Else
-            result = Enums.ApprenticeLevyClaimStatus.NO
+            result = Enums.ApprenticeLevyClaimStatus.NotSet
         End If
 
 
@@ -193,7 +193,7 @@ ErrLabel:
             ' for the company.
             dblNIGrs = objDataset(0).dblSumOfNIGrs
             If objApprenticeLevy.IsCompanyLiableForApprenticeLevy(dblNIGrs) Then
-                result = Enums.ApprenticeLevyClaimStatus.YES
+                result = Enums.ApprenticeLevyClaimStatus.Set
             End If
 
         End If

@@ -1,4 +1,4 @@
-Imports TALMEVIK1718BLEOY
+Imports QTAC1718BLEOY
 
 Partial Module modProcessing
 
@@ -61,7 +61,7 @@ Partial Module modProcessing
 
         On Error GoTo ErrHandler
 
-        pobjBankAccounts = New TALMEVIK1718BLEOY.clsBankAccounts
+        pobjBankAccounts = New QTAC1718BLEOY.clsBankAccounts
 
         ' A failed select returns False and leaves rlngTargetBankAccount unchanged. Each later
         ' step overwrites the result, so True at the end reflects the final bank account insert.
@@ -72,7 +72,7 @@ Partial Module modProcessing
             pobjBankAccount = pobjBankAccounts.Item(1)
 
             'big assumption here
-            pobjLUBank = New TALMEVIK1718BLEOY.clsLUBanks
+            pobjLUBank = New QTAC1718BLEOY.clsLUBanks
 
             'this is a conditional insert by document as data is diverse and difficult to join
             If gobjQTACBLSource.TorteTecSelectEntity("LUBank", pobjBankAccounts.Item(1).FKLUBank, pobjLUBank) = True Then
@@ -158,7 +158,7 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        pobjTaxDistricts = New TALMEVIK1718BLEOY.clsTaxDistricts
+        pobjTaxDistricts = New QTAC1718BLEOY.clsTaxDistricts
 
         If gobjQTACBLSource.TorteTecSelectEntity("TaxDistrict", robjCompany.FKTaxDistrict, pobjTaxDistricts) = True Then
 
@@ -217,7 +217,7 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        pobjContacts = New TALMEVIK1718BLEOY.clsContacts
+        pobjContacts = New QTAC1718BLEOY.clsContacts
 
         ProcessCompanyContact = gobjQTACBLSource.TorteTecSelectEntity("Contact", robjCompany.FKContact, pobjContacts)
 
@@ -272,7 +272,7 @@ ErrHandler:
         ' unchanged.
         If robjCompany.FKContactBureau > 0 Then
 
-            pobjContacts = New TALMEVIK1718BLEOY.clsContacts
+            pobjContacts = New QTAC1718BLEOY.clsContacts
 
             ProcessCompanyContactBureau = gobjQTACBLSource.TorteTecSelectEntity("Contact", robjCompany.FKContactBureau, pobjContacts)
 
@@ -355,11 +355,11 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        pobjDefaultUserManagements = New TALMEVIK1718BLEOY.clsDefaultUserManagements
+        pobjDefaultUserManagements = New QTAC1718BLEOY.clsDefaultUserManagements
 
         ' Only the first source row is copied.
         ProcessDefaultUserManagement = gobjQTACBLSource.TorteTecSelectEntities("DefaultUserManagement",
-                                                          TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.All,
+                                                          QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.All,
                                                           pobjDefaultUserManagements)
 
 
@@ -410,10 +410,10 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        pobjFBIRegistrations = New TALMEVIK1718BLEOY.clsFBIRegistrations
+        pobjFBIRegistrations = New QTAC1718BLEOY.clsFBIRegistrations
 
         ProcessFBIRegistration = gobjQTACBLSource.TorteTecSelectEntities("FBIRegistration",
-                                                          TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.All,
+                                                          QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.All,
                                                           pobjFBIRegistrations)
 
         pobjFBIRegistrationsTarget = New CYRITO.clsFBIRegistrations
@@ -488,10 +488,10 @@ ErrHandler:
 
         On Error GoTo ErrHandler
 
-        pobjDefaultCompanys = New TALMEVIK1718BLEOY.clsDefaultCompanys
+        pobjDefaultCompanys = New QTAC1718BLEOY.clsDefaultCompanys
 
         ProcessDefaultCompany = gobjQTACBLSource.TorteTecSelectEntities("DefaultCompany",
-                                                          TALMEVIK1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.All,
+                                                          QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.All,
                                                           pobjDefaultCompanys)
 
         pobjDefaultCompanysTarget = New CYRITO.clsDefaultCompanys

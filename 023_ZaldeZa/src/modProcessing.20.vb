@@ -7,7 +7,7 @@ Imports IXVENOR.Datasets
 Imports QTAC1718BLEOY
 Imports CYRITO
 
-Imports GalneRen1819
+Imports GalneRen
 
 Imports ADODB
 Imports Microsoft.VisualBasic.Compatibility

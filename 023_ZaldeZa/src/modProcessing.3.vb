@@ -41,14 +41,14 @@ Partial Module modProcessing
             ' Days 30, 31 and 30 give the final-day policy. Three equal days give the constant
             ' policy, with that day kept in vlngPayDay. Anything else is variable. For example,
             ' three pay dates on the 25th give constant with a pay day of 25.
-            If Day(vobjSourceCompanyMonth1.PayDate) = 30 And Day(vobjSourceCompanyMonth3.PayDate) = 31 And Day(vobjSourceCompanyMonth2.PayDate) = 30 Then
+            If DateAndTime.Day(vobjSourceCompanyMonth1.PayDate) = 30 And DateAndTime.Day(vobjSourceCompanyMonth3.PayDate) = 31 And DateAndTime.Day(vobjSourceCompanyMonth2.PayDate) = 30 Then
                 venmPayDatePolicy = qgPayDateEnum.qgPayDateFinal
             Else
 
-                If Day(vobjSourceCompanyMonth1.PayDate) = Day(vobjSourceCompanyMonth3.PayDate) And
-                    Day(vobjSourceCompanyMonth3.PayDate) = Day(vobjSourceCompanyMonth2.PayDate) Then
+                If DateAndTime.Day(vobjSourceCompanyMonth1.PayDate) = DateAndTime.Day(vobjSourceCompanyMonth3.PayDate) And
+                    DateAndTime.Day(vobjSourceCompanyMonth3.PayDate) = DateAndTime.Day(vobjSourceCompanyMonth2.PayDate) Then
                     venmPayDatePolicy = qgPayDateEnum.qgPayDateConstant
-                    vlngPayDay = Day(vobjSourceCompanyMonth1.PayDate)
+                    vlngPayDay = DateAndTime.Day(vobjSourceCompanyMonth1.PayDate)
                 Else
                     venmPayDatePolicy = qgPayDateEnum.qgPayDateVariable
                 End If

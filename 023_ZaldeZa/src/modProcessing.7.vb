@@ -571,7 +571,7 @@ ProcessSectionActivity_ERROR:
                 If objSourceActivityDataset.Count > 0 Then
                     For Each objSourceActivityRow In objSourceActivityDataset.Rows
                         ' Only activities in the Current state are carried into the new year.
-                        If objSourceActivityRow.lngenmState = TALMEVIK1718BLEOY.clsActivities.States.Current Then
+                        If objSourceActivityRow.lngenmState = QTAC1718BLEOY.clsActivities.States.Current Then
                             objTargetActivityRow = objTargetActivityDataset.NewRow()
                             objMetaDataBus.CopyTableObjectValues("tblActivity", objSourceActivityRow, objTargetActivityRow)
 

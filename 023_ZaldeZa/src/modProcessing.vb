@@ -9,7 +9,7 @@ Partial Module modProcessing
     ''' migrating them to the target equivalents.
     ''' </summary>
     Public Function ProcessCompany _
-        (ByVal vobjCompany As TALMEVIK1718BLEOY.clsCompany, ByVal vstrPayFreqMigrate As String, ByVal vblnCompanyAlreadyExists As Boolean, ByVal vblnRTIEnabled As Boolean) As Boolean
+        (ByVal vobjCompany As QTAC1718BLEOY.clsCompany, ByVal vstrPayFreqMigrate As String, ByVal vblnCompanyAlreadyExists As Boolean, ByVal vblnRTIEnabled As Boolean) As Boolean
 
         ' Any runtime error skips the remaining steps and goes to ProcessCompany_Error, which
         ' raises it again. Nothing in this function removes records already inserted.
@@ -32,25 +32,25 @@ Partial Module modProcessing
         Dim intEmployerPensionLimitsCountEQZero As Integer
         Dim intEmployerPensionLimitsCountNotEQZero As Integer
         Dim intTotalEmployee As Integer
-        Dim objCompany As New TALMEVIK1718BLEOY.clsCompany
-        Dim objCompanyMonths As New TALMEVIK1718BLEOY.clsCompanyMonths
-        Dim objCompanyWeeks As New TALMEVIK1718BLEOY.clsCompanyWeeks
-        Dim objCompanyTwoWeeks As New TALMEVIK1718BLEOY.clsCompanyTwoWeeks
-        Dim objCompanyFourWeeks As New TALMEVIK1718BLEOY.clsCompanyFourWeeks
-        Dim objCompanyExtension As TALMEVIK1718BLEOY.clsCompanyExtension
-        Dim objCompanyTwoWeek As New TALMEVIK1718BLEOY.clsCompanyTwoWeek
-        Dim objCompanyFourWeek As New TALMEVIK1718BLEOY.clsCompanyFourWeek
-        Dim objUserCompanys As New TALMEVIK1718BLEOY.clsUserCompanys
-        Dim objCompanyExtensions As New TALMEVIK1718BLEOY.clsCompanyExtensions
+        Dim objCompany As New QTAC1718BLEOY.clsCompany
+        Dim objCompanyMonths As New QTAC1718BLEOY.clsCompanyMonths
+        Dim objCompanyWeeks As New QTAC1718BLEOY.clsCompanyWeeks
+        Dim objCompanyTwoWeeks As New QTAC1718BLEOY.clsCompanyTwoWeeks
+        Dim objCompanyFourWeeks As New QTAC1718BLEOY.clsCompanyFourWeeks
+        Dim objCompanyExtension As QTAC1718BLEOY.clsCompanyExtension
+        Dim objCompanyTwoWeek As New QTAC1718BLEOY.clsCompanyTwoWeek
+        Dim objCompanyFourWeek As New QTAC1718BLEOY.clsCompanyFourWeek
+        Dim objUserCompanys As New QTAC1718BLEOY.clsUserCompanys
+        Dim objCompanyExtensions As New QTAC1718BLEOY.clsCompanyExtensions
         Dim objCompanyMonths1819 As New CYRITO.clsCompanyMonths
         Dim objCompanyWeeks1819 As New CYRITO.clsCompanyWeeks
         Dim objUserCompanys1819 As New CYRITO.clsUserCompanys
         Dim objCompanyYE As New CYRITO.clsCompany
-        Dim objAEContacts1718 As New TALMEVIK1718BLEOY.clsAEContacts
+        Dim objAEContacts1718 As New QTAC1718BLEOY.clsAEContacts
         Dim objAEContacts1819 As New CYRITO.clsAEContacts
         Dim blnCompanyAlreadyExist As Boolean = False
-        Dim objEmployees As New TALMEVIK1718BLEOY.clsEmployees
-        Dim objEmployee1718 As New TALMEVIK1718BLEOY.clsEmployee
+        Dim objEmployees As New QTAC1718BLEOY.clsEmployees
+        Dim objEmployee1718 As New QTAC1718BLEOY.clsEmployee
         Dim objPensionFunds As CYRITO.clsPensionFunds
         Dim objPensionFund As CYRITO.clsPensionFund
         Dim blnOperationSuccessful As Boolean
@@ -422,7 +422,7 @@ Partial Module modProcessing
             ' Only the first extension row is copied. With none, a new default extension object is
             ' inserted, so the target company always gets one.
             If objCompanyExtensions.Count = 0 Then
-                objCompanyExtension = New TALMEVIK1718BLEOY.clsCompanyExtension
+                objCompanyExtension = New QTAC1718BLEOY.clsCompanyExtension
             Else
                 objCompanyExtension = objCompanyExtensions.Item(1)
             End If

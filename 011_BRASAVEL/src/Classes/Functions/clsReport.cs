@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using BRASAVEL;
-using DORVAVO.Sys;
 using GalneRen.Reports;
 using System.Windows.Forms;
 using DORVAVO.Datasets.Standard;
