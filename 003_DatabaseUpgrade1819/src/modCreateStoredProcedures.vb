@@ -192,10 +192,16 @@ CREATE NONCLUSTERED INDEX [IX_tblAudit_lngFKCompany] ON [tblAudit] ([lngFKCompan
 CREATE NONCLUSTERED INDEX [IX_tblAudit_lngFKEmployee] ON [tblAudit] ([lngFKEmployee])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblAudit_lngFKAuditPreviousYear')
 CREATE NONCLUSTERED INDEX [IX_tblAudit_lngFKAuditPreviousYear] ON [tblAudit] ([lngFKAuditPreviousYear])",
+"IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblAutoEnrolHistory_lngFKEmployee')
+CREATE NONCLUSTERED INDEX [IX_tblAutoEnrolHistory_lngFKEmployee] ON [tblAutoEnrolHistory] ([lngFKEmployee])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblBankAccount_lngFKLUBank')
 CREATE NONCLUSTERED INDEX [IX_tblBankAccount_lngFKLUBank] ON [tblBankAccount] ([lngFKLUBank])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblBankAccount_lngFKBankAccountPreviousYear')
 CREATE NONCLUSTERED INDEX [IX_tblBankAccount_lngFKBankAccountPreviousYear] ON [tblBankAccount] ([lngFKBankAccountPreviousYear])",
+"IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblBatchProcessing_lngenmBatchStatus')
+CREATE NONCLUSTERED INDEX [IX_tblBatchProcessing_lngenmBatchStatus] ON [tblBatchProcessing] ([lngenmBatchStatus])",
+"IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblBatchProcessing_lngFKCompany')
+CREATE NONCLUSTERED INDEX [IX_tblBatchProcessing_lngFKCompany] ON [tblBatchProcessing] ([lngFKCompany])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblBeneficiary_lngFKBankAccount')
 CREATE NONCLUSTERED INDEX [IX_tblBeneficiary_lngFKBankAccount] ON [tblBeneficiary] ([lngFKBankAccount])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblBeneficiary_lngFKBeneficiaryType')
@@ -400,6 +406,8 @@ CREATE NONCLUSTERED INDEX [IX_tblEmployeeSharedPL_lngFKPartnerDetails] ON [tblEm
 CREATE NONCLUSTERED INDEX [IX_tblEmployeeSharedPL_lngFKRTILog] ON [tblEmployeeSharedPL] ([lngFKRTILog])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblEmployeeSharedPL_lngFKEmployeeSharedPLPreviousYear')
 CREATE NONCLUSTERED INDEX [IX_tblEmployeeSharedPL_lngFKEmployeeSharedPLPreviousYear] ON [tblEmployeeSharedPL] ([lngFKEmployeeSharedPLPreviousYear])",
+"IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblExecutionLog_strExecutionCode')
+CREATE NONCLUSTERED INDEX [IX_tblExecutionLog_strExecutionCode] ON [tblExecutionLog] ([strExecutionCode])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblGeneralLedger_lngFKGeneralLedgerPreviousYear')
 CREATE NONCLUSTERED INDEX [IX_tblGeneralLedger_lngFKGeneralLedgerPreviousYear] ON [tblGeneralLedger] ([lngFKGeneralLedgerPreviousYear])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblInvoice_strInvoiceNumber')
@@ -498,6 +506,8 @@ CREATE NONCLUSTERED INDEX [IX_tblPay_lngFKLUNICode] ON [tblPay] ([lngFKLUNICode]
 CREATE NONCLUSTERED INDEX [IX_tblPay_lngFKLUPaymentMethod] ON [tblPay] ([lngFKLUPaymentMethod])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblPay_lngFKPayBackProcessFirst')
 CREATE NONCLUSTERED INDEX [IX_tblPay_lngFKPayBackProcessFirst] ON [tblPay] ([lngFKPayBackProcessFirst])",
+"IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblPayCarBenefitInKind_lngFKEmployee')
+CREATE NONCLUSTERED INDEX [IX_tblPayCarBenefitInKind_lngFKEmployee] ON [tblPayCarBenefitInKind] ([lngFKEmployee])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblPayHistory_lngFKPayFrequency')
 CREATE NONCLUSTERED INDEX [IX_tblPayHistory_lngFKPayFrequency] ON [tblPayHistory] ([lngFKPayFrequency])",
 "IF NOT EXISTS (SELECT * FROM sys.indexes WHERE name = 'IX_tblPaySMP_lngFKPay')
@@ -2826,6 +2836,16 @@ VALUES (@lngFKCompany, @blnModifiable, @strDivisionName, @strShortCode, @strDivi
 AS
 INSERT INTO [tblEOYTotal] ([lngFKCompany], [lngMonthNumber], [dblTaxFunding], [dblSAPSMPSPPSSPFunding], [dblTaxCreditFunding], [dblIncentive], [dblCISDeductions], [dblSubContractorPayments], [dblIRPayments], [dblSSPRecovery], [dblSMPRecovery], [dblSMPNIComp], [dblSPPRecovery], [dblSPPNIComp], [dblSAPRecovery], [dblSAPNIComp], [dblCalculatedIRReturns], [blnAlreadySentByBacs], [strCISMRCorrelationID], [strCISMRStatus], [strCISMRError], [dblOverpaymentWithheld], [dblASPPRecovery], [dblASPPCompensation], [dblOSPPRecovery], [dblOSPPCompensation], [lngFKRTILog], [strRTIError], [dblNICHoliday], [strNotes], [strNotes2], [blnP32ReportRun], [dblEmploymentAllowance], [dblShPPRecovery], [dblShPPCompensation], [dblEmpAllowanceDue], [lngWPKEOYTotal], [lngenmPortalRowStatus], [dblApprenticeLevyPaid], [dblApprenticeLevyAllowanceYTD], [dblApprenticeLevyCreditYTD], [dblApprenticeLevyCredit], [dblApprenticeLevyDue], [lngFKEOYTotalPreviousYear], [strID])
 VALUES (@lngFKCompany, @lngMonthNumber, @dblTaxFunding, @dblSAPSMPSPPSSPFunding, @dblTaxCreditFunding, @dblIncentive, @dblCISDeductions, @dblSubContractorPayments, @dblIRPayments, @dblSSPRecovery, @dblSMPRecovery, @dblSMPNIComp, @dblSPPRecovery, @dblSPPNIComp, @dblSAPRecovery, @dblSAPNIComp, @dblCalculatedIRReturns, @blnAlreadySentByBacs, @strCISMRCorrelationID, @strCISMRStatus, @strCISMRError, @dblOverpaymentWithheld, @dblASPPRecovery, @dblASPPCompensation, @dblOSPPRecovery, @dblOSPPCompensation, @lngFKRTILog, @strRTIError, @dblNICHoliday, @strNotes, @strNotes2, @blnP32ReportRun, @dblEmploymentAllowance, @dblShPPRecovery, @dblShPPCompensation, @dblEmpAllowanceDue, @lngWPKEOYTotal, @lngenmPortalRowStatus, @dblApprenticeLevyPaid, @dblApprenticeLevyAllowanceYTD, @dblApprenticeLevyCreditYTD, @dblApprenticeLevyCredit, @dblApprenticeLevyDue, @lngFKEOYTotalPreviousYear, @strID)",
+"CREATE PROCEDURE [dbo].[qryInsertEOYValidation]
+    @lngFKCompany int,
+    @strDescription varchar(250),
+    @strEmployeeName varchar(100),
+    @strEmployeeStaffNo varchar(50),
+    @lngPayPeriod int,
+    @lngFKEOYValidationPreviousYear int
+AS
+INSERT INTO [tblEOYValidation] ([lngFKCompany], [strDescription], [strEmployeeName], [strEmployeeStaffNo], [lngPayPeriod], [lngFKEOYValidationPreviousYear])
+VALUES (@lngFKCompany, @strDescription, @strEmployeeName, @strEmployeeStaffNo, @lngPayPeriod, @lngFKEOYValidationPreviousYear)",
 "CREATE PROCEDURE [dbo].[qryInsertEmployee]
     @lngFKCompany int,
     @lngFKBankAccount int,
@@ -5915,6 +5935,101 @@ UPDATE [tblDivision] SET
     [lngenmPortalStatus] = @lngenmPortalStatus,
     [strID] = @strID
 WHERE [lngPKDivision] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryUpdateEOYTotal]
+    @lngFKCompany int,
+    @lngMonthNumber int,
+    @dblTaxFunding float,
+    @dblSAPSMPSPPSSPFunding float,
+    @dblTaxCreditFunding float,
+    @dblIncentive float,
+    @dblCISDeductions float,
+    @dblSubContractorPayments float,
+    @dblIRPayments float,
+    @dblSSPRecovery float,
+    @dblSMPRecovery float,
+    @dblSMPNIComp float,
+    @dblSPPRecovery float,
+    @dblSPPNIComp float,
+    @dblSAPRecovery float,
+    @dblSAPNIComp float,
+    @dblCalculatedIRReturns float,
+    @blnAlreadySentByBacs bit,
+    @strCISMRCorrelationID varchar(32),
+    @strCISMRStatus varchar(1),
+    @strCISMRError varchar(250),
+    @dblOverpaymentWithheld float,
+    @dblASPPRecovery float,
+    @dblASPPCompensation float,
+    @dblOSPPRecovery float,
+    @dblOSPPCompensation float,
+    @lngFKRTILog int,
+    @strRTIError varchar(25),
+    @dblNICHoliday float,
+    @strNotes varchar(250),
+    @strNotes2 varchar(1000),
+    @blnP32ReportRun bit,
+    @dblEmploymentAllowance float,
+    @dblShPPRecovery float,
+    @dblShPPCompensation float,
+    @dblEmpAllowanceDue float,
+    @lngWPKEOYTotal int,
+    @lngenmPortalRowStatus int,
+    @dblApprenticeLevyPaid float,
+    @dblApprenticeLevyAllowanceYTD float,
+    @dblApprenticeLevyCreditYTD float,
+    @dblApprenticeLevyCredit float,
+    @dblApprenticeLevyDue float,
+    @lngFKEOYTotalPreviousYear int,
+    @strID varchar(36),
+    @lngPKGeneric int
+AS
+UPDATE [tblEOYTotal] SET
+    [lngFKCompany] = @lngFKCompany,
+    [lngMonthNumber] = @lngMonthNumber,
+    [dblTaxFunding] = @dblTaxFunding,
+    [dblSAPSMPSPPSSPFunding] = @dblSAPSMPSPPSSPFunding,
+    [dblTaxCreditFunding] = @dblTaxCreditFunding,
+    [dblIncentive] = @dblIncentive,
+    [dblCISDeductions] = @dblCISDeductions,
+    [dblSubContractorPayments] = @dblSubContractorPayments,
+    [dblIRPayments] = @dblIRPayments,
+    [dblSSPRecovery] = @dblSSPRecovery,
+    [dblSMPRecovery] = @dblSMPRecovery,
+    [dblSMPNIComp] = @dblSMPNIComp,
+    [dblSPPRecovery] = @dblSPPRecovery,
+    [dblSPPNIComp] = @dblSPPNIComp,
+    [dblSAPRecovery] = @dblSAPRecovery,
+    [dblSAPNIComp] = @dblSAPNIComp,
+    [dblCalculatedIRReturns] = @dblCalculatedIRReturns,
+    [blnAlreadySentByBacs] = @blnAlreadySentByBacs,
+    [strCISMRCorrelationID] = @strCISMRCorrelationID,
+    [strCISMRStatus] = @strCISMRStatus,
+    [strCISMRError] = @strCISMRError,
+    [dblOverpaymentWithheld] = @dblOverpaymentWithheld,
+    [dblASPPRecovery] = @dblASPPRecovery,
+    [dblASPPCompensation] = @dblASPPCompensation,
+    [dblOSPPRecovery] = @dblOSPPRecovery,
+    [dblOSPPCompensation] = @dblOSPPCompensation,
+    [lngFKRTILog] = @lngFKRTILog,
+    [strRTIError] = @strRTIError,
+    [dblNICHoliday] = @dblNICHoliday,
+    [strNotes] = @strNotes,
+    [strNotes2] = @strNotes2,
+    [blnP32ReportRun] = @blnP32ReportRun,
+    [dblEmploymentAllowance] = @dblEmploymentAllowance,
+    [dblShPPRecovery] = @dblShPPRecovery,
+    [dblShPPCompensation] = @dblShPPCompensation,
+    [dblEmpAllowanceDue] = @dblEmpAllowanceDue,
+    [lngWPKEOYTotal] = @lngWPKEOYTotal,
+    [lngenmPortalRowStatus] = @lngenmPortalRowStatus,
+    [dblApprenticeLevyPaid] = @dblApprenticeLevyPaid,
+    [dblApprenticeLevyAllowanceYTD] = @dblApprenticeLevyAllowanceYTD,
+    [dblApprenticeLevyCreditYTD] = @dblApprenticeLevyCreditYTD,
+    [dblApprenticeLevyCredit] = @dblApprenticeLevyCredit,
+    [dblApprenticeLevyDue] = @dblApprenticeLevyDue,
+    [lngFKEOYTotalPreviousYear] = @lngFKEOYTotalPreviousYear,
+    [strID] = @strID
+WHERE [lngPKEOYTotal] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryUpdateEmployee]
     @lngFKCompany int,
     @lngFKBankAccount int,

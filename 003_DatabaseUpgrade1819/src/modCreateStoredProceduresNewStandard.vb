@@ -368,7 +368,28 @@ SELECT [tblEmployee].[lngFKCompany] AS [lngPKCompany], SUM([tblPayNI].[dblNIGrs]
 FROM [tblPayNI]
 INNER JOIN [tblPay] ON [tblPay].[lngPKPay] = [tblPayNI].[lngFKPay]
 INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
-GROUP BY [tblEmployee].[lngFKCompany]"}
+GROUP BY [tblEmployee].[lngFKCompany]",
+"CREATE VIEW [dbo].[vwCompanyAutomatedReports]
+AS
+SELECT [tblCompanyAutomatedReport].[lngPKCompanyAutomatedReport], [tblCompanyAutomatedReport].[lngFKCompany], [tblCompany].[strCompanyName],
+    [tblCompanyAutomatedReport].[lngReportNumber], [tblReport].[strReportName], [tblCompanyAutomatedReport].[lngEnumAction], [tblReport].[lngEnumReportEngine],
+    [tblCompanyAutomatedReport].[lngenmRecipient], [tblCompanyAutomatedReport].[blnCheckingReport], [tblCompanyAutomatedReport].[blnFinalReport],
+    [tblCompanyAutomatedReport].[lngFKLUPayFrequency], ISNULL([tblPayrollGroup].[lngPKPayrollGroup], 0) AS [lngPKPayrollGroup],
+    ISNULL([tblPayrollGroup].[lngWPKPayrollGroup], 0) AS [lngWPKPayrollGroup], ISNULL([tblPayrollGroup].[strPayrollGroupName], '') AS [strPayrollGroupName],
+    [tblCompanyAutomatedReport].[blnRestrictToEmployeesWithinPayrollGroup],
+    [tblCompanyAutomatedReport].[lngFKDivision], [tblCompanyAutomatedReport].[lngFKDepartment], [tblCompanyAutomatedReport].[lngFKLocation],
+    CASE [tblCompanyAutomatedReport].[lngenmGroupLevel1] WHEN 1 THEN 'Company' WHEN 2 THEN 'Department' WHEN 3 THEN 'Division' WHEN 4 THEN 'Location' ELSE '' END AS [strGroupLevel1],
+    CASE [tblCompanyAutomatedReport].[lngenmGroupLevel2] WHEN 1 THEN 'Company' WHEN 2 THEN 'Department' WHEN 3 THEN 'Division' WHEN 4 THEN 'Location' ELSE '' END AS [strGroupLevel2],
+    CASE [tblCompanyAutomatedReport].[lngenmGroupLevel3] WHEN 1 THEN 'Company' WHEN 2 THEN 'Department' WHEN 3 THEN 'Division' WHEN 4 THEN 'Location' ELSE '' END AS [strGroupLevel3],
+    COALESCE('Division - ' + [tblDivision].[strDivisionName], 'Department - ' + [tblDepartment].[strDepartmentName], 'Location - ' + [tblLocation].[strLocationName], '') AS [strDivDepLoc],
+    '' AS [strStatus]
+FROM [tblCompanyAutomatedReport]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblCompanyAutomatedReport].[lngFKCompany]
+INNER JOIN [tblReport] ON [tblReport].[lngReportNumber] = [tblCompanyAutomatedReport].[lngReportNumber]
+LEFT JOIN [tblPayrollGroup] ON [tblPayrollGroup].[lngPKPayrollGroup] = [tblCompanyAutomatedReport].[lngFKPayrollGroup]
+LEFT JOIN [tblDivision] ON [tblDivision].[lngPKDivision] = [tblCompanyAutomatedReport].[lngFKDivision]
+LEFT JOIN [tblDepartment] ON [tblDepartment].[lngPKDepartment] = [tblCompanyAutomatedReport].[lngFKDepartment]
+LEFT JOIN [tblLocation] ON [tblLocation].[lngPKLocation] = [tblCompanyAutomatedReport].[lngFKLocation]"}
 
   ' Named, with their parameters, after the SqlClient callers and their parameter classes.
   Public ReadOnly gstrStoredProceduresNewStandard() As String = {
@@ -1190,6 +1211,10 @@ WHERE [lngFKCompany] = @lngFK
 AS
 SELECT * FROM [tblAudit]
 WHERE [blnProcessing] = 1",
+"CREATE PROCEDURE [dbo].[spSelectByFKForAutoEnrolHistoryByEmployee]
+    @lngFK int
+AS
+SELECT * FROM [tblAutoEnrolHistory] WHERE [lngFKEmployee] = @lngFK",
 "CREATE PROCEDURE [dbo].[spSelect1BankAccount]
     @lngPK int
 AS
@@ -1283,6 +1308,57 @@ UPDATE [tblBatchNumber] SET
     [lngBatchNumber] = @lngBatchNumber,
     [strDefaultPath] = @strDefaultPath
 WHERE [lngPKBatchNumber] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelect1BatchProcessing]
+    @lngPK int
+AS
+SELECT * FROM [tblBatchProcessing] WHERE [lngPKBatchProcessing] = @lngPK",
+"CREATE PROCEDURE [dbo].[spUpdateBatchProcessing]
+    @lngPK int,
+    @lngFKImportingUser int,
+    @lngFKProcessingUser int,
+    @lngenmBatchStatus int,
+    @lngBatchNumber int,
+    @dtmImported datetime,
+    @dtmProcessingStartDate datetime,
+    @dtmProcessingEndDate datetime,
+    @lngFKCompany int
+AS
+UPDATE [tblBatchProcessing] SET
+    [lngFKImportingUser] = @lngFKImportingUser,
+    [lngFKProcessingUser] = @lngFKProcessingUser,
+    [lngenmBatchStatus] = @lngenmBatchStatus,
+    [lngBatchNumber] = @lngBatchNumber,
+    [dtmImported] = @dtmImported,
+    [dtmProcessingStartDate] = @dtmProcessingStartDate,
+    [dtmProcessingEndDate] = @dtmProcessingEndDate,
+    [lngFKCompany] = @lngFKCompany
+WHERE [lngPKBatchProcessing] = @lngPK",
+"CREATE PROCEDURE [dbo].[spInsertBatchProcessing]
+    @lngFKImportingUser int,
+    @lngFKProcessingUser int,
+    @lngenmBatchStatus int,
+    @lngBatchNumber int,
+    @dtmImported datetime,
+    @dtmProcessingStartDate datetime,
+    @dtmProcessingEndDate datetime,
+    @lngFKCompany int
+AS
+SET NOCOUNT ON
+INSERT INTO [tblBatchProcessing] ([lngFKImportingUser], [lngFKProcessingUser], [lngenmBatchStatus], [lngBatchNumber], [dtmImported], [dtmProcessingStartDate], [dtmProcessingEndDate], [lngFKCompany])
+VALUES (@lngFKImportingUser, @lngFKProcessingUser, @lngenmBatchStatus, @lngBatchNumber, @dtmImported, @dtmProcessingStartDate, @dtmProcessingEndDate, @lngFKCompany)
+SELECT CAST(SCOPE_IDENTITY() AS int)",
+"CREATE PROCEDURE [dbo].[spxSelectBatchProcessingUserByenmBatchStatus]
+    @lngenmBatchStatus int
+AS
+SELECT * FROM [tblBatchProcessing]
+WHERE [lngenmBatchStatus] = @lngenmBatchStatus",
+"CREATE PROCEDURE [dbo].[spxSelectBatchProcessingByFKCompanyAndenmBatchStatus]
+    @lngFKCompany int,
+    @lngenmBatchStatus int
+AS
+SELECT * FROM [tblBatchProcessing]
+WHERE [lngFKCompany] = @lngFKCompany
+  AND [lngenmBatchStatus] = @lngenmBatchStatus",
 "CREATE PROCEDURE [dbo].[spSelect1Beneficiary]
     @lngPK int
 AS
@@ -6300,6 +6376,20 @@ UPDATE [tblErrorLog] SET
     [strErrorDescription] = @strErrorDescription,
     [strErrorSource] = @strErrorSource
 WHERE [lngPKErrorLog] = @lngPK",
+"CREATE PROCEDURE [dbo].[spxSelectExecutionLogByExecutionCode]
+    @strExecutionCode varchar(max)
+AS
+SELECT * FROM [tblExecutionLog]
+WHERE [strExecutionCode] = @strExecutionCode",
+"CREATE PROCEDURE [dbo].[spInsertExecutionLog]
+    @strExecutionCode varchar(max),
+    @dtmCreated datetime,
+    @lngFKUser int
+AS
+SET NOCOUNT ON
+INSERT INTO [tblExecutionLog] ([strExecutionCode], [dtmCreated], [lngFKUser])
+VALUES (@strExecutionCode, @dtmCreated, @lngFKUser)
+SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spxSelectGeneralLedgerNoneByFKCompany]
     @lngFK int
 AS
@@ -8484,6 +8574,158 @@ UPDATE [tblPayAdditionDeduction] SET
     [dblOriginalRateForVar] = @dblOriginalRateForVar,
     [strID] = @strID
 WHERE [lngPKPayAdditionDeduction] = @lngPK",
+"CREATE PROCEDURE [dbo].[spUpdatePayBenefitInKind]
+    @lngPK int,
+    @lngFKEmployee int,
+    @lngenmBenefitInKindType int,
+    @dblValue1 float,
+    @dblValue2 float,
+    @dblAmountMadeGood float,
+    @dblCashEquivalent float,
+    @dtmCreated datetime,
+    @dtmModified datetime,
+    @dblBFAmountMadeGood float,
+    @dblBFCashEquivalent float,
+    @lngFKPay int,
+    @dblTaxableBenefit float,
+    @dblBFTaxableBenefit float,
+    @dblCurrentAnnualTaxableBenefit float,
+    @lngFKEmployeeBenefitInKind int
+AS
+UPDATE [tblPayBenefitInKind] SET
+    [lngFKEmployee] = @lngFKEmployee,
+    [lngenmBenefitInKindType] = @lngenmBenefitInKindType,
+    [dblValue1] = @dblValue1,
+    [dblValue2] = @dblValue2,
+    [dblAmountMadeGood] = @dblAmountMadeGood,
+    [dblCashEquivalent] = @dblCashEquivalent,
+    [dtmCreated] = @dtmCreated,
+    [dtmModified] = @dtmModified,
+    [dblBFAmountMadeGood] = @dblBFAmountMadeGood,
+    [dblBFCashEquivalent] = @dblBFCashEquivalent,
+    [lngFKPay] = @lngFKPay,
+    [dblTaxableBenefit] = @dblTaxableBenefit,
+    [dblBFTaxableBenefit] = @dblBFTaxableBenefit,
+    [dblCurrentAnnualTaxableBenefit] = @dblCurrentAnnualTaxableBenefit,
+    [lngFKEmployeeBenefitInKind] = @lngFKEmployeeBenefitInKind
+WHERE [lngPKPayBenefitInKind] = @lngPK",
+"CREATE PROCEDURE [dbo].[spInsertPayBenefitInKind]
+    @lngFKEmployee int,
+    @lngenmBenefitInKindType int,
+    @dblValue1 float,
+    @dblValue2 float,
+    @dblAmountMadeGood float,
+    @dblCashEquivalent float,
+    @dtmCreated datetime,
+    @dtmModified datetime,
+    @dblBFAmountMadeGood float,
+    @dblBFCashEquivalent float,
+    @lngFKPay int,
+    @dblTaxableBenefit float,
+    @dblBFTaxableBenefit float,
+    @dblCurrentAnnualTaxableBenefit float,
+    @lngFKEmployeeBenefitInKind int
+AS
+SET NOCOUNT ON
+INSERT INTO [tblPayBenefitInKind] ([lngFKEmployee], [lngenmBenefitInKindType], [dblValue1], [dblValue2], [dblAmountMadeGood], [dblCashEquivalent], [dtmCreated], [dtmModified], [dblBFAmountMadeGood], [dblBFCashEquivalent], [lngFKPay], [dblTaxableBenefit], [dblBFTaxableBenefit], [dblCurrentAnnualTaxableBenefit], [lngFKEmployeeBenefitInKind])
+VALUES (@lngFKEmployee, @lngenmBenefitInKindType, @dblValue1, @dblValue2, @dblAmountMadeGood, @dblCashEquivalent, @dtmCreated, @dtmModified, @dblBFAmountMadeGood, @dblBFCashEquivalent, @lngFKPay, @dblTaxableBenefit, @dblBFTaxableBenefit, @dblCurrentAnnualTaxableBenefit, @lngFKEmployeeBenefitInKind)
+SELECT CAST(SCOPE_IDENTITY() AS int)",
+"CREATE PROCEDURE [dbo].[spxSelectPayCarBenefitInKindLatestRowForEmployeeAndRegistrationNumber]
+    @lngFKEmployee int,
+    @strRegistrationNumber varchar(max)
+AS
+SELECT * FROM [tblPayCarBenefitInKind]
+WHERE [lngFKEmployee] = @lngFKEmployee
+  AND [strRegistrationNumber] = @strRegistrationNumber",
+"CREATE PROCEDURE [dbo].[spUpdatePayCarBenefitInKind]
+    @lngPK int,
+    @lngFKEmployee int,
+    @strMakeAndModel nvarchar(max),
+    @strRegistrationNumber nvarchar(max),
+    @dtmRegistrationDate datetime,
+    @dblCO2Emissions float,
+    @blnNoApprovedCO2EmissionsFigure bit,
+    @lngEngineSize int,
+    @lngenmFuelOrPowerType int,
+    @dtmAvailableFrom datetime,
+    @dtmAvailableTo datetime,
+    @dblListPrice float,
+    @dblAccessoriesPrice float,
+    @dblCapitalContributions float,
+    @dblAmountPaidForPrivateUse float,
+    @lngenmFreeFuelStatus int,
+    @dtmDateFreeFuelProvided datetime,
+    @dtmDateFreeFuelWithdrawn datetime,
+    @strCheckSum nvarchar(max),
+    @dtmCreated datetime,
+    @dtmModified datetime,
+    @dblCashEquivalent float,
+    @dblBFCashEquivalent float,
+    @lngFKPay int,
+    @dblFuelCashEquivalent float,
+    @dblBFFuelCashEquivalent float,
+    @lngFKEmployeeCarBenefitInKind int
+AS
+UPDATE [tblPayCarBenefitInKind] SET
+    [lngFKEmployee] = @lngFKEmployee,
+    [strMakeAndModel] = @strMakeAndModel,
+    [strRegistrationNumber] = @strRegistrationNumber,
+    [dtmRegistrationDate] = @dtmRegistrationDate,
+    [dblCO2Emissions] = @dblCO2Emissions,
+    [blnNoApprovedCO2EmissionsFigure] = @blnNoApprovedCO2EmissionsFigure,
+    [lngEngineSize] = @lngEngineSize,
+    [lngenmFuelOrPowerType] = @lngenmFuelOrPowerType,
+    [dtmAvailableFrom] = @dtmAvailableFrom,
+    [dtmAvailableTo] = @dtmAvailableTo,
+    [dblListPrice] = @dblListPrice,
+    [dblAccessoriesPrice] = @dblAccessoriesPrice,
+    [dblCapitalContributions] = @dblCapitalContributions,
+    [dblAmountPaidForPrivateUse] = @dblAmountPaidForPrivateUse,
+    [lngenmFreeFuelStatus] = @lngenmFreeFuelStatus,
+    [dtmDateFreeFuelProvided] = @dtmDateFreeFuelProvided,
+    [dtmDateFreeFuelWithdrawn] = @dtmDateFreeFuelWithdrawn,
+    [strCheckSum] = @strCheckSum,
+    [dtmCreated] = @dtmCreated,
+    [dtmModified] = @dtmModified,
+    [dblCashEquivalent] = @dblCashEquivalent,
+    [dblBFCashEquivalent] = @dblBFCashEquivalent,
+    [lngFKPay] = @lngFKPay,
+    [dblFuelCashEquivalent] = @dblFuelCashEquivalent,
+    [dblBFFuelCashEquivalent] = @dblBFFuelCashEquivalent,
+    [lngFKEmployeeCarBenefitInKind] = @lngFKEmployeeCarBenefitInKind
+WHERE [lngPKPayCarBenefitInKind] = @lngPK",
+"CREATE PROCEDURE [dbo].[spInsertPayCarBenefitInKind]
+    @lngFKEmployee int,
+    @strMakeAndModel nvarchar(max),
+    @strRegistrationNumber nvarchar(max),
+    @dtmRegistrationDate datetime,
+    @dblCO2Emissions float,
+    @blnNoApprovedCO2EmissionsFigure bit,
+    @lngEngineSize int,
+    @lngenmFuelOrPowerType int,
+    @dtmAvailableFrom datetime,
+    @dtmAvailableTo datetime,
+    @dblListPrice float,
+    @dblAccessoriesPrice float,
+    @dblCapitalContributions float,
+    @dblAmountPaidForPrivateUse float,
+    @lngenmFreeFuelStatus int,
+    @dtmDateFreeFuelProvided datetime,
+    @dtmDateFreeFuelWithdrawn datetime,
+    @strCheckSum nvarchar(max),
+    @dtmCreated datetime,
+    @dtmModified datetime,
+    @dblCashEquivalent float,
+    @dblBFCashEquivalent float,
+    @lngFKPay int,
+    @dblFuelCashEquivalent float,
+    @dblBFFuelCashEquivalent float,
+    @lngFKEmployeeCarBenefitInKind int
+AS
+SET NOCOUNT ON
+INSERT INTO [tblPayCarBenefitInKind] ([lngFKEmployee], [strMakeAndModel], [strRegistrationNumber], [dtmRegistrationDate], [dblCO2Emissions], [blnNoApprovedCO2EmissionsFigure], [lngEngineSize], [lngenmFuelOrPowerType], [dtmAvailableFrom], [dtmAvailableTo], [dblListPrice], [dblAccessoriesPrice], [dblCapitalContributions], [dblAmountPaidForPrivateUse], [lngenmFreeFuelStatus], [dtmDateFreeFuelProvided], [dtmDateFreeFuelWithdrawn], [strCheckSum], [dtmCreated], [dtmModified], [dblCashEquivalent], [dblBFCashEquivalent], [lngFKPay], [dblFuelCashEquivalent], [dblBFFuelCashEquivalent], [lngFKEmployeeCarBenefitInKind])
+VALUES (@lngFKEmployee, @strMakeAndModel, @strRegistrationNumber, @dtmRegistrationDate, @dblCO2Emissions, @blnNoApprovedCO2EmissionsFigure, @lngEngineSize, @lngenmFuelOrPowerType, @dtmAvailableFrom, @dtmAvailableTo, @dblListPrice, @dblAccessoriesPrice, @dblCapitalContributions, @dblAmountPaidForPrivateUse, @lngenmFreeFuelStatus, @dtmDateFreeFuelProvided, @dtmDateFreeFuelWithdrawn, @strCheckSum, @dtmCreated, @dtmModified, @dblCashEquivalent, @dblBFCashEquivalent, @lngFKPay, @dblFuelCashEquivalent, @dblBFFuelCashEquivalent, @lngFKEmployeeCarBenefitInKind)
+SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spxUpdatePayHistoryStdHoursByCompany]
     @lngFKCompany int,
     @lngFKLUPayFrequency int,

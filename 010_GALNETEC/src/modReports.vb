@@ -39,6 +39,7 @@ Module modReports
         qgrepLetter2NonPostponement = 910
         qgrepLetter3NonPostponement = 911
         qgrepAELetter4 = 912
+        qgrepEOYValidation = 943
     End Enum
 
     Public Enum ENUMReports
@@ -430,6 +431,183 @@ ErrHandler:
         If intMonth < 1 Then intMonth += 12
         Return intMonth
     End Function
+
+#End Region
+
+#Region "End of year totals and validation"
+
+    ''' <summary>The statutory pay recoveries BuildStatPaymentsRS read: one row for each pay date.</summary>
+    Public mrstStatPayments As ADODB.Recordset
+
+    ' The tax months BuildStatPaymentsRS read; BuildColEOYTotals sets their totals afresh.
+    Private mintStatMonthStart As Integer
+    Private mintStatMonthEnd As Integer
+
+    ' The recovery columns of the statutory payments query, in the order BuildColEOYTotals stores them.
+    Private ReadOnly mstrRecoveryFields() As String = {"SumOfdblSMPReclaim", "SumOfdblOSPPReclaim", "SumOfdblSAPReclaim", "SumOfdblSharedPLReclaim"}
+
+    ''' <summary>
+    ''' Reads into mrstStatPayments the statutory maternity, paternity, adoption and shared parental
+    ''' pay recovered on company vlngPKCompany's closed pays of the tax months TaxPeriodStart to
+    ''' TaxPeriodEnd of the tax year of vobjReportValues, summed for each pay date; the caller of the
+    ''' year end totals screen (vblnEOYTotalForm) reads the same figures. Call SetUpConnection first.
+    ''' </summary>
+    Public Function BuildStatPaymentsRS(ByVal vobjReportValues As clsReportValues, ByVal vblnEOYTotalForm As Boolean, ByVal vlngPKCompany As Integer) As Boolean
+        Dim cmdStatPayments As New ADODB.Command
+        Dim dtmYearStart As New Date(vobjReportValues.TaxYear, 4, 6)
+
+        mintStatMonthStart = vobjReportValues.TaxPeriodStart
+        mintStatMonthEnd = vobjReportValues.TaxPeriodEnd
+        With cmdStatPayments
+            .ActiveConnection = mcnnTorteTec
+            .CommandType = ADODB.CommandTypeEnum.adCmdText
+            .CommandText = "SELECT tblPay.dtmPayDate, SUM(tblPay.dblSMPReclaim) AS SumOfdblSMPReclaim, SUM(tblPay.dblOSPPReclaim) AS SumOfdblOSPPReclaim, " &
+                           "SUM(tblPay.dblSAPReclaim) AS SumOfdblSAPReclaim, SUM(tblPay.dblSharedPLReclaim) AS SumOfdblSharedPLReclaim " &
+                           "FROM tblPay INNER JOIN tblEmployee ON tblPay.lngFKEmployee = tblEmployee.lngPKEmployee " &
+                           "WHERE tblEmployee.lngFKCompany = ? AND tblPay.lngPayStatus = ? AND tblPay.dtmPayDate >= ? AND tblPay.dtmPayDate < ? " &
+                           "GROUP BY tblPay.dtmPayDate"
+            .Parameters.Append(.CreateParameter("lngFKCompany", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 0, vlngPKCompany))
+            .Parameters.Append(.CreateParameter("lngPayStatus", ADODB.DataTypeEnum.adInteger, ADODB.ParameterDirectionEnum.adParamInput, 0, GalneRen.Payroll.Enums.PayStatus.Closed))
+            .Parameters.Append(.CreateParameter("dtmFrom", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, dtmYearStart.AddMonths(mintStatMonthStart - 1)))
+            .Parameters.Append(.CreateParameter("dtmTo", ADODB.DataTypeEnum.adDate, ADODB.ParameterDirectionEnum.adParamInput, 0, dtmYearStart.AddMonths(mintStatMonthEnd)))
+        End With
+        mrstStatPayments = cmdStatPayments.Execute()
+        Return mrstStatPayments IsNot Nothing
+    End Function
+
+    ''' <summary>
+    ''' Fills rcolEOYTotals with company vlngPKCompany's end of year totals, one for each tax month,
+    ''' and sets the SMP, OSPP, SAP and ShPP recoveries of the months BuildStatPaymentsRS read to the
+    ''' recoveries of those months' pays, rounded up to the penny as the HMRC remittance rounds them
+    ''' (a month with neither pays nor a totals row gets none); a month whose figures are set is no
+    ''' longer linked to an RTI submission.
+    ''' </summary>
+    Public Function BuildColEOYTotals(ByRef rcolEOYTotals As CYRITO.clsEOYTotals, ByVal vlngPKCompany As Integer) As Boolean
+        Dim dblRecovery(12, 3) As Double
+        Dim objEOYTotal As CYRITO.clsEOYTotal
+        Dim intMonth, intField As Integer
+        Dim blnAny As Boolean
+
+        Do While Not (mrstStatPayments.BOF Or mrstStatPayments.EOF)
+            intMonth = TaxMonthOf(mrstStatPayments.Fields("dtmPayDate").Value)
+            For intField = 0 To 3
+                If Not IsDBNull(mrstStatPayments.Fields(mstrRecoveryFields(intField)).Value) Then dblRecovery(intMonth, intField) += mrstStatPayments.Fields(mstrRecoveryFields(intField)).Value
+            Next intField
+            mrstStatPayments.MoveNext()
+        Loop
+
+        rcolEOYTotals = New CYRITO.clsEOYTotals
+        gobjCYRITO.TorteTecSelectEntityByFK("EOYTotal", "Company", vlngPKCompany, rcolEOYTotals, "")
+        For intMonth = mintStatMonthStart To mintStatMonthEnd
+            objEOYTotal = Nothing
+            For Each objMonth As CYRITO.clsEOYTotal In rcolEOYTotals.CollectionObj
+                If objMonth.MonthNumber = intMonth Then objEOYTotal = objMonth
+            Next
+            blnAny = False
+            For intField = 0 To 3
+                dblRecovery(intMonth, intField) = Math.Ceiling(dblRecovery(intMonth, intField) * 100) / 100
+                blnAny = blnAny Or dblRecovery(intMonth, intField) <> 0
+            Next intField
+            If objEOYTotal Is Nothing And blnAny Then
+                objEOYTotal = rcolEOYTotals.Add()
+                objEOYTotal.FKCompany = vlngPKCompany
+                objEOYTotal.MonthNumber = intMonth
+            End If
+            If objEOYTotal IsNot Nothing Then
+                With objEOYTotal
+                    .SMPRecovery = dblRecovery(intMonth, 0)
+                    .OSPPRecovery = dblRecovery(intMonth, 1)
+                    .SAPRecovery = dblRecovery(intMonth, 2)
+                    .ShPPRecovery = dblRecovery(intMonth, 3)
+                    .FKRTILog = 0
+                End With
+            End If
+        Next intMonth
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Saves the end of year totals of company vlngPKCompany through the business layer: a month
+    ''' that has its row is updated, a new month is inserted and takes its key. False when a save fails.
+    ''' </summary>
+    Public Function UpdateInsertStatutoryValues(ByRef rcolEOYTotals As CYRITO.clsEOYTotals, ByVal vlngPKCompany As Integer) As Boolean
+        Dim lngPKEOYTotal As Long
+
+        UpdateInsertStatutoryValues = True
+        For Each objEOYTotal As CYRITO.clsEOYTotal In rcolEOYTotals.CollectionObj
+            objEOYTotal.FKCompany = vlngPKCompany
+            If objEOYTotal.PKEOYTotal > 0 Then
+                If Not gobjCYRITO.TorteTecUpdateEntity("EOYTotal", objEOYTotal) Then UpdateInsertStatutoryValues = False
+            ElseIf gobjCYRITO.TorteTecInsertEntity("EOYTotal", objEOYTotal, lngPKEOYTotal) Then
+                objEOYTotal.PKEOYTotal = lngPKEOYTotal
+            Else
+                UpdateInsertStatutoryValues = False
+            End If
+        Next
+    End Function
+
+    ''' <summary>
+    ''' Checks the employees of company vlngFKCompany that TorteTecSelectEmployeesForCompany selects
+    ''' with these arguments for the end of year submission: an NI number given in a wrong form and a
+    ''' tax code that is not a PAYE code are each written as an EOY validation row of the company
+    ''' (the company's earlier rows are removed first). Unless vblnSilent, the EOY validation report
+    ''' is run, or the user told there is nothing to correct. True when nothing was found.
+    ''' </summary>
+    Public Function EOYValidationReport(ByVal vlngFKCompany As Integer, ByVal vblnQPayMode As Boolean, ByVal vlngPKUser As Integer,
+                                        ByVal vlngWhereLevel1Field As qgDisplayLevelsEnum, ByVal vlngWhereLevel1Value As Integer,
+                                        ByVal vlngWhereLevel2Field As qgDisplayLevelsEnum, ByVal vlngWhereLevel2Value As Integer,
+                                        ByVal vlngWhereLevel3Field As qgDisplayLevelsEnum, ByVal vlngWhereLevel3Value As Integer,
+                                        ByRef rlngPKSubmission As Long, ByVal vblnSilent As Boolean) As Boolean
+        Dim colEmployeeList As New CYRITO.clsEmployeesForCompanys
+        Dim colEmployees As CYRITO.clsEmployees
+        Dim colValidations As New CYRITO.clsEOYValidations
+        Dim colOldValidations As New CYRITO.clsEOYValidations
+        Dim objReportValues As clsReportValues
+        Dim strNINumber As String
+
+        If gobjCYRITO.TorteTecSelectEntityByFK("EOYValidation", "Company", vlngFKCompany, colOldValidations, "") Then
+            For Each objOld As CYRITO.clsEOYValidation In colOldValidations.CollectionObj
+                gobjCYRITO.TorteTecDeleteEntity("EOYValidation", objOld)
+            Next
+        End If
+
+        gobjCYRITO.TorteTecSelectEmployeesForCompany(vlngFKCompany, vblnQPayMode, colEmployeeList, vlngPKUser, CYRITO.clsQTACBL.TorteTecSortEmployeeField.qgSortStaffName, True,
+                                                     CYRITO.clsQTACBL.TorteTecSearchField.qgSearchFieldNone, CYRITO.clsQTACBL.TorteTecSearchComparison.qgSearchComparisonNone, "",
+                                                     vlngWhereLevel1Field, vlngWhereLevel1Value, vlngWhereLevel2Field, vlngWhereLevel2Value, vlngWhereLevel3Field, vlngWhereLevel3Value)
+        For Each objListed As CYRITO.clsEmployeesForCompany In colEmployeeList.CollectionObj
+            colEmployees = New CYRITO.clsEmployees
+            strNINumber = ""
+            If gobjCYRITO.TorteTecSelectEntity("Employee", CInt(objListed.PKEmployee), colEmployees) AndAlso colEmployees.Count > 0 Then strNINumber = Trim(colEmployees.Item(1).NINumber & "")
+            If strNINumber <> "" And Not IsValidNINumber(strNINumber) Then AddEOYValidation(colValidations, vlngFKCompany, objListed, "Invalid NI number " & strNINumber)
+            If Not IsValidTaxCode(objListed.CurTaxCode) Then AddEOYValidation(colValidations, vlngFKCompany, objListed, "Invalid tax code " & objListed.CurTaxCode)
+        Next
+
+        For Each objValidation As CYRITO.clsEOYValidation In colValidations.CollectionObj
+            gobjCYRITO.TorteTecInsertEntity("EOYValidation", objValidation)
+        Next
+
+        If Not vblnSilent Then
+            If colValidations.Count = 0 Then
+                DisplayInformationMessage("No end of year validation errors were found.")
+            Else
+                objReportValues = New clsReportValues
+                objReportValues.CompanyId = vlngFKCompany
+                objReportValues.ReportId = qgReportsEnum.qgrepEOYValidation
+                InitReport(objReportValues, Nothing)
+            End If
+        End If
+        Return colValidations.Count = 0
+    End Function
+
+    Private Sub AddEOYValidation(ByVal vcolValidations As CYRITO.clsEOYValidations, ByVal vlngFKCompany As Integer, ByVal vobjEmployee As CYRITO.clsEmployeesForCompany, ByVal vstrDescription As String)
+        With vcolValidations.Add()
+            .FKCompany = vlngFKCompany
+            .Description = vstrDescription
+            .EmployeeName = Trim(vobjEmployee.Forenames & " " & vobjEmployee.Surname)
+            .EmployeeStaffNo = vobjEmployee.StaffNo
+            .PayPeriod = vobjEmployee.LastPayWM
+        End With
+    End Sub
 
 #End Region
 

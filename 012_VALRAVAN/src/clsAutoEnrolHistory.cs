@@ -1,3 +1,4 @@
+using System;
 using System.Linq;
 using IXVENOR;
 using IXVENOR.Datasets.Standard;
@@ -30,6 +31,23 @@ namespace VALRAVAN
             }
             rdrAutoEnrolHistory = drAutoEnrolHistory;
             return true;
+        }
+
+        /// <summary>
+        /// The date of the employee's latest history row of type 2, the row that starts the
+        /// auto-enrolment pension again after it was ended (type 6); the default date when there is none.
+        /// </summary>
+        public DateTime GetDateAEPensionRestartedByFKEmployee(int vintFKEmployee)
+        {
+            const int intAutoEnrolTypePensionRestarted = 2;
+            dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable dtAutoEnrolHistory = new dstAutoEnrolHistory.tblAutoEnrolHistoryDataTable();
+
+            if (!GetRowsByFKEmployee(vintFKEmployee, ref dtAutoEnrolHistory))
+            {
+                return GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING;
+            }
+            return dtAutoEnrolHistory.Where(o => o.lngAutoEnrolType == intAutoEnrolTypePensionRestarted)
+                .Select(o => o.dtmTypeDate).DefaultIfEmpty(GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING).Max();
         }
     }
 }

@@ -127,5 +127,47 @@ namespace VALRAVAN
                 && new clsLUPayFrequency().GetDescriptionFromPK(ref strPayFrequency, dtEmployee[0].lngFKLUPayFrequency)
                 && new clsPay().GetStartAndEndOfPayPeriod(vintPKCompany, vintPeriod, strPayFrequency, ref rdtmPeriodStart, ref rdtmPeriodEnd);
         }
+
+        /// <summary>
+        /// Records on the employee, at the three-yearly re-enrolment, which case the employee was
+        /// in (ThreeYearReenromentStatus): in the defined benefit transitional period, in a
+        /// qualifying scheme since before staging, an active member of the auto-enrolment pension,
+        /// else an eligible jobholder; then saves the employee.
+        /// </summary>
+        public bool Set3YearReenromentStatusForEmployee(dstEmployee.tblEmployeeRow vdrEmployee, bool vblnDBTransitionalPeriod)
+        {
+            List<clsBLLMessage> lsBLLMessage = new List<clsBLLMessage>();
+            GalneRen.AutoEnrolment.Enums.ThreeYearReenromentStatus enmStatus = GalneRen.AutoEnrolment.Enums.ThreeYearReenromentStatus.EligibleJobholder;
+
+            if (vblnDBTransitionalPeriod)
+                enmStatus = GalneRen.AutoEnrolment.Enums.ThreeYearReenromentStatus.DBTransitionalPeriod;
+            else if (vdrEmployee.blnEmpInQualifyingSchemePriorToStaging)
+                enmStatus = GalneRen.AutoEnrolment.Enums.ThreeYearReenromentStatus.EmpInQualifyingSchemePriorToStaging;
+            else if (vdrEmployee.blnActiveAEPension)
+                enmStatus = GalneRen.AutoEnrolment.Enums.ThreeYearReenromentStatus.ActiveMemberQualifyingScheme;
+
+            vdrEmployee.lngenm3YearReenromentStatus = (int)enmStatus;
+            return UpdateRow(vdrEmployee, ref lsBLLMessage);
+        }
+
+        /// <summary>
+        /// The AE category that an auto-enrolment history activity puts the employee in, by the
+        /// activity numbers of the history (1 category 1, 2 category 2, 3 category 5); any other
+        /// activity leaves the category given.
+        /// </summary>
+        public static int GetAECategoryFromAEHistoryEnum(GalneRen.AutoEnrolment.Enums.Activities venmActivity, int vintAECategory)
+        {
+            switch ((int)venmActivity)
+            {
+                case 1:
+                    return (int)GalneRen.Pensions.Enums.AECategory.EntitledWorker;
+                case 2:
+                    return (int)GalneRen.Pensions.Enums.AECategory.NonEligibleJobholder;
+                case 3:
+                    return (int)GalneRen.Pensions.Enums.AECategory.Worker;
+                default:
+                    return vintAECategory;
+            }
+        }
     }
 }

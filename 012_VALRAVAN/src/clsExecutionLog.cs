@@ -1,3 +1,5 @@
+using System;
+using System.Collections.Generic;
 using IXVENOR;
 using IXVENOR.Datasets.Standard;
 
@@ -16,6 +18,23 @@ namespace VALRAVAN
             dstExecutionLog.tblExecutionLogDataTable dtExecutionLog = new dstExecutionLog.tblExecutionLogDataTable();
 
             return new clsDALExecutionLog().SelectByExecutionCode(vstrExecutionCode, ref dtExecutionLog) && dtExecutionLog.Count > 0;
+        }
+
+
+        /// <summary>
+        /// Logs the code as run now, so that the one-off job it names is not run again; the new
+        /// key comes back through rintPKRowJustInserted.
+        /// </summary>
+        public bool SaveRow(string vstrExecutionCode, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            dstExecutionLog.tblExecutionLogDataTable dtExecutionLog = new dstExecutionLog.tblExecutionLogDataTable();
+            dstExecutionLog.tblExecutionLogRow drExecutionLog = dtExecutionLog.NewtblExecutionLogRow();
+
+            drExecutionLog.strExecutionCode = vstrExecutionCode;
+            drExecutionLog.dtmCreated = DateTime.Now;
+            drExecutionLog.lngFKUser = 0;
+            return new clsExecutionLogValidate().ValidateExecutionLog(drExecutionLog, ref rlsBLLMessage)
+                && new clsDALExecutionLog().InsertRow(drExecutionLog, ref rintPKRowJustInserted);
         }
     }
 }

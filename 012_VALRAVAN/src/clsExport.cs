@@ -7,6 +7,7 @@ using System.Reflection;
 using System.Text;
 using System.Windows.Forms;
 using GalneRen.Generic;
+using OfficeOpenXml;
 
 namespace VALRAVAN
 {
@@ -40,6 +41,21 @@ namespace VALRAVAN
             }
 
             return true;
+        }
+
+        /// <summary>
+        /// Writes the CSV file's rows to one worksheet of a new workbook, saved as an .xlsx file that
+        /// opens only with the password.
+        /// </summary>
+        public static void ConvertCSVToXLSX(string vstrCSVLocation, string vstrXLSXLocation, string vstrPassword)
+        {
+            using (ExcelPackage objPackage = new ExcelPackage())
+            {
+                ExcelWorksheet objWorksheet = objPackage.Workbook.Worksheets.Add("Sheet1");
+
+                objWorksheet.Cells["A1"].LoadFromText(new FileInfo(vstrCSVLocation), new ExcelTextFormat { TextQualifier = '"' });
+                objPackage.SaveAs(new FileInfo(vstrXLSXLocation), vstrPassword);
+            }
         }
 
         /// <summary>

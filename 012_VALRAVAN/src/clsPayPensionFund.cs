@@ -87,5 +87,67 @@ namespace VALRAVAN
 
             return dblERPensionContribution;
         }
+
+
+        /// <summary>
+        /// The addition and deduction amounts that the employee's pensions are worked on: the
+        /// pensionable ones for an occupational (not auto-enrolment) pension, and for the
+        /// auto-enrolment pension the qualifying ones where its fund takes the qualifying earnings
+        /// definition for pensionable pay, else the pensionable ones. 0 for a kind of pension the
+        /// employee does not have.
+        /// </summary>
+        public bool GetPensionableAdditionDeductions(int vintPKEmployee, double vdblAdditionDeductionsQualifying, double vdblAdditionDeductionsPensionable,
+            ref double rdblOccupationalPensionableAdditionDeduction, ref double rdblAEPensionableAdditionDeduction)
+        {
+            dstEmployeePensionFund.tblEmployeePensionFundDataTable dtEmployeePensionFund = new dstEmployeePensionFund.tblEmployeePensionFundDataTable();
+            clsPensionFund objPensionFund = new clsPensionFund();
+
+            rdblOccupationalPensionableAdditionDeduction = 0;
+            rdblAEPensionableAdditionDeduction = 0;
+            if (!new clsEmployeePensionFund().GetRowsByFKEmployee(vintPKEmployee, ref dtEmployeePensionFund))
+            {
+                return false;
+            }
+
+            foreach (dstEmployeePensionFund.tblEmployeePensionFundRow drEmployeePensionFund in dtEmployeePensionFund)
+            {
+                if (!drEmployeePensionFund.blnAEPension)
+                {
+                    rdblOccupationalPensionableAdditionDeduction = vdblAdditionDeductionsPensionable;
+                    continue;
+                }
+                dstPensionFund.tblPensionFundDataTable dtPensionFund = new dstPensionFund.tblPensionFundDataTable();
+                rdblAEPensionableAdditionDeduction = objPensionFund.GetPensionFundRow(drEmployeePensionFund.lngFKPensionFund, ref dtPensionFund) && dtPensionFund.Count > 0
+                    && dtPensionFund[0].blnUseQEDefinitionForPensionablePay ? vdblAdditionDeductionsQualifying : vdblAdditionDeductionsPensionable;
+            }
+            return true;
+        }
+
+        /// <summary>
+        /// One message for each auto-enrolment pension line of the pay whose scheme is still being
+        /// set up with the provider (PensionSchemeStatus.InProgress), naming the employee and the
+        /// fund. True when there is such a line.
+        /// </summary>
+        public bool GetListOfPayPensionIssuesByFKPay(int vintFKPay, string vstrEmployee, ref List<string> rlsMessages)
+        {
+            dstPayPensionFund.tblPayPensionFundDataTable dtPayPensionFund = new dstPayPensionFund.tblPayPensionFundDataTable();
+            clsPensionFund objPensionFund = new clsPensionFund();
+
+            if (!new clsDALPayPensionFund().SelectByFKPay(vintFKPay, ref dtPayPensionFund))
+            {
+                return false;
+            }
+
+            foreach (dstPayPensionFund.tblPayPensionFundRow drPayPensionFund in dtPayPensionFund)
+            {
+                dstPensionFund.tblPensionFundDataTable dtPensionFund = new dstPensionFund.tblPensionFundDataTable();
+                if (drPayPensionFund.blnAEPension && drPayPensionFund.lngenmPensionSchemeStatus == (int)GalneRen.Pensions.Enums.PensionSchemeStatus.InProgress
+                    && objPensionFund.GetPensionFundRow(drPayPensionFund.lngFKPensionFund, ref dtPensionFund) && dtPensionFund.Count > 0)
+                {
+                    rlsMessages.Add(vstrEmployee + ": the scheme of pension fund " + dtPensionFund[0].strPensionFundName + " is still being set up with the provider.");
+                }
+            }
+            return rlsMessages.Count > 0;
+        }
     }
 }

@@ -190,5 +190,20 @@ namespace VALRAVAN
 
             return GetPensionFundByBeneficiaryTypeDescriptionAndCompany(vstrBeneficiaryType, vintFKCompany, ref dtPensionFund) && dtPensionFund.Count > 0;
         }
+
+        /// <summary>
+        /// The pay reference period of a pay (clsPay.GetPayReferencePeriod). The PRP type TaxPeriod,
+        /// or a period that tops up past the end of the tax year and so lies beyond the company's pay
+        /// calendar, takes the tax period itself.
+        /// </summary>
+        public bool GetPayReferencePeriod(DateTime vdtmPayDate, ref DateTime rdtmPayReferencePeriodStart, ref DateTime rdtmPayReferencePeriodEnd,
+            int vintFKLUPayFrequency, int vintTaxWM, int vintFKEmployee, int vintPRPDefinition, PayPeriodPRPType venmPayPeriodPRPType, int vintPKCompany,
+            bool vblnTopUpPeriodNeeded = false)
+        {
+            int intPRPDefinition = venmPayPeriodPRPType == PayPeriodPRPType.TaxPeriod || vblnTopUpPeriodNeeded ? clsCompany.intPRPDefinitionTaxPeriod : vintPRPDefinition;
+
+            return new clsPay().GetPayReferencePeriod(vdtmPayDate, ref rdtmPayReferencePeriodStart, ref rdtmPayReferencePeriodEnd,
+                vintFKLUPayFrequency, vintTaxWM, vintFKEmployee, intPRPDefinition, vintPKCompany);
+        }
     }
 }

@@ -60,5 +60,50 @@ namespace IXVENOR
             }
             return blnSuccessful;
         } //SelectByExecutionCode()
+        //------------------------------------------------------------------------
+        // <summary>
+        // Insert a ExecutionLog record
+        // </summary>
+        //------------------------------------------------------------------------
+        public bool InsertRow(IXVENOR.Datasets.Standard.dstExecutionLog.tblExecutionLogRow vdrExecutionLog, ref int rintPKRowJustInserted)
+        {
+            bool blnSuccessful = true;
+            string strSQLStatement = "";
+            string strConnection = "";
+
+            try
+            {
+                clsConnection objConnection = new clsConnection();
+                blnSuccessful = objConnection.GetConnectionString(ref strConnection);
+
+                SqlConnection en = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand();
+                cmd.CommandType = CommandType.StoredProcedure;
+                strSQLStatement = "spInsertExecutionLog";
+
+                cmd.CommandText = strSQLStatement;
+                cmd.Parameters.Add("@strExecutionCode", SqlDbType.VarChar).Value = vdrExecutionLog.strExecutionCode;
+                cmd.Parameters.Add("@dtmCreated", SqlDbType.DateTime).Value = vdrExecutionLog.dtmCreated;
+                cmd.Parameters.Add("@lngFKUser", SqlDbType.Int).Value = vdrExecutionLog.lngFKUser;
+
+                cmd.Connection = en;
+
+                en.Open();
+                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+
+                en.Close();
+            }
+            catch (SqlException)
+            {
+                blnSuccessful = false;
+                throw;
+            }
+            catch (Exception)
+            {
+                blnSuccessful = false;
+                throw;
+            }
+            return blnSuccessful;
+        } //InsertRow()
     }
 }

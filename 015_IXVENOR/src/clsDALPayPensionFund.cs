@@ -62,6 +62,54 @@ namespace IXVENOR
         } //SelectRow()
         //------------------------------------------------------------------------
         // <summary>
+        // Runs qrySelectPayPensionFunds: the pension fund lines of one pay
+        // </summary>
+        //------------------------------------------------------------------------
+        public bool SelectByFKPay(int vintFKPay, ref IXVENOR.Datasets.Standard.dstPayPensionFund.tblPayPensionFundDataTable rdtPayPensionFund)
+        {
+            bool blnSuccessful = true;
+            string strSQLStatement = "";
+            string strConnection = "";
+
+            try
+            {
+                clsConnection objConnection = new clsConnection();
+                blnSuccessful = objConnection.GetConnectionString(ref strConnection);
+
+                SqlConnection en = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand();
+                cmd.CommandType = CommandType.StoredProcedure;
+                strSQLStatement = "qrySelectPayPensionFunds";
+
+                cmd.CommandText = strSQLStatement;
+                cmd.Parameters.Add("@lngFKPay", SqlDbType.Int).Value = vintFKPay;
+
+                cmd.Connection = en;
+
+                en.Open();
+                rdtPayPensionFund.Load(cmd.ExecuteReader());
+
+                if (rdtPayPensionFund.Rows.Count == 0)
+                {
+                    blnSuccessful = false;
+                }
+
+                en.Close();
+            }
+            catch (SqlException)
+            {
+                blnSuccessful = false;
+                throw;
+            }
+            catch (Exception)
+            {
+                blnSuccessful = false;
+                throw;
+            }
+            return blnSuccessful;
+        } //SelectByFKPay()
+        //------------------------------------------------------------------------
+        // <summary>
         // Insert a PayPensionFund record
         // </summary>
         //------------------------------------------------------------------------

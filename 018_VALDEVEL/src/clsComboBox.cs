@@ -112,6 +112,89 @@ namespace VALDEVEL
             FillPayPeriods(vobjComboBox, venmPayFrequency, intIncrement, vobjSelection);
         }
 
+        /// <summary>
+        /// Selects the pay period that most of the company's employees of the selection's
+        /// frequency are on (clsCompany.GetCompanyModePayPeriod); the list is left as it is when
+        /// there is none.
+        /// </summary>
+        public void SetPopularPayPeriod(clsComboBox vobjComboBox, GalneRen.Payroll.clsSelection vobjSelection)
+        {
+            int intPayPeriod = 0;
+
+            if (new VALRAVAN.clsCompany().GetCompanyModePayPeriod(vobjSelection.intFKCompany, vobjSelection.enmPayFrequency, ref intPayPeriod) && intPayPeriod > 0)
+                vobjComboBox.cboControl.Text = intPayPeriod.ToString();
+        }
+
+        /// <summary>
+        /// The report grouping levels by their constant texts, each valued by its level.
+        /// </summary>
+        public void PopulateReportGroupingLevels(clsComboBox vobjComboBox)
+        {
+            DataTable dtList = new DataTable();
+            dtList.Columns.Add("lngenmGroupLevel", typeof(int));
+            dtList.Columns.Add("strGroupLevel", typeof(string));
+            foreach (GalneRen.Reports.Enums.ReportGroupingLevels enmLevel in System.Enum.GetValues(typeof(GalneRen.Reports.Enums.ReportGroupingLevels)))
+                dtList.Rows.Add((int)enmLevel, GalneRen.Reports.EnumConversion.clsEnumConversion.GetReportGroupingLevelConstantFromEnum(enmLevel));
+            vobjComboBox.cboControl.DisplayMember = "strGroupLevel";
+            vobjComboBox.cboControl.ValueMember = "lngenmGroupLevel";
+            vobjComboBox.cboControl.DataSource = dtList;
+        }
+
+        /// <summary>
+        /// The company's payroll groups, its "(None)" group among them.
+        /// </summary>
+        public void PopulatePayrollGroups(clsComboBox vobjComboBox, int vintFKCompany)
+        {
+            dstPayrollGroup.tblPayrollGroupDataTable dtPayrollGroup = new dstPayrollGroup.tblPayrollGroupDataTable();
+            new VALRAVAN.clsPayrollGroup().GetRowsByFKCompany(vintFKCompany, ref dtPayrollGroup);
+            vobjComboBox.cboControl.DisplayMember = dtPayrollGroup.strPayrollGroupNameColumn.ColumnName;
+            vobjComboBox.cboControl.ValueMember = dtPayrollGroup.lngPKPayrollGroupColumn.ColumnName;
+            vobjComboBox.cboControl.DataSource = dtPayrollGroup;
+        }
+
+        /// <summary>
+        /// "All Departments" of value 0, then the company's departments as GetDepartmentsByFKCompany gives them.
+        /// </summary>
+        public void PopulateDepartmentsWithAll(int vintFKCompany, clsComboBox vobjComboBox)
+        {
+            dstDepartment.tblDepartmentDataTable dtDepartment = new dstDepartment.tblDepartmentDataTable();
+            new VALRAVAN.clsDepartment().GetDepartmentsByFKCompany(vintFKCompany, ref dtDepartment);
+            PopulateWithAll(vobjComboBox, dtDepartment, dtDepartment.lngPKDepartmentColumn, dtDepartment.strDepartmentNameColumn, "All Departments");
+        }
+
+        /// <summary>
+        /// "All Divisions" of value 0, then the company's divisions as GetDivisionsByFKCompany gives them.
+        /// </summary>
+        public void PopulateDivisionsWithAll(int vintFKCompany, clsComboBox vobjComboBox)
+        {
+            dstDivision.tblDivisionDataTable dtDivision = new dstDivision.tblDivisionDataTable();
+            new VALRAVAN.clsDivision().GetDivisionsByFKCompany(vintFKCompany, ref dtDivision);
+            PopulateWithAll(vobjComboBox, dtDivision, dtDivision.lngPKDivisionColumn, dtDivision.strDivisionNameColumn, "All Divisions");
+        }
+
+        /// <summary>
+        /// "All Locations" of value 0, then the company's locations as GetLocationsByFKCompany gives them.
+        /// </summary>
+        public void PopulateLocationsWithAll(int vintFKCompany, clsComboBox vobjComboBox)
+        {
+            dstLocation.tblLocationDataTable dtLocation = new dstLocation.tblLocationDataTable();
+            new VALRAVAN.clsLocation().GetLocationsByFKCompany(vintFKCompany, ref dtLocation);
+            PopulateWithAll(vobjComboBox, dtLocation, dtLocation.lngPKLocationColumn, dtLocation.strLocationNameColumn, "All Locations");
+        }
+
+        private static void PopulateWithAll(clsComboBox vobjComboBox, DataTable vdtRows, DataColumn vdcKey, DataColumn vdcName, string vstrAll)
+        {
+            DataTable dtList = new DataTable();
+            dtList.Columns.Add(vdcKey.ColumnName, typeof(int));
+            dtList.Columns.Add(vdcName.ColumnName, typeof(string));
+            dtList.Rows.Add(0, vstrAll);
+            foreach (DataRow drRow in vdtRows.Rows)
+                dtList.Rows.Add(drRow[vdcKey], drRow[vdcName]);
+            vobjComboBox.cboControl.DisplayMember = vdcName.ColumnName;
+            vobjComboBox.cboControl.ValueMember = vdcKey.ColumnName;
+            vobjComboBox.cboControl.DataSource = dtList;
+        }
+
         private static void FillPayPeriods(clsComboBox vobjComboBox, GalneRen.Payroll.Enums.PayFrequency venmPayFrequency, int vintIncrement, GalneRen.Payroll.clsSelection vobjSelection)
         {
             int intLastPeriod = GalneRen.Payroll.clsPayFrequency.GetWeekOrMonthDescriptionFromEnum(venmPayFrequency) == "Week" ? 52 : 12;

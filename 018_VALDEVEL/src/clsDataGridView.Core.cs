@@ -93,6 +93,59 @@ namespace VALDEVEL
             SetBLLErrorDataGridWidth(dgvGrid);
         }
 
+        /// <summary>
+        /// The automated reports set up for the selected companies (strCompanyPKs) in the
+        /// selection's pay frequency: the checking reports, the final ones or both as chosen, and
+        /// only those of the payroll group when one is chosen. The status column is filled in as
+        /// the reports run.
+        /// </summary>
+        public void PopulateCompanyAutomatedReport(clsDataGridView vobjDataGridView, GalneRen.Payroll.clsSelectionAutomatedReport vobjSelection)
+        {
+            dstxCompanyAutomatedReports.vwCompanyAutomatedReportsDataTable dtAutomatedReports = new dstxCompanyAutomatedReports.vwCompanyAutomatedReportsDataTable();
+            dstxCompanyAutomatedReports.vwCompanyAutomatedReportsDataTable dtSelected = new dstxCompanyAutomatedReports.vwCompanyAutomatedReportsDataTable();
+            List<int> lsCompanyPKs = (vobjSelection.strCompanyPKs ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToList();
+
+            new clsDALCompanyAutomatedReports().SelectRows(ref dtAutomatedReports);
+            foreach (dstxCompanyAutomatedReports.vwCompanyAutomatedReportsRow drReport in dtAutomatedReports)
+            {
+                if (lsCompanyPKs.Contains(drReport.lngFKCompany) && drReport.lngFKLUPayFrequency == (int)vobjSelection.enmPayFrequency
+                    && ((vobjSelection.blnCheckingReport && drReport.blnCheckingReport) || (vobjSelection.blnFinalReport && drReport.blnFinalReport))
+                    && (vobjSelection.lngFKPayrollGroup <= 0 || drReport.lngPKPayrollGroup == vobjSelection.lngFKPayrollGroup))
+                    dtSelected.ImportRow(drReport);
+            }
+            vobjDataGridView.dgvControl.DataSource = null;
+            SetBoundColumns(vobjDataGridView.dgvControl, dtSelected,
+                dtSelected.strCompanyNameColumn.ColumnName, "Company",
+                dtSelected.strReportNameColumn.ColumnName, "Report",
+                dtSelected.strPayrollGroupNameColumn.ColumnName, "Payroll Group",
+                dtSelected.strStatusColumn.ColumnName, "Status");
+        }
+
+        /// <summary>
+        /// The documents chosen for upload to the portal, each with a colSelect box to take it off
+        /// the list. The display name is the first column, the one the upload progress names.
+        /// </summary>
+        public void PopulateDocumentsForUploadToPortal(clsDataGridView vobjDataGridView, List<VALRAVAN.Classes.WebAPI.Standard.clsDocumentUpload> vlsDocumentUpload)
+        {
+            DataGridView dgvGrid = vobjDataGridView.dgvControl;
+            DataTable dtDocuments = new DataTable();
+
+            foreach (string strColumn in new[] { "strDisplayName", "strFileName", "strPayrollGroup", "strPayFrequency", "lngPayPeriod", "strFullPath", "lngFKPayrollGroup", "lngenmPayFrequency" })
+                dtDocuments.Columns.Add(strColumn, strColumn.StartsWith("lng") ? typeof(int) : typeof(string));
+            foreach (VALRAVAN.Classes.WebAPI.Standard.clsDocumentUpload objDocument in vlsDocumentUpload)
+                dtDocuments.Rows.Add(objDocument.strDisplayName, System.IO.Path.GetFileName(objDocument.strFilePath), objDocument.strPayrollGroup, objDocument.strPayFrequency,
+                    objDocument.lngStartTaxWM, objDocument.strFilePath, objDocument.lngFKPayrollGroup, objDocument.lngenmPayFrequency);
+
+            if (dgvGrid.Columns["colSelect"] != null)
+                dgvGrid.Columns.Remove("colSelect");
+            dgvGrid.DataSource = null;
+            SetBoundColumns(dgvGrid, dtDocuments, "strDisplayName", "Display Name", "strFileName", "File", "strPayrollGroup", "Payroll Group",
+                "strPayFrequency", "Pay Frequency", "lngPayPeriod", "Pay Period");
+            dgvGrid.Columns.Add(new DataGridViewCheckBoxColumn { Name = "colSelect", HeaderText = "All", Width = 40 });
+            dgvGrid.Columns["colSelect"].DisplayIndex = 0;
+            dgvGrid.ClearSelection();
+        }
+
         #endregion
 
         #region Column headers

@@ -36,6 +36,18 @@ namespace VALDEVEL
         }
 
         /// <summary>
+        /// The companies of the section that the user may see, by name, each valued by its key.
+        /// </summary>
+        public void PopulateCompaniesByUserAndSection(clsListBox vobjListBox, int vintFKSection, int vintFKUser)
+        {
+            IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable dtCompany = new IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable();
+            new VALRAVAN.clsCompany().GetCompaniesByUserAndSection(vintFKSection, vintFKUser, ref dtCompany);
+            vobjListBox.lstControl.DisplayMember = dtCompany.strCompanyNameColumn.ColumnName;
+            vobjListBox.lstControl.ValueMember = dtCompany.lngPKCompanyColumn.ColumnName;
+            vobjListBox.lstControl.DataSource = dtCompany;
+        }
+
+        /// <summary>
         /// Selects every item of the list, or none.
         /// </summary>
         public void SetSelection(clsListBox vobjListBox, bool vblnSelected)

@@ -96,5 +96,23 @@ namespace CSharpTests.VALRAVAN
             Assert.EndsWith(".csv", strName);
             Assert.StartsWith("Pension Submission Export All Pay Frequencies ", clsExportCSV.ReturnPensionSubmissionExportFileName(-1, 1, 3, "5,6", "Acme"));
         }
+
+        [Fact]
+        public void AnEmailedCSVBecomesAWorkbookThatOpensOnlyWithThePassword()
+        {
+            string strCSV = Path.Combine(Path.GetTempPath(), "AutomatedReport" + Guid.NewGuid().ToString("N") + ".csv");
+            string strXLSX = strCSV.Replace(".csv", ".xlsx");
+            File.WriteAllText(strCSV, "Staff No,Name,Net Pay\r\nE1,\"Smith, Jane\",1234.5\r\n");
+
+            clsExport.ConvertCSVToXLSX(strCSV, strXLSX, "Secret1");
+
+            using (OfficeOpenXml.ExcelPackage objPackage = new OfficeOpenXml.ExcelPackage(new FileInfo(strXLSX), "Secret1"))
+            {
+                OfficeOpenXml.ExcelWorksheet objSheet = objPackage.Workbook.Worksheets[1];
+                Assert.Equal("Smith, Jane", objSheet.Cells["B2"].Text);
+                Assert.Equal(1234.5, Convert.ToDouble(objSheet.Cells["C2"].Value));
+            }
+            Assert.ThrowsAny<Exception>(() => new OfficeOpenXml.ExcelPackage(new FileInfo(strXLSX)).Workbook.Worksheets.Count);
+        }
     }
 }

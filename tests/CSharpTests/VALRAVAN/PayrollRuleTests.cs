@@ -48,5 +48,14 @@ namespace CSharpTests.VALRAVAN
             Assert.True(new clsFPS1819().UpliftTaxCodes(ref strTaxCode, ref strMessage));
             Assert.Equal("1150L", strTaxCode);
         }
+
+        [Fact]
+        public void AWoundBackHistoryActivitySetsTheCategoryItNames()
+        {
+            Assert.Equal(1, clsEmployee.GetAECategoryFromAEHistoryEnum((Activities)1, 3));
+            Assert.Equal(2, clsEmployee.GetAECategoryFromAEHistoryEnum((Activities)2, 3));
+            Assert.Equal(5, clsEmployee.GetAECategoryFromAEHistoryEnum((Activities)3, 3));
+            Assert.Equal(3, clsEmployee.GetAECategoryFromAEHistoryEnum(Activities.Opted_Back_In, 3));
+        }
     }
 }
