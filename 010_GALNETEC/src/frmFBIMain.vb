@@ -41,6 +41,8 @@ Partial Friend Class frmFBIMain
         tmrRunSubmission.Enabled = False
         Try
             If gobjGlobalData.FBITest Then strURL = gobjGlobalData.TestWebsite Else strURL = gobjGlobalData.RTILiveURL
+            ' A gateway named in payroll.ini ([Database] GatewayURL) takes the place of both addresses.
+            GetINIFileString(My.Application.Info.DirectoryPath & "\datafiles\payroll.ini", "Database", "GatewayURL", strURL)
             lblStatus.Text = "Sending to HMRC..."
             objAcknowledgement = objSubmission.Submit(xdocGovTalk, strURL)
             With objAcknowledgement.Header.MessageDetails

@@ -1,0 +1,183 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports GALNETEC
+
+Namespace GALNETEC
+
+    ' The payroll program (010) with no SQL Server: the start's own rules, and its screens' jobs as their
+    ' menu items and callers reach them. Message boxes the program shows are closed by a timer and their
+    ' texts kept for the checks.
+    Public Class GALNETECTests
+        Implements IDisposable
+
+        Private ReadOnly mcolMessages As New List(Of String)
+
+        Public Sub New()
+            gobjGlobalData = New clsGlobalData With {.TaxYear = "2018-2019", .TALMEVIKSystemDate = Today}
+            gobjGlobalData.CurrentUser = New Global.CYRITO.clsUser
+            gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.PKCompany = 1, .CompanyName = "Test Company"}
+            gobjGlobalData.CurrentEmployee = New Global.CYRITO.clsEmployee With {.PKEmployee = -1}
+            gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
+            gobjGlobalData.CurrentVariant = New Global.CYRITO.clsVariant
+            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "9010"}
+            gobjCYRITO = New Global.CYRITO.clsQTACBL
+            gobjMessage = New Global.VALDEVEL.Message.clsMessage
+            gObjReportValues = New clsReportValues
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                objForm.Dispose()
+            Next
+        End Sub
+
+        ' Runs vAction with a timer on this thread that closes each message box, keeping its text.
+        Private Sub RunAnswering(ByVal vAction As Action)
+            Dim objTimer As New Timer With {.Interval = 100}
+            AddHandler objTimer.Tick,
+                Sub()
+                    For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If objForm.GetType().Name = "MessageBoxForm" Then
+                            mcolMessages.Add(CStr(objForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objForm)))
+                            objForm.Close()
+                        ElseIf TypeOf objForm Is Global.VALDEVEL.frmDisplayMessage Then
+                            mcolMessages.Add(DirectCast(objForm, Global.VALDEVEL.frmDisplayMessage).strMessage)
+                            objForm.Close()
+                        End If
+                    Next
+                End Sub
+            objTimer.Start()
+            Try
+                vAction()
+            Finally
+                objTimer.Stop()
+            End Try
+        End Sub
+
+        ' A PIN whose check letters follow IsPINValid's rule for tax years before 2006-2007 (weights 4, 3
+        ' and 7; letters F M L J D A C Y X Q). The program reads its tax year from the database, so a PIN
+        ' made for those years is no key for this 2018-19 program.
+        Private Shared Function MakePre2006PIN(ByVal vstrFirstSix As String, ByVal vstrProductCode As String, ByVal vstrUsers As String) As String
+            Dim strLetters As String = "FMLJDACYXQ"
+            Dim strTotal As String = (CLng(vstrFirstSix) * 4 + CLng(vstrProductCode) * 3 + CLng(vstrUsers) * 7 +
+                                      CLng(vstrFirstSix.Substring(0, 3)) * 100 + CLng(vstrFirstSix.Substring(3, 3)) * 10).ToString()
+            Dim strCheck As String = ""
+            For Each intFromEnd As Integer In {4, 2, 5, 3}
+                strCheck &= strLetters(CInt(strTotal.Substring(strTotal.Length - intFromEnd, 1)))
+            Next
+            Return vstrFirstSix & strCheck.Substring(0, 2) & vstrProductCode & strCheck.Substring(2, 2) & vstrUsers
+        End Function
+
+        <Fact>
+        Public Sub IsPINValid_AcceptsOnlyCheckLettersOfTheTaxYearsTableAndAKnownProductCode()
+            Dim strPIN As String = MakePre2006PIN("123456", "9010", "05")
+
+            gobjGlobalData.TaxYear = "2005-2006"
+            Assert.True(modMain.IsPINValid(strPIN))
+            Assert.False(modMain.IsPINValid(strPIN.Substring(0, 6) & "ZZ" & strPIN.Substring(8)))
+            Assert.False(modMain.IsPINValid(MakePre2006PIN("123456", "7010", "05")))
+            Assert.False(modMain.IsPINValid(MakePre2006PIN("123456", "9700", "05")))
+            ' The same PIN under this program's tax year is checked against the other table.
+            gobjGlobalData.TaxYear = "2018-2019"
+            Assert.False(modMain.IsPINValid(strPIN))
+        End Sub
+
+        <Fact>
+        Public Sub GetDatabaseName_ReadsTheNameWithoutMdfFromDatafilesPayrollIni()
+            ' The program reads My.Application.Info.DirectoryPath & "\datafiles\payroll.ini".
+            Dim strFolder As String = Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "datafiles")
+            Dim strName As String = ""
+            Directory.CreateDirectory(strFolder)
+            File.WriteAllLines(Path.Combine(strFolder, "payroll.ini"), {"[Database]", "Datasource=localhost", "DatabaseName=TALMEVIK1819.mdf"})
+            Try
+                Assert.True(modMain.GetDatabaseName(strName))
+                Assert.Equal("TALMEVIK1819", strName)
+            Finally
+                File.Delete(Path.Combine(strFolder, "payroll.ini"))
+            End Try
+        End Sub
+
+        <Fact>
+        Public Sub DatabaseVersion_ComparesWithTheProgramByMajorAndMinor()
+            Dim intDBMinor As Integer
+            Dim objProgramVersion As Version = GetType(clsGlobalData).Assembly.GetName().Version
+
+            ' Sub Main upgrades the database when its minor version is below the program's.
+            gobjGlobalData.CurrentConfiguration.Version = "11.2.0.7"
+            Assert.Equal(objProgramVersion.Major & "." & objProgramVersion.Minor, DatabaseMajorMinorVersion(intDBMinor))
+            Assert.Equal(objProgramVersion.Minor, intDBMinor)
+            gobjGlobalData.CurrentConfiguration.Version = "11.1.0.7"
+            DatabaseMajorMinorVersion(intDBMinor)
+            Assert.True(intDBMinor < objProgramVersion.Minor)
+        End Sub
+
+        <Fact>
+        Public Sub PayScreen_ShowsTheTrialDaysLeft_ThenTheEndOfTheTrial_AndAnExpiredLicence()
+            Dim objMain As frmMain = Nothing
+
+            RunAnswering(Sub() objMain = New frmMain)
+            gobjGlobalData.DemoMode = True
+            gobjGlobalData.CurrentConfiguration.DemoEndDate = Today.AddDays(3)
+            objMain.PopulateRecordsRemaining()
+            Assert.Equal("3 days of your free trial remaining", objMain.lblRecordsRemaining.Text)
+            gobjGlobalData.CurrentConfiguration.DemoEndDate = Today.AddDays(-1)
+            objMain.PopulateRecordsRemaining()
+            Assert.Equal("Free trial period over.", objMain.lblRecordsRemaining.Text)
+
+            gobjGlobalData.DemoMode = False
+            gobjGlobalData.RegistrationDetails.RegistrationPINGroup3 = "8010"
+            gobjGlobalData.RegistrationDetails.LicenseExpiryDate = Today.AddMonths(-2)
+            objMain.PopulateRecordsRemaining()
+            Assert.StartsWith("Licence Expired on ", objMain.lblRecordsRemaining.Text)
+        End Sub
+
+        <Fact>
+        Public Sub EnableMenu_GivesBureauAndSpecialistEditionsTheirMenus()
+            Dim objMDI As New frmMDI
+
+            ' The grants come first; the later steps read the database and stop at its absence.
+            objMDI.mnuBureauSetup.Enabled = False
+            objMDI.mnuCompany(16).Enabled = False
+            gobjGlobalData.Bureau = True
+            RunAnswering(Sub()
+                             Try
+                                 objMDI.EnableMenu()
+                             Catch ex As Exception
+                             End Try
+                         End Sub)
+            Assert.True(objMDI.mnuBureauSetup.Enabled)
+            Assert.True(objMDI.mnuCompany(16).Enabled)
+        End Sub
+
+        <Fact>
+        Public Sub TaxYearChoice_AsksThePAYEEngineForTheNIThresholds_AndReportsItsLicenceError()
+            Dim objMDI As New frmMDI
+
+            objMDI.Populated = True
+            objMDI.cboTaxYear.Items.Add("2018-2019")
+            RunAnswering(Sub() objMDI.cboTaxYear.SelectedIndex = 0)
+            Assert.Contains(mcolMessages, Function(s) s.Contains("Error 1 occurred in PAYE1819.DLL"))
+        End Sub
+
+        <Fact>
+        Public Sub AutomatedReports_PutThePDFsInTheConfiguredFolder_UnderCompanyAndPeriodWhenChosen()
+            Dim objProcess As frmGlobalAutomatedReportsProcess = Nothing
+            Dim strRoot As String = Path.GetTempPath().TrimEnd("/"c)
+            Dim PDFLocation As Func(Of String) = Function() CStr(GetType(frmGlobalAutomatedReportsProcess).GetMethod("ReturnExportPDFLocation", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objProcess, {"Test Company", "M"}))
+
+            ' Built as the menu item builds it; its pay periods are read from the database.
+            RunAnswering(Sub() objProcess = New frmGlobalAutomatedReportsProcess)
+            objProcess.cboStart.Text = "3"
+            gobjGlobalData.CurrentConfiguration.AutomatedReportsPDFFilePath = strRoot
+            gobjGlobalData.CurrentConfiguration.enmAutomatedReportsExportFolderStructure = enmAutomatedReportsExportFolderStructure.CompanyNamePayFrequencyPayPeriodMRUReport
+            Assert.Equal(strRoot & "\Test Company\M3\", PDFLocation())
+
+            ' A folder that does not exist falls back to the program's own PDF folder.
+            gobjGlobalData.CurrentConfiguration.AutomatedReportsPDFFilePath = strRoot & "/missing-folder"
+            gobjGlobalData.CurrentConfiguration.enmAutomatedReportsExportFolderStructure = enmAutomatedReportsExportFolderStructure.Default
+            Assert.Equal(New ApplicationServices.ApplicationBase().Info.DirectoryPath & "\PDF\", PDFLocation())
+        End Sub
+
+    End Class
+
+End Namespace
