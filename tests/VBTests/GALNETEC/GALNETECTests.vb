@@ -31,27 +31,8 @@ Namespace GALNETEC
             Next
         End Sub
 
-        ' Runs vAction with a timer on this thread that closes each message box, keeping its text.
         Private Sub RunAnswering(ByVal vAction As Action)
-            Dim objTimer As New Timer With {.Interval = 100}
-            AddHandler objTimer.Tick,
-                Sub()
-                    For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        If objForm.GetType().Name = "MessageBoxForm" Then
-                            mcolMessages.Add(CStr(objForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objForm)))
-                            objForm.Close()
-                        ElseIf TypeOf objForm Is Global.VALDEVEL.frmDisplayMessage Then
-                            mcolMessages.Add(DirectCast(objForm, Global.VALDEVEL.frmDisplayMessage).strMessage)
-                            objForm.Close()
-                        End If
-                    Next
-                End Sub
-            objTimer.Start()
-            Try
-                vAction()
-            Finally
-                objTimer.Stop()
-            End Try
+            Answering.RunAnswering(vAction, mcolMessages)
         End Sub
 
         ' A PIN whose check letters follow IsPINValid's rule for tax years before 2006-2007 (weights 4, 3

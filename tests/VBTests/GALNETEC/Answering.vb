@@ -1,0 +1,34 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+Namespace GALNETEC
+
+    Friend Module Answering
+
+        ' Runs vAction with a timer on this thread that closes each message box and message dialog,
+        ' keeping its text in rcolMessages.
+        Friend Sub RunAnswering(ByVal vAction As Action, ByVal rcolMessages As List(Of String))
+            Dim objTimer As New Timer With {.Interval = 100}
+            AddHandler objTimer.Tick,
+                Sub()
+                    For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If objForm.GetType().Name = "MessageBoxForm" Then
+                            rcolMessages.Add(CStr(objForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objForm)))
+                            objForm.Close()
+                        ElseIf TypeOf objForm Is Global.VALDEVEL.frmDisplayMessage Then
+                            rcolMessages.Add(DirectCast(objForm, Global.VALDEVEL.frmDisplayMessage).strMessage)
+                            objForm.Close()
+                        End If
+                    Next
+                End Sub
+            objTimer.Start()
+            Try
+                vAction()
+            Finally
+                objTimer.Stop()
+            End Try
+        End Sub
+
+    End Module
+
+End Namespace
