@@ -1,0 +1,86 @@
+Imports System.Windows.Forms
+Imports GALNETEC
+
+Namespace GALNETEC
+
+    ' The payroll program's menu items reach the screens of the other parts: each is clicked as the
+    ' user clicks it, and the screen it opens is seen open and closed by a timer. With no SQL Server
+    ' the screens' own reads end at its absence, which they report.
+    Public Class MenuReachTests
+        Implements IDisposable
+
+        Private ReadOnly mcolMessages As New List(Of String)
+        Private ReadOnly mcolScreens As New List(Of Form)
+
+        Public Sub New()
+            gobjGlobalData = New clsGlobalData With {.TaxYear = "2018-2019", .TALMEVIKSystemDate = Today}
+            gobjGlobalData.CurrentUser = New Global.CYRITO.clsUser
+            gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.PKCompany = 1, .CompanyName = "Test Company"}
+            gobjGlobalData.CurrentEmployee = New Global.CYRITO.clsEmployee With {.PKEmployee = -1}
+            gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
+            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "9010"}
+            gobjCYRITO = New Global.CYRITO.clsQTACBL
+            gobjMessage = New Global.VALDEVEL.Message.clsMessage
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            ' The handlers leave their closed dialogs undisposed; Mono's finalizer cannot dispose a form.
+            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().Concat(mcolScreens).ToList()
+                objForm.Dispose()
+            Next
+        End Sub
+
+        ' Runs vAction, closing message boxes and each open form of type vtypScreen; returns whether
+        ' such a form was seen open.
+        Private Function OpensScreen(ByVal vAction As Action, ByVal vtypScreen As Type) As Boolean
+            Dim blnSeen As Boolean = False
+            Dim objTimer As New Timer With {.Interval = 150}
+            AddHandler objTimer.Tick,
+                Sub()
+                    For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If vtypScreen.IsInstanceOfType(objForm) Then
+                            blnSeen = True
+                            mcolScreens.Add(objForm)
+                            objForm.Close()
+                        End If
+                    Next
+                End Sub
+            objTimer.Start()
+            Try
+                Answering.RunAnswering(vAction, mcolMessages)
+            Finally
+                objTimer.Stop()
+            End Try
+            Return blnSeen
+        End Function
+
+        <Fact>
+        Public Sub FileByInternetScheduleSubmission_OpensTheSubmissionScreen()
+            Dim objMDI As New frmMDI
+
+            Assert.True(OpensScreen(Sub() objMDI.mnuFBI_Click(objMDI.mnuFBI(7), EventArgs.Empty), GetType(frmSubmission)))
+        End Sub
+
+        <Fact>
+        Public Sub AEReEnrolmentMenu_ShowsTheReEnrolmentDialog_AndTakesTheDateItLeaves()
+            Dim objMDI As New frmMDI
+
+            ' The item shows for a company with a three-year anniversary (frmMDI.4.vb), read from the database.
+            objMDI.mnuReportsAESelectReEnrolment.Available = True
+            gobjGlobalData.CurrentCompany.ReEnrolmentDate = #5/1/2019#
+            OpensScreen(Sub() objMDI.mnuReportsAESelectReEnrolment.PerformClick(), GetType(Global.GarveRio.frmAEReEnrolment))
+
+            ' With no company row loaded the dialog leaves no date, and the company takes that.
+            Assert.Equal(Date.MinValue, gobjGlobalData.CurrentCompany.ReEnrolmentDate)
+        End Sub
+
+        <Fact>
+        Public Sub UpliftPercentagesMenu_OpensTheAEUpliftWizard()
+            Dim objMDI As New frmMDI
+
+            Assert.True(OpensScreen(Sub() objMDI.UpliftPercentagesForToolStripMenuItem.PerformClick(), GetType(Global.VALDEVEL.frmAEUpliftPercentages)))
+        End Sub
+
+    End Class
+
+End Namespace
