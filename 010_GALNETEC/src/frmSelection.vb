@@ -23,7 +23,7 @@ Partial Friend Class frmSelection
                 If dtmDate < dtmYearStart Then dtmYearStart = dtmYearStart.AddYears(-1)
                 rlngPayPeriod = CLng(Fix(DateDiff(DateInterval.Day, dtmYearStart, dtmDate) / 7)) + 1
             Case Else
-                rlngPayPeriod = TaxMonthOf(dtmDate)
+                rlngPayPeriod = ReturnTaxMonthNoFromDate(dtmDate)
         End Select
         lblPayPeriod.Text = vstrPayFrequency & " period " & rlngPayPeriod
     End Sub

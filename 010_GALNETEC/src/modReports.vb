@@ -307,7 +307,7 @@ ErrHandler:
         With objReportValues
             .ReportId = 82
             .CompanyId = CInt(gobjGlobalData.CurrentCompany.PKCompany)
-            .TaxPeriodStart = TaxMonthOf(gobjGlobalData.TALMEVIKSystemDate)
+            .TaxPeriodStart = ReturnTaxMonthNoFromDate(gobjGlobalData.TALMEVIKSystemDate)
             .TaxPeriodEnd = .TaxPeriodStart
             .PrintPreview = True
         End With
@@ -344,7 +344,7 @@ ErrHandler:
     ''' </summary>
     Public Function RunP32Report() As Boolean
         Dim colEOYTotals As New CYRITO.clsEOYTotals
-        Dim intLastMonth As Integer = TaxMonthOf(gobjGlobalData.TALMEVIKSystemDate) - 1
+        Dim intLastMonth As Integer = ReturnTaxMonthNoFromDate(gobjGlobalData.TALMEVIKSystemDate) - 1
         Dim i As Integer
 
         If intLastMonth < 1 Then Return False
@@ -367,7 +367,7 @@ ErrHandler:
         Dim colCompanies As New CYRITO.clsCompanys
         Dim colEOYTotals As CYRITO.clsEOYTotals
         Dim lsMessages As New List(Of VALRAVAN.clsBLLMessage)
-        Dim intMonth As Integer = TaxMonthOf(gobjGlobalData.TALMEVIKSystemDate)
+        Dim intMonth As Integer = ReturnTaxMonthNoFromDate(gobjGlobalData.TALMEVIKSystemDate)
         Dim intPK As Integer
         Dim i, j As Integer
 
@@ -416,20 +416,12 @@ ErrHandler:
             .intFKCompany = CInt(gobjGlobalData.CurrentCompany.PKCompany)
             .strCompanyPKs = CStr(.intFKCompany)
             .enmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly
-            .intStartPayPeriod = TaxMonthOf(gobjGlobalData.TALMEVIKSystemDate)
+            .intStartPayPeriod = ReturnTaxMonthNoFromDate(gobjGlobalData.TALMEVIKSystemDate)
             .intEndPayPeriod = .intStartPayPeriod
             .intReportID = GalneRen.Reports.Enums.ReportID.HMRCRemittance
             .intFKUser = CInt(gobjGlobalData.CurrentUser.PKUser)
         End With
         Return objSelection
-    End Function
-
-    ''' <summary>The tax month (1 to 12, from 6 April) that vdtmDate falls in.</summary>
-    Public Function TaxMonthOf(ByVal vdtmDate As Date) As Integer
-        Dim intMonth As Integer = vdtmDate.Month - 3
-        If vdtmDate.Day < 6 Then intMonth -= 1
-        If intMonth < 1 Then intMonth += 12
-        Return intMonth
     End Function
 
 #End Region
@@ -489,7 +481,7 @@ ErrHandler:
         Dim blnAny As Boolean
 
         Do While Not (mrstStatPayments.BOF Or mrstStatPayments.EOF)
-            intMonth = TaxMonthOf(mrstStatPayments.Fields("dtmPayDate").Value)
+            intMonth = ReturnTaxMonthNoFromDate(mrstStatPayments.Fields("dtmPayDate").Value)
             For intField = 0 To 3
                 If Not IsDBNull(mrstStatPayments.Fields(mstrRecoveryFields(intField)).Value) Then dblRecovery(intMonth, intField) += mrstStatPayments.Fields(mstrRecoveryFields(intField)).Value
             Next intField

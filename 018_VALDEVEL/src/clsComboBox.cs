@@ -62,16 +62,8 @@ namespace VALDEVEL
         public void PopulatePayrollGroupsWithAll(clsComboBox vobjComboBox, int vintFKCompany)
         {
             dstPayrollGroup.tblPayrollGroupDataTable dtPayrollGroup = new dstPayrollGroup.tblPayrollGroupDataTable();
-            DataTable dtList = new DataTable();
             new VALRAVAN.clsPayrollGroup().GetRowsByFKCompany(vintFKCompany, ref dtPayrollGroup);
-            dtList.Columns.Add(dtPayrollGroup.lngPKPayrollGroupColumn.ColumnName, typeof(int));
-            dtList.Columns.Add(dtPayrollGroup.strPayrollGroupNameColumn.ColumnName, typeof(string));
-            dtList.Rows.Add(0, "All Payroll Groups");
-            foreach (dstPayrollGroup.tblPayrollGroupRow drPayrollGroup in dtPayrollGroup)
-                dtList.Rows.Add(drPayrollGroup.lngPKPayrollGroup, drPayrollGroup.strPayrollGroupName);
-            vobjComboBox.cboControl.DisplayMember = dtPayrollGroup.strPayrollGroupNameColumn.ColumnName;
-            vobjComboBox.cboControl.ValueMember = dtPayrollGroup.lngPKPayrollGroupColumn.ColumnName;
-            vobjComboBox.cboControl.DataSource = dtList;
+            PopulateWithAll(vobjComboBox, dtPayrollGroup, dtPayrollGroup.lngPKPayrollGroupColumn, dtPayrollGroup.strPayrollGroupNameColumn, "All Payroll Groups");
         }
 
         public void PopulatePaymentSource(clsComboBox vobjComboBox, int vintFKCompany)
