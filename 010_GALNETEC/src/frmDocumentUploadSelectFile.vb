@@ -12,16 +12,14 @@ Partial Friend Class frmDocumentUploadSelectFile
 
     Private Sub frmDocumentUploadSelectFile_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim objcboPayFrequency As New VALDEVEL.clsComboBox
-        Dim dtPayrollGroup As New IXVENOR.Datasets.Standard.dstPayrollGroup.tblPayrollGroupDataTable
+        Dim objcboPayrollGroup As New VALDEVEL.clsComboBox
 
         Try
             objcboPayFrequency.cboControl = cboPayFrequency
             objcboPayFrequency.PopulateLUPayFrequencys(objcboPayFrequency)
             cboPayFrequency.SelectedIndex = 0
-            Call New VALRAVAN.clsPayrollGroup().GetRowsByFKCompany(gobjGlobalData.CurrentCompany.PKCompany, dtPayrollGroup)
-            cboPayrollGroup.DisplayMember = dtPayrollGroup.strPayrollGroupNameColumn.ColumnName
-            cboPayrollGroup.ValueMember = dtPayrollGroup.lngPKPayrollGroupColumn.ColumnName
-            cboPayrollGroup.DataSource = dtPayrollGroup
+            objcboPayrollGroup.cboControl = cboPayrollGroup
+            objcboPayrollGroup.PopulatePayrollGroups(objcboPayrollGroup, gobjGlobalData.CurrentCompany.PKCompany)
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try
