@@ -57,6 +57,8 @@ Partial Friend Class frmCompanyUpdate
       ' Initialise, which matches the warning text.
       If Len(Dir(gobjGlobalData.FilePath & "\" & gobjGlobalData.FileName)) > 0 Then
         If gobjGlobalData.CurrentConfiguration.CustomerTypeEnum = 2 Then
+          'Import company in Simplicity CSV format
+          CSVCompanyImportSimplicity(gobjGlobalData.FilePath & "\" & gobjGlobalData.FileName, gobjGlobalData.FilePath & "\" & "Employee.csv")
         Else
           'Import company in CSV format
           CSVCompanyImport(gobjGlobalData.FilePath & "\" & gobjGlobalData.FileName)

@@ -6,13 +6,12 @@ Partial Friend Class frmCompanyUpdate
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Imports company rows from CSV text, then starts the employee import. Each data row has up to
-    ''' 37 comma-separated columns in a fixed order, and the first line is a header that is skipped.
+    ''' Imports company rows from the CSV file, then starts the employee import. Each data row has
+    ''' up to 37 comma-separated columns in a fixed order, and the first line is a header that is skipped.
     ''' Column 22, the client number, decides whether the row updates the company with that number
-    ''' or creates a new one. StringReader reads lines from the string it is given, so vstrFilePath
-    ''' is parsed as the text itself. The existence check and the archive step use the path in
-    ''' lblDestination.Text instead. The return value is the last value assigned to booFound, so it
-    ''' reflects only the most recent call that set it.
+    ''' or creates a new one. The rows are read from vstrFilePath, while the existence check and
+    ''' the archive step use the path in lblDestination.Text. The return value is the last value
+    ''' assigned to booFound, so it reflects only the most recent call that set it.
     ''' </summary>
     Public Function CSVCompanyImportSimplicity(ByVal vstrFilePath As String, ByVal vstrEmployee As String) As Boolean
         ' Any runtime error jumps to CatchError and is raised again. This includes CInt on a
@@ -198,7 +197,7 @@ Partial Friend Class frmCompanyUpdate
         objAudit = New CYRITO.clsAudits
 
         'count lines in file
-        Dim objStreamReader2 As New System.IO.StringReader(vstrFilePath)
+        Dim objStreamReader2 As New System.IO.StreamReader(vstrFilePath)
 
         strFileLine = objStreamReader2.ReadLine
 
@@ -223,7 +222,7 @@ Partial Friend Class frmCompanyUpdate
 
         ' This first ReadLine returns the header. The header branch below reads again, so parsing
         ' starts at the first data row.
-        Dim objStreamReader As New System.IO.StringReader(vstrFilePath)
+        Dim objStreamReader As New System.IO.StreamReader(vstrFilePath)
         strFileLine = objStreamReader.ReadLine
         With objStreamReader
             booCheckForHeader = True

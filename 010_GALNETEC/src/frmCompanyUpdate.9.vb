@@ -96,7 +96,7 @@ Partial Friend Class frmCompanyUpdate
         Dim objReportValues As clsReportValues
         Dim colValues As Collection
         Dim dtmToday As Date
-        Dim objReader As StringReader
+        Dim objReader As StreamReader
         Dim eCaught As ErrObject
 
         Dim intCount As Integer
@@ -222,7 +222,7 @@ Partial Friend Class frmCompanyUpdate
                 SelectLocationRecordsforCompany(objLocations, objCompany.PKCompany)
             End If
 
-            objReader = New StringReader(vstrFilePath)
+            objReader = New StreamReader(vstrFilePath)
             strLine = objReader.ReadLine()
 
             Do While Not (strLine Is Nothing)
@@ -237,7 +237,7 @@ Partial Friend Class frmCompanyUpdate
             objReader.Close()
             objReader = Nothing
 
-            objReader = New StringReader(vstrFilePath)
+            objReader = New StreamReader(vstrFilePath)
             ' The first line read here is never parsed. Each pass of the loop reads a fresh line
             ' before parsing it, so the top line of the input is treated as a header.
             strLine = objReader.ReadLine()

@@ -506,6 +506,9 @@ EventExitSub:
 
         ToolTip1.SetToolTip(Me.txtBasicPay, strBreakdown)
 
+        ' An expired licence, an ended trial or a screen that does not validate stops the pay here.
+        If Not ValidateAll() Then Exit Sub
+
         SetUserEnteredPayProperties()
 
         'If the code reaches here, the control is okay

@@ -945,7 +945,7 @@ Err_Handler:
         pcolCompanyFoursWeeks = New clsCompanyFourWeeks
         pblnOK = gobjCYRITO.TorteTecSelectCompanyFourWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, pcolCompanyFoursWeeks)
         ' get the last pay period for the month
-        Call ReturnLastWeekNumberInMonth(vlngPayPeriod, pdtmPayDate, plngTaxPeriod, "2-weekly")
+        Call ReturnLastWeekNumberInMonth(vlngPayPeriod, pdtmPayDate, plngTaxPeriod, "4-weekly")
         plngTxWeek = plngTaxPeriod / 4
         While plngTxWeek >= 0
           rdtmPayslipDate = pcolCompanyFoursWeeks(plngTxWeek).PayDate

@@ -1197,16 +1197,21 @@ Module modGeneric
 #Region "BACS"
 
     ''' <summary>
-    ''' Makes the BACS file format of code vstrFormat (its place in the format list) the current
-    ''' company's format and saves the company.
+    ''' Makes the BACS file format of code vstrFormat (frmBACS's number for it) the current
+    ''' company's format and saves the company. The format row is found by the description that
+    ''' frmBACS.SetCompanyBacsFormat reads back; codes 18 and 23 name no format.
     ''' </summary>
     Public Function SetBACSFormat(ByVal vstrFormat As String) As Boolean
+        Dim strFormats() As String = {"(None)", "Standard Format", "Barclays Business Master Format", "Web BACS", "BACS Genie", "HSBC", "HOBS", "HSBCnet",
+            "PT2000", "AIB CSV Std 2", "Lloyds PayLink", "RoyLine", "NATWEST", "NatWest BankLine", "Coutts Crownline", "Apacs 18", "NatWest BankLine (internet)",
+            "NAB", "", "Bank of Scotland", "Clydesdale Bank EFT", "BACSTEL-IP RTI", "Northern Bank", "", "Barclays Internet Banking",
+            "New Lloyds Commercial Banking", "Santander Connect", "SEB", "Lloyds Online Commercial Banking", "Natwest Bankline (Ad-hoc)"}
         Dim colFormats As New CYRITO.clsLUBACSFileFormats
         Dim objFormat As CYRITO.clsLUBACSFileFormat
 
         If gobjCYRITO.TorteTecSelectEntities("LUBACSFileFormat", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colFormats) Then
             For Each objFormat In colFormats.CollectionObj
-                If CStr(objFormat.SortOrder) = vstrFormat Then
+                If objFormat.BACSFileFormat = strFormats(CInt(vstrFormat)) Then
                     gobjGlobalData.CurrentCompany.FKLUBACSFileFormat = objFormat.PKLUBACSFileFormat
                     Return gobjCYRITO.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
                 End If

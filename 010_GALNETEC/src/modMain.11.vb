@@ -353,6 +353,7 @@ ErrorTrap:
             ' Only the first matching link is returned. When none is found, robjUserCompany keeps
             ' whatever the caller passed.
             robjUserCompany = lcolUserCompanys(1)
+            ReturnUserCompany = True
         End If
 
         Exit Function

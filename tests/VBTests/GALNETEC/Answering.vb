@@ -6,14 +6,15 @@ Namespace GALNETEC
     Friend Module Answering
 
         ' Runs vAction with a timer on this thread that closes each message box and message dialog,
-        ' keeping its text in rcolMessages.
-        Friend Sub RunAnswering(ByVal vAction As Action, ByVal rcolMessages As List(Of String))
+        ' keeping its text in rcolMessages; a message box is answered with vAnswer when one is given.
+        Friend Sub RunAnswering(ByVal vAction As Action, ByVal rcolMessages As List(Of String), Optional ByVal vAnswer As DialogResult = DialogResult.None)
             Dim objTimer As New Timer With {.Interval = 100}
             AddHandler objTimer.Tick,
                 Sub()
                     For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
                         If objForm.GetType().Name = "MessageBoxForm" Then
                             rcolMessages.Add(CStr(objForm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(objForm)))
+                            If vAnswer <> DialogResult.None Then objForm.DialogResult = vAnswer
                             objForm.Close()
                         ElseIf TypeOf objForm Is Global.VALDEVEL.frmDisplayMessage Then
                             rcolMessages.Add(DirectCast(objForm, Global.VALDEVEL.frmDisplayMessage).strMessage)

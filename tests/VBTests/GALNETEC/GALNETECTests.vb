@@ -159,6 +159,33 @@ Namespace GALNETEC
             Assert.Equal(New ApplicationServices.ApplicationBase().Info.DirectoryPath & "\PDF\", PDFLocation())
         End Sub
 
+        <Fact>
+        Public Sub AutomatedReports_EmailPayslipsAsReport195_AndAnEmailTakesOneCompanysPDFsWithASubjectAndBody()
+            Const PRIVATE_MEMBER As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+            Dim objProcess As frmGlobalAutomatedReportsProcess = Nothing
+            Dim objPayslip As Object() = {15, 1, GalneRen.Reports.Enums.ReportAction.Email, 0}
+            Dim objOther As Object() = {40, 1, GalneRen.Reports.Enums.ReportAction.Export, 0}
+            Dim lsMessages As New List(Of Global.VALRAVAN.clsBLLMessage)
+            Dim lsPDFs As New List(Of frmGlobalAutomatedReportsProcess.CompanyPDFLocation) From {New frmGlobalAutomatedReportsProcess.CompanyPDFLocation("a.pdf", 1)}
+            Dim Run As Func(Of String, Object(), Object) = Function(strName, objArgs) GetType(frmGlobalAutomatedReportsProcess).GetMethod(strName, PRIVATE_MEMBER).Invoke(objProcess, objArgs)
+
+            RunAnswering(Sub() objProcess = New frmGlobalAutomatedReportsProcess)
+            ' An e-mailed payslip is always the e-mail payslip report; other reports keep their number.
+            Run("GetPayslipType", objPayslip)
+            Run("GetPayslipType", objOther)
+            Assert.Equal({195, 40}, {CInt(objPayslip(3)), CInt(objOther(3))})
+
+            ' One e-mail goes to one company, so every PDF in it must be that company's.
+            Assert.True(CBool(Run("AreCompanyReportsAllRelatedToCompany", {1, lsPDFs})))
+            lsPDFs.Add(New frmGlobalAutomatedReportsProcess.CompanyPDFLocation("b.pdf", 2))
+            Assert.False(CBool(Run("AreCompanyReportsAllRelatedToCompany", {1, lsPDFs})))
+
+            ' A subject of spaces only stops the e-mail with the company's message.
+            Assert.False(CBool(Run("CheckEmailSubjectAndMessageIsValid", {"  ", "Payslips attached", "Test Company", lsMessages})))
+            Assert.True(CBool(Run("CheckEmailSubjectAndMessageIsValid", {"Payslips", "Payslips attached", "Test Company", lsMessages})))
+            Assert.Single(lsMessages)
+        End Sub
+
     End Class
 
 End Namespace
