@@ -18,7 +18,8 @@ Namespace GALNETEC
             gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.PKCompany = 1, .CompanyName = "Test Company"}
             gobjGlobalData.CurrentEmployee = New Global.CYRITO.clsEmployee With {.PKEmployee = -1}
             gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
-            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "9010"}
+            gobjGlobalData.CurrentVariant = New Global.CYRITO.clsVariant
+            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "9010", .RegistrationPINGroup4 = "0005"}
             gobjCYRITO = New Global.CYRITO.clsQTACBL
             gobjMessage = New Global.VALDEVEL.Message.clsMessage
         End Sub
@@ -30,12 +31,12 @@ Namespace GALNETEC
             Next
         End Sub
 
-        ' Runs vAction, closing message boxes and each open form of type vtypScreen; returns whether
-        ' such a form was seen open.
+        ' Runs vAction, closing message boxes and each open form of type vtypScreen, also one the
+        ' action left open; returns whether such a form was seen open.
         Private Function OpensScreen(ByVal vAction As Action, ByVal vtypScreen As Type) As Boolean
             Dim blnSeen As Boolean = False
             Dim objTimer As New Timer With {.Interval = 150}
-            AddHandler objTimer.Tick,
+            Dim CloseScreens As Action =
                 Sub()
                     For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
                         If vtypScreen.IsInstanceOfType(objForm) Then
@@ -45,12 +46,14 @@ Namespace GALNETEC
                         End If
                     Next
                 End Sub
+            AddHandler objTimer.Tick, Sub() CloseScreens()
             objTimer.Start()
             Try
                 Answering.RunAnswering(vAction, mcolMessages)
             Finally
                 objTimer.Stop()
             End Try
+            CloseScreens()
             Return blnSeen
         End Function
 
@@ -79,6 +82,37 @@ Namespace GALNETEC
             Dim objMDI As New frmMDI
 
             Assert.True(OpensScreen(Sub() objMDI.UpliftPercentagesForToolStripMenuItem.PerformClick(), GetType(Global.VALDEVEL.frmAEUpliftPercentages)))
+        End Sub
+
+        <Fact>
+        Public Sub AdminCompanyAndBatchMenus_OpenTheirScreens()
+            Dim objMDI As New frmMDI
+
+            Assert.True(OpensScreen(Sub() objMDI.mnuAdmin(1).PerformClick(), GetType(frmRegistration)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuAdmin(3).PerformClick(), GetType(frmSystemOptions)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuAdmin(9).PerformClick(), GetType(frmPasswordChange)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuCompany(24).PerformClick(), GetType(frmPaySelection)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuBatchMaintenance(2).PerformClick(), GetType(frmImport)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuBatchMaintenance(9).PerformClick(), GetType(frmCompanyUpdate)))
+        End Sub
+
+        <Fact>
+        Public Sub ReportsAutoEnrolmentAndPortalMenus_OpenTheirScreens()
+            Dim objMDI As New frmMDI
+
+            Assert.True(OpensScreen(Sub() objMDI.mnuGlobalAutomatedReportsProcess.PerformClick(), GetType(frmGlobalAutomatedReportsProcess)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuNESTEnrolWorkers.PerformClick(), GetType(frmNESTPayPeriodSubmission)))
+            Assert.True(OpensScreen(Sub() objMDI.mnuRetrieveNESTSetup.PerformClick(), GetType(frmNESTRetrieveCurrentSetUpDetails)))
+            Assert.True(OpensScreen(Sub() objMDI.RetrieveOptoutsToolStripMenuItem.PerformClick(), GetType(frmNESTRetrieveOptOuts)))
+            Assert.True(OpensScreen(Sub() objMDI.RetrieveCeasedContributionsToolStripMenuItem.PerformClick(), GetType(frmNESTRetrieveCeasedContributions)))
+
+            ' The portal screens open for feature sets 1, 2 and 4 and a self-service company; their load
+            ' checks the portal first and, with no server, closes with its own message.
+            gobjGlobalData.CurrentConfiguration.EnumFeatureSet = 1
+            gobjGlobalData.CurrentCompany.enmPortalSynchronisation = enmPortalSynchronisation.SelfService
+            OpensScreen(Sub() objMDI.ProcessUpdatesFromPortalToolStripMenuItem.PerformClick(), GetType(frmProcessUpdatesFromPortal))
+            OpensScreen(Sub() objMDI.mnuDocumentUpload.PerformClick(), GetType(frmDocumentUpload))
+            Assert.Equal(2, mcolMessages.Where(Function(strMessage) strMessage = "Unable to connect to remote server.").Count())
         End Sub
 
     End Class
