@@ -30,6 +30,14 @@ Namespace GALNETEC
             End Try
         End Sub
 
+        ' Disposes the forms still open when a test ends, and vcolAlso (forms already closed); Mono's
+        ' finalizer cannot dispose a form.
+        Friend Sub DisposeOpenForms(Optional ByVal vcolAlso As IEnumerable(Of Form) = Nothing)
+            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().Concat(If(vcolAlso, Enumerable.Empty(Of Form)())).ToList()
+                objForm.Dispose()
+            Next
+        End Sub
+
     End Module
 
 End Namespace

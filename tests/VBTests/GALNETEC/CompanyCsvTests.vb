@@ -25,9 +25,7 @@ Namespace GALNETEC
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                objForm.Dispose()
-            Next
+            DisposeOpenForms()
             Directory.Delete(mstrFolder, True)
         End Sub
 

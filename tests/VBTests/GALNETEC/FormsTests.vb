@@ -26,9 +26,7 @@ Namespace GALNETEC
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                objForm.Dispose()
-            Next
+            DisposeOpenForms()
         End Sub
 
         Private Sub RunAnswering(ByVal vAction As Action)

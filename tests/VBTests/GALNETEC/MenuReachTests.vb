@@ -25,10 +25,8 @@ Namespace GALNETEC
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            ' The handlers leave their closed dialogs undisposed; Mono's finalizer cannot dispose a form.
-            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().Concat(mcolScreens).ToList()
-                objForm.Dispose()
-            Next
+            ' The handlers leave their closed dialogs undisposed.
+            DisposeOpenForms(mcolScreens)
         End Sub
 
         ' Runs vAction, closing message boxes and each open form of type vtypScreen, also one the
