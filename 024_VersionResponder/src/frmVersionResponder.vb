@@ -427,7 +427,7 @@ Public Class frmVersionResponder
                 ichar = 5
 
                 strAutoDownLoadStatement = (mstrFilename & "¬" & mstrDownLoadPath & "¬" & CStr(mlngFileSize) & "¬")
-                p = System.Diagnostics.Process.Start(App_Path() & "DownLoadApp.exe ", strAutoDownLoadStatement)
+                p = System.Diagnostics.Process.Start(App_Path() & "DownLoadApp.exe", """" & strAutoDownLoadStatement & """")
                 Dim myP As Boolean = p.Responding
 
                 ichar = 6

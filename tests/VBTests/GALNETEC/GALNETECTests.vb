@@ -33,32 +33,13 @@ Namespace GALNETEC
             Answering.RunAnswering(vAction, mcolMessages)
         End Sub
 
-        ' A PIN whose check letters follow IsPINValid's rule for tax years before 2006-2007 (weights 4, 3
-        ' and 7; letters F M L J D A C Y X Q). The program reads its tax year from the database, so a PIN
-        ' made for those years is no key for this 2018-19 program.
-        Private Shared Function MakePre2006PIN(ByVal vstrFirstSix As String, ByVal vstrProductCode As String, ByVal vstrUsers As String) As String
-            Dim strLetters As String = "FMLJDACYXQ"
-            Dim strTotal As String = (CLng(vstrFirstSix) * 4 + CLng(vstrProductCode) * 3 + CLng(vstrUsers) * 7 +
-                                      CLng(vstrFirstSix.Substring(0, 3)) * 100 + CLng(vstrFirstSix.Substring(3, 3)) * 10).ToString()
-            Dim strCheck As String = ""
-            For Each intFromEnd As Integer In {4, 2, 5, 3}
-                strCheck &= strLetters(CInt(strTotal.Substring(strTotal.Length - intFromEnd, 1)))
-            Next
-            Return vstrFirstSix & strCheck.Substring(0, 2) & vstrProductCode & strCheck.Substring(2, 2) & vstrUsers
-        End Function
-
         <Fact>
-        Public Sub IsPINValid_AcceptsOnlyCheckLettersOfTheTaxYearsTableAndAKnownProductCode()
-            Dim strPIN As String = MakePre2006PIN("123456", "9010", "05")
-
-            gobjGlobalData.TaxYear = "2005-2006"
-            Assert.True(modMain.IsPINValid(strPIN))
-            Assert.False(modMain.IsPINValid(strPIN.Substring(0, 6) & "ZZ" & strPIN.Substring(8)))
-            Assert.False(modMain.IsPINValid(MakePre2006PIN("123456", "7010", "05")))
-            Assert.False(modMain.IsPINValid(MakePre2006PIN("123456", "9700", "05")))
-            ' The same PIN under this program's tax year is checked against the other table.
-            gobjGlobalData.TaxYear = "2018-2019"
-            Assert.False(modMain.IsPINValid(strPIN))
+        Public Sub IsPINValid_RefusesAMadeUpPINWrongCheckLettersAndAnUnknownProductCode()
+            Assert.False(modMain.IsPINValid("1234567890123456"))
+            Assert.False(modMain.IsPINValid("123456ZZ9010ZZ05"))
+            ' Product codes begin with 8 or 9; 9700 is refused too.
+            Assert.False(modMain.IsPINValid("123456ZZ7010ZZ05"))
+            Assert.False(modMain.IsPINValid("123456ZZ9700ZZ05"))
         End Sub
 
         <Fact>

@@ -74,6 +74,27 @@ Namespace VersionResponder
             Assert.DoesNotContain("CurrentVersion", Requests())
         End Sub
 
+        ' Yes starts DownLoadApp.exe from the program's folder with the file and size the service offers,
+        ' then waits for one of its two files in datafiles.
+        <Fact>
+        Public Sub YesDownloadsTheOfferedFileOnce()
+            Dim objService As New Global.VersionResponder.qtacserver.VersionResponse.VersionResponse
+            Dim strArgument As String = objService.Filename("1819", "NoRegN", Environment.MachineName) & "¬" & mstrData & "\Downloads\Setup1819.exe¬" & CStr(objService.FileSize("1819")) & "¬"
+            Dim strMarkers() As String = {Path.Combine(mstrProgramFolder, "datafiles", "DownloadSuccessful.txt"), Path.Combine(mstrProgramFolder, "datafiles", "FileAlreadyDownloaded.txt")}
+            ' A file of another size, as a broken-off download leaves, is fetched again.
+            Dim strExpected() As String = {"DownloadSuccessful.txt", "FileAlreadyDownloaded.txt", "DownloadSuccessful.txt"}
+            For intRun As Integer = 0 To 2
+                If intRun = 2 Then File.WriteAllText(Path.Combine(mstrData, "Downloads", "Setup1819.exe"), "upd")
+                Array.ForEach(strMarkers, AddressOf File.Delete)
+                Using objDownload As Process = Process.Start(Path.Combine(mstrProgramFolder, "DownLoadApp.exe"), """" & strArgument & """")
+                    Assert.True(objDownload.WaitForExit(60000))
+                End Using
+                Assert.Equal(strExpected(intRun), strMarkers.Where(AddressOf File.Exists).Select(AddressOf Path.GetFileName).Single())
+                Assert.Equal("update", File.ReadAllText(Path.Combine(mstrData, "Downloads", "Setup1819.exe")))
+            Next
+            Array.ForEach(strMarkers, AddressOf File.Delete)
+        End Sub
+
         <Fact>
         Public Sub TooFewFieldsAreLoggedAndQuit()
             Dim strErrorFile As String = Path.Combine(mstrProgramFolder, "datafiles", "VersionRespError0.txt")
