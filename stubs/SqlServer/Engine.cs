@@ -40,7 +40,11 @@ namespace SqlServer
                 foreach (var batch in SplitBatches(File.ReadAllText(scriptPath)))
                 {
                     session.ExecuteBatch(batch, sink);
-                    if (sink.Error != null) throw sink.Error;
+                    if (sink.Error != null)
+                    {
+                        var start = batch.Trim().Split('\n')[0].Trim();
+                        throw new SqlError(sink.Error.Number, scriptPath + ": " + sink.Error.Message + " (line " + sink.Error.Line + " of the batch that starts \"" + start + "\")", sink.Error.Class);
+                    }
                 }
             }
         }
@@ -119,7 +123,7 @@ namespace SqlServer
 
         internal static SqliteConnection Connect(string path)
         {
-            var c = new SqliteConnection("Data Source=" + path + ";Version=3;Pooling=False");
+            var c = new SqliteConnection("Data Source=" + path + ";Version=3;Pooling=False;Journal Mode=WAL;Synchronous=Normal;Default Timeout=15");
             c.Open();
             foreach (var pragma in new[] { "PRAGMA journal_mode=WAL", "PRAGMA busy_timeout=15000", "PRAGMA legacy_alter_table=ON", "PRAGMA foreign_keys=OFF" })
                 using (var cmd = new SqliteCommand(pragma, c)) cmd.ExecuteNonQuery();

@@ -13,6 +13,7 @@ namespace SqlServer
     sealed class ColumnDef
     {
         public string Name, TypeName = "int", DefaultName, DefaultSql;
+        public string DefaultTranslated; // DefaultSql as SQLite runs it, kept after its first use
         public int Size = -1, Precision, Scale;
         public bool Nullable = true, Identity, Unsized;
 
@@ -98,6 +99,19 @@ namespace SqlServer
         {
             TableDef t;
             lock (this) return Tables.TryGetValue(name, out t) ? t : null;
+        }
+
+        /// <summary>The columns of a table's primary key (its identity column where it has none).</summary>
+        public HashSet<string> KeyColumns(TableDef t)
+        {
+            var keys = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+            lock (this)
+            {
+                var pk = Objects.Values.FirstOrDefault(o => o.Type == "PK" && t.Name.Equals(o.Parent, StringComparison.OrdinalIgnoreCase));
+                if (pk != null) foreach (var c in (pk.Definition ?? "").Split(',')) if (c.Length > 0) keys.Add(c);
+            }
+            if (keys.Count == 0 && t.IdentityColumn != null) keys.Add(t.IdentityColumn.Name);
+            return keys;
         }
 
         public void SaveTable(SqliteConnection c, TableDef t)

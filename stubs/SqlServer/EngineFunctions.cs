@@ -111,6 +111,16 @@ namespace SqlServer
             return new ColumnInfo { Name = name ?? c.Name, Type = c.Type, Size = c.Size, Precision = c.Precision, Scale = c.Scale, Nullable = true };
         }
 
+        /// <summary>A copy that keeps the base table and column a result column is read from (browse mode).</summary>
+        public static ColumnInfo Keep(ColumnInfo c, string name)
+        {
+            var k = Copy(c, name);
+            if (k == null) return null;
+            k.BaseTable = c.BaseTable; k.Key = c.Key; k.Identity = c.Identity; k.Nullable = c.Nullable;
+            k.BaseColumn = c.BaseColumn.Length > 0 || c.BaseTable.Length == 0 || name.Equals(c.Name, StringComparison.OrdinalIgnoreCase) ? c.BaseColumn : c.Name;
+            return k;
+        }
+
         public static ColumnInfo Of(SqlType t, int size = -1) { var c = new ColumnInfo { Type = t, Size = size }; if (t == SqlType.Money) { c.Precision = 19; c.Scale = 4; } return c; }
 
         /// <summary>A CLR value as SQLite stores it.</summary>
@@ -226,10 +236,11 @@ namespace SqlServer
         static readonly string[] DateFormats = {
             "yyyy-MM-dd HH:mm:ss.fff", "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm", "yyyy-MM-dd", "yyyy-MM-ddTHH:mm:ss", "yyyy-MM-ddTHH:mm:ss.fff", "yyyy-MM-ddTHH:mm:ss.FFFFFFF",
             "yyyy-MM-dd HH:mm:ss.FFFFFFF", "yyyyMMdd", "yyyyMMdd HH:mm:ss", "yyyyMMdd HH:mm:ss.fff", "yyyyMMdd HH:mm",
-            "d/M/yyyy", "d/M/yyyy H:mm:ss", "d/M/yyyy H:mm", "d/M/yyyy H:mm:ss.fff", "d/M/yy", "d-M-yyyy", "d.M.yyyy", "d-M-yyyy H:mm:ss",
+            "M/d/yyyy", "M/d/yyyy H:mm:ss", "M/d/yyyy H:mm", "M/d/yyyy H:mm:ss.fff", "M/d/yyyy h:mm:ss tt", "M/d/yy", "M-d-yyyy", "M.d.yyyy", "M-d-yyyy H:mm:ss",
             "d MMM yyyy", "d MMMM yyyy", "MMM d yyyy", "MMM d yyyy h:mmtt", "MMM  d yyyy h:mmtt", "MMM d yyyy  h:mmtt", "MMM  d yyyy  h:mmtt", "d MMM yyyy H:mm:ss", "d-MMM-yyyy", "yyyy/M/d", "yyyy/M/d H:mm:ss", "HH:mm:ss", "HH:mm" };
 
-        /// <summary>A value as a date, reading strings as SQL Server does with British date order (day first).</summary>
+        /// <summary>A value as a date, reading strings as SQL Server does for its default language, us_english
+        /// (DATEFORMAT mdy): the programs send dates as 'MM/dd/yyyy', 'yyyyMMdd' and 'yyyy-MM-dd'.</summary>
         public static DateTime? ToDate(object v)
         {
             if (v == null || v is DBNull) return null;
@@ -243,7 +254,7 @@ namespace SqlServer
                 if (s.Length <= 8 && s.Contains(":")) return new DateTime(1900, 1, 1) + d.TimeOfDay;
                 return d;
             }
-            if (DateTime.TryParse(s, CultureInfo.GetCultureInfo("en-GB"), DateTimeStyles.AllowWhiteSpaces, out d)) return d;
+            if (DateTime.TryParse(s, CultureInfo.GetCultureInfo("en-US"), DateTimeStyles.AllowWhiteSpaces, out d)) return d;
             throw new SqlError(241, "Conversion failed when converting date and/or time from character string.");
         }
     }
@@ -333,8 +344,11 @@ namespace SqlServer
                 {
                     var str = ((string)v).Trim();
                     DateTime d;
-                    string fmt = style == 101 || style == 1 ? "MM/dd/yyyy" : style == 112 ? "yyyyMMdd" : null;
+                    string[] fmt = style == 101 || style == 1 ? new[] { "M/d/yyyy", "M/d/yy" } : style == 103 || style == 3 ? new[] { "d/M/yyyy", "d/M/yy", "d/M/yyyy H:mm:ss" }
+                        : style == 104 || style == 4 ? new[] { "d.M.yyyy", "d.M.yy" } : style == 105 || style == 5 ? new[] { "d-M-yyyy", "d-M-yy" }
+                        : style == 106 || style == 6 ? new[] { "d MMM yyyy", "d MMM yy" } : style == 112 ? new[] { "yyyyMMdd" } : null;
                     if (fmt != null && DateTime.TryParseExact(str, fmt, Types.Inv, DateTimeStyles.AllowWhiteSpaces, out d)) return Iso(d);
+                    if (fmt != null) throw new SqlError(241, "Conversion failed when converting date and/or time from character string.");
                 }
                 return Types.Coerce(v, to);
             }
@@ -423,7 +437,7 @@ namespace SqlServer
                 case "dayofyear": return (long)d.DayOfYear;
                 case "day": return (long)d.Day;
                 case "week": return (long)((d.DayOfYear + (int)new DateTime(d.Year, 1, 1).DayOfWeek - 1) / 7 + 1);
-                case "weekday": return (long)(((int)d.DayOfWeek + 6) % 7 + 1); // British English: DATEFIRST 1, Monday is 1
+                case "weekday": return (long)((int)d.DayOfWeek + 1); // us_english: DATEFIRST 7, Sunday is 1
                 case "hour": return (long)d.Hour;
                 case "minute": return (long)d.Minute;
                 case "second": return (long)d.Second;
@@ -435,8 +449,12 @@ namespace SqlServer
         {
             public override object Invoke(object[] args)
             {
+                // an exception must not cross SQLite's native frames: it is kept, the statement ends with
+                // a NULL here, and the session raises it when SQLite returns
                 try { return Call(args); }
-                catch (SqlError e) { Session.PendingError = e; throw; }
+                catch (SqlError e) { if (Session.PendingError == null) Session.PendingError = e; }
+                catch (Exception e) { if (Session.PendingError == null) Session.PendingError = new SqlError(50000, e.Message); }
+                return DBNull.Value;
             }
             protected abstract object Call(object[] a);
         }
@@ -557,6 +575,45 @@ namespace SqlServer
 
         [SqliteFunction(Name = "TSQL_ISDATE", Arguments = 1, FuncType = FunctionType.Scalar)]
         sealed class FIsDate : F { protected override object Call(object[] a) { try { return Types.ToDate(a[0]) != null ? 1L : 0L; } catch (SqlError) { return 0L; } } }
+
+        /// <summary>LIKE with SQL Server's [character classes], case-insensitive as the database's collation.</summary>
+        [SqliteFunction(Name = "TSQL_LIKE", Arguments = -1, FuncType = FunctionType.Scalar)]
+        sealed class FLike : F
+        {
+            static readonly System.Collections.Concurrent.ConcurrentDictionary<string, System.Text.RegularExpressions.Regex> cache = new System.Collections.Concurrent.ConcurrentDictionary<string, System.Text.RegularExpressions.Regex>();
+            protected override object Call(object[] a)
+            {
+                if (Null(a[0]) || Null(a[1])) return DBNull.Value;
+                string escape = a.Length > 2 && !Null(a[2]) ? S(a[2]) : null;
+                var re = cache.GetOrAdd(S(a[1]) + "\0" + escape, k => new System.Text.RegularExpressions.Regex(Pattern(S(a[1]), escape),
+                    System.Text.RegularExpressions.RegexOptions.IgnoreCase | System.Text.RegularExpressions.RegexOptions.Singleline | System.Text.RegularExpressions.RegexOptions.CultureInvariant));
+                return re.IsMatch(S(a[0])) ? 1L : 0L;
+            }
+
+            static string Pattern(string p, string escape)
+            {
+                var sb = new System.Text.StringBuilder("^");
+                for (int i = 0; i < p.Length; i++)
+                {
+                    char c = p[i];
+                    if (escape != null && escape.Length > 0 && c == escape[0] && i + 1 < p.Length) { sb.Append(System.Text.RegularExpressions.Regex.Escape(p[++i].ToString())); continue; }
+                    if (c == '%') sb.Append(".*");
+                    else if (c == '_') sb.Append('.');
+                    else if (c == '[')
+                    {
+                        int end = p.IndexOf(']', i + 2);
+                        if (end < 0) { sb.Append("\\["); continue; }
+                        var set = p.Substring(i + 1, end - i - 1);
+                        bool negate = set.StartsWith("^");
+                        if (negate) set = set.Substring(1);
+                        sb.Append(negate ? "[^" : "[").Append(set.Replace("\\", "\\\\").Replace("[", "\\[")).Append(']');
+                        i = end;
+                    }
+                    else sb.Append(System.Text.RegularExpressions.Regex.Escape(c.ToString()));
+                }
+                return sb.Append('$').ToString();
+            }
+        }
 
         [SqliteFunction(Name = "TSQL_DIV", Arguments = 2, FuncType = FunctionType.Scalar)]
         sealed class FDiv : F

@@ -33,6 +33,7 @@ namespace SqlServer
         public bool InProc;
         public string Procedure = "";
         public object ScopeIdentity = DBNull.Value;
+        public List<string> TableVariables;
     }
 
     sealed class ReturnSignal : Exception { public object Value; public ReturnSignal(object v) { Value = v; } }
@@ -51,7 +52,7 @@ namespace SqlServer
         readonly Dictionary<string, Cursor> cursors = new Dictionary<string, Cursor>(StringComparer.OrdinalIgnoreCase);
         readonly Dictionary<string, string> attached = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
         readonly HashSet<string> usedParams = new HashSet<string>();
-        bool nocount, ddlInTransaction;
+        bool nocount, fmtOnly, ddlInTransaction;
         object lastIdentity = DBNull.Value;
         long rowCount;
         int lastError, fetchStatus = -1, tranDepth;
@@ -73,6 +74,18 @@ namespace SqlServer
             db.EnsureLoaded(conn);
         }
 
+        /// <summary>A batch's or a procedure's table variables end with it.</summary>
+        void EndFrame(Frame f)
+        {
+            if (f.TableVariables == null) return;
+            foreach (var name in f.TableVariables)
+            {
+                temps.Remove(name);
+                try { Raw("DROP TABLE IF EXISTS temp." + Q(name)); } catch (SqliteException) { }
+            }
+            f.TableVariables = null;
+        }
+
         internal Database Db { get { return db; } }
         public string Database { get { return db.Name; } }
         public int TransactionDepth { get { return tranDepth > 0 ? 1 : 0; } }
@@ -92,16 +105,21 @@ namespace SqlServer
             Request(sink, false, sql, () =>
             {
                 frame = new Frame();
-                RunScript(sql);
+                try { RunScript(sql); }
+                catch (ReturnSignal) { }
+                catch (BreakSignal) { }
+                finally { EndFrame(frame); }
             });
         }
 
         public void ExecuteRpc(string procedure, IList<RpcParameter> parameters, IResultSink sink)
         {
-            Request(sink, true, procedure, () =>
+            var described = procedure + " " + string.Join(", ", parameters.Select(p => p.Name + "=" + (p.Value is DBNull ? "NULL" : Convert.ToString(p.Value, Types.Inv))));
+            Request(sink, true, described, () =>
             {
                 frame = new Frame();
                 var name = procedure.Split('.').Last().Trim('[', ']');
+                foreach (var p in parameters) if (p.Name.Length > 0 && !p.Name.StartsWith("@")) p.Name = "@" + p.Name;
                 if (name.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase))
                 {
                     var args = parameters.Select(p => new Arg { Name = p.Name, Value = Types.ToDb(p.Value), Type = p.Type, Output = p.IsOutput }).ToList();
@@ -141,6 +159,7 @@ namespace SqlServer
         {
             this.sink = sink;
             cancelled = false;
+            PendingError = null;
             var savedCurrent = Functions.Current;
             Functions.Current = this;
             try { run(); }
@@ -193,9 +212,11 @@ namespace SqlServer
             if ((x = Regex.Match(m, @"no such column: (\S+)")).Success) return new SqlError(207, "Invalid column name '" + x.Groups[1].Value.Split('.').Last() + "'.");
             if ((x = Regex.Match(m, @"UNIQUE constraint failed: (\w+)\.(\w+)")).Success)
             {
-                var pk = db.Objects.Values.FirstOrDefault(o => o.Type == "PK" && x.Groups[1].Value.Equals(o.Parent, StringComparison.OrdinalIgnoreCase));
+                var failed = Regex.Matches(m, @"(\w+)\.(\w+)").Cast<Match>().Select(c => c.Groups[2].Value).ToList();
                 var t = db.Table(x.Groups[1].Value);
-                bool isPk = pk != null || (t != null && t.IdentityColumn != null && t.IdentityColumn.Name.Equals(x.Groups[2].Value, StringComparison.OrdinalIgnoreCase));
+                ObjectDef pk;
+                lock (db) pk = db.Objects.Values.FirstOrDefault(o => o.Type == "PK" && x.Groups[1].Value.Equals(o.Parent, StringComparison.OrdinalIgnoreCase));
+                bool isPk = t != null && db.KeyColumns(t).SetEquals(failed);
                 return isPk
                     ? new SqlError(2627, "Violation of PRIMARY KEY constraint '" + (pk != null ? pk.Name : "PK_" + x.Groups[1].Value) + "'. Cannot insert duplicate key in object 'dbo." + x.Groups[1].Value + "'.", 14)
                     : new SqlError(2601, "Cannot insert duplicate key row in object 'dbo." + x.Groups[1].Value + "' with unique index.", 14);
@@ -285,7 +306,6 @@ namespace SqlServer
         /// <summary>A value as SQLite holds it (long, double, string, byte[]), whatever the column declares.</summary>
         static object Raw(SqliteDataReader r, int i)
         {
-            var t = r.GetFieldType(i);
             var v = r.GetValue(i);
             if (v is long || v is double || v is string || v is byte[]) return v;
             if (v is int || v is short || v is byte || v is bool) return Convert.ToInt64(v);
@@ -329,7 +349,7 @@ namespace SqlServer
                 case "@@SPID": return new Ex(GetHashCode() % 1000 + 51 + "", Types.Of(SqlType.SmallInt));
                 case "@@VERSION": return new Ex("'Microsoft SQL Server 2019 (stand-in on SQLite)'", Types.Of(SqlType.NVarChar, 300));
                 case "@@SERVERNAME": return new Ex("'" + Environment.MachineName + "'", Types.Of(SqlType.NVarChar, 128));
-                case "@@DATEFIRST": return new Ex("1", Types.Of(SqlType.TinyInt));
+                case "@@DATEFIRST": return new Ex("7", Types.Of(SqlType.TinyInt));
                 case "@@NESTLEVEL": return new Ex(frame.InProc ? "1" : "0", Types.Of(SqlType.Int));
             }
             throw new SqlError(137, "Must declare the scalar variable \"" + name + "\".");
@@ -479,12 +499,13 @@ namespace SqlServer
 
         internal string DefaultValue(ColumnDef col)
         {
+            if (col.DefaultTranslated != null) return col.DefaultTranslated;
             var script = Parse("SELECT " + col.DefaultSql);
             var sel = (SelectStatement)script.Batches[0].Statements[0];
             var e = ((SelectScalarExpression)((QuerySpecification)sel.QueryExpression).SelectElements[0]).Expression;
             var saved = frame;
             frame = new Frame();
-            try { return new Translator(this).Coerced(new Translator(this).Expr(e), col.Info()); }
+            try { return col.DefaultTranslated = new Translator(this).Coerced(new Translator(this).Expr(e), col.Info()); }
             finally { frame = saved; }
         }
 
@@ -542,6 +563,7 @@ namespace SqlServer
             }
             finally
             {
+                EndFrame(frame);
                 frame = saved;
                 usedParams.Clear(); foreach (var p in savedParams) usedParams.Add(p);
             }

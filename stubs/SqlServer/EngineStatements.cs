@@ -44,6 +44,8 @@ namespace SqlServer
 
         void ExecCore(TSqlStatement st)
         {
+            // SET FMTONLY ON: queries describe their columns and nothing runs
+            if (fmtOnly && !(st is SelectStatement || st is PredicateSetStatement || st is SetCommandStatement || st is DeclareVariableStatement)) return;
             switch (st)
             {
                 case SelectStatement sel: SelectStmt(sel); return;
@@ -59,7 +61,11 @@ namespace SqlServer
                         if (d.Value != null) v.Value = Types.Coerce(Evaluate(d.Value), v.Type);
                     }
                     return;
-                case DeclareTableVariableStatement dtv: CreateTable(dtv.Body.VariableName.Value, dtv.Body.Definition, true); frame.Vars[dtv.Body.VariableName.Value] = new Variable(); return;
+                case DeclareTableVariableStatement dtv:
+                    CreateTable(dtv.Body.VariableName.Value, dtv.Body.Definition, true);
+                    frame.Vars[dtv.Body.VariableName.Value] = new Variable();
+                    (frame.TableVariables ?? (frame.TableVariables = new List<string>())).Add(dtv.Body.VariableName.Value);
+                    return;
                 case SetVariableStatement sv: SetVariable(sv); return;
                 case IfStatement ifs:
                     if (Predicate(ifs.Predicate)) Exec(ifs.ThenStatement);
@@ -81,7 +87,11 @@ namespace SqlServer
                 case TryCatchStatement tc:
                     {
                         int depth = tranDepth;
-                        try { ExecList(tc.TryStatements.Statements); }
+                        try
+                        {
+                            try { ExecList(tc.TryStatements.Statements); }
+                            catch (SqliteException e) { throw Map(e); }
+                        }
                         catch (SqlError e)
                         {
                             var saved = caught; caught = e; lastError = e.Number;
@@ -100,6 +110,7 @@ namespace SqlServer
                 case SaveTransactionStatement sts: Raw("SAVEPOINT \"sp_" + sts.Name.Value + "\""); savepoints.Add(sts.Name.Value); return;
                 case PredicateSetStatement pss:
                     if ((pss.Options & SetOptions.NoCount) != 0) nocount = pss.IsOn;
+                    if ((pss.Options & SetOptions.FmtOnly) != 0) fmtOnly = pss.IsOn;
                     return;
                 case SetCommandStatement _: case SetIdentityInsertStatement _: case SetTransactionIsolationLevelStatement _: case SetRowCountStatement _: case WaitForStatement _: case SetOnOffStatement _:
                     return;
@@ -154,6 +165,7 @@ namespace SqlServer
                 case DeallocateCursorStatement dac: { var c = dac.Cursor; if (c.Name.ValueExpression == null) cursors.Remove(c.Name.Identifier.Value); return; }
                 case GoToStatement _: case LabelStatement _: throw NotSupported(st);
             }
+            if (st.GetType().Name.StartsWith("Set")) return; // session options (TEXTSIZE, LANGUAGE, ANSI_…) change nothing here
             throw NotSupported(st);
         }
 
@@ -243,6 +255,7 @@ namespace SqlServer
             var t = new Translator(this);
             if (sel.Into != null) { SelectInto(sel, t); return; }
             var q = t.Select(sel);
+            if (fmtOnly) { if (q.Assign == null) Send(q.Columns, new List<object[]>()); return; }
             var rows = Rows(q.Sql, q.Columns.Count);
             rowCount = rows.Count; lastError = 0;
             if (q.Assign != null)
@@ -262,7 +275,7 @@ namespace SqlServer
         {
             var cols = columns.Select((c, i) =>
             {
-                ColumnInfo info = c == null || c.Size == -2 ? null : Types.Copy(c);
+                ColumnInfo info = c == null || c.Size == -2 ? null : Types.Keep(c, c.Name);
                 if (info == null)
                 {
                     var first = rows.Select(r => r[i]).FirstOrDefault(v => !(v is DBNull));
@@ -271,7 +284,7 @@ namespace SqlServer
                     if (info.Type == SqlType.NVarChar && rows.Any(r => r[i] is string && ((string)r[i]).Length > 4000)) info.Size = -1;
                 }
                 info.Name = c == null ? "" : c.Name;
-                info.Nullable = true;
+                if (info.BaseTable.Length == 0) info.Nullable = true;
                 if (Types.IsString(info.Type) && info.Type != SqlType.UniqueIdentifier)
                 {
                     if (info.Size == 0) info.Size = 1;
@@ -428,6 +441,7 @@ namespace SqlServer
                 var a = new Arg { Name = p.Variable != null ? p.Variable.Name : "", Output = p.IsOutput };
                 var val = p.ParameterValue;
                 if (val is DefaultLiteral || (val is Literal && ((Literal)val).LiteralType == LiteralType.Default)) a.IsDefault = true;
+                else if (val is IdentifierLiteral) a.Value = ((IdentifierLiteral)val).Value; // EXEC p @x = "text": a quoted word is a string
                 else if (val is ColumnReferenceExpression && ((ColumnReferenceExpression)val).MultiPartIdentifier != null && ((ColumnReferenceExpression)val).MultiPartIdentifier.Count == 1)
                     a.Value = ((ColumnReferenceExpression)val).MultiPartIdentifier.Identifiers[0].Value; // EXEC p abc: a bare word is a string
                 else a.Value = Evaluate(val);
@@ -470,6 +484,7 @@ namespace SqlServer
             catch (ReturnSignal) { }
             finally
             {
+                EndFrame(f);
                 frame = saved;
                 foreach (var d in decls)
                 {
@@ -552,10 +567,9 @@ namespace SqlServer
                     Arg a;
                     if (bound.TryGetValue(p.VariableName.Value, out a) && a.Output) a.Value = f.Vars[p.VariableName.Value].Value;
                 }
-                if (!inProc && !(sink is CaptureSink)) { }
                 return status;
             }
-            finally { frame = saved; }
+            finally { EndFrame(f); frame = saved; }
         }
 
         int SystemProcedure(string name, List<Arg> args)
@@ -569,6 +583,29 @@ namespace SqlServer
                         var names = new[] { "spid", "status", "loginame", "hostname", "dbname" };
                         for (int i = 0; i < cols.Count; i++) cols[i].Name = names[i];
                         Send(cols, new List<object[]> { new object[] { long.Parse(spid), "runnable", "sa", Environment.MachineName, db.Name } });
+                        return 0;
+                    }
+                case "sp_helptext":
+                    {
+                        // the text of a procedure, function or view, one row a line
+                        var objName = args.Count > 0 ? (Functions.ToText(args[0].Value, null) ?? "") : "";
+                        var o = db.Object(objName.Split('.').Last().Trim('[', ']'));
+                        if (o == null || o.Definition == null) throw new SqlError(15009, "The object '" + objName + "' does not exist in database '" + db.Name + "' or is invalid for this operation.", 16, 1, name);
+                        var col = Types.Of(SqlType.NVarChar, 255); col.Name = "Text";
+                        Send(new List<ColumnInfo> { col }, Regex.Split(o.Definition, "(?<=\n)").Where(l => l.Length > 0).Select(l => new object[] { l }).ToList());
+                        return 0;
+                    }
+                case "sp_msforeachtable":
+                    {
+                        // each user table's name, as [dbo].[name], in place of '?' in @command1
+                        var command = args.FirstOrDefault(a => a.Name.Equals("@command1", StringComparison.OrdinalIgnoreCase)) ?? args.FirstOrDefault();
+                        var text = command == null ? "" : Functions.ToText(command.Value, null);
+                        foreach (var t in db.Tables.Values.Select(x => x.Name).OrderBy(x => x).ToList())
+                        {
+                            var saved = frame;
+                            frame = new Frame { InProc = true, Procedure = name };
+                            try { RunScript(text.Replace("?", "[dbo].[" + t + "]")); } finally { frame = saved; }
+                        }
                         return 0;
                     }
                 case "sp_rename":
@@ -716,6 +753,7 @@ namespace SqlServer
 
         void SetDefault(ColumnDef c, DefaultConstraintDefinition d, string table)
         {
+            c.DefaultTranslated = null;
             c.DefaultSql = "(" + Translator.Text(d.Expression) + ")";
             while (c.DefaultSql.StartsWith("((") && c.DefaultSql.EndsWith("))") && Balanced(c.DefaultSql.Substring(1, c.DefaultSql.Length - 2))) c.DefaultSql = c.DefaultSql.Substring(1, c.DefaultSql.Length - 2);
             c.DefaultSql = "(" + c.DefaultSql + ")";
@@ -850,7 +888,7 @@ namespace SqlServer
                 else
                 {
                     var col = t.Columns.FirstOrDefault(c => name.Equals(c.DefaultName, StringComparison.OrdinalIgnoreCase));
-                    if (col != null) { col.DefaultName = null; col.DefaultSql = null; }
+                    if (col != null) { col.DefaultName = null; col.DefaultSql = null; col.DefaultTranslated = null; }
                     else
                     {
                         var o = db.Object(name);
@@ -1030,7 +1068,11 @@ namespace SqlServer
                 if (tranDepth > 0) throw new SqlError(3023, "Backup, file manipulation operations (such as ALTER DATABASE ADD FILE) and encryption changes on a database must be serialized.");
                 Raw("VACUUM");
             }
-            else if (cmd == DbccCommand.DBReindex || cmd == DbccCommand.DBReindexAll) Raw("REINDEX");
+            else if (cmd == DbccCommand.DBReindex || cmd == DbccCommand.DBReindexAll)
+            {
+                var table = dbcc.Literals.Count > 0 && dbcc.Literals[0].Value is StringLiteral ? db.Table(((StringLiteral)dbcc.Literals[0].Value).Value.Split('.').Last().Trim('[', ']')) : null;
+                Raw(table != null ? "REINDEX " + Q(table.Name) : "REINDEX");
+            }
             sink.Message(new SqlError(0, "DBCC execution completed. If DBCC printed error messages, contact your system administrator.", 0));
         }
 

@@ -179,11 +179,12 @@ namespace SqlServer
                 string qual = star.Qualifier != null ? star.Qualifier.Identifiers.Last().Value : null;
                 foreach (var src in scope.Sources)
                 {
-                    if (qual != null && !qual.Equals(src.Alias, StringComparison.OrdinalIgnoreCase) && !qual.Equals(src.Name, StringComparison.OrdinalIgnoreCase)) continue;
-                    foreach (var c in src.Columns)
+                        if (qual != null && !qual.Equals(src.Alias, StringComparison.OrdinalIgnoreCase)) continue;
+                    for (int i = 0; i < src.Columns.Count; i++)
                     {
-                        items.Add(Q(src.Alias) + "." + Q(c.Name) + " AS " + Q(c.Name));
-                        cols.Add(Types.Copy(c) ?? new ColumnInfo { Name = c.Name });
+                        var c = src.Columns[i];
+                        items.Add(Q(src.Alias) + "." + Q(c.Name.Length > 0 ? c.Name : "_c" + (i + 1)) + " AS " + Q(c.Name.Length > 0 ? c.Name : "_c" + (items.Count + 1)));
+                        cols.Add(Types.Keep(c, c.Name));
                     }
                 }
                 return;
@@ -192,11 +193,13 @@ namespace SqlServer
             if (sse != null)
             {
                 var e = Expr(sse.Expression);
+                var bare = sse.Expression;
+                while (bare is ParenthesisExpression) bare = ((ParenthesisExpression)bare).Expression;
                 string name = sse.ColumnName != null ? sse.ColumnName.Value
-                    : sse.Expression is ColumnReferenceExpression && ((ColumnReferenceExpression)sse.Expression).MultiPartIdentifier != null
-                        ? ((ColumnReferenceExpression)sse.Expression).MultiPartIdentifier.Identifiers.Last().Value : "";
+                    : bare is ColumnReferenceExpression && ((ColumnReferenceExpression)bare).MultiPartIdentifier != null
+                        ? ((ColumnReferenceExpression)bare).MultiPartIdentifier.Identifiers.Last().Value : "";
                 items.Add(e.Sql + " AS " + Q(name.Length > 0 ? name : "_c" + (items.Count + 1)));
-                var info = Types.Copy(e.Type) ?? new ColumnInfo { Type = SqlType.NVarChar, Size = -2 };
+                var info = (e.IsColumn ? Types.Keep(e.Type, name) : Types.Copy(e.Type)) ?? new ColumnInfo { Type = SqlType.NVarChar, Size = -2 };
                 info.Name = name;
                 cols.Add(info);
                 return;
@@ -247,8 +250,16 @@ namespace SqlServer
             var qj = tr as QualifiedJoin;
             if (qj != null)
             {
+                int first = scope.Sources.Count;
                 var left = TableRef(qj.FirstTableReference);
+                int second = scope.Sources.Count;
                 var right = TableRef(qj.SecondTableReference);
+                // A JOIN (B JOIN C ON …) ON …: the inner join keeps its own group
+                if (qj.SecondTableReference is JoinTableReference) right = "(" + right + ")";
+                // the outer side of an outer join can give NULLs in any of its columns
+                if (qj.QualifiedJoinType != QualifiedJoinType.Inner)
+                    for (int i = qj.QualifiedJoinType == QualifiedJoinType.LeftOuter ? second : first; i < (qj.QualifiedJoinType == QualifiedJoinType.RightOuter ? second : scope.Sources.Count); i++)
+                        foreach (var c in scope.Sources[i].Columns) c.Nullable = true;
                 string kind = qj.QualifiedJoinType == QualifiedJoinType.Inner ? "INNER JOIN" : qj.QualifiedJoinType == QualifiedJoinType.LeftOuter ? "LEFT JOIN"
                     : qj.QualifiedJoinType == QualifiedJoinType.RightOuter ? "RIGHT JOIN" : "FULL JOIN";
                 return left + " " + kind + " " + right + " ON " + Bool(qj.SearchCondition);
@@ -269,7 +280,7 @@ namespace SqlServer
             {
                 var q = Sub(() => QueryExpr(dt.QueryExpression, false));
                 var alias = dt.Alias != null ? dt.Alias.Value : NewAlias();
-                var cols = q.Columns.Select((c, i) => Types.Copy(c, i < dt.Columns.Count ? dt.Columns[i].Value : c.Name)).ToList();
+                var cols = q.Columns.Select((c, i) => Types.Keep(c, i < dt.Columns.Count ? dt.Columns[i].Value : c.Name)).ToList();
                 scope.Sources.Add(new Source { Alias = alias, Name = alias, Columns = cols });
                 return "(" + q.Sql + ") AS " + Q(alias);
             }
@@ -277,6 +288,12 @@ namespace SqlServer
             if (fn != null)
             {
                 var alias = fn.Alias != null ? fn.Alias.Value : fn.SchemaObject.BaseIdentifier.Value;
+                if (fn.SchemaObject.BaseIdentifier.Value.Equals("dm_exec_sql_text", StringComparison.OrdinalIgnoreCase))
+                {
+                    // the text of a request: the stand-in keeps none
+                    scope.Sources.Add(new Source { Alias = alias, Name = alias, Columns = new List<ColumnInfo> { new ColumnInfo { Name = "text", Type = SqlType.NVarChar, Size = -1 } } });
+                    return "(SELECT NULL AS \"text\") AS " + Q(alias);
+                }
                 var q = s.InlineFunction(fn.SchemaObject.BaseIdentifier.Value, fn.Parameters.Select(p => Expr(p).Sql).ToList(), this);
                 scope.Sources.Add(new Source { Alias = alias, Name = fn.SchemaObject.BaseIdentifier.Value, Columns = q.Columns });
                 return "(" + q.Sql + ") AS " + Q(alias);
@@ -336,7 +353,8 @@ namespace SqlServer
             var table = db.Table(name);
             if (table != null)
             {
-                scope.Sources.Add(new Source { Alias = a, Name = table.Name, Columns = table.Columns.Select(c => c.Info()).ToList() });
+                var keys = db.KeyColumns(table);
+                scope.Sources.Add(new Source { Alias = a, Name = table.Name, Columns = table.Columns.Select(c => { var i = c.Info(); i.BaseTable = table.Name; i.Key = keys.Contains(c.Name); return i; }).ToList() });
                 return prefix + Q(table.Name) + (alias != null || prefix.Length > 0 ? " AS " + Q(a) : "");
             }
             var view = db.Object(name);
@@ -393,9 +411,11 @@ namespace SqlServer
             if (like != null)
             {
                 var l = Expr(like.FirstExpression); var r = Expr(like.SecondExpression);
-                var pattern = r.Literal != null ? Lit(LikePattern(r.Literal)) : r.Sql;
-                return (l.Is(Types.IsDate) ? "TSQL_CONVERT('varchar', 30, 0, " + l.Sql + ", 0, 'datetime')" : l.Sql) + (like.NotDefined ? " NOT LIKE " : " LIKE ") + pattern
-                    + (like.EscapeExpression != null ? " ESCAPE " + Expr(like.EscapeExpression).Sql : r.Literal != null && r.Literal.Contains("[") ? " ESCAPE '\\'" : "");
+                var value = l.Is(Types.IsDate) ? "TSQL_CONVERT('varchar', 30, 0, " + l.Sql + ", 0, 'datetime')" : l.Sql;
+                // SQLite's LIKE has no [character classes]: such patterns go through the engine's own
+                if (r.Literal != null && r.Literal.Contains("[") || like.EscapeExpression != null)
+                    return (like.NotDefined ? "NOT " : "") + "TSQL_LIKE(" + value + ", " + r.Sql + (like.EscapeExpression != null ? ", " + Expr(like.EscapeExpression).Sql : "") + ")";
+                return value + (like.NotDefined ? " NOT LIKE " : " LIKE ") + r.Sql;
             }
             var tern = b as BooleanTernaryExpression;
             if (tern != null)
@@ -418,20 +438,6 @@ namespace SqlServer
                 return op == "<>" ? e.Sql + " NOT IN (" + q.Sql + ")" : "NOT EXISTS (SELECT 1 FROM (" + q.Sql + ") AS _s WHERE NOT (" + e.Sql + " " + op + " _s." + Q(q.Columns[0].Name.Length > 0 ? q.Columns[0].Name : "_c1") + "))";
             }
             throw NotSupported(b);
-        }
-
-        /// <summary>SQL Server's LIKE classes [abc] become GLOB-free SQLite patterns where they hold one character.</summary>
-        static string LikePattern(string p)
-        {
-            if (!p.Contains("[")) return p;
-            var sb = new StringBuilder();
-            for (int i = 0; i < p.Length; i++)
-            {
-                if (p[i] == '[' && i + 2 < p.Length && p[i + 2] == ']') { var c = p[i + 1]; sb.Append(c == '%' || c == '_' || c == '\\' ? "\\" + c : c.ToString()); i += 2; }
-                else if (p[i] == '\\') sb.Append("\\\\");
-                else sb.Append(p[i]);
-            }
-            return sb.ToString();
         }
 
         string Compare(Ex l, string op, Ex r)
@@ -472,7 +478,7 @@ namespace SqlServer
             var g = e as GlobalVariableExpression;
             if (g != null) return s.Global(g.Name);
             var par = e as ParenthesisExpression;
-            if (par != null) { var x = Expr(par.Expression); return new Ex("(" + x.Sql + ")", x.Type) { Literal = x.Literal }; }
+            if (par != null) { var x = Expr(par.Expression); return new Ex("(" + x.Sql + ")", x.Type) { Literal = x.Literal, IsColumn = x.IsColumn }; }
             var un = e as UnaryExpression;
             if (un != null)
             {
@@ -612,9 +618,10 @@ namespace SqlServer
             {
                 foreach (var src in sc.Sources)
                 {
-                    if (qual != null && !qual.Equals(src.Alias, StringComparison.OrdinalIgnoreCase) && !qual.Equals(src.Name, StringComparison.OrdinalIgnoreCase)) continue;
+                    // a table with an alias is known by its alias only
+                    if (qual != null && !qual.Equals(src.Alias, StringComparison.OrdinalIgnoreCase)) continue;
                     var c = src.Columns.FirstOrDefault(x => x.Name.Equals(name, StringComparison.OrdinalIgnoreCase));
-                    if (c != null) return new Ex(Q(src.Alias) + "." + Q(c.Name), Types.Copy(c, "")) { IsColumn = true };
+                    if (c != null) return new Ex(Q(src.Alias) + "." + Q(c.Name), Types.Keep(c, c.Name)) { IsColumn = true };
                     if (qual != null) throw new SqlError(207, "Invalid column name '" + name + "'.");
                 }
                 if (qual == null && sc.Output != null)
@@ -783,17 +790,27 @@ namespace SqlServer
 
         // ---------------------------------------------------------------- data changes
 
+        /// <summary>The table an INSERT, UPDATE or DELETE names: a table, a temporary table or a table variable.</summary>
+        static string TargetName(TableReference t)
+        {
+            var named = t as NamedTableReference;
+            if (named != null) return named.SchemaObject.BaseIdentifier.Value;
+            var variable = t as VariableTableReference;
+            if (variable != null) return variable.Variable.Name;
+            throw NotSupported(t);
+        }
+
+        TableDef Target(string name)
+        {
+            var table = name.StartsWith("#") || name.StartsWith("@") ? s.TempTable(name) : s.Db.Table(name);
+            if (table == null) throw new SqlError(name.StartsWith("@") ? 1087 : 208, name.StartsWith("@") ? "Must declare the table variable \"" + name + "\"." : "Invalid object name '" + name + "'.");
+            return table;
+        }
+
         public string Insert(InsertSpecification spec, out TableDef table, out bool identity)
         {
-            var target = spec.Target as NamedTableReference;
-            if (target == null) throw NotSupported(spec.Target);
-            var name = target.SchemaObject.BaseIdentifier.Value;
-            table = name.StartsWith("#") ? s.TempTable(name) : s.DatabaseFor(target.SchemaObject.DatabaseIdentifier?.Value).Table(name);
-            if (table == null)
-            {
-                var view = s.Db.Object(name);
-                throw new SqlError(208, "Invalid object name '" + name + "'.");
-            }
+            var name = TargetName(spec.Target);
+            table = Target(name);
             var tdef = table;
             List<ColumnDef> cols = spec.Columns.Count > 0
                 ? spec.Columns.Select(c =>
@@ -830,7 +847,6 @@ namespace SqlServer
                 bool needs = cols.Select((c, i) => Types.IsDate(c.Info().Type) && (q.Columns[i] == null || !Types.IsDate(q.Columns[i].Type))).Any(x => x);
                 if (needs)
                 {
-                    var inner = q.Columns.Select((c, i) => "_i." + Q("_c" + (i + 1)));
                     var renamed = RenameColumns(q);
                     q.Sql = "SELECT " + string.Join(", ", cols.Select((c, i) => Types.IsDate(c.Info().Type) ? "TSQL_DATE(_i." + Q("_c" + (i + 1)) + ")" : "_i." + Q("_c" + (i + 1)))) + " FROM (" + renamed + ") AS _i";
                 }
@@ -839,6 +855,7 @@ namespace SqlServer
             throw NotSupported(spec.InsertSource);
         }
 
+        /// <summary>A query whose columns are named _c1, _c2 … whatever their own names (a first branch that gives no row names them).</summary>
         static string RenameColumns(Query q)
         {
             return "SELECT " + string.Join(", ", q.Columns.Select((c, i) => "column" + (i + 1) + " AS " + Q("_c" + (i + 1)))) + " FROM (VALUES(" + string.Join(",", q.Columns.Select(c => "NULL")) + ")) WHERE 0 UNION ALL " + q.Sql;
@@ -849,14 +866,17 @@ namespace SqlServer
         {
             if (e.Sql == "DEFAULT")
                 return col.DefaultSql != null ? s.DefaultValue(col) : "NULL";
-            return Coerced(e, col.Info());
+            var to = col.Info();
+            // SQL Server truncates a fraction going into an integer column
+            if (Types.IsInteger(to.Type) && e.Type != null && Types.IsNumeric(e.Type.Type) && !Types.IsInteger(e.Type.Type)) return "CAST(" + e.Sql + " AS INTEGER)";
+            // and keeps a decimal or money value to its column's scale
+            if ((to.Type == SqlType.Decimal || to.Type == SqlType.Money) && e.Sql != "NULL" && !(e.Type != null && Types.IsInteger(e.Type.Type))) return "round(" + e.Sql + ", " + to.Scale + ")";
+            return Coerced(e, to);
         }
 
         public string Update(UpdateSpecification spec, out TableDef table)
         {
-            var target = spec.Target as NamedTableReference;
-            if (target == null) throw NotSupported(spec.Target);
-            string targetName = target.SchemaObject.BaseIdentifier.Value;
+            string targetName = TargetName(spec.Target);
             string alias = null;
             FromClause from = spec.FromClause;
             TableReference found = null;
@@ -871,8 +891,7 @@ namespace SqlServer
                     targetName = nt.SchemaObject.BaseIdentifier.Value;
                 }
             }
-            table = targetName.StartsWith("#") ? s.TempTable(targetName) : s.Db.Table(targetName);
-            if (table == null) throw new SqlError(208, "Invalid object name '" + targetName + "'.");
+            table = Target(targetName);
             var sb = new StringBuilder("UPDATE " + (table.Temporary ? "temp." : "") + Q(table.Name) + (alias != null ? " AS " + Q(alias) : ""));
             scope = new Scope { Parent = scope };
             scope.Sources.Add(new Source { Alias = alias ?? table.Name, Name = table.Name, Columns = table.Columns.Select(c => c.Info()).ToList() });
@@ -982,9 +1001,7 @@ namespace SqlServer
 
         public string Delete(DeleteSpecification spec, out TableDef table)
         {
-            var target = spec.Target as NamedTableReference;
-            if (target == null) throw NotSupported(spec.Target);
-            string targetName = target.SchemaObject.BaseIdentifier.Value;
+            string targetName = TargetName(spec.Target);
             TableReference found = spec.FromClause != null ? FindTable(spec.FromClause, targetName) : null;
             string alias = null;
             if (found != null)
@@ -993,8 +1010,7 @@ namespace SqlServer
                 alias = nt.Alias != null ? nt.Alias.Value : null;
                 targetName = nt.SchemaObject.BaseIdentifier.Value;
             }
-            table = targetName.StartsWith("#") ? s.TempTable(targetName) : s.Db.Table(targetName);
-            if (table == null) throw new SqlError(208, "Invalid object name '" + targetName + "'.");
+            table = Target(targetName);
             var tn = (table.Temporary ? "temp." : "") + Q(table.Name);
             if (spec.FromClause == null)
             {
