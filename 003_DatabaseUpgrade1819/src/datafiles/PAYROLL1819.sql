@@ -4773,6 +4773,24 @@ INSERT INTO [dbo].[tblLUBACSFileFormat] ([lngSortOrder], [blnModifiable], [strBA
     (26, 0, 'SEB', -1),
     (27, 0, 'Lloyds Online Commercial Banking', -1)
 GO
+INSERT INTO [dbo].[tblLUAEO] ([lngSortOrder], [strDescription], [blnCFDeficit]) VALUES
+    (1, 'PAEO -Priority AEO', 1),
+    (2, 'CPAEO - Consolidated Priority AEO', 1),
+    (3, 'DEO 2012 - Child Maintenance Payments', 1),
+    (4, 'DEO 1993 or 2003 - Deduction from Earnings Order', 1),
+    (5, 'CCAEO - Community Charge AEO', 0),
+    (6, 'CTAEO - Council Tax AEO', 0),
+    (7, 'NPAEO - Non-Priority AEO', 0),
+    (8, 'CNPAEO - Consolidated non-priority AEO', 0),
+    (9, 'AE on AOS - Attachment of Earnings on an Admin Order', 0),
+    (10, 'FAEO - Magistrates Courts Fines', 1),
+    (11, 'DEA - Fixed Value', 0),
+    (12, 'DEA - Percentage', 0),
+    (13, 'DEA - Higher Rate Percentage', 0),
+    (14, 'SCAO - Scottish Conjoined Arrestment Order', 0),
+    (15, 'SEA - Scottish Earnings Arrestment Order', 0),
+    (16, 'SCMA - Scottish Current Maintenance Arrestment Order', 0)
+GO
 INSERT INTO [dbo].[tblTaxDistrict] ([strTaxDistrict], [strDescription]) VALUES
     ('', '')
 GO
