@@ -1619,7 +1619,21 @@ SELECT * FROM [tblTempBatchInput]
 WHERE [lngBatchCode] = @lngBatchCode",
 "CREATE PROCEDURE [dbo].[qryExportEmployeeCSV]
 AS
-SELECT tblEmployee.* FROM tblEmployee",
+SELECT tblEmployee.*, ISNULL(tblLUTitle.strTitle, '') AS strTitle, ISNULL(tblLUNICode.strNICode, '') AS strNICode, ISNULL(tblLUBank.strBankName, '') AS strBankName, ISNULL(tblLUBank.strBankSortCode, '') AS strBankSortCode, ISNULL(tblLUBank.strBankBranch, '') AS strBankBranch,
+ISNULL(tblBankAccount.strBankAccountNo, '') AS strBankAccountNo, ISNULL(tblBankAccount.strBankAccountName, '') AS strBankAccountName, ISNULL(tblBankAccount.strBSocRollNo, '') AS strBSocRollNo, ISNULL(tblBankAccount.strBOBSAutopayNo, '') AS strBOBSAutopayNo,
+ISNULL(tblDepartment.strDepartmentName, '') AS strDepartmentName, ISNULL(tblDivision.strDivisionName, '') AS strDivisionName, ISNULL(tblLocation.strLocationName, '') AS strLocationName, ISNULL(tblLUPayrollStatus.strPayrollStatus, '') AS strPayrollStatus,
+ISNULL(tblLUPaymentMethod.strPaymentMethod, '') AS strPaymentMethod, ISNULL(tblLUPayFrequency.strPayFrequency, '') AS strPayFrequency
+FROM tblEmployee
+LEFT JOIN tblLUTitle ON tblLUTitle.lngPKLUTitle = tblEmployee.lngFKLUTitle
+LEFT JOIN tblLUNICode ON tblLUNICode.lngPKLUNICode = tblEmployee.lngFKLUNICode
+LEFT JOIN tblBankAccount ON tblBankAccount.lngPKBankAccount = tblEmployee.lngFKBankAccount
+LEFT JOIN tblLUBank ON tblLUBank.lngPKLUBank = tblBankAccount.lngFKLUBank
+LEFT JOIN tblDepartment ON tblDepartment.lngPKDepartment = tblEmployee.lngFKDepartment
+LEFT JOIN tblDivision ON tblDivision.lngPKDivision = tblEmployee.lngFKDivision
+LEFT JOIN tblLocation ON tblLocation.lngPKLocation = tblEmployee.lngFKLocation
+LEFT JOIN tblLUPayrollStatus ON tblLUPayrollStatus.lngPKLUPayrollStatus = tblEmployee.lngFKLUPayrollStatus
+LEFT JOIN tblLUPaymentMethod ON tblLUPaymentMethod.lngPKLUPaymentMethod = tblEmployee.lngFKLUPaymentMethod
+LEFT JOIN tblLUPayFrequency ON tblLUPayFrequency.lngPKLUPayFrequency = tblEmployee.lngFKLUPayFrequency",
 "CREATE PROCEDURE [dbo].[qryExportEmployeeAdditionDeductionCSV]
 AS
 SELECT tblEmployeeAdditionDeduction.* FROM tblEmployeeAdditionDeduction
@@ -1640,6 +1654,34 @@ INNER JOIN tblEmployee ON tblEmployee.lngPKEmployee = tblEmployeeBFNI.lngFKEmplo
 AS
 SELECT tblEmployeePensionFund.* FROM tblEmployeePensionFund
 INNER JOIN tblEmployee ON tblEmployee.lngPKEmployee = tblEmployeePensionFund.lngFKEmployee",
+"CREATE PROCEDURE [dbo].[qryExportCompanyCSV]
+AS
+SELECT DISTINCT tblCompany.*, ISNULL(tblTaxDistrict.strTaxDistrict, '') AS strTaxDistrict, ISNULL(tblTaxDistrict.strDescription, '') AS strDescription, ISNULL(tblLUBank.strBankName, '') AS strBankName, ISNULL(tblLUBank.strBankSortCode, '') AS strBankSortCode,
+ISNULL(tblLUBank.strBankBranch, '') AS strBankBranch, ISNULL(tblBankAccount.strBankAccountNo, '') AS strBankAccountNo, ISNULL(tblBankAccount.strBankAccountName, '') AS strBankAccountName, ISNULL(tblBankAccount.strBSocRollNo, '') AS strBSocRollNo,
+ISNULL(tblBankAccount.strBOBSAutopayNo, '') AS strBOBSAutopayNo, ISNULL(tblLUPayFrequency.strPayFrequency, '') AS strPayFrequency, ISNULL(tblSection.strSection, '') AS strSection
+FROM tblCompany
+INNER JOIN tblEmployee ON tblEmployee.lngFKCompany = tblCompany.lngPKCompany
+LEFT JOIN tblTaxDistrict ON tblTaxDistrict.lngPKTaxDistrict = tblCompany.lngFKTaxDistrict
+LEFT JOIN tblBankAccount ON tblBankAccount.lngPKBankAccount = tblCompany.lngFKBankAccount
+LEFT JOIN tblLUBank ON tblLUBank.lngPKLUBank = tblBankAccount.lngFKLUBank
+LEFT JOIN tblLUPayFrequency ON tblLUPayFrequency.lngPKLUPayFrequency = tblCompany.lngFKLUPayFrequency
+LEFT JOIN tblSection ON tblSection.lngPKSection = tblCompany.lngFKSection",
+"CREATE PROCEDURE [dbo].[qryExportEmployeeYTD]
+AS
+SELECT tblCompany.strClientNumber, tblCompany.strCompanyName, tblEmployee.strStaffNo, tblEmployee.dtmJoinDate, tblEmployee.dtmLeaveDate,
+SUM(tblPay.dblGrossPay) AS SumofdblGrossPay, SUM(tblPay.dblTax) AS SumofdblTax, SUM(tblPay.dblP45GP) AS SumofdblP45GP, SUM(tblPay.dblP45Tax) AS SumofdblP45Tax
+FROM tblEmployee
+INNER JOIN tblCompany ON tblCompany.lngPKCompany = tblEmployee.lngFKCompany
+INNER JOIN tblPay ON tblPay.lngFKEmployee = tblEmployee.lngPKEmployee
+GROUP BY tblCompany.strClientNumber, tblCompany.strCompanyName, tblEmployee.strStaffNo, tblEmployee.dtmJoinDate, tblEmployee.dtmLeaveDate",
+"CREATE PROCEDURE [dbo].[qryExportAdditionDeductionCSV]
+AS
+SELECT DISTINCT tblAdditionDeduction.* FROM tblAdditionDeduction
+INNER JOIN tblEmployee ON tblEmployee.lngFKCompany = tblAdditionDeduction.lngFKCompany",
+"CREATE PROCEDURE [dbo].[qryExportPensionCSV]
+AS
+SELECT DISTINCT tblPensionFund.* FROM tblPensionFund
+INNER JOIN tblEmployee ON tblEmployee.lngFKCompany = tblPensionFund.lngFKCompany",
 "CREATE PROCEDURE [dbo].[qryPaySS]
 AS
 SELECT tblPay.*, tblEmployee.strSurname, tblEmployee.strForenames, tblEmployee.strStaffNo, tblEmployee.strNINumber, tblEmployee.strIRPRNumber,
@@ -1723,6 +1765,10 @@ SELECT * FROM [tblEmployee] WHERE [lngPKEmployee] = @lngPKGeneric",
     @lngPKGeneric int
 AS
 SELECT * FROM [tblEmployeeAEO] WHERE [lngPKEmployeeAEO] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectFBIRegistration]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblFBIRegistration] WHERE [lngPKFBIRegistration] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qrySelectGeneralLedger]
     @lngPKGeneric int
 AS
@@ -1759,6 +1805,10 @@ SELECT * FROM [tblLUPayrollStatus] WHERE [lngPKLUPayrollStatus] = @lngPKGeneric"
     @lngPKGeneric int
 AS
 SELECT * FROM [tblLUPensionSchemeType] WHERE [lngPKLUPensionSchemeType] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectLUTaxYear]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblLUTaxYear] WHERE [lngPKLUTaxYear] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qrySelectLUTitle]
     @lngPKGeneric int
 AS
@@ -1775,6 +1825,18 @@ SELECT * FROM [tblLocation] WHERE [lngPKLocation] = @lngPKGeneric",
     @lngPKGeneric int
 AS
 SELECT * FROM [tblPay] WHERE [lngPKPay] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectPayAdditionDeduction]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblPayAdditionDeduction] WHERE [lngPKPayAdditionDeduction] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectPayNI]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblPayNI] WHERE [lngPKPayNI] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectPayPensionFund]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblPayPensionFund] WHERE [lngPKPayPensionFund] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qrySelectPaymentSource]
     @lngPKGeneric int
 AS
@@ -1787,6 +1849,10 @@ SELECT * FROM [tblPensionExportDetail] WHERE [lngPKPensionExportDetail] = @lngPK
     @lngPKGeneric int
 AS
 SELECT * FROM [tblPensionFund] WHERE [lngPKPensionFund] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectPrinter]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblPrinter] WHERE [lngPKPrinter] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qrySelectReport]
     @lngPKGeneric int
 AS
@@ -1908,6 +1974,18 @@ VALUES (@lngFKLUTitle, @lngContactType, @strSurname, @strForename, @strEmail, @s
 AS
 INSERT INTO [tblAEGroup] ([strAEGroup], [lngFKCompany], [strNestGroupReference], [lngenmPortalRowStatus], [lngWPKAEGroup], [lngFKAEGroupPreviousYear], [lngenmPortalStatus], [strID])
 VALUES (@strAEGroup, @lngFKCompany, @strNestGroupReference, @lngenmPortalRowStatus, @lngWPKAEGroup, @lngFKAEGroupPreviousYear, @lngenmPortalStatus, @strID)",
+"CREATE PROCEDURE [dbo].[qryInsertPaymentSource]
+    @strPaymentSource varchar(40),
+    @lngFKCompany int,
+    @strNESTPaymentSourceReference varchar(50),
+    @lngenmPortalRowStatus int,
+    @lngWPKPaymentSource int,
+    @lngFKPaymentSourcePreviousYear int,
+    @lngenmPortalStatus int,
+    @strID varchar(36)
+AS
+INSERT INTO [tblPaymentSource] ([strPaymentSource], [lngFKCompany], [strNESTPaymentSourceReference], [lngenmPortalRowStatus], [lngWPKPaymentSource], [lngFKPaymentSourcePreviousYear], [lngenmPortalStatus], [strID])
+VALUES (@strPaymentSource, @lngFKCompany, @strNESTPaymentSourceReference, @lngenmPortalRowStatus, @lngWPKPaymentSource, @lngFKPaymentSourcePreviousYear, @lngenmPortalStatus, @strID)",
 "CREATE PROCEDURE [dbo].[qryInsertAdditionDeduction]
     @lngFKCompany int,
     @lngFKGeneralLedger int,
@@ -8646,18 +8724,18 @@ WHERE [lngenmPortalRowStatus] <> @lngenmPortalRowStatus
     @lngFKCompany int
 AS
 SELECT * FROM [vwPortalPayrollGroup]
-WHERE [lngenmPortalRowStatus] = @lngenmPortalRowStatus
+WHERE [lngenmPortalStatus] = @lngenmPortalRowStatus
   AND [lngFKCompany] = @lngFKCompany",
 "CREATE PROCEDURE [dbo].[spxSelectPortalPayrollGroupPendingUpload]
     @lngenmPortalRowStatus int
 AS
 SELECT * FROM [vwPortalPayrollGroup]
-WHERE [lngenmPortalRowStatus] = @lngenmPortalRowStatus",
+WHERE [lngenmPortalStatus] = @lngenmPortalRowStatus",
 "CREATE PROCEDURE [dbo].[spxSelectPortalPayrollGroupPendingUploadWhereParentSent]
     @lngenmPortalRowStatus int
 AS
 SELECT * FROM [vwPortalPayrollGroup]
-WHERE [lngenmPortalRowStatus] = @lngenmPortalRowStatus
+WHERE [lngenmPortalStatus] = @lngenmPortalRowStatus
   AND [lngWFKCompany] <> 0",
 "CREATE PROCEDURE [dbo].[spxSelectAllPortalPayrollGroupByCompany]
     @lngFKCompany int
@@ -8669,7 +8747,7 @@ WHERE [lngFKCompany] = @lngFKCompany",
     @lngenmPortalRowStatus int
 AS
 SELECT * FROM [vwPortalPayrollGroup]
-WHERE [lngenmPortalRowStatus] <> @lngenmPortalRowStatus
+WHERE [lngenmPortalStatus] <> @lngenmPortalRowStatus
   AND [lngFKCompany] = @lngFKCompany",
 "CREATE PROCEDURE [dbo].[spxSelectPortalPensionFund]
     @lngPK int

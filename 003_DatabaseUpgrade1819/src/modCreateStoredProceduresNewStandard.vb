@@ -271,6 +271,7 @@ LEFT JOIN [tblPay] AS [Pay] ON [Pay].[lngPKPay] = [tblPayNI].[lngFKPay]",
 AS
 SELECT [tblPayPensionFund].*,
     [Pay].[lngWPKPay] AS [lngWFKPay],
+    [Pay].[lngenmPortalRowStatus] AS [lngenmPortalRowStatus],
     [PensionFund].[lngWPKPensionFund] AS [lngWFKPensionFund],
     CAST([tblPayPensionFund].[dblMPEE] AS decimal(18,4)) AS [decMPEE],
     CAST([tblPayPensionFund].[dblMPER] AS decimal(18,4)) AS [decMPER],
@@ -389,10 +390,82 @@ INNER JOIN [tblReport] ON [tblReport].[lngReportNumber] = [tblCompanyAutomatedRe
 LEFT JOIN [tblPayrollGroup] ON [tblPayrollGroup].[lngPKPayrollGroup] = [tblCompanyAutomatedReport].[lngFKPayrollGroup]
 LEFT JOIN [tblDivision] ON [tblDivision].[lngPKDivision] = [tblCompanyAutomatedReport].[lngFKDivision]
 LEFT JOIN [tblDepartment] ON [tblDepartment].[lngPKDepartment] = [tblCompanyAutomatedReport].[lngFKDepartment]
-LEFT JOIN [tblLocation] ON [tblLocation].[lngPKLocation] = [tblCompanyAutomatedReport].[lngFKLocation]"}
+LEFT JOIN [tblLocation] ON [tblLocation].[lngPKLocation] = [tblCompanyAutomatedReport].[lngFKLocation]",
+"CREATE VIEW [dbo].[vwCompanyAutoEnrolmentStatus2]
+AS
+SELECT [tblCompany].[lngPKCompany], [tblCompany].[lngFKSection], [tblCompany].[strCompanyName], [tblCompany].[dtmDutyStart],
+    [tblCompany].[blnAllowTalmevikToAssessWorkers], ISNULL([Beneficiary].[strBeneficiary], '') AS [strBeneficiary],
+    (SELECT ISNULL(100 * SUM(CASE WHEN [tblEmployee].[dtmCategorisationDate] > '18000101' THEN 1 ELSE 0 END) / NULLIF(COUNT(*), 0), 0)
+     FROM [tblEmployee] WHERE [tblEmployee].[lngFKCompany] = [tblCompany].[lngPKCompany]) AS [intChecklistTasksCompleted]
+FROM [tblCompany]
+LEFT JOIN [tblPensionFund] AS [PensionFund] ON [PensionFund].[lngPKPensionFund] = (SELECT MIN([lngPKPensionFund]) FROM [tblPensionFund]
+    WHERE [tblPensionFund].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblPensionFund].[blnDefaultAEPension] = 1)
+LEFT JOIN [tblBeneficiary] AS [Beneficiary] ON [Beneficiary].[lngPKBeneficiary] = [PensionFund].[lngFKBeneficiary]",
+"CREATE VIEW [dbo].[vwAEPostStagingSummary]
+AS
+SELECT [tblCompany].[lngPKCompany], [tblCompany].[lngFKSection], [tblCompany].[strCompanyName], ISNULL([PensionFund].[strPensionFundName], '') AS [strPensionFundName],
+    (SELECT COUNT(*) FROM [tblAutoEnrolHistory] INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblAutoEnrolHistory].[lngFKEmployee]
+     WHERE [tblEmployee].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblAutoEnrolHistory].[lngenmSubmissionStatus] IN (1, 6)) AS [lngSubmissionsCount],
+    (SELECT COUNT(*) FROM [tblAutoEnrolHistory] INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblAutoEnrolHistory].[lngFKEmployee]
+     WHERE [tblEmployee].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblAutoEnrolHistory].[lngenmLetterStatus] = 4) AS [lngCommsCount],
+    [tblCompany].[dtmLastSyncedWithPensionProvider], [tblCompany].[dtmReEnrolmentDate], [tblCompany].[dtmThreeYearAnniversary],
+    [tblCompany].[blnAERedeclarationOfComplianceSubmitted],
+    CASE WHEN [PensionFund].[lngPKPensionFund] IS NULL THEN 'Default AE scheme is required' ELSE '' END AS [strWarning]
+FROM [tblCompany]
+LEFT JOIN [tblPensionFund] AS [PensionFund] ON [PensionFund].[lngPKPensionFund] = (SELECT MIN([lngPKPensionFund]) FROM [tblPensionFund]
+    WHERE [tblPensionFund].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblPensionFund].[blnDefaultAEPension] = 1)
+WHERE [tblCompany].[dtmDutyStart] > '18000101' AND [tblCompany].[dtmDutyStart] <= GETDATE()",
+"CREATE VIEW [dbo].[vwPensionProviderAPISubmission]
+AS
+SELECT [tblCompany].[lngFKSection] AS [lngPKSection], [tblCompany].[lngPKCompany], [tblCompany].[strCompanyName],
+    [tblEmployee].[strStaffNo], [tblEmployee].[strSurname], [tblEmployee].[strForenames],
+    [tblAutoEnrolHistory].[lngAutoEnrolType], [tblAutoEnrolHistory].[dtmTypeDate],
+    CASE [tblAutoEnrolHistory].[lngenmSubmissionStatus] WHEN 1 THEN 'Unsubmitted' WHEN 3 THEN 'Failed' WHEN 4 THEN 'Partial' WHEN 5 THEN 'Response' ELSE 'Pending' END AS [strSubmissionStatus]
+FROM [tblAutoEnrolHistory]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblAutoEnrolHistory].[lngFKEmployee]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblEmployee].[lngFKCompany]
+WHERE [tblAutoEnrolHistory].[lngenmSubmissionStatus] IN (1, 3, 4, 5, 6)",
+"CREATE VIEW [dbo].[vwActivities]
+AS
+SELECT [tblActivityDetail].[lngFKSection] AS [lngPKSection], [tblActivityDetail].[lngFKCompany] AS [lngPKCompany], ISNULL([tblCompany].[strCompanyName], '') AS [strCompanyName],
+    [tblActivity].[strSubject], [tblActivity].[lngenmState], [tblActivityDetail].[lngenmProgress], [tblActivity].[dtmDueDate],
+    ISNULL([tblUser].[strUserName], '') AS [strAssignedTo],
+    CASE WHEN [tblActivity].[dtmActualEnd] > '18000101' THEN 'Complete' ELSE 'New' END AS [Progress],
+    CASE WHEN [tblActivity].[dtmActualEnd] <= '18000101' AND [tblActivity].[dtmDueDate] < GETDATE() THEN 'Overdue' ELSE '' END AS [strWarning]
+FROM [tblActivityDetail]
+INNER JOIN [tblActivity] ON [tblActivity].[lngPKActivity] = [tblActivityDetail].[lngFKActivity]
+LEFT JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblActivityDetail].[lngFKCompany]
+LEFT JOIN [tblUser] ON [tblUser].[lngPKUser] = [tblActivityDetail].[lngFKAssignedTo]"}
 
   ' Named, with their parameters, after the SqlClient callers and their parameter classes.
   Public ReadOnly gstrStoredProceduresNewStandard() As String = {
+"CREATE PROCEDURE [dbo].[spxSelectRowsGenderPayGapEmployee]
+    @lngPKCompany int,
+    @dtmLastDayInTaxYear datetime
+AS
+SELECT [tblEmployee].[strForenames], [tblEmployee].[strSurname], [tblEmployee].[strStaffNo], [tblEmployee].[lngPKEmployee], [tblEmployee].[lngFKCompany],
+    [tblEmployee].[lngGender], [tblLUPayrollStatus].[strPayrollStatus], [tblPay].[lngPKPay], [tblPay].[lngTaxWM], [tblPay].[dtmPayDate],
+    [tblPay].[dblSMP], [tblPay].[dblSSP], [tblPay].[dblSPP], [tblPay].[dblSAP], [tblPay].[dblBasicHrs], [tblPay].[dblBasicRate], [tblPay].[dblBasicPay],
+    CAST(ISNULL([Additions].[dblAmount], 0) AS float) AS [dblAmount], CAST(ISNULL([Additions].[dblRate], 0) AS float) AS [dblRate],
+    CAST(ISNULL([Additions].[blnHours], 0) AS bit) AS [blnHours], CAST(ISNULL([Additions].[dblNumberOfHours], 0) AS float) AS [dblNumberOfHours],
+    CAST(ISNULL([Bonus].[dblSumofBonus], 0) AS float) AS [dblBonus],
+    CAST(ISNULL([PayRecordFrequency].[lngenmPayFrequency], 0) AS int) AS [lngenmPayRecordPayFrequency],
+    CAST(ISNULL([PayHistoryFrequency].[lngenmPayFrequency], 0) AS int) AS [lngenmPayHistoryPayFrequency],
+    CAST(ISNULL([PayHistory].[dblPayRate], 0) AS float) AS [dblPayHistoryForPeriodPayRate], CAST(ISNULL([PayHistory].[dblSalary], 0) AS float) AS [dblPayHistoryForPeriodSalary],
+    CAST(ISNULL([PayHistory].[blnSalaried], 0) AS bit) AS [dblPayHistoryForPeriodSalaried], CAST(ISNULL([PayHistory].[dblStdHours], 0) AS float) AS [dblPayHistoryForPeriodStdHours]
+FROM [tblEmployee]
+INNER JOIN [dbo].[fnSelectGenderPayEmployeeInFinalPeriod](@dtmLastDayInTaxYear) AS [FinalPeriod] ON [FinalPeriod].[lngFKEmployee] = [tblEmployee].[lngPKEmployee]
+INNER JOIN [tblPay] ON [tblPay].[lngFKEmployee] = [tblEmployee].[lngPKEmployee]
+LEFT JOIN [tblLUPayrollStatus] ON [tblLUPayrollStatus].[lngPKLUPayrollStatus] = [tblEmployee].[lngFKLUPayrollStatus]
+LEFT JOIN [tblLUPayFrequency] AS [PayRecordFrequency] ON [PayRecordFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+LEFT JOIN [dbo].[fnSelectGenderPayGapAdditions]() AS [Additions] ON [Additions].[lngFKPay] = [tblPay].[lngPKPay]
+LEFT JOIN [dbo].[fnSelectGenderPayGapBonusForYear]() AS [Bonus] ON [Bonus].[lngFKEmployee] = [tblEmployee].[lngPKEmployee]
+LEFT JOIN [dbo].[fnSelectGenderPayGapPayHistoryForPeriod]() AS [PayHistory] ON [PayHistory].[lngPKPay] = [tblPay].[lngPKPay]
+LEFT JOIN [tblLUPayFrequency] AS [PayHistoryFrequency] ON [PayHistoryFrequency].[lngPKLUPayFrequency] = [PayHistory].[lngFKPayFrequency]
+WHERE [tblEmployee].[lngFKCompany] = @lngPKCompany
+  AND [tblPay].[dtmPayDate] = (SELECT MAX([LastPay].[dtmPayDate]) FROM [tblPay] AS [LastPay]
+                               WHERE [LastPay].[lngFKEmployee] = [tblEmployee].[lngPKEmployee] AND [LastPay].[dtmPayDate] <= @dtmLastDayInTaxYear)
+ORDER BY [tblEmployee].[lngPKEmployee], [tblPay].[lngPKPay]",
 "CREATE PROCEDURE [dbo].[spSelectByFKForAEContactByAEContactPreviousYear]
     @lngFK int
 AS
@@ -1359,6 +1432,16 @@ AS
 SELECT * FROM [tblBatchProcessing]
 WHERE [lngFKCompany] = @lngFKCompany
   AND [lngenmBatchStatus] = @lngenmBatchStatus",
+"CREATE PROCEDURE [dbo].[spxPopulatetblBatchProcess]
+    @blnSearchAllCompaniesForEmployee bit
+AS
+INSERT INTO [tblBatchProcessing] ([lngFKImportingUser], [lngFKProcessingUser], [lngenmBatchStatus], [lngBatchNumber], [dtmImported], [dtmProcessingStartDate], [dtmProcessingEndDate], [lngFKCompany])
+SELECT 0, 0, 0, [lngBatchCode], MIN([dtmCreatedDate]), '18000101', '18000101',
+    CASE WHEN @blnSearchAllCompaniesForEmployee = 1 THEN 0 ELSE MIN([lngFKCompany]) END
+FROM [tblTempBatchInput]
+WHERE [blnProcessed] = 0
+  AND NOT EXISTS (SELECT * FROM [tblBatchProcessing] WHERE [tblBatchProcessing].[lngBatchNumber] = [tblTempBatchInput].[lngBatchCode])
+GROUP BY [lngBatchCode]",
 "CREATE PROCEDURE [dbo].[spSelect1Beneficiary]
     @lngPK int
 AS
@@ -4266,6 +4349,12 @@ SELECT CAST(SCOPE_IDENTITY() AS int)",
     @lngFK int
 AS
 SELECT * FROM [tblDefaultAddition] WHERE [lngFKDefaultCompany] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForDefaultAdditionBySection]
+    @lngFK int
+AS
+SELECT [tblDefaultAddition].* FROM [tblDefaultAddition]
+INNER JOIN [tblDefaultCompany] ON [tblDefaultCompany].[lngPKDefaultCompany] = [tblDefaultAddition].[lngFKDefaultCompany]
+WHERE [tblDefaultCompany].[lngFKSection] = @lngFK",
 "CREATE PROCEDURE [dbo].[spUpdateDefaultAddition]
     @lngPK int,
     @lngFKDefaultCompany int,
@@ -6974,6 +7063,14 @@ WHERE (@lngFKCompany = 0 OR [lngFKCompany] = @lngFKCompany)
 AS
 SELECT * FROM [tblNestTransaction]
 WHERE [lngAcknowledgementId] = @lngAcknowledgementID",
+"CREATE PROCEDURE [dbo].[spxSelectNestTransactionByTaxPeriod]
+    @lngPKCompany int,
+    @lngTaxPeriod int,
+    @lngFKLUPayFrequency int
+AS
+SELECT * FROM [tblNestTransaction]
+WHERE [lngFKCompany] = @lngPKCompany
+  AND [lngTaxPeriod] = @lngTaxPeriod",
 "CREATE PROCEDURE [dbo].[spxSelectNestTransactionBySuccessfulTaxPeriodCompanyScheduleAndWebApiMethod]
     @lngPKCompany int,
     @lngTaxPeriod int,
@@ -7221,7 +7318,6 @@ SELECT * FROM [tblNotifications] WHERE [lngFKCompany] = @lngFK",
 AS
 DELETE FROM [tblNotifications] WHERE [lngFKCompany] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertP35Detail]
-    @lngPK int,
     @lngFKCompany int,
     @dblSAPRecovered float,
     @dblSAPCompensation float,
@@ -7262,8 +7358,8 @@ DELETE FROM [tblNotifications] WHERE [lngFKCompany] = @lngFK",
     @lngFKP35DetailPreviousYear int
 AS
 SET NOCOUNT ON
-INSERT INTO [tblP35Detail] ([lngPK], [lngFKCompany], [dblSAPRecovered], [dblSAPCompensation], [dblSMPRecovered], [dblSMPCompensation], [dblSPPRecovered], [dblSPPCompensation], [dblSSPRecovered], [dblStatutoryFunding], [dblCISDeductions], [dblSubContractorDeductions], [dblTaxNIAlreadyPaid], [dblTaxAdvance], [dblTaxCreditFunding], [dblTaxCredits], [dblTotalNICs], [dblTotalTax], [dblTotalTaxandNIC], [dblTotalSLoan], [dblIncentivePayment], [blnP14Enclosed], [blnFormForEveryone], [blnFreeOfTaxPayments], [blnExpensesorBenefits], [blnEmpOutOfUK], [blnEmpOutOfUKIsInc], [blnEmpPaidtoThirdParty], [blnEmpPaidtoThirdPartyIsInc], [blnServicePayments], [blnServicePaymentsIsInc], [lngNoParts], [blnP38ADue], [blnP11DDue], [dblOSPPRecovered], [dblOSPPCompensation], [dblASPPRecovered], [dblASPPCompensation], [lngFKP35DetailPreviousYear])
-VALUES (@lngPK, @lngFKCompany, @dblSAPRecovered, @dblSAPCompensation, @dblSMPRecovered, @dblSMPCompensation, @dblSPPRecovered, @dblSPPCompensation, @dblSSPRecovered, @dblStatutoryFunding, @dblCISDeductions, @dblSubContractorDeductions, @dblTaxNIAlreadyPaid, @dblTaxAdvance, @dblTaxCreditFunding, @dblTaxCredits, @dblTotalNICs, @dblTotalTax, @dblTotalTaxandNIC, @dblTotalSLoan, @dblIncentivePayment, @blnP14Enclosed, @blnFormForEveryone, @blnFreeOfTaxPayments, @blnExpensesorBenefits, @blnEmpOutOfUK, @blnEmpOutOfUKIsInc, @blnEmpPaidtoThirdParty, @blnEmpPaidtoThirdPartyIsInc, @blnServicePayments, @blnServicePaymentsIsInc, @lngNoParts, @blnP38ADue, @blnP11DDue, @dblOSPPRecovered, @dblOSPPCompensation, @dblASPPRecovered, @dblASPPCompensation, @lngFKP35DetailPreviousYear)
+INSERT INTO [tblP35Detail] ([lngFKCompany], [dblSAPRecovered], [dblSAPCompensation], [dblSMPRecovered], [dblSMPCompensation], [dblSPPRecovered], [dblSPPCompensation], [dblSSPRecovered], [dblStatutoryFunding], [dblCISDeductions], [dblSubContractorDeductions], [dblTaxNIAlreadyPaid], [dblTaxAdvance], [dblTaxCreditFunding], [dblTaxCredits], [dblTotalNICs], [dblTotalTax], [dblTotalTaxandNIC], [dblTotalSLoan], [dblIncentivePayment], [blnP14Enclosed], [blnFormForEveryone], [blnFreeOfTaxPayments], [blnExpensesorBenefits], [blnEmpOutOfUK], [blnEmpOutOfUKIsInc], [blnEmpPaidtoThirdParty], [blnEmpPaidtoThirdPartyIsInc], [blnServicePayments], [blnServicePaymentsIsInc], [lngNoParts], [blnP38ADue], [blnP11DDue], [dblOSPPRecovered], [dblOSPPCompensation], [dblASPPRecovered], [dblASPPCompensation], [lngFKP35DetailPreviousYear])
+VALUES (@lngFKCompany, @dblSAPRecovered, @dblSAPCompensation, @dblSMPRecovered, @dblSMPCompensation, @dblSPPRecovered, @dblSPPCompensation, @dblSSPRecovered, @dblStatutoryFunding, @dblCISDeductions, @dblSubContractorDeductions, @dblTaxNIAlreadyPaid, @dblTaxAdvance, @dblTaxCreditFunding, @dblTaxCredits, @dblTotalNICs, @dblTotalTax, @dblTotalTaxandNIC, @dblTotalSLoan, @dblIncentivePayment, @blnP14Enclosed, @blnFormForEveryone, @blnFreeOfTaxPayments, @blnExpensesorBenefits, @blnEmpOutOfUK, @blnEmpOutOfUKIsInc, @blnEmpPaidtoThirdParty, @blnEmpPaidtoThirdPartyIsInc, @blnServicePayments, @blnServicePaymentsIsInc, @lngNoParts, @blnP38ADue, @blnP11DDue, @dblOSPPRecovered, @dblOSPPCompensation, @dblASPPRecovered, @dblASPPCompensation, @lngFKP35DetailPreviousYear)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spSelect1P38ACorrelationID]
     @lngPK int
@@ -7402,6 +7498,15 @@ DELETE FROM [tblPay] WHERE [lngWFKEmployee] = @lngWFK",
     @lngFK int
 AS
 DELETE FROM [tblPay] WHERE [lngFKPayrollGroup] = @lngFK",
+"CREATE PROCEDURE [dbo].[spxSelectCheckTaxForAllEmployees]
+AS
+SELECT [tblEmployee].[lngPKEmployee], [tblEmployee].[lngFKCompany], [tblEmployee].[strSurname], [tblEmployee].[strForenames],
+    [tblEmployee].[strCurTaxCode], [tblEmployee].[blnCumulativeTaxBasis],
+    [tblPay].[lngPKPay], [tblPay].[strTaxCode] AS [strPayTaxCode], [tblPay].[blnCumulativeTaxBasis] AS [blnPayCumulativeTaxBasis]
+FROM [tblEmployee]
+INNER JOIN [tblPay] ON [tblPay].[lngPKPay] = (SELECT MAX([lngPKPay]) FROM [tblPay] WHERE [lngFKEmployee] = [tblEmployee].[lngPKEmployee])
+WHERE ([tblEmployee].[dtmLeaveDate] IS NULL OR [tblEmployee].[dtmLeaveDate] <= '18000101')
+  AND ([tblPay].[strTaxCode] <> [tblEmployee].[strCurTaxCode] OR [tblPay].[blnCumulativeTaxBasis] <> [tblEmployee].[blnCumulativeTaxBasis])",
 "CREATE PROCEDURE [dbo].[spxSelectPayForPayStatusNoneByFKEmployee]
     @lngFK int
 AS
@@ -7786,7 +7891,6 @@ SELECT * FROM [tblPay] WHERE [lngFKPayrollGroup] = @lngFK AND [lngPayStatus] = 8
 AS
 SELECT * FROM [tblPay] WHERE [lngFKPayrollGroup] = @lngFK AND [lngPayStatus] = 9",
 "CREATE PROCEDURE [dbo].[spInsertPay]
-    @lngPK int,
     @lngFKEmployee int,
     @lngFKDivision int,
     @lngFKDepartment int,
@@ -7936,8 +8040,8 @@ SELECT * FROM [tblPay] WHERE [lngFKPayrollGroup] = @lngFK AND [lngPayStatus] = 9
     @strID varchar(max)
 AS
 SET NOCOUNT ON
-INSERT INTO [tblPay] ([lngPK], [lngFKEmployee], [lngFKDivision], [lngFKDepartment], [lngFKLocation], [lngFKLUTaxYear], [lngFKLUPayFrequency], [lngFKLUNICode], [lngFKLUPaymentMethod], [blnQPayMode], [lngTaxWM], [lngPayWM], [dtmPayDate], [strTaxCode], [blnCumulativeTaxBasis], [blnDirector], [dtmDirectorDate], [dblBFNIEarnings], [dblBFNIGrs], [dblBFSSP], [dblBFSMP], [dblBFSPP], [dblBFSAP], [dblBFSLoan], [dblBFWFTC], [dblP45GP], [dblP45Tax], [dblBFGP], [dblBFTax], [dblBFKTax], [dblBFRound], [dblBFHolsTaken], [dblBasicHrs], [dblBasicRate], [dblBasicPay], [dblProRataDaysWorked], [dblProRataDaysInPeriod], [lngSSPDays], [dblSSPAmount], [lngSSPStdDays], [lngSSPBasicAdj], [dblSSP], [dblSMP], [dblSPP], [dblSAP], [dblSMPReclaim], [dblHolDays], [blnCalculateStudentLoan], [dblSLoanDedn], [dblNICars], [dblTaxGrs], [dblNIEE], [dblNIER], [dblNITotal], [dblNIEeRebate], [dblNIErRebate], [dblTax], [dblNIEeRefund], [dblNIErRefund], [strNIRefundNICode], [dblNetPay], [dblPayForPeriod], [dblPayCF], [lngCFPeriods], [dblKTaxUnpaid], [dblGrossPay], [dblTaxCredits], [dblPensionDeductions], [dblOtherDeductions], [dblCFRound], [lngNoWksPay], [blnGrossToNet], [blnExactNICMethod], [lngPayStatus], [lngFKPayBackProcessFirst], [lngFKPayBackProcessPrevious], [lngFKPayBackProcessNext], [dtmCreationDate], [blnPrintAssistantRecord], [dblSPPReclaim], [dblSAPReclaim], [dblHolidayPayCredits], [blnReportsIgnore], [dblCFHolsTaken], [dblHolAllowance], [blnHolidayHours], [dblCFTotalFreePayTD], [dblCFTotalTaxablePayTD], [dblBFTaxGrs], [lngNIRecalcFromPeriod], [blnPayslipPrinted], [blnP11NIPrinted], [blnP11TaxPrinted], [blnP11ComboPrinted], [blnP45Printed], [blnFinalPayment], [strPayslipMessage], [lngChequeNumber], [dblBFGrossPay], [dblCFGrossPay], [dblOSPP], [dblOSPPReclaim], [dblBFOSPP], [blnDirectorsNIApplied], [lngFKRTILog], [strBACSReference], [dblQEPRP], [dblDedTaxNIC], [dblDedNoTaxNIC], [dblDedTaxNoNIC], [dblDedNoTaxNoNIC], [dblUKlessForiegnTaxDeduction], [blnForiegnTaxDeduction], [dblBFUKlessForiegnTaxDeduction], [dblBFForeignTax], [dblQualifyingEarnings], [lngLateSubmissionReason], [lngAEContZeroReason], [dblErNICSaving], [dblErNICReinvestment], [blnStarterInPeriod], [blnLeaverInPeriod], [dtmPRPStartDate], [dtmPRPEndDate], [dblSharedPL], [dblBFSharedPL], [dblSharedPLReclaim], [dtmDatePayslipEmailed], [lngWPKPay], [lngenmPortalRowStatus], [dtmUpdateContributionSubmissionsSent], [lngenmPRPDefinition], [dblPensionablePay], [lngenmContributionSubmissionMethod], [lngenmContributionSubmissionStatus], [lngWFKEmployee], [lngenmInvoiceStatus], [lngWFKPortalRegistration], [dblTaxableBenefitTP], [dblBFTaxableBenefit], [blnBroughtForward], [lngenmReprocessingReason], [lngenmReprocessingCharge], [lngFKPayrollGroup], [dblEENICReinvestment], [dblEETaxReinvestment], [dblSmartPensionReinvestment], [strID])
-VALUES (@lngPK, @lngFKEmployee, @lngFKDivision, @lngFKDepartment, @lngFKLocation, @lngFKLUTaxYear, @lngFKLUPayFrequency, @lngFKLUNICode, @lngFKLUPaymentMethod, @blnQPayMode, @lngTaxWM, @lngPayWM, @dtmPayDate, @strTaxCode, @blnCumulativeTaxBasis, @blnDirector, @dtmDirectorDate, @dblBFNIEarnings, @dblBFNIGrs, @dblBFSSP, @dblBFSMP, @dblBFSPP, @dblBFSAP, @dblBFSLoan, @dblBFWFTC, @dblP45GP, @dblP45Tax, @dblBFGP, @dblBFTax, @dblBFKTax, @dblBFRound, @dblBFHolsTaken, @dblBasicHrs, @dblBasicRate, @dblBasicPay, @dblProRataDaysWorked, @dblProRataDaysInPeriod, @lngSSPDays, @dblSSPAmount, @lngSSPStdDays, @lngSSPBasicAdj, @dblSSP, @dblSMP, @dblSPP, @dblSAP, @dblSMPReclaim, @dblHolDays, @blnCalculateStudentLoan, @dblSLoanDedn, @dblNICars, @dblTaxGrs, @dblNIEE, @dblNIER, @dblNITotal, @dblNIEeRebate, @dblNIErRebate, @dblTax, @dblNIEeRefund, @dblNIErRefund, @strNIRefundNICode, @dblNetPay, @dblPayForPeriod, @dblPayCF, @lngCFPeriods, @dblKTaxUnpaid, @dblGrossPay, @dblTaxCredits, @dblPensionDeductions, @dblOtherDeductions, @dblCFRound, @lngNoWksPay, @blnGrossToNet, @blnExactNICMethod, @lngPayStatus, @lngFKPayBackProcessFirst, @lngFKPayBackProcessPrevious, @lngFKPayBackProcessNext, @dtmCreationDate, @blnPrintAssistantRecord, @dblSPPReclaim, @dblSAPReclaim, @dblHolidayPayCredits, @blnReportsIgnore, @dblCFHolsTaken, @dblHolAllowance, @blnHolidayHours, @dblCFTotalFreePayTD, @dblCFTotalTaxablePayTD, @dblBFTaxGrs, @lngNIRecalcFromPeriod, @blnPayslipPrinted, @blnP11NIPrinted, @blnP11TaxPrinted, @blnP11ComboPrinted, @blnP45Printed, @blnFinalPayment, @strPayslipMessage, @lngChequeNumber, @dblBFGrossPay, @dblCFGrossPay, @dblOSPP, @dblOSPPReclaim, @dblBFOSPP, @blnDirectorsNIApplied, @lngFKRTILog, @strBACSReference, @dblQEPRP, @dblDedTaxNIC, @dblDedNoTaxNIC, @dblDedTaxNoNIC, @dblDedNoTaxNoNIC, @dblUKlessForiegnTaxDeduction, @blnForiegnTaxDeduction, @dblBFUKlessForiegnTaxDeduction, @dblBFForeignTax, @dblQualifyingEarnings, @lngLateSubmissionReason, @lngAEContZeroReason, @dblErNICSaving, @dblErNICReinvestment, @blnStarterInPeriod, @blnLeaverInPeriod, @dtmPRPStartDate, @dtmPRPEndDate, @dblSharedPL, @dblBFSharedPL, @dblSharedPLReclaim, @dtmDatePayslipEmailed, @lngWPKPay, @lngenmPortalRowStatus, @dtmUpdateContributionSubmissionsSent, @lngenmPRPDefinition, @dblPensionablePay, @lngenmContributionSubmissionMethod, @lngenmContributionSubmissionStatus, @lngWFKEmployee, @lngenmInvoiceStatus, @lngWFKPortalRegistration, @dblTaxableBenefitTP, @dblBFTaxableBenefit, @blnBroughtForward, @lngenmReprocessingReason, @lngenmReprocessingCharge, @lngFKPayrollGroup, @dblEENICReinvestment, @dblEETaxReinvestment, @dblSmartPensionReinvestment, @strID)
+INSERT INTO [tblPay] ([lngFKEmployee], [lngFKDivision], [lngFKDepartment], [lngFKLocation], [lngFKLUTaxYear], [lngFKLUPayFrequency], [lngFKLUNICode], [lngFKLUPaymentMethod], [blnQPayMode], [lngTaxWM], [lngPayWM], [dtmPayDate], [strTaxCode], [blnCumulativeTaxBasis], [blnDirector], [dtmDirectorDate], [dblBFNIEarnings], [dblBFNIGrs], [dblBFSSP], [dblBFSMP], [dblBFSPP], [dblBFSAP], [dblBFSLoan], [dblBFWFTC], [dblP45GP], [dblP45Tax], [dblBFGP], [dblBFTax], [dblBFKTax], [dblBFRound], [dblBFHolsTaken], [dblBasicHrs], [dblBasicRate], [dblBasicPay], [dblProRataDaysWorked], [dblProRataDaysInPeriod], [lngSSPDays], [dblSSPAmount], [lngSSPStdDays], [lngSSPBasicAdj], [dblSSP], [dblSMP], [dblSPP], [dblSAP], [dblSMPReclaim], [dblHolDays], [blnCalculateStudentLoan], [dblSLoanDedn], [dblNICars], [dblTaxGrs], [dblNIEE], [dblNIER], [dblNITotal], [dblNIEeRebate], [dblNIErRebate], [dblTax], [dblNIEeRefund], [dblNIErRefund], [strNIRefundNICode], [dblNetPay], [dblPayForPeriod], [dblPayCF], [lngCFPeriods], [dblKTaxUnpaid], [dblGrossPay], [dblTaxCredits], [dblPensionDeductions], [dblOtherDeductions], [dblCFRound], [lngNoWksPay], [blnGrossToNet], [blnExactNICMethod], [lngPayStatus], [lngFKPayBackProcessFirst], [lngFKPayBackProcessPrevious], [lngFKPayBackProcessNext], [dtmCreationDate], [blnPrintAssistantRecord], [dblSPPReclaim], [dblSAPReclaim], [dblHolidayPayCredits], [blnReportsIgnore], [dblCFHolsTaken], [dblHolAllowance], [blnHolidayHours], [dblCFTotalFreePayTD], [dblCFTotalTaxablePayTD], [dblBFTaxGrs], [lngNIRecalcFromPeriod], [blnPayslipPrinted], [blnP11NIPrinted], [blnP11TaxPrinted], [blnP11ComboPrinted], [blnP45Printed], [blnFinalPayment], [strPayslipMessage], [lngChequeNumber], [dblBFGrossPay], [dblCFGrossPay], [dblOSPP], [dblOSPPReclaim], [dblBFOSPP], [blnDirectorsNIApplied], [lngFKRTILog], [strBACSReference], [dblQEPRP], [dblDedTaxNIC], [dblDedNoTaxNIC], [dblDedTaxNoNIC], [dblDedNoTaxNoNIC], [dblUKlessForiegnTaxDeduction], [blnForiegnTaxDeduction], [dblBFUKlessForiegnTaxDeduction], [dblBFForeignTax], [dblQualifyingEarnings], [lngLateSubmissionReason], [lngAEContZeroReason], [dblErNICSaving], [dblErNICReinvestment], [blnStarterInPeriod], [blnLeaverInPeriod], [dtmPRPStartDate], [dtmPRPEndDate], [dblSharedPL], [dblBFSharedPL], [dblSharedPLReclaim], [dtmDatePayslipEmailed], [lngWPKPay], [lngenmPortalRowStatus], [dtmUpdateContributionSubmissionsSent], [lngenmPRPDefinition], [dblPensionablePay], [lngenmContributionSubmissionMethod], [lngenmContributionSubmissionStatus], [lngWFKEmployee], [lngenmInvoiceStatus], [lngWFKPortalRegistration], [dblTaxableBenefitTP], [dblBFTaxableBenefit], [blnBroughtForward], [lngenmReprocessingReason], [lngenmReprocessingCharge], [lngFKPayrollGroup], [dblEENICReinvestment], [dblEETaxReinvestment], [dblSmartPensionReinvestment], [strID])
+VALUES (@lngFKEmployee, @lngFKDivision, @lngFKDepartment, @lngFKLocation, @lngFKLUTaxYear, @lngFKLUPayFrequency, @lngFKLUNICode, @lngFKLUPaymentMethod, @blnQPayMode, @lngTaxWM, @lngPayWM, @dtmPayDate, @strTaxCode, @blnCumulativeTaxBasis, @blnDirector, @dtmDirectorDate, @dblBFNIEarnings, @dblBFNIGrs, @dblBFSSP, @dblBFSMP, @dblBFSPP, @dblBFSAP, @dblBFSLoan, @dblBFWFTC, @dblP45GP, @dblP45Tax, @dblBFGP, @dblBFTax, @dblBFKTax, @dblBFRound, @dblBFHolsTaken, @dblBasicHrs, @dblBasicRate, @dblBasicPay, @dblProRataDaysWorked, @dblProRataDaysInPeriod, @lngSSPDays, @dblSSPAmount, @lngSSPStdDays, @lngSSPBasicAdj, @dblSSP, @dblSMP, @dblSPP, @dblSAP, @dblSMPReclaim, @dblHolDays, @blnCalculateStudentLoan, @dblSLoanDedn, @dblNICars, @dblTaxGrs, @dblNIEE, @dblNIER, @dblNITotal, @dblNIEeRebate, @dblNIErRebate, @dblTax, @dblNIEeRefund, @dblNIErRefund, @strNIRefundNICode, @dblNetPay, @dblPayForPeriod, @dblPayCF, @lngCFPeriods, @dblKTaxUnpaid, @dblGrossPay, @dblTaxCredits, @dblPensionDeductions, @dblOtherDeductions, @dblCFRound, @lngNoWksPay, @blnGrossToNet, @blnExactNICMethod, @lngPayStatus, @lngFKPayBackProcessFirst, @lngFKPayBackProcessPrevious, @lngFKPayBackProcessNext, @dtmCreationDate, @blnPrintAssistantRecord, @dblSPPReclaim, @dblSAPReclaim, @dblHolidayPayCredits, @blnReportsIgnore, @dblCFHolsTaken, @dblHolAllowance, @blnHolidayHours, @dblCFTotalFreePayTD, @dblCFTotalTaxablePayTD, @dblBFTaxGrs, @lngNIRecalcFromPeriod, @blnPayslipPrinted, @blnP11NIPrinted, @blnP11TaxPrinted, @blnP11ComboPrinted, @blnP45Printed, @blnFinalPayment, @strPayslipMessage, @lngChequeNumber, @dblBFGrossPay, @dblCFGrossPay, @dblOSPP, @dblOSPPReclaim, @dblBFOSPP, @blnDirectorsNIApplied, @lngFKRTILog, @strBACSReference, @dblQEPRP, @dblDedTaxNIC, @dblDedNoTaxNIC, @dblDedTaxNoNIC, @dblDedNoTaxNoNIC, @dblUKlessForiegnTaxDeduction, @blnForiegnTaxDeduction, @dblBFUKlessForiegnTaxDeduction, @dblBFForeignTax, @dblQualifyingEarnings, @lngLateSubmissionReason, @lngAEContZeroReason, @dblErNICSaving, @dblErNICReinvestment, @blnStarterInPeriod, @blnLeaverInPeriod, @dtmPRPStartDate, @dtmPRPEndDate, @dblSharedPL, @dblBFSharedPL, @dblSharedPLReclaim, @dtmDatePayslipEmailed, @lngWPKPay, @lngenmPortalRowStatus, @dtmUpdateContributionSubmissionsSent, @lngenmPRPDefinition, @dblPensionablePay, @lngenmContributionSubmissionMethod, @lngenmContributionSubmissionStatus, @lngWFKEmployee, @lngenmInvoiceStatus, @lngWFKPortalRegistration, @dblTaxableBenefitTP, @dblBFTaxableBenefit, @blnBroughtForward, @lngenmReprocessingReason, @lngenmReprocessingCharge, @lngFKPayrollGroup, @dblEENICReinvestment, @dblEETaxReinvestment, @dblSmartPensionReinvestment, @strID)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spUpdatePay]
     @lngPK int,
@@ -9192,7 +9296,6 @@ DELETE FROM [tblPaySMP] WHERE [lngPKPaySMP] = @lngPK",
 AS
 DELETE FROM [tblPaySMP]",
 "CREATE PROCEDURE [dbo].[spInsertPaySMP]
-    @lngPK int,
     @lngFKPay int,
     @dtmSMPStartDate datetime,
     @dtmSMPEndDate datetime,
@@ -9206,8 +9309,8 @@ DELETE FROM [tblPaySMP]",
     @strID varchar(max)
 AS
 SET NOCOUNT ON
-INSERT INTO [tblPaySMP] ([lngPK], [lngFKPay], [dtmSMPStartDate], [dtmSMPEndDate], [dblSMPAmount], [blnSMPNotDue], [strSMPNotDueReason], [blnFirstSixWeeks], [dblBFKITDays], [dblKITDays], [lngWeekNo], [strID])
-VALUES (@lngPK, @lngFKPay, @dtmSMPStartDate, @dtmSMPEndDate, @dblSMPAmount, @blnSMPNotDue, @strSMPNotDueReason, @blnFirstSixWeeks, @dblBFKITDays, @dblKITDays, @lngWeekNo, @strID)
+INSERT INTO [tblPaySMP] ([lngFKPay], [dtmSMPStartDate], [dtmSMPEndDate], [dblSMPAmount], [blnSMPNotDue], [strSMPNotDueReason], [blnFirstSixWeeks], [dblBFKITDays], [dblKITDays], [lngWeekNo], [strID])
+VALUES (@lngFKPay, @dtmSMPStartDate, @dtmSMPEndDate, @dblSMPAmount, @blnSMPNotDue, @strSMPNotDueReason, @blnFirstSixWeeks, @dblBFKITDays, @dblKITDays, @lngWeekNo, @strID)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spUpdatePaySMP]
     @lngPK int,
@@ -10437,7 +10540,6 @@ DELETE FROM [tblRegistration] WHERE [lngPKRegistration] = @lngPK",
 AS
 DELETE FROM [tblRegistration]",
 "CREATE PROCEDURE [dbo].[spInsertRegistration]
-    @lngPK int,
     @strRegistrationName nvarchar(max),
     @strRegistrationCompany nvarchar(max),
     @strRegistrationPINGroup1 nvarchar(max),
@@ -10448,8 +10550,8 @@ DELETE FROM [tblRegistration]",
     @lngFKRegistrationPreviousYear int
 AS
 SET NOCOUNT ON
-INSERT INTO [tblRegistration] ([lngPK], [strRegistrationName], [strRegistrationCompany], [strRegistrationPINGroup1], [strRegistrationPINGroup2], [strRegistrationPINGroup3], [strRegistrationPINGroup4], [dtmLicenseExpiryDate], [lngFKRegistrationPreviousYear])
-VALUES (@lngPK, @strRegistrationName, @strRegistrationCompany, @strRegistrationPINGroup1, @strRegistrationPINGroup2, @strRegistrationPINGroup3, @strRegistrationPINGroup4, @dtmLicenseExpiryDate, @lngFKRegistrationPreviousYear)
+INSERT INTO [tblRegistration] ([strRegistrationName], [strRegistrationCompany], [strRegistrationPINGroup1], [strRegistrationPINGroup2], [strRegistrationPINGroup3], [strRegistrationPINGroup4], [dtmLicenseExpiryDate], [lngFKRegistrationPreviousYear])
+VALUES (@strRegistrationName, @strRegistrationCompany, @strRegistrationPINGroup1, @strRegistrationPINGroup2, @strRegistrationPINGroup3, @strRegistrationPINGroup4, @dtmLicenseExpiryDate, @lngFKRegistrationPreviousYear)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spUpdateRegistration]
     @lngPK int,
@@ -10679,7 +10781,6 @@ DELETE FROM [tblReportEPSPayrollStatus] WHERE [lngPKReportEPSPayrollStatus] = @l
 AS
 DELETE FROM [tblReportEPSPayrollStatus]",
 "CREATE PROCEDURE [dbo].[spInsertReportEPSPayrollStatus]
-    @lngPK int,
     @lngFKCompany int,
     @lngFKUser int,
     @strCompanyName nvarchar(max),
@@ -10706,8 +10807,8 @@ DELETE FROM [tblReportEPSPayrollStatus]",
     @lngFKReportEPSPayrollStatusPreviousYear int
 AS
 SET NOCOUNT ON
-INSERT INTO [tblReportEPSPayrollStatus] ([lngPK], [lngFKCompany], [lngFKUser], [strCompanyName], [strClientNumber], [strSection], [strEPSStatus], [lngMonth], [dblSSPRecoveryYTD], [dblSMPRecoveryYTD], [dblSMPCompYTD], [dblOSPPRecoveryYTD], [dblOSPPCompYTD], [dblASPPRecoveryYTD], [dblASPPCompYTD], [dblSAPRecoveryYTD], [dblSAPCompYTD], [dblCISDeductionsYTD], [dblNICHolidayYTD], [strRTIStatus], [strRTISubmissionType], [dtmEPSInactivityDate], [dblSHPPRecoveryYTD], [dblSHPPCompYTD], [lngFKReportEPSPayrollStatusPreviousYear])
-VALUES (@lngPK, @lngFKCompany, @lngFKUser, @strCompanyName, @strClientNumber, @strSection, @strEPSStatus, @lngMonth, @dblSSPRecoveryYTD, @dblSMPRecoveryYTD, @dblSMPCompYTD, @dblOSPPRecoveryYTD, @dblOSPPCompYTD, @dblASPPRecoveryYTD, @dblASPPCompYTD, @dblSAPRecoveryYTD, @dblSAPCompYTD, @dblCISDeductionsYTD, @dblNICHolidayYTD, @strRTIStatus, @strRTISubmissionType, @dtmEPSInactivityDate, @dblSHPPRecoveryYTD, @dblSHPPCompYTD, @lngFKReportEPSPayrollStatusPreviousYear)
+INSERT INTO [tblReportEPSPayrollStatus] ([lngFKCompany], [lngFKUser], [strCompanyName], [strClientNumber], [strSection], [strEPSStatus], [lngMonth], [dblSSPRecoveryYTD], [dblSMPRecoveryYTD], [dblSMPCompYTD], [dblOSPPRecoveryYTD], [dblOSPPCompYTD], [dblASPPRecoveryYTD], [dblASPPCompYTD], [dblSAPRecoveryYTD], [dblSAPCompYTD], [dblCISDeductionsYTD], [dblNICHolidayYTD], [strRTIStatus], [strRTISubmissionType], [dtmEPSInactivityDate], [dblSHPPRecoveryYTD], [dblSHPPCompYTD], [lngFKReportEPSPayrollStatusPreviousYear])
+VALUES (@lngFKCompany, @lngFKUser, @strCompanyName, @strClientNumber, @strSection, @strEPSStatus, @lngMonth, @dblSSPRecoveryYTD, @dblSMPRecoveryYTD, @dblSMPCompYTD, @dblOSPPRecoveryYTD, @dblOSPPCompYTD, @dblASPPRecoveryYTD, @dblASPPCompYTD, @dblSAPRecoveryYTD, @dblSAPCompYTD, @dblCISDeductionsYTD, @dblNICHolidayYTD, @strRTIStatus, @strRTISubmissionType, @dtmEPSInactivityDate, @dblSHPPRecoveryYTD, @dblSHPPCompYTD, @lngFKReportEPSPayrollStatusPreviousYear)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
 "CREATE PROCEDURE [dbo].[spUpdateReportEPSPayrollStatus]
     @lngPK int,

@@ -1982,9 +1982,9 @@ Partial Module modProcessing
 
 ProcessEmployee_Error:
 
-		' A type mismatch is logged and swallowed. The function then ends without a Return, so the
+		' A type mismatch (error 13) is logged and swallowed. The function then ends without a Return, so the
 		' caller gets False even though some records may already exist.
-		If UCase(Err.Description) = "TYPE MISMATCH" Then
+		If Err.Number = 13 Then
 			WriteToFile(vbNewLine & "* There is a field containing the wrong type of data relating to Staff Number " & _
 			  vobjSourceEmployee.StaffNo & vbNewLine & "Please check all fields in all related files linked to this staff number to ensure the field contents are of the correct type.", False, "[" & gobjGlobalData.CurrentCompanyName & "]")
 		Else

@@ -25,6 +25,7 @@ Partial Class frmCompany
     Public WithEvents lblTaxNI As System.Windows.Forms.Label
     Public WithEvents lblTaxDistrict As System.Windows.Forms.Label
     Public WithEvents cboTaxDistrict As System.Windows.Forms.ComboBox
+    Public WithEvents lblTaxDistrictName As System.Windows.Forms.Label
     Public WithEvents lblTaxRef As System.Windows.Forms.Label
     Public WithEvents txtTaxRef As System.Windows.Forms.TextBox
     Public WithEvents lblAccountOfficeRef As System.Windows.Forms.Label
@@ -53,6 +54,7 @@ Partial Class frmCompany
         Me.lblTaxNI = New System.Windows.Forms.Label()
         Me.lblTaxDistrict = New System.Windows.Forms.Label()
         Me.cboTaxDistrict = New System.Windows.Forms.ComboBox()
+        Me.lblTaxDistrictName = New System.Windows.Forms.Label()
         Me.lblTaxRef = New System.Windows.Forms.Label()
         Me.txtTaxRef = New System.Windows.Forms.TextBox()
         Me.lblAccountOfficeRef = New System.Windows.Forms.Label()
@@ -154,11 +156,16 @@ Partial Class frmCompany
         '
         'cboTaxDistrict
         '
-        Me.cboTaxDistrict.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cboTaxDistrict.Location = New System.Drawing.Point(170, 174)
         Me.cboTaxDistrict.Name = "cboTaxDistrict"
-        Me.cboTaxDistrict.Size = New System.Drawing.Size(298, 21)
+        Me.cboTaxDistrict.Size = New System.Drawing.Size(100, 21)
         Me.cboTaxDistrict.TabIndex = 11
+        '
+        'lblTaxDistrictName
+        '
+        Me.lblTaxDistrictName.Location = New System.Drawing.Point(276, 177)
+        Me.lblTaxDistrictName.Name = "lblTaxDistrictName"
+        Me.lblTaxDistrictName.Size = New System.Drawing.Size(192, 17)
         '
         'lblTaxRef
         '
@@ -274,6 +281,7 @@ Partial Class frmCompany
         Me.Controls.Add(Me.lblTaxNI)
         Me.Controls.Add(Me.lblTaxDistrict)
         Me.Controls.Add(Me.cboTaxDistrict)
+        Me.Controls.Add(Me.lblTaxDistrictName)
         Me.Controls.Add(Me.lblTaxRef)
         Me.Controls.Add(Me.txtTaxRef)
         Me.Controls.Add(Me.lblAccountOfficeRef)

@@ -14,9 +14,9 @@ Partial Friend Class frmCompany
     Public Property CompanyNameChangedandSaved As Boolean
 
     Private mblnNewCompany As Boolean
+    Private mcolTaxDistricts As New CYRITO.clsTaxDistricts
 
     Private Sub frmCompany_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim colTaxDistricts As New CYRITO.clsTaxDistricts
         Dim i As Integer
 
         On Error GoTo ErrHandler
@@ -39,16 +39,25 @@ Partial Friend Class frmCompany
         End If
 
         ' The tax districts are read last, so that the company shows even when they cannot be read.
-        If gobjCYRITO.TorteTecSelectEntities("TaxDistrict", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colTaxDistricts) Then
-            For i = 1 To colTaxDistricts.Count
-                cboTaxDistrict.Items.Add(New DataItem(CStr(colTaxDistricts.Item(i).PKTaxDistrict), colTaxDistricts.Item(i).TaxDistrict & " " & colTaxDistricts.Item(i).Description))
-                If Not mblnNewCompany AndAlso colTaxDistricts.Item(i).PKTaxDistrict = gobjGlobalData.CurrentCompany.FKTaxDistrict Then cboTaxDistrict.SelectedIndex = i - 1
+        If gobjCYRITO.TorteTecSelectEntities("TaxDistrict", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts) Then
+            For i = 1 To mcolTaxDistricts.Count
+                cboTaxDistrict.Items.Add(New DataItem(CStr(mcolTaxDistricts.Item(i).PKTaxDistrict), mcolTaxDistricts.Item(i).TaxDistrict))
+                If Not mblnNewCompany AndAlso mcolTaxDistricts.Item(i).PKTaxDistrict = gobjGlobalData.CurrentCompany.FKTaxDistrict Then cboTaxDistrict.SelectedIndex = i - 1
             Next i
         End If
         Exit Sub
 ErrHandler:
         If UCase(Err.Source) = "GALNETEC" Then Err.Source = "frmCompany.Load"
         DisplayErrorMessage(Err)
+    End Sub
+
+    ''' <summary>The typed text picks the first district it begins; the district's name shows beside it.</summary>
+    Private Sub cboTaxDistrict_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTaxDistrict.TextUpdate
+        If Not SetComboTaxDistrict(cboTaxDistrict, cboTaxDistrict.Text, mcolTaxDistricts) Then lblTaxDistrictName.Text = ""
+    End Sub
+
+    Private Sub cboTaxDistrict_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboTaxDistrict.SelectedIndexChanged
+        If cboTaxDistrict.SelectedIndex <> -1 Then PopulateLabelsforTaxDistrict(cboTaxDistrict, lblTaxDistrictName, mcolTaxDistricts)
     End Sub
 
     Private Sub frmCompany_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown

@@ -17,6 +17,7 @@ Partial Class frmCompanyBroughtForward
     Public WithEvents txtEmploymentAllowance As System.Windows.Forms.TextBox
     Public WithEvents lblApprenticeLevy As System.Windows.Forms.Label
     Public WithEvents txtApprenticeLevy As System.Windows.Forms.TextBox
+    Public WithEvents cmdSave As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
@@ -25,6 +26,7 @@ Partial Class frmCompanyBroughtForward
         Me.txtEmploymentAllowance = New System.Windows.Forms.TextBox()
         Me.lblApprenticeLevy = New System.Windows.Forms.Label()
         Me.txtApprenticeLevy = New System.Windows.Forms.TextBox()
+        Me.cmdSave = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -58,12 +60,20 @@ Partial Class frmCompanyBroughtForward
         Me.txtApprenticeLevy.Size = New System.Drawing.Size(298, 21)
         Me.txtApprenticeLevy.TabIndex = 3
         '
+        'cmdSave
+        '
+        Me.cmdSave.Location = New System.Drawing.Point(282, 72)
+        Me.cmdSave.Name = "cmdSave"
+        Me.cmdSave.Size = New System.Drawing.Size(90, 27)
+        Me.cmdSave.TabIndex = 4
+        Me.cmdSave.Text = "&Save"
+        '
         'cmdClose
         '
         Me.cmdClose.Location = New System.Drawing.Point(378, 72)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 4
+        Me.cmdClose.TabIndex = 5
         Me.cmdClose.Text = "&Close"
         '
         'frmCompanyBroughtForward
@@ -73,6 +83,7 @@ Partial Class frmCompanyBroughtForward
         Me.Controls.Add(Me.txtEmploymentAllowance)
         Me.Controls.Add(Me.lblApprenticeLevy)
         Me.Controls.Add(Me.txtApprenticeLevy)
+        Me.Controls.Add(Me.cmdSave)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

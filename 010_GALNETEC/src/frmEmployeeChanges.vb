@@ -95,6 +95,8 @@ ErrHandler:
             .Forenames = Trim(txtForenames.Text)
             .NINumber = UCase(Trim(txtNINumber.Text))
             .DOB = CDate(mecDOB.Text)
+            ' An employee whose NI number is not known gets the temporary number made from the date of birth.
+            If .NINumber = "" Then .NINumber = CreateNINumber(.DOB, .Gender = 0)
             .JoinDate = CDate(mecJoinDate.Text)
             .Address1 = Trim(txtAddress1.Text)
             .Postcode = UCase(Trim(txtPostcode.Text))

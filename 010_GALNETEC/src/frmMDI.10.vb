@@ -832,7 +832,7 @@ Err_Handler:
         strCommand = EXEMajorMinorVersion(intMajorVersion, intBuildNo)
 
         ' When this file is absent, the bulletin is silently skipped.
-        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe ") Then
+        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe") Then
             ' A VariantType outside 0 to 2 leaves strVariant empty.
             Select Case gobjGlobalData.CurrentVariant.VariantType
                 Case 0

@@ -662,8 +662,8 @@ PRESENTATION_ERROR:
 	End Sub
 
 	Public Sub mnuReportsPayperiodAutomatedReports_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles mnuReportsPayperiodAutomatedReports.Click
-		' Passes Nothing, so the automated reports form opens with no selection activity.
-		OpenAutomatedReportsForm(Nothing)
+		' The company's automated reports run in the automated reports process, which selects it.
+		OpenAutomatedReportsProcessForm()
 	End Sub
 
 	''' <summary>

@@ -446,7 +446,7 @@ ErrHandler:
 
             Case 14
                 strMessage = "Admin - Post budget"
-                mnuAdminPayrollStatusClick()
+                mnuAdminPostBudgetClick()
             Case 16
                 strMessage = "Admin - Archive"
                 mnuAdminArchiveClick()

@@ -2,8 +2,8 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Opened from the employee pop-up menu for one employee: recalls the employee's payslip. The
-''' caller hands over the employee's keys and name.
+''' Opened from the employee pop-up menu for one employee: recalls from the portal the employee's
+''' payslip of a pay period. The caller hands over the employee's keys and name.
 ''' </summary>
 Partial Friend Class frmRecallEmployeePayslip
     Inherits System.Windows.Forms.Form
@@ -17,8 +17,30 @@ Partial Friend Class frmRecallEmployeePayslip
     ''' <summary>Forenames and surname, shown as the heading.</summary>
     Public Property EmployeeName As String
 
+    Private menmPayFrequency As GalneRen.Payroll.Enums.PayFrequency
+
     Private Sub frmRecallEmployeePayslip_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         txtEmployeeName.Text = EmployeeName
+        Call PopulatePayFrequencies(cboPayFrequency)
+    End Sub
+
+    Private Sub cboPayFrequency_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboPayFrequency.SelectedIndexChanged
+        menmPayFrequency = PopulatePayPeriodsOfFrequency(cboPayFrequency, cboPayPeriod)
+    End Sub
+
+    Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
+        Dim lsBLLMessage As New List(Of VALRAVAN.clsBLLMessage)
+
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            lstResults.Items.Clear()
+            Call New CyteFen.Complex.Sync().RecallPayslipsForEmployee(WPKEmployee, menmPayFrequency, CInt(cboPayPeriod.Text), CInt(gobjGlobalData.CurrentUser.PKUser), lsBLLMessage)
+            Call ListBLLMessages("", lsBLLMessage, lstResults)
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

@@ -15,12 +15,14 @@ Partial Class frmTaxPeriods
     Private components As System.ComponentModel.IContainer
     Public WithEvents lblTaxYear As System.Windows.Forms.Label
     Public WithEvents txtTaxYear As System.Windows.Forms.TextBox
+    Public WithEvents lvwPeriods As System.Windows.Forms.ListView
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.lblTaxYear = New System.Windows.Forms.Label()
         Me.txtTaxYear = New System.Windows.Forms.TextBox()
+        Me.lvwPeriods = New System.Windows.Forms.ListView()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -38,20 +40,31 @@ Partial Class frmTaxPeriods
         Me.txtTaxYear.Name = "txtTaxYear"
         Me.txtTaxYear.Size = New System.Drawing.Size(298, 21)
         Me.txtTaxYear.TabIndex = 1
+        Me.txtTaxYear.ReadOnly = True
+        '
+        'lvwPeriods
+        '
+        Me.lvwPeriods.Location = New System.Drawing.Point(12, 42)
+        Me.lvwPeriods.Name = "lvwPeriods"
+        Me.lvwPeriods.Size = New System.Drawing.Size(456, 310)
+        Me.lvwPeriods.TabIndex = 2
+        Me.lvwPeriods.View = System.Windows.Forms.View.Details
+        Me.lvwPeriods.FullRowSelect = True
         '
         'cmdClose
         '
-        Me.cmdClose.Location = New System.Drawing.Point(378, 45)
+        Me.cmdClose.Location = New System.Drawing.Point(378, 361)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 2
+        Me.cmdClose.TabIndex = 3
         Me.cmdClose.Text = "&Close"
         '
         'frmTaxPeriods
         '
-        Me.ClientSize = New System.Drawing.Size(480, 84)
+        Me.ClientSize = New System.Drawing.Size(480, 400)
         Me.Controls.Add(Me.lblTaxYear)
         Me.Controls.Add(Me.txtTaxYear)
+        Me.Controls.Add(Me.lvwPeriods)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

@@ -15,12 +15,14 @@ Partial Class frmTaxRates
     Private components As System.ComponentModel.IContainer
     Public WithEvents lblTaxYear As System.Windows.Forms.Label
     Public WithEvents txtTaxYear As System.Windows.Forms.TextBox
+    Public WithEvents lstRates As System.Windows.Forms.ListBox
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.lblTaxYear = New System.Windows.Forms.Label()
         Me.txtTaxYear = New System.Windows.Forms.TextBox()
+        Me.lstRates = New System.Windows.Forms.ListBox()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -38,20 +40,29 @@ Partial Class frmTaxRates
         Me.txtTaxYear.Name = "txtTaxYear"
         Me.txtTaxYear.Size = New System.Drawing.Size(298, 21)
         Me.txtTaxYear.TabIndex = 1
+        Me.txtTaxYear.ReadOnly = True
+        '
+        'lstRates
+        '
+        Me.lstRates.Location = New System.Drawing.Point(12, 42)
+        Me.lstRates.Name = "lstRates"
+        Me.lstRates.Size = New System.Drawing.Size(456, 270)
+        Me.lstRates.TabIndex = 2
         '
         'cmdClose
         '
-        Me.cmdClose.Location = New System.Drawing.Point(378, 45)
+        Me.cmdClose.Location = New System.Drawing.Point(378, 321)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 2
+        Me.cmdClose.TabIndex = 3
         Me.cmdClose.Text = "&Close"
         '
         'frmTaxRates
         '
-        Me.ClientSize = New System.Drawing.Size(480, 84)
+        Me.ClientSize = New System.Drawing.Size(480, 360)
         Me.Controls.Add(Me.lblTaxYear)
         Me.Controls.Add(Me.txtTaxYear)
+        Me.Controls.Add(Me.lstRates)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

@@ -1268,7 +1268,7 @@ Partial Module modMain
       ' before login, so it is not Nothing here.
       If blnSendversion And gobjGlobalData.CurrentUser.Supervisor Then
 
-        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe ") Then
+        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe") Then
 
           ' The fields are joined with commas and no escaping. A comma inside any value, such as
           ' the password, shifts every later position. The tenth field is empty here and
@@ -1281,7 +1281,7 @@ Partial Module modMain
           'Version Responder
           objVersionResponder = New Process()
 
-          objVersionResponder = Process.Start(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe ", strVersionResponseString)
+          objVersionResponder = Process.Start(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe", strVersionResponseString)
 
           If objVersionResponder.Responding = False Then
             System.Windows.Forms.Application.DoEvents()
@@ -1294,7 +1294,7 @@ Partial Module modMain
       'S4542 - Rebranding = New version responses
       If gobjGlobalData.CurrentVariant.VariantType <> modEnums.qgVariant.qgDD Then
 
-        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe ") Then
+        If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe") Then
 
           strVersionResponseString = strRegistrationNumber & "," & strRegistrationPINNumber & "," _
                                       & strUsername & "," & strPassword & "," & strDomain & "," & strIPAddress & "," & strEXEversion _
@@ -1303,7 +1303,7 @@ Partial Module modMain
 
           objVersionResponderNewBulletin = New Process()
 
-          objVersionResponderNewBulletin = Process.Start(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe ", strVersionResponseString)
+          objVersionResponderNewBulletin = Process.Start(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe", strVersionResponseString)
 
           If objVersionResponderNewBulletin.Responding = False Then
 

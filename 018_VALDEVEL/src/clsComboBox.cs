@@ -76,13 +76,18 @@ namespace VALDEVEL
         }
 
         /// <summary>
-        /// The pay frequencies by the descriptions the payroll reads them back from.
+        /// The pay frequencies by the descriptions the payroll reads them back from, each valued by its key.
         /// </summary>
         public void PopulateLUPayFrequencys(clsComboBox vobjComboBox)
         {
-            vobjComboBox.cboControl.Items.Clear();
+            DataTable dtList = new DataTable();
+            dtList.Columns.Add("lngPKLUPayFrequency", typeof(int));
+            dtList.Columns.Add("strPayFrequency", typeof(string));
             for (GalneRen.Payroll.Enums.PayFrequency enmPayFrequency = GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly; enmPayFrequency <= GalneRen.Payroll.Enums.PayFrequency.PayFrequencyAnnually; enmPayFrequency++)
-                vobjComboBox.cboControl.Items.Add(GalneRen.Payroll.clsPayFrequency.GetPayFrequencyDescriptionFromEnum(enmPayFrequency));
+                dtList.Rows.Add((int)enmPayFrequency, GalneRen.Payroll.clsPayFrequency.GetPayFrequencyDescriptionFromEnum(enmPayFrequency));
+            vobjComboBox.cboControl.DisplayMember = "strPayFrequency";
+            vobjComboBox.cboControl.ValueMember = "lngPKLUPayFrequency";
+            vobjComboBox.cboControl.DataSource = dtList;
         }
 
         /// <summary>

@@ -17,9 +17,12 @@ namespace ADODB
             return new COMException(description, unchecked((int)0x800A0000) | (int)number);
         }
 
+        // A provider error's description is the message of its first error, as SQL Server's provider gives
+        // it (Mono's SqlException.Message repeats it).
         internal static COMException Provider(Exception ex)
         {
-            return new COMException(ex.Message, E_FAIL);
+            var sqlEx = ex as System.Data.SqlClient.SqlException;
+            return new COMException(sqlEx != null && sqlEx.Errors.Count > 0 ? sqlEx.Errors[0].Message : ex.Message, E_FAIL);
         }
     }
 }

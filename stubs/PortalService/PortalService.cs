@@ -359,9 +359,12 @@ namespace PortalService
         {
             string strId = (string)vobjRecord["strId"];
             int intLocalID = (int?)vobjRecord["lngPK" + vstrEntity] ?? 0;
-            if (string.IsNullOrEmpty(strId) && intLocalID == 0) return Result(intRESULT_FAILED, 0, strId, vstrEntity + " has no Id.");
+            // A record without an Id of its own under a parent, such as a company's settings, is the parent's one record of its kind.
+            bool blnOnePerParent = string.IsNullOrEmpty(strId) && intLocalID == 0 && vdicParentKeys != null && vdicParentKeys.Count > 0;
+            if (string.IsNullOrEmpty(strId) && intLocalID == 0 && !blnOnePerParent) return Result(intRESULT_FAILED, 0, strId, vstrEntity + " has no Id.");
 
-            JObject objStored = FindById(vstrEntity, strId);
+            JObject objStored = blnOnePerParent ? Records(vstrEntity).Children<JObject>().FirstOrDefault(r => (string)r["_strCustomerId"] == CustomerId &&
+                vdicParentKeys.All(kvp => (long?)r[kvp.Key] == kvp.Value)) : FindById(vstrEntity, strId);
             if (objStored == null && Key(vobjRecord, vstrEntity) > 0) objStored = FindById(vstrEntity, Key(vobjRecord, vstrEntity).ToString());
             if (objStored == null && intLocalID > 0)
                 objStored = Records(vstrEntity).Children<JObject>().FirstOrDefault(r => (string)r["_strCustomerId"] == CustomerId && (int?)r["_lngLocalID"] == intLocalID);

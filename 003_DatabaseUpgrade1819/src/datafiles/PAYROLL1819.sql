@@ -4791,6 +4791,9 @@ INSERT INTO [dbo].[tblLUAEO] ([lngSortOrder], [strDescription], [blnCFDeficit]) 
     (15, 'SEA - Scottish Earnings Arrestment Order', 0),
     (16, 'SCMA - Scottish Current Maintenance Arrestment Order', 0)
 GO
+INSERT INTO [dbo].[tblLUAEOIssuingBody] ([strAEOIssuingBody]) VALUES
+    ('(None)')
+GO
 INSERT INTO [dbo].[tblTaxDistrict] ([strTaxDistrict], [strDescription]) VALUES
     ('', '')
 GO

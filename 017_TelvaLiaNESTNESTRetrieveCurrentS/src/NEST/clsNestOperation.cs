@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Linq;
 using System.Net;
 using System.Text;
 using System.Threading;
@@ -134,6 +135,76 @@ namespace TelvaLia.NEST
         protected static void AddMessage(List<clsBLLMessage> rlsBLLMessage, string vstrTitle, string vstrDescription, clsEnum.enmMessageType venmType)
         {
             rlsBLLMessage.Add(new clsBLLMessage(vstrTitle, clsNestConstants.strMESSAGE_LOCATION, vstrDescription, venmType));
+        }
+
+        /// <summary>
+        /// Fetches the results of a request that the transaction records as pending and records its
+        /// outcome on it: the schedule of a contribution schedule, the rejected workers or lines, or
+        /// NEST's error. A request NEST has not processed yet stays pending (a message with
+        /// strPENDING_RESPONSE says so) and false is returned, as for a failed one.
+        /// </summary>
+        public bool RetrieveResponse(dstNestTransaction.tblNestTransactionRow rdrNestTransaction, string vstrUsernamePassword, ref List<clsBLLMessage> rlsBLLMessage)
+        {
+            string strSubmission = "Acknowledgement " + rdrNestTransaction.lngAcknowledgementId;
+            string strAnswer;
+            string[] strRejected = new string[0];
+
+            try
+            {
+                strAnswer = Exchange("GET", new Uri(rdrNestTransaction.strResultsUri), null, vstrUsernamePassword);
+            }
+            catch (WebException ex)
+            {
+                AddMessage(rlsBLLMessage, "NEST Error", "The exchange with NEST at " + rdrNestTransaction.strResultsUri + " failed: " + ex.Message, clsEnum.enmMessageType.Critical);
+                return false;
+            }
+            if (HttpStatusCode == 202)
+            {
+                AddMessage(rlsBLLMessage, clsNestConstants.strPENDING_RESPONSE, strSubmission + " is not yet processed by NEST.", clsEnum.enmMessageType.Information);
+                return false;
+            }
+
+            Status = NESTSubmissionStatus.Successful;
+            if (HttpStatusCode != 200)
+            {
+                Error = Read<NESTError>(strAnswer);
+                Status = NESTSubmissionStatus.Failed;
+                rdrNestTransaction.strErrorCode = Error.ErrorCode;
+                rdrNestTransaction.strErrorMessage = Error.ErrorMessage;
+                AddMessage(rlsBLLMessage, "NEST Error " + Error.ErrorCode, strSubmission + ": " + Error.ErrorMessage, clsEnum.enmMessageType.Critical);
+            }
+            else if (rdrNestTransaction.lngenmWebApiMethod == (int)NESTSubmissionType.Contributions)
+            {
+                NestUpdateContributions.UpdateContributionsResponse objSchedule = Read<NestUpdateContributions.UpdateContributionsResponse>(strAnswer);
+                rdrNestTransaction.strScheduleRefNumber = objSchedule.ScheduleReferenceNumber;
+                rdrNestTransaction.dblTotalAmountPayable = (double)objSchedule.TotalAmountPayable;
+                AddMessage(rlsBLLMessage, "NEST Contribution Schedule", "Contribution schedule " + objSchedule.ScheduleReferenceNumber + " of " +
+                    objSchedule.TotalAmountPayable.ToString("C") + " is awaiting approval for payment.", clsEnum.enmMessageType.Information);
+                strRejected = (objSchedule.Contribution ?? new NestUpdateContributions.ContributionResultType[0]).Where(c => c.Status == "Rejected")
+                    .Select(c => c.NINumber + ": " + c.Reason).ToArray();
+            }
+            else if (rdrNestTransaction.lngenmWebApiMethod == (int)NESTSubmissionType.EnrolWorkers)
+            {
+                NESTEnrolWorkers.EnrolWorkersResponse objWorkers = Read<NESTEnrolWorkers.EnrolWorkersResponse>(strAnswer);
+                AddMessage(rlsBLLMessage, "NEST Workers Enrolled", strSubmission + ": " + (objWorkers.Worker ?? new NESTEnrolWorkers.EnrolledWorkerType[0])
+                    .Count(w => w.Status != "Rejected") + " worker(s) enrolled.", clsEnum.enmMessageType.Information);
+                strRejected = (objWorkers.Worker ?? new NESTEnrolWorkers.EnrolledWorkerType[0]).Where(w => w.Status == "Rejected")
+                    .Select(w => w.Forename + " " + w.Surname + " (" + w.NINumber + "): " + w.Reason).ToArray();
+            }
+            else
+            {
+                AddMessage(rlsBLLMessage, "NEST Response", strSubmission + " has been processed by NEST.", clsEnum.enmMessageType.Information);
+            }
+            foreach (string strLine in strRejected)
+            {
+                Status = NESTSubmissionStatus.Partial;
+                AddMessage(rlsBLLMessage, "NEST Rejected", strLine, clsEnum.enmMessageType.Warning);
+            }
+
+            rdrNestTransaction.lngenmStatus = (int)Status;
+            rdrNestTransaction.lngHttpStatusCode = HttpStatusCode;
+            new clsNestTransaction().UpdateRow(rdrNestTransaction, ref rlsBLLMessage);
+            return Status == NESTSubmissionStatus.Successful;
         }
 
         /// <summary>

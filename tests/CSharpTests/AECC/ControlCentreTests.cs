@@ -4,6 +4,7 @@ using System.Data;
 using System.Linq;
 using System.Windows.Forms;
 using AutoEnrolmentControlCentre;
+using CSharpTests.SqlServer;
 using IXVENOR.Datasets.Extended;
 using Xunit;
 using static CSharpTests.VALDEVEL.UpliftWizardTests;
@@ -11,24 +12,24 @@ using static CSharpTests.VALDEVEL.UpliftWizardTests;
 namespace CSharpTests.AECC
 {
     /// <summary>
-    /// The Auto Enrolment Control Centre program as 010 starts it, and its window's grids over tables the test
-    /// fills. There is no SQL Server here: reading it ends in the program's error message.
+    /// The Auto Enrolment Control Centre program as 010 starts it, on the payroll database of the SQL Server stand-in,
+    /// and its window's grids over tables the test fills.
     /// </summary>
     [Collection("DataFiles Payroll.ini")]
     public class ControlCentreTests
     {
         /// <summary>
         /// Runs the program's Main; closes each message it shows, and the window once it is open, after
-        /// counting the rows of its grids.
+        /// reading the company names of its grids, one list a tab.
         /// </summary>
-        private static List<string> RunProgram(string[] varrArguments, List<int> rlsWindowGridRows)
+        private static List<string> RunProgram(string[] varrArguments, List<List<string>> rlsWindowGridCompanies)
         {
             Timer tmrClose = new Timer { Interval = 200 };
             tmrClose.Tick += (sender, e) =>
             {
                 foreach (frmGlobalAEControlCentre frmWindow in Application.OpenForms.OfType<frmGlobalAEControlCentre>().Where(frm => frm.Visible).ToList())
                 {
-                    rlsWindowGridRows.Add(frmWindow.Controls.OfType<TabControl>().Single().TabPages.Cast<TabPage>().Sum(tabPage => tabPage.Controls.OfType<DataGridView>().Single().Rows.Count));
+                    rlsWindowGridCompanies.AddRange(frmWindow.Controls.OfType<TabControl>().Single().TabPages.Cast<TabPage>().Select(tabPage => GridValues(tabPage, "strCompanyName")));
                     frmWindow.Close();
                 }
             };
@@ -42,38 +43,66 @@ namespace CSharpTests.AECC
             return (string)typeof(frmGlobalAEControlCentre).Assembly.GetType("AutoEnrolmentControlCentre.clsGlobal").GetField("strCurrentUserDisplayName").GetValue(null);
         }
 
-        [Fact]
-        public void StartedWithoutArgumentsTheWindowOpensAndItsGridsStopWhereNoServerAnswers()
+        /// <summary>
+        /// The payroll database of the README's setup, with a company that staged last year: one employee
+        /// assessed, one not, and one assessment awaiting its submission to the pension provider.
+        /// </summary>
+        private static void UsingStagedCompany(Action vactAction)
         {
-            List<int> lsWindowGridRows = new List<int>();
+            SqlServerHost.WritePayrollIni();
+            if (!mblnStagedCompanyAdded)
+                SqlServerHost.Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection, dtmDutyStart) VALUES ('Staged Ltd', 1, '20170301')",
+                    "INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strSurname, dtmCategorisationDate) SELECT lngPKCompany, '1', 'Lee', '20170301' FROM tblCompany WHERE strCompanyName = 'Staged Ltd'",
+                    "INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strSurname) SELECT lngPKCompany, '2', 'Ray' FROM tblCompany WHERE strCompanyName = 'Staged Ltd'",
+                    "INSERT INTO tblAutoEnrolHistory (lngFKEmployee, lngenmSubmissionStatus, lngenmLetterStatus) SELECT MIN(lngPKEmployee), 1, 4 FROM tblEmployee WHERE strSurname = 'Lee'");
+            mblnStagedCompanyAdded = true;
+            vactAction();
+        }
 
-            List<string> lsMessages = RunProgram(new string[0], lsWindowGridRows);
+        private static bool mblnStagedCompanyAdded;
 
-            Assert.Single(lsMessages);
-            Assert.NotEmpty(lsWindowGridRows);
-            Assert.All(lsWindowGridRows, intRows => Assert.Equal(0, intRows));
+        [Fact]
+        public void StartedWithoutArgumentsTheDashboardListsTheDatabasesCompanyItsAssessmentsAndSubmission()
+        {
+            UsingStagedCompany(() =>
+            {
+                List<List<string>> lsWindowGridCompanies = new List<List<string>>();
+
+                Assert.Empty(RunProgram(new string[0], lsWindowGridCompanies));
+                // Pre-staging, post-staging (without a default AE scheme) and the submission list the company.
+                Assert.Equal(4, lsWindowGridCompanies.Count);
+                Assert.All(lsWindowGridCompanies.Take(3), lsCompanies => Assert.Contains("Staged Ltd", lsCompanies));
+                var dtPreStaging = new dstxCompanyAutoEnrolmentStatus2.vwCompanyAutoEnrolmentStatus2DataTable();
+                new global::IXVENOR.clsDALCompanyAutoEnrolmentStatus2().SelectRows(ref dtPreStaging);
+                Assert.Equal(50, dtPreStaging.Single(drRow => drRow.strCompanyName == "Staged Ltd").intChecklistTasksCompleted);
+                var dtPostStaging = new dstxAEPostStagingSummary.vwAEPostStagingSummaryDataTable();
+                new global::IXVENOR.clsDALAEPostStagingSummary().SelectRows(ref dtPostStaging);
+                var drPostStaging = dtPostStaging.Single(drRow => drRow.strCompanyName == "Staged Ltd");
+                Assert.Equal(new object[] { 1, 1, "Default AE scheme is required" }, new object[] { drPostStaging.lngSubmissionsCount, drPostStaging.lngCommsCount, drPostStaging.strWarning });
+            });
         }
 
         [Fact]
-        public void StartedWithUserAndPasswordTheLogInReadsTheUsersAndOpensNoWindowWithoutThem()
+        public void StartedWithUserAndPasswordTheLogInFindsTheUserAndOpensTheDashboard()
         {
-            List<int> lsWindowGridRows = new List<int>();
+            UsingStagedCompany(() =>
+            {
+                List<List<string>> lsWindowGridCompanies = new List<List<string>>();
 
-            List<string> lsMessages = RunProgram(new[] { "Ann/Lee,secret" }, lsWindowGridRows);
-
-            Assert.Single(lsMessages);
-            Assert.NotEqual(new IndexOutOfRangeException().Message, lsMessages[0]);
-            Assert.Empty(lsWindowGridRows);
-            Assert.Null(CurrentUserDisplayName());
+                // The new installation's user, whose password is empty.
+                Assert.Empty(RunProgram(new[] { "SVR," }, lsWindowGridCompanies));
+                Assert.Contains("Staged Ltd", lsWindowGridCompanies[0]);
+                Assert.NotNull(CurrentUserDisplayName());
+            });
         }
 
         [Fact]
         public void AnArgumentWithoutAPasswordEndsInTheErrorMessage()
         {
-            List<int> lsWindowGridRows = new List<int>();
+            List<List<string>> lsWindowGridCompanies = new List<List<string>>();
 
-            Assert.Equal(new[] { new IndexOutOfRangeException().Message }, RunProgram(new[] { "Ann" }, lsWindowGridRows));
-            Assert.Empty(lsWindowGridRows);
+            Assert.Equal(new[] { new IndexOutOfRangeException().Message }, RunProgram(new[] { "Ann" }, lsWindowGridCompanies));
+            Assert.Empty(lsWindowGridCompanies);
         }
 
         private static void AddRow(DataTable vdtTable, params object[] varrColumnValues)

@@ -16,7 +16,7 @@ namespace CSharpTests.CyteFen
     /// <summary>
     /// The portal stand-in, started for a test class on a data file of its own, with
     /// DataFiles\Payroll.ini beside the library pointing the library at it (PortalEndpoint
-    /// Development) and at a database server that does not answer. The portal holds company-1
+    /// Development) and at the payroll database on the SQL Server stand-in. The portal holds company-1
     /// (web key 100) with employee-1 (101), as uploaded before, and an employee and a field change
     /// made by its own users that the payroll has not taken yet.
     /// </summary>
@@ -69,13 +69,10 @@ namespace CSharpTests.CyteFen
             File.Delete(DataFile);
         }
 
-        /// <summary>Payroll.ini's Database section; the server named there does not answer.</summary>
+        /// <summary>Payroll.ini's Database section, naming the payroll database on the SQL Server stand-in.</summary>
         public static void WriteIni(string vstrPortalKeys)
         {
-            string strDataFiles = Path.Combine(Path.GetDirectoryName(typeof(clsWebApi).Assembly.Location), "DataFiles");
-            Directory.CreateDirectory(strDataFiles);
-            File.WriteAllText(Path.Combine(strDataFiles, "Payroll.ini"), "[Database]\r\n" + vstrPortalKeys +
-                "DataSource=localhost\r\nDatabaseName=Payroll1819\r\nUserID=payroll\r\nConnectionTimeout=1\r\nAuthentication=SQL\r\n");
+            SqlServer.SqlServerHost.WritePayrollIni(vstrPortalKeys);
         }
 
         /// <summary>

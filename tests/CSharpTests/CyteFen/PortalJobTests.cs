@@ -12,6 +12,7 @@ using VALRAVAN.Classes.WebAPI.DTOs.Request;
 using VALRAVAN.Classes.WebAPI.DTOs.Response;
 using VALRAVAN.Classes.WebAPI.Responses;
 using Xunit;
+using CSharpTests.SqlServer;
 using CyteFenClasses = global::CyteFen;
 using clsWebApi = global::CyteFen.clsWebApi;
 using Job = global::CyteFen.Models.Job;
@@ -22,20 +23,23 @@ using RecordStatus = GalneRen.Portal.Enums.RecordStatus;
 namespace CSharpTests.CyteFen
 {
     /// <summary>
-    /// The portal jobs against the portal stand-in. The library reads the portal login from the
-    /// database before every call, so each job's own entry point ends at the data layer here; the
-    /// exchange itself goes over the library's senders with the session its sign-in exchange gives,
-    /// the payloads built and the answers processed by the library's services.
+    /// The portal jobs against the portal stand-in and the payroll database: the library reads the
+    /// portal login saved in the database, reads the records to upload through the payroll's portal
+    /// views and writes the web keys and the downloaded changes back.
     /// </summary>
     [Collection("DataFiles Payroll.ini")]
     public class PortalJobTests : IClassFixture<PortalFixture>
     {
         private List<clsBLLMessage> mlsMessages = new List<clsBLLMessage>();
+        private readonly PortalFixture mobjPortal;
 
         public PortalJobTests(PortalFixture vobjPortal)
         {
+            mobjPortal = vobjPortal;
             PortalFixture.WriteIni("PortalEndpoint=Development\r\n");
         }
+
+        private string Messages() => string.Join("; ", mlsMessages.Select(m => m.MessageDescription));
 
         private static Job ParseJob(string vstrJson)
         {
@@ -72,11 +76,13 @@ namespace CSharpTests.CyteFen
         }
 
         [Fact]
-        public void SigningInForAJobReadsThePortalLoginFromTheDatabase()
+        public void SigningInForAJobUsesThePortalLoginSavedInTheDatabase()
         {
             clsUserSession objSession = new clsUserSession();
 
-            Assert.Throws<SqlException>(() => CyteFenClasses.clsMain.AuthenticateOnPortal(1, ref mlsMessages, ref objSession));
+            Assert.True(new clsAccount().SavePortalLogin(PortalFixture.EMAIL, PortalFixture.PASSWORD, ref mlsMessages));
+            Assert.True(CyteFenClasses.clsMain.AuthenticateOnPortal(1, ref mlsMessages, ref objSession));
+            Assert.False(string.IsNullOrEmpty(objSession.strSessionToken));
         }
 
         [Fact]
@@ -86,34 +92,23 @@ namespace CSharpTests.CyteFen
         }
 
         [Fact]
-        public void CompanyUploadBuildsThePendingRecordsGetsTheirWebKeysAndWritesThemBack()
+        public void CompanySyncUploadsTheCompanyFlaggedForItAndWritesItsWebKeyBack()
         {
-            var dtCompany = new dstxPortalCompany.vwPortalCompanyDataTable();
-            PortalFixture.AddRow<dstxPortalCompany.vwPortalCompanyRow>(dtCompany, r => { r.lngPKCompany = 5; r.strID = "company-2"; r.strCompanyName = "New Ltd"; });
-            var dtAEGroup = new dstxPortalAEGroup.vwPortalAEGroupDataTable();
-            PortalFixture.AddRow<dstxPortalAEGroup.vwPortalAEGroupRow>(dtAEGroup, r => { r.strID = "group-2"; });
-            var dtEmployee = new dstxPortalEmployee.vwPortalEmployeeDataTable();
-            PortalFixture.AddRow<dstxPortalEmployee.vwPortalEmployeeRow>(dtEmployee, r => { r.lngPKEmployee = 8; r.strID = "employee-2"; r.strSurname = "Brown"; });
-            var dtPensionFund = new dstxPortalEmployeePensionFund.vwPortalEmployeePensionFundDataTable();
-            PortalFixture.AddRow<dstxPortalEmployeePensionFund.vwPortalEmployeePensionFundRow>(dtPensionFund, r => { r.strID = "fund-2"; });
-            var objFactory = RowsProxy.Of<CyteFenClasses.Factory.IBllFactory>(dtCompany, dtAEGroup, dtEmployee, dtPensionFund);
-            var objCustomerService = new CyteFenClasses.Concrete.CustomerService(objFactory,
-                new CyteFenClasses.Concrete.CompanyService(objFactory, new CyteFenClasses.Concrete.EmployeeService(objFactory, null)));
+            var dtCompany = new dstCompany.tblCompanyDataTable();
+            var drCompany = PortalFixture.AddRow<dstCompany.tblCompanyRow>(dtCompany, r =>
+            {
+                r.strCompanyName = "Sync Ltd"; r.strID = Guid.NewGuid().ToString(); r.lngenmPortalSynchronisation = 1; r.lngenmPortalRowStatus = (int)global::GalneRen.Portal.Enums.PortalRowStatus.SendAndCreate;
+            });
+            int intPKCompany = 0;
+            Assert.True(new clsAccount().SavePortalLogin(PortalFixture.EMAIL, PortalFixture.PASSWORD, ref mlsMessages));
+            Assert.True(new clsCompany().InsertRow(drCompany, ref intPKCompany, ref mlsMessages), Messages());
 
-            var objCustomerDto = objCustomerService.BuildCustomerDtoPayloadByCompany(5, PortalFixture.CUSTOMER);
-            CompanyDto objCompanyDto = Assert.Single(objCustomerDto.Companies);
-            Assert.Equal("group-2", Assert.Single(objCompanyDto.AEGroups).strId);
-            Assert.Equal("fund-2", Assert.Single(Assert.Single(objCompanyDto.Employees).EmployeePensionFunds).strId);
+            Assert.True(new CyteFenClasses.Complex.Sync().UploadAllRecordsRequiringSynchronisationByCompany(intPKCompany, false, 1, ref mlsMessages), Messages());
 
-            Job objJob = ParseJob(PortalFixture.Send(clsWebApi.GetAPI2URI() + "customers/" + objCustomerDto.strId + "/companies", "NEW", objCustomerDto));
-            Assert.Equal((int)JobStatus.COMPLETE, objJob.lngenmJobStatus);
-            CompanySaveResultDto objResults = Assert.Single(JsonConvert.DeserializeObject<CustomerSaveResultDto>(objJob.strData).CompanyResults);
-            Assert.Equal("company-2", objResults.CompanyResult.strId);
-            Assert.True(objResults.CompanyResult.lngWPK > 0);
-            Assert.Equal("fund-2", Assert.Single(Assert.Single(objResults.EmployeeResults).EmployeePensionFundResults).strId);
-
-            // The keys are written to the company's rows through the data layer.
-            Assert.Throws<SqlException>(() => PortalJobService.ProcessCompanyUploadJob(objJob, objCustomerService, ref mlsMessages));
+            dtCompany = new dstCompany.tblCompanyDataTable();
+            Assert.True(new clsCompany().GetCompanyRow(intPKCompany, ref dtCompany));
+            Assert.True(dtCompany[0].lngWPKCompany > 0);
+            Assert.Contains("Sync Ltd", System.IO.File.ReadAllText(mobjPortal.DataFile));
         }
 
         [Fact]
@@ -133,8 +128,11 @@ namespace CSharpTests.CyteFen
             Assert.Equal(RecordStatus.Error, lsPays[0].enmStatus);
             Assert.True(lsPays[1].lngWPK > 0);
 
-            Assert.Throws<SqlException>(() => objPayService.SaveResults(objResults, ref mlsMessages));
-            Assert.Equal("Error uploading pay. Id: pay-unknown.", Assert.Single(mlsMessages).MessageDescription);
+            // The payroll's pay row, as the pay calculation left it, takes the web key it was given.
+            SqlServerHost.Execute("INSERT INTO tblPay (strID, lngTaxWM) VALUES ('pay-1', 5)");
+            Assert.Equal(1, objPayService.SaveResults(objResults, ref mlsMessages));
+            Assert.Equal("Error uploading pay. Id: pay-unknown.", mlsMessages[0].MessageDescription);
+            Assert.Equal(lsPays[1].lngWPK, Convert.ToInt64(SqlServerHost.Execute("SELECT lngWPKPay FROM tblPay WHERE strID = 'pay-1'")));
         }
 
         [Fact]
@@ -145,8 +143,18 @@ namespace CSharpTests.CyteFen
             PortalFixture.Send(clsWebApi.GetAPI2URI() + "companies/company-1/employees/payslips", "Create", objPayments);
 
             Job objJob = ParseJob(PortalFixture.Send(clsWebApi.GetAPI2URI() + "companies/company-1/payslips/recall?payFrequency=2&taxPeriod=9&taxYear=1819", "Delete", ""));
-            Assert.Throws<SqlException>(() => PortalJobService.ProcessPayslipRecallJob(objJob, ref mlsMessages));
+            // The job as recorded when it was sent, before the portal finished it.
+            var drPortalJob = PortalJobService.GetNewRowFromJob(objJob, 0, 9, 2);
+            drPortalJob.lngenmJobStatus = 0;
+            drPortalJob.strData = "";
+            int intPKPortalJob = 0;
+            Assert.True(new clsPortalJob().SaveRow(drPortalJob, ref intPKPortalJob, ref mlsMessages));
+            PortalJobService.ProcessPayslipRecallJob(objJob, ref mlsMessages);
             Assert.Equal("1 payslip recalled successfully.", Assert.Single(mlsMessages).MessageDescription);
+            var dtPortalJob = new dstPortalJob.tblPortalJobDataTable();
+            Assert.True(new clsPortalJob().GetRowsByJobId(objJob.strJobId, ref dtPortalJob));
+            Assert.Equal("1", dtPortalJob[0].strData);
+            Assert.Equal((int)JobStatus.COMPLETE, dtPortalJob[0].lngenmJobStatus);
 
             objJob = ParseJob(PortalFixture.Send(clsWebApi.GetAPI2URI() + "companies/company-1/payslips/recall?payFrequency=2&taxPeriod=9&taxYear=1819", "Delete", ""));
             Assert.Equal("0", objJob.strData);
@@ -166,18 +174,23 @@ namespace CSharpTests.CyteFen
             TempUpdateDto objUpdate = Assert.Single(objCompany.TempUpdates);
             Assert.Equal("Smyth", objUpdate.strNewValue);
 
-            // Applying the change writes to the employee's row, which the data layer cannot reach.
+            // The change, kept in the payroll's table of downloaded changes, is applied to the employee with its web key.
+            SqlServerHost.Execute("INSERT INTO tblEmployee (strSurname, lngWPKEmployee) VALUES ('Smith', 101)");
             var dtTempUpdate = new dstTempUpdate.tblTempUpdateDataTable();
             var drTempUpdate = PortalFixture.AddRow<dstTempUpdate.tblTempUpdateRow>(dtTempUpdate, r =>
             {
                 r.strTableName = objUpdate.strTableName; r.strFieldName = objUpdate.strFieldName; r.strNewValue = objUpdate.strNewValue;
                 r.strOldValue = objUpdate.strOldValue; r.strDataType = objUpdate.strDataType; r.lngWebPrimaryKey = (int)objUpdate.lngWebPrimaryKey; r.strID = objUpdate.strId;
             });
+            int intPKTempUpdate = 0;
+            Assert.True(new global::VALRAVAN.clsTempUpdate().InsertRow(drTempUpdate, ref intPKTempUpdate, ref mlsMessages), Messages());
+            drTempUpdate.lngPKTempUpdate = intPKTempUpdate;
             var objStates = new CustomerProcessStateDto { Id = PortalFixture.CUSTOMER };
             objService.ProcessTempUpdateRow(ref objStates, drTempUpdate, global::GalneRen.Payroll.Enums.SyncState.ACCEPTED, ref mlsMessages);
-            Assert.Empty(objStates.CompaniesProcessStates[0].TempUpdateProcessStates);
-            Assert.Contains(mlsMessages, m => m.MessageDescription.Contains("Unable to update tblEmployee.strSurname with value Smyth"));
+            Assert.Equal(PortalProcessState.SUCCESSFUL_UPDATE, Assert.Single(objStates.CompaniesProcessStates[0].TempUpdateProcessStates).enmProcessState);
+            Assert.Equal("Smyth", SqlServerHost.Execute("SELECT strSurname FROM tblEmployee WHERE lngWPKEmployee = 101"));
 
+            objStates.CompaniesProcessStates[0].TempUpdateProcessStates.Clear();
             objStates.CompaniesProcessStates[0].TempUpdateProcessStates.Add(new TempUpdateProcessStateDto { strId = "update-1", enmProcessState = PortalProcessState.UPDATE_FAILURE });
             objStates.CompaniesProcessStates[0].EmployeeProcessStates = new List<EmployeeProcessStateDto> { new EmployeeProcessStateDto { strId = "employee-new", enmProcessState = PortalProcessState.PROCESSED } };
             Job objJob = ParseJob(PortalFixture.Send(clsWebApi.GetAPI2URI() + "customers/" + PortalFixture.CUSTOMER + "/acceptedandrejectedrecords", "NEW", objStates));

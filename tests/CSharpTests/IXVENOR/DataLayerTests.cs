@@ -3,6 +3,7 @@ using System.Data;
 using System.Data.SqlClient;
 using System.IO;
 using System.Linq;
+using CSharpTests.SqlServer;
 using IXVENOR;
 using IXVENOR.Datasets.Extended;
 using IXVENOR.Datasets.Standard;
@@ -13,8 +14,8 @@ namespace CSharpTests.IXVENOR
     /// <summary>
     /// The payroll data layer without its server: the connection string it builds from
     /// DataFiles\Payroll.ini beside IXVENOR.dll, the parameters its builders put into a command,
-    /// the typed tables its callers fill, and a select reaching SqlClient and stopping where no
-    /// server answers. The collection keeps the tests that write that Payroll.ini apart.
+    /// the typed tables its callers fill, and a row's way through its procedures on the payroll
+    /// database. The collection keeps the tests that write that Payroll.ini apart.
     /// </summary>
     [Collection("DataFiles Payroll.ini")]
     public class DataLayerTests
@@ -114,12 +115,31 @@ namespace CSharpTests.IXVENOR
         }
 
         [Fact]
-        public void SelectReachesSqlClientAndLeavesTheTableEmpty()
+        public void RowsInsertedThroughTheProceduresAreSelectedUpdatedAndDeleted()
         {
             dstTeam.tblTeamDataTable dtTeam = new dstTeam.tblTeamDataTable();
+            dstTeam.tblTeamRow drTeam = dtTeam.NewtblTeamRow();
+            drTeam.strTeamName = "Payroll";
+            drTeam.lngFKTeamPreviousYear = 4;
+            int intPK = 0;
 
-            WriteIni("DataSource=localhost\r\nDatabaseName=Payroll1819\r\nConnectionTimeout=1\r\nAuthentication=SQL\r\n");
-            Assert.Throws<SqlException>(() => new clsDALTeam().SelectRow(5, ref dtTeam));
+            SqlServerHost.WritePayrollIni();
+            clsDALTeam objTeam = new clsDALTeam();
+            Assert.True(objTeam.InsertRow(drTeam, ref intPK));
+            Assert.True(objTeam.SelectRow(intPK, ref dtTeam));
+            dstTeam.tblTeamRow drRead = dtTeam.FindBylngPKTeam(intPK);
+            Assert.Equal("Payroll", drRead.strTeamName);
+            Assert.Equal(4, drRead.lngFKTeamPreviousYear);
+
+            drRead.strTeamName = "Pensions";
+            Assert.True(objTeam.UpdateRow(drRead));
+            dtTeam = new dstTeam.tblTeamDataTable();
+            Assert.True(objTeam.SelectRowsOrderByTeamName(ref dtTeam));
+            Assert.Contains(dtTeam, r => r.lngPKTeam == intPK && r.strTeamName == "Pensions");
+
+            Assert.True(objTeam.DeleteRow(intPK));
+            dtTeam = new dstTeam.tblTeamDataTable();
+            objTeam.SelectRow(intPK, ref dtTeam);
             Assert.Empty(dtTeam.Rows);
         }
     }

@@ -3,6 +3,7 @@ using System.Data;
 using System.Data.SqlClient;
 using System.IO;
 using System.Reflection;
+using CSharpTests.SqlServer;
 using IxneRex;
 using IxneRex.Datasets.Standard;
 using Xunit;
@@ -10,16 +11,14 @@ using Xunit;
 namespace CSharpTests.IxneRex
 {
     /// <summary>
-    /// The portal data layer without its server: the connection string it builds from
-    /// DataFiles\Payroll.ini beside IxneRex.dll, the stored-procedure parameters its parameter
-    /// classes build, and each data call reaching SqlClient and stopping where no server answers.
+    /// The portal data layer: the connection string it builds from DataFiles\Payroll.ini beside
+    /// IxneRex.dll, the stored-procedure parameters its parameter classes build, and its rows
+    /// written and read through the procedures on the payroll database.
     /// The collection keeps the tests that write that Payroll.ini from running side by side.
     /// </summary>
     [Collection("DataFiles Payroll.ini")]
     public class PortalDataLayerTests
     {
-        private const string mstr_LOCAL_SERVER = "DataSource=localhost\r\nDatabaseName=Portal\r\nConnectionTimout=1\r\nAuthentication=SQL\r\n";
-
         private static void WriteIni(string vstrDatabaseKeys)
         {
             string strDataFiles = Path.Combine(Path.GetDirectoryName(typeof(clsConnection).Assembly.Location), "DataFiles");
@@ -53,23 +52,43 @@ namespace CSharpTests.IxneRex
         }
 
         [Fact]
-        public void SelectByEmailAddressAndPasswordReachesSqlClient()
+        public void ARegistrationInsertedIsFoundOnlyByItsEmailAddressAndPassword()
         {
             dstPortalRegistration.tblPortalRegistrationDataTable dtRegistration = new dstPortalRegistration().tblPortalRegistration;
+            dstPortalRegistration.tblPortalRegistrationRow drRegistration = dtRegistration.NewtblPortalRegistrationRow();
+            long lngWPK = 0;
+            drRegistration.strEmailAddress = "registrant@example.com";
+            drRegistration.strPassword = "secret";
 
-            WriteIni(mstr_LOCAL_SERVER);
-            Assert.Throws<SqlException>(() => new clsDALPortalRegistration().SelectRowByEmailAddressAndPassword("payroll@example.com", "secret", ref dtRegistration));
+            SqlServerHost.WritePayrollIni();
+            Assert.True(new clsDALPortalRegistration().InsertRow(drRegistration, ref lngWPK));
+            Assert.True(new clsDALPortalRegistration().SelectRowByEmailAddressAndPassword("registrant@example.com", "secret", ref dtRegistration));
+            Assert.Single(dtRegistration.Rows);
+            Assert.Equal(lngWPK, dtRegistration[0].lngWPKPortalRegistration);
+
+            dtRegistration = new dstPortalRegistration().tblPortalRegistration;
+            new clsDALPortalRegistration().SelectRowByEmailAddressAndPassword("registrant@example.com", "wrong", ref dtRegistration);
             Assert.Empty(dtRegistration.Rows);
         }
 
         [Fact]
-        public void SelectByForeignKeyReachesSqlClient()
+        public void EmployeesAreSelectedByTheirCompanyAndUpdatedByTheirKey()
         {
             dstPortalEmployee.tblPortalEmployeeDataTable dtEmployee = new dstPortalEmployee().tblPortalEmployee;
 
-            WriteIni(mstr_LOCAL_SERVER);
-            Assert.Throws<SqlException>(() => new clsDALPortalEmployee().SelectByFKCompany(7, ref dtEmployee));
-            Assert.Empty(dtEmployee.Rows);
+            SqlServerHost.WritePayrollIni();
+            SqlServerHost.Execute("INSERT INTO tblPortalEmployee (lngFKCompany, strSurname) VALUES (70, 'Smith')", "INSERT INTO tblPortalEmployee (lngFKCompany, strSurname) VALUES (71, 'Jones')");
+            Assert.True(new clsDALPortalEmployee().SelectByFKCompany(70, ref dtEmployee));
+            Assert.Single(dtEmployee.Rows);
+            dstPortalEmployee.tblPortalEmployeeRow drEmployee = (dstPortalEmployee.tblPortalEmployeeRow)dtEmployee.Rows[0];
+            Assert.Equal("Smith", drEmployee.strSurname);
+
+            drEmployee.strSurname = "Smyth";
+            Assert.True(new clsDALPortalEmployee().UpdateRow(drEmployee));
+            dtEmployee = new dstPortalEmployee().tblPortalEmployee;
+            new clsDALPortalEmployee().SelectByFKCompany(70, ref dtEmployee);
+            Assert.Single(dtEmployee.Rows);
+            Assert.Equal("Smyth", dtEmployee.Rows[0]["strSurname"]);
         }
 
         [Fact]
@@ -90,9 +109,12 @@ namespace CSharpTests.IxneRex
             Assert.Equal(0, Convert.ToInt32(colParameters["@lngenmRole"].Value));
             Assert.Equal(clsDefaultColumnValues.dtm_DEFAULT_VALUE, colParameters["@dtmCreated"].Value);
 
-            WriteIni(mstr_LOCAL_SERVER);
-            Assert.Throws<SqlException>(() => new clsDALPortalUser().InsertRow(drUser, ref lngWPK));
-            Assert.Equal(0, lngWPK);
+            DataTable dtResult = new DataTable();
+            SqlServerHost.WritePayrollIni();
+            Assert.True(new clsDALPortalUser().InsertRow(drUser, ref lngWPK));
+            Assert.True(new clsDALDynamicSQL().SelectRows(ref dtResult, "SELECT strEmailAddress, lngWFKPortalRegistration FROM tblPortalUser WHERE lngWPKPortalUser = " + lngWPK));
+            Assert.Equal("payroll@example.com", dtResult.Rows[0]["strEmailAddress"]);
+            Assert.Equal(5000000000L, Convert.ToInt64(dtResult.Rows[0]["lngWFKPortalRegistration"]));
         }
 
         [Fact]
@@ -109,9 +131,6 @@ namespace CSharpTests.IxneRex
             Assert.Equal("Smith", colParameters["@strSurname"].Value);
             Assert.Equal(new DateTime(1980, 5, 17), colParameters["@dtmDOB"].Value);
             Assert.False(Parameters("clsDALPortalEmployeeParameter", drEmployee, clsEnum.enmSQLOperation.Insert).Contains("@lngPK"));
-
-            WriteIni(mstr_LOCAL_SERVER);
-            Assert.Throws<SqlException>(() => new clsDALPortalEmployee().UpdateRow(drEmployee));
         }
 
         [Fact]
@@ -135,16 +154,6 @@ namespace CSharpTests.IxneRex
             SqlParameterCollection colInsert = Parameters("clsDALPortalCompanyParameter", dtCompany.Rows[0], clsEnum.enmSQLOperation.Insert);
             Assert.Equal(colUpdate.Count - 1, colInsert.Count);
             Assert.False(colInsert.Contains("@lngWPK"));
-        }
-
-        [Fact]
-        public void DynamicSqlReachesSqlClient()
-        {
-            DataTable dtResult = new DataTable();
-
-            WriteIni(mstr_LOCAL_SERVER);
-            Assert.Throws<SqlException>(() => new clsDALDynamicSQL().SelectRows(ref dtResult, "SELECT strEmailAddress FROM tblPortalUser"));
-            Assert.Empty(dtResult.Rows);
         }
     }
 }

@@ -1,5 +1,6 @@
 using System;
 using System.Collections.Generic;
+using CSharpTests.SqlServer;
 using GalneRen.Payroll.Enums;
 using IXVENOR.Datasets.Standard;
 using VALRAVAN;
@@ -8,18 +9,31 @@ using Xunit;
 namespace CSharpTests.VALRAVAN
 {
     /// <summary>
-    /// Log-in and the password policy of the business layer's user class.
+    /// Log-in on the payroll database and the password policy of the business layer's user class.
     /// </summary>
     [Collection("DataFiles Payroll.ini")]
     public class UserTests
     {
         [Fact]
-        public void LogInReadsTheUsersFromTheDataLayerAndStopsWhereNoServerAnswers()
+        public void LogInFindsTheSavedUserByNameAndChecksTheEncryptedPassword()
         {
             dstUser.tblUserDataTable dtUser = new dstUser.tblUserDataTable();
+            dstUser.tblUserRow drUser = dtUser.NewtblUserRow();
+            List<clsBLLMessage> lsMessages = new List<clsBLLMessage>();
+            int intPK = 0;
+            clsUser objUser = new clsUser();
 
-            Assert.ThrowsAny<Exception>(() => new clsUser().GetUserRowsByUsernameAndPassword("admin", "Secret1!", ref dtUser));
-            Assert.Equal(0, dtUser.Count);
+            SqlServerHost.WritePayrollIni();
+            objUser.SetRowDefaults(ref drUser);
+            drUser.strUserName = "Clerk" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            drUser.strPassword = clsUser.GetPasswordByEncryptionStatus("Secret1!", PasswordEncryption.Encrypted);
+            drUser.lngenmPasswordStatus = (int)PasswordEncryption.Encrypted;
+            Assert.True(objUser.InsertRow(drUser, ref intPK, ref lsMessages), string.Join("; ", lsMessages.ConvertAll(m => m.MessageDescription)));
+
+            Assert.True(objUser.GetUserRowsByUsernameAndPassword(drUser.strUserName.ToUpper(), "Secret1!", ref dtUser));
+            Assert.Equal(intPK, Assert.Single(dtUser).lngPKUser);
+            Assert.False(objUser.GetUserRowsByUsernameAndPassword(drUser.strUserName, "secret1!", ref dtUser));
+            Assert.False(objUser.GetUserRowsByUsernameAndPassword("nobody", "Secret1!", ref dtUser));
         }
 
         [Fact]

@@ -50,7 +50,7 @@ Namespace CompanyImport
             WriteCsv("Company", ColumnHeaders.strCompany, Line(68, 1, mstr_COMPANY, 6, "LS1 1AA", 21, "M", 40, "Y", 49, "01/05/2018"))
             WriteCsv("AdditionDeduction", mstr_ADDDED_HEADER, Line(20, 1, "5", 2, """Bonus, annual""", 3, "BON", 4, "Yes"))
             WriteCsv("Pension", mstr_PENSION_HEADER, Line(27, 1, "3", 2, "Staff Scheme", 24, "5"))
-            WriteCsv("Employee", ColumnHeaders.strEmployee, Line(109, 1, "12", 3, "Smith", 4, "Jane", 6, "F", 15, "01/02/1990", 23, "AB123456C", 24, "A", 89, "01/06/2018", 97, "Yes", 109, ""))
+            WriteCsv("Employee", ColumnHeaders.strEmployee, Line(109, 1, "12", 3, "Smith", 4, "Jane", 6, "F", 15, "01/02/1990", 23, "AB123456C", 24, "A", 47, "Active", 48, "6", 49, "M", 89, "01/06/2018", 97, "Yes", 109, ""))
             WriteCsv("EmployeeBF", ColumnHeaders.strEmployeeBF, Line(21, 1, "12", 2, "3", 3, "4500.50"))
             WriteCsv("EmployeeAEO", mstr_AEO_HEADER, Line(16, 1, "12", 2, "CSA", 9, ""))
         End Sub
@@ -242,16 +242,37 @@ Namespace CompanyImport
         End Sub
 
         <Fact>
-        Public Sub ImportReachesTheTargetDatabaseAndStopsWhereNoneAnswers()
+        Public Sub ImportWritesTheCompanyAndItsEmployeeIntoTheTargetDatabase()
             WriteGoodCompanyFolder()
             gobjCYRITO = New Global.CYRITO.clsQTACBL
+            gfrmMainObject = New frmMain
             Dim strMessage As String = ""
             Dim colNames As New Collection
             colNames.Add(mstr_COMPANY)
-            Assert.False(modImport.ImportCompanies(colNames, strMessage))
-            Assert.Equal("Can't connect to the PAYROLL1819 target database on localhost.", strMessage)
-            Assert.Contains("* " & strMessage, LogText())
-            Assert.Equal(0, gobjGlobalData.CompanyCount)
+
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(Sub() Assert.True(modImport.ImportCompanies(colNames, strMessage), strMessage))
+
+            Assert.Equal("1 companies and 1 employees imported. The details are in " & gobjGlobalData.LogFile & ".", strMessage)
+            Assert.Equal("Smith", Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT strSurname FROM tblEmployee INNER JOIN tblCompany ON lngPKCompany = tblEmployee.lngFKCompany WHERE strCompanyName = '" & mstr_COMPANY & "'"))
+            Assert.Equal("Staff Scheme", Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT strPensionFundName FROM tblPensionFund INNER JOIN tblCompany ON lngPKCompany = tblPensionFund.lngFKCompany WHERE strCompanyName = '" & mstr_COMPANY & "'"))
+        End Sub
+
+        <Fact>
+        Public Sub ImportRefusesAnEmployeeRowWithoutItsForenamesOrWithAWrongTypeWithTheProgramsMessage()
+            WriteGoodCompanyFolder()
+            WriteCsv("Employee", ColumnHeaders.strEmployee, Line(109, 1, "13", 3, "Brown", 6, "M", 47, "Active", 48, "6", 49, "M", 109, ""),
+                     Line(109, 1, "14", 3, "Green", 4, "Amy", 6, "F", 47, "Active", 48, "cash", 49, "M", 109, ""))
+            gobjCYRITO = New Global.CYRITO.clsQTACBL
+            gfrmMainObject = New frmMain
+            Dim strMessage As String = ""
+            Dim colNames As New Collection
+            colNames.Add(mstr_COMPANY)
+
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(Sub() Assert.True(modImport.ImportCompanies(colNames, strMessage), strMessage))
+
+            Assert.Contains("* Employee.csv contains a record which is missing one or more of the 3 mandatory fields", LogText())
+            Assert.Contains("* There is a field containing the wrong type of data relating to Staff Number 14", LogText())
+            Assert.Equal(0, Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM tblEmployee WHERE strSurname IN ('Brown', 'Green')"))
         End Sub
 
     End Class

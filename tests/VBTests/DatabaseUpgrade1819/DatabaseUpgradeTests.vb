@@ -82,5 +82,48 @@ Namespace DatabaseUpgrade1819
             End Using
             File.Delete(strINIFile)
         End Sub
+
+        ' Runs the upgrade as its form does, on the test assembly's payroll database; returns the messages it shows.
+        Private Shared Function RunUpgrade() As List(Of String)
+            Dim colMessages As New List(Of String)
+            Dim tmrClose As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler tmrClose.Tick,
+                Sub()
+                    For Each frmMessage As System.Windows.Forms.Form In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                        colMessages.Add(CStr(frmMessage.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frmMessage)))
+                        frmMessage.Close()
+                    Next
+                End Sub
+            tmrClose.Start()
+            Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString()), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
+                cnn.Open()
+                GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
+                frmUpgrade.UpdateSQL(cnn)
+            End Using
+            tmrClose.Dispose()
+            Return colMessages
+        End Function
+
+        ' The counts of the database's columns, routines, views and reports.
+        Private Shared Function Schema() As String
+            Return CStr(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM INFORMATION_SCHEMA.COLUMNS")) & "/" &
+                   CStr(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM INFORMATION_SCHEMA.ROUTINES")) & "/" &
+                   CStr(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM INFORMATION_SCHEMA.VIEWS")) & "/" &
+                   CStr(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM tblReport"))
+        End Function
+
+        <Fact>
+        Public Sub UpgradeAddsTheReleasesMissingReportViewAndProcedure_AndASecondRunChangesNothing()
+            Dim strUpgraded As String = Schema()
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("DELETE FROM tblReport WHERE lngReportNumber = 221", "DROP VIEW vwActivities", "DROP PROCEDURE spSelectByFKForDefaultAdditionBySection")
+            Assert.NotEqual(strUpgraded, Schema())
+
+            Assert.Empty(RunUpgrade())
+            Assert.Equal(strUpgraded, Schema())
+            Assert.Equal("AE Uplift Exception Report", Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT strReportName FROM tblReport WHERE lngReportNumber = 221"))
+
+            Assert.Empty(RunUpgrade())
+            Assert.Equal(strUpgraded, Schema())
+        End Sub
     End Class
 End Namespace

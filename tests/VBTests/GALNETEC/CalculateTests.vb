@@ -60,8 +60,8 @@ Namespace GALNETEC
 
             ' An expired licence stops the pay before anything is read.
             mcolMessages.Clear()
-            gobjGlobalData.RegistrationDetails.RegistrationPINGroup3 = "8010"
-            gobjGlobalData.RegistrationDetails.LicenseExpiryDate = Today.AddMonths(-2)
+            gobjGlobalData.DemoMode = False
+            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "8010", .LicenseExpiryDate = Today.AddMonths(-2)}
             PressCalculate()
             Assert.Equal(1, mcolMessages.Count)
             Assert.StartsWith("Your licence has expired.", mcolMessages(0))

@@ -5,8 +5,8 @@ Namespace GALNETEC
 
     ' The company update screen (frmCompanyUpdate) as the menus open it: the CSV import reads the
     ' company.csv the user leaves in the chosen folder, the company export and the employee YTD
-    ' export write into the folder the screen works out. Their lookups and rows come from SQL Server,
-    ' so here each job ends at its absence with the screen's own message.
+    ' export write into the folder the screen works out. The import and the company export run on
+    ' the payroll database of the SQL Server stand-in (PayrollDatabase.vb).
     Public Class CompanyCsvTests
         Implements IDisposable
 
@@ -40,54 +40,74 @@ Namespace GALNETEC
             Return frm
         End Function
 
-        <Fact>
-        Public Sub CompanyUpdateImport_ReadsCompanyCsvInTheSavedFolder_AndEndsAtTheLookupsWithTheScreensMessage()
-            Dim strFile As String = Path.Combine(mstrFolder, "company.csv")
+        ' Imports vstrCompanyName with client number vstrClientNumber from a company.csv of 22 columns
+        ' (name, address 1, postcode, pay frequency, client number), creating new companies.
+        Private Function ImportCompanyCsv(ByVal vstrCompanyName As String, ByVal vstrClientNumber As String) As frmCompanyUpdate
             Dim frm As frmCompanyUpdate
 
-            File.WriteAllLines(strFile, {"CompanyName,Address1", "Acme Ltd,1 High Street"})
+            File.WriteAllLines(Path.Combine(mstrFolder, "company.csv"), {"CompanyName,Address1", vstrCompanyName & ",1 High Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly," & vstrClientNumber})
             gobjGlobalData.CurrentVariant.CSVEmployeeImportPath = mstrFolder
-            frm = OpenAndPress(qgImportExportOption.qgCompanyUpdateImport)
+            frm = New frmCompanyUpdate With {.ImportExportOption = qgImportExportOption.qgCompanyUpdateImport}
+            Answering.RunAnswering(Sub()
+                                       frm.Show()
+                                       frm.chkCreateNewCompanies.Checked = True
+                                       frm.cmdImport.PerformClick()
+                                   End Sub, mcolMessages)
+            Return frm
+        End Function
 
-            Assert.Equal("Company Update Import", frm.Text)
-            Assert.Equal(mstrFolder & "\company.csv", frm.lblDestination.Text)
-            Assert.StartsWith("Error 3709 in ADODB", Assert.Single(mcolMessages))
-            ' Nothing was imported, so the file is not renamed as imported.
-            Assert.Equal({strFile}, Directory.GetFiles(mstrFolder))
-            Assert.Equal("", frm.lblInfo.Text)
+        <Fact>
+        Public Sub CompanyUpdateImport_CreatesTheCompaniesOfCompanyCsv_AndRenamesTheFileAsImported()
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    Dim frm As frmCompanyUpdate = ImportCompanyCsv("Acme Import Ltd", "ACMEIMP")
+
+                    Assert.Equal("Company Update Import", frm.Text)
+                    Assert.StartsWith("1 Companies Created. " & vbCrLf & "0 Companies Updated. ", frm.lblInfo.Text)
+                    Assert.Equal("1 High Street AB1 2CD 1", CStr(Execute("SELECT strAddress1 + ' ' + strPostcode + ' ' + CAST(COUNT(*) AS varchar(9)) FROM tblCompany WHERE strCompanyName = 'Acme Import Ltd' GROUP BY strAddress1, strPostcode")))
+                    ' The new company gets its (None) payment source.
+                    Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblPaymentSource INNER JOIN tblCompany ON lngPKCompany = lngFKCompany WHERE strCompanyName = 'Acme Import Ltd'")))
+                    Assert.Single(Directory.GetFiles(mstrFolder, "Company Imported *.csv"))
+                    Assert.False(File.Exists(Path.Combine(mstrFolder, "company.csv")))
+                End Sub)
         End Sub
 
         <Fact>
-        Public Sub CompanyUpdateImport_WarnsWithoutCompanyCsv_AndTakesASimplicityCustomersFileToItsOwnImport()
+        Public Sub CompanyUpdateImport_WarnsWithoutCompanyCsv()
             gobjGlobalData.CurrentVariant.CSVEmployeeImportPath = mstrFolder
             Dim frm As frmCompanyUpdate = OpenAndPress(qgImportExportOption.qgCompanyUpdateImport)
             Assert.Equal(mstrFolder, frm.lblDestination.Text)
             Assert.Equal({"company.csv does not exist in selected folder."}, mcolMessages)
-
-            mcolMessages.Clear()
-            File.WriteAllLines(Path.Combine(mstrFolder, "company.csv"), {"CompanyName", "Acme Ltd"})
-            gobjGlobalData.CurrentConfiguration.CustomerTypeEnum = GalneRen.Generic.Enums.CustomerType.Simplicity
-            OpenAndPress(qgImportExportOption.qgCompanyUpdateImport)
-            Assert.StartsWith("Error 3709 in ADODB", Assert.Single(mcolMessages))
         End Sub
 
         <Fact>
-        Public Sub CompanyExport_MakesTheCompanysFolder_AndOnlyWhenTheUserGoesOnReadsTheEmployees()
+        Public Sub CompanyExport_MakesTheCompanysFolder_AndWritesTheCompanyAndItsEmployeesFromTheDatabase()
             Dim strExport As String = Path.Combine(mstrFolder, "exports")
-            Dim frm As frmCompanyUpdate
 
-            ' The company name loses "/", "\" and ":" and names the folder under the saved export path.
-            gobjGlobalData.CurrentVariant.CSVCompanyExportPath = strExport
-            frm = OpenAndPress(qgImportExportOption.qgCompanyExport, DialogResult.No)
-            Assert.Equal(strExport & "\AcmeLtd", frm.lblDestination.Text)
-            Assert.True(Directory.Exists(Path.Combine(strExport, "AcmeLtd")))
-            Assert.Equal({"Folder already exists. Do you wish to continue?"}, mcolMessages)
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    ImportCompanyCsv("Acme/Export Ltd", "ACMEEXP")
+                    gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.PKCompany = CInt(Execute("SELECT lngPKCompany FROM tblCompany WHERE strCompanyName = 'Acme/Export Ltd'")), .CompanyName = "Acme/Export Ltd"}
+                    Execute("INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strForenames, strSurname) VALUES (" & gobjGlobalData.CurrentCompany.PKCompany & ", 'E001', 'John', 'Smith')")
+                    mcolMessages.Clear()
 
-            mcolMessages.Clear()
-            frm = OpenAndPress(qgImportExportOption.qgCompanyExport, DialogResult.Yes)
-            Assert.Equal(2, mcolMessages.Count)
-            Assert.StartsWith("Error 3709 in ADODB", mcolMessages(1))
-            Assert.Empty(Directory.GetFiles(Path.Combine(strExport, "AcmeLtd")))
+                    ' The company name loses "/", "\" and ":" and names the folder under the saved export path.
+                    gobjGlobalData.CurrentVariant.CSVCompanyExportPath = strExport
+                    Dim frm As frmCompanyUpdate = OpenAndPress(qgImportExportOption.qgCompanyExport, DialogResult.No)
+                    Assert.Equal(strExport & "\AcmeExport Ltd", frm.lblDestination.Text)
+                    Assert.Equal({"Folder already exists. Do you wish to continue?"}, mcolMessages)
+                    Assert.Empty(Directory.GetFiles(Path.Combine(strExport, "AcmeExport Ltd")))
+
+                    mcolMessages.Clear()
+                    OpenAndPress(qgImportExportOption.qgCompanyExport, DialogResult.Yes)
+                    Assert.Equal({"Folder already exists. Do you wish to continue?"}, mcolMessages)
+                    Dim strCompany() As String = File.ReadAllLines(Path.Combine(strExport, "AcmeExport Ltd", "Company.csv"))
+                    Assert.StartsWith("CompanyName,Address1,Address2,Address3,Address4,Postcode,", strCompany(0))
+                    Assert.StartsWith("Acme/Export Ltd,1 High Street,,,,AB1 2CD,", strCompany(1))
+                    Assert.StartsWith("E001,,Smith,John,", File.ReadAllLines(Path.Combine(strExport, "AcmeExport Ltd", "Employee.csv"))(1))
+                End Sub)
         End Sub
 
         <Fact>
@@ -109,14 +129,27 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
-        Public Sub EmployeeYTDExport_WritesIntoTheSavedFolder_AndEndsAtTheYTDReadWithTheScreensMessage()
-            gobjGlobalData.CurrentVariant.CSVCompanyExportPath = mstrFolder
-            Dim frm As frmCompanyUpdate = OpenAndPress(qgImportExportOption.qgEmployeeYTDExport)
+        Public Sub EmployeeYTDExport_WritesEachEmployeesPayTotalsFromTheDatabase_IntoTheSavedFolder()
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    ImportCompanyCsv("Acme YTD Ltd", "ACMEYTD")
+                    ' Pay results that only the PAYE engine computes: two months of the tax year.
+                    Execute("INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strForenames, strSurname) SELECT lngPKCompany, 'Y001', 'Ann', 'Jones' FROM tblCompany WHERE strCompanyName = 'Acme YTD Ltd'",
+                            "INSERT INTO tblPay (lngFKEmployee, dblGrossPay, dblTax) SELECT lngPKEmployee, 2000, 217.2 FROM tblEmployee WHERE strStaffNo = 'Y001'",
+                            "INSERT INTO tblPay (lngFKEmployee, dblGrossPay, dblTax) SELECT lngPKEmployee, 2500, 317.2 FROM tblEmployee WHERE strStaffNo = 'Y001'")
+                    ' The dates are checked against the tax year chosen in the main window (My.Forms.frmMDI).
+                    Dim objForms As Object = GetType(frmMDI).Assembly.GetType("GALNETEC.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                    DirectCast(objForms.GetType().GetProperty("frmMDI").GetValue(objForms), frmMDI).cboTaxYear.Text = "2018-2019"
+                    mcolMessages.Clear()
+                    gobjGlobalData.CurrentVariant.CSVCompanyExportPath = mstrFolder
+                    Dim frm As frmCompanyUpdate = OpenAndPress(qgImportExportOption.qgEmployeeYTDExport)
 
-            Assert.Equal("Employee YTD Export", frm.Text)
-            Assert.Equal(mstrFolder, frm.lblDestination.Text)
-            Assert.StartsWith("Error 3709 in ADODB", Assert.Single(mcolMessages))
-            Assert.Empty(Directory.GetFiles(mstrFolder))
+                    Assert.Equal("Employee YTD Export", frm.Text)
+                    Assert.Equal(mstrFolder, frm.lblDestination.Text)
+                    Assert.Empty(mcolMessages)
+                    Assert.Contains("ACMEYTD,Y001,4500.00,534.40,,,0.00,0.00", File.ReadAllLines(Directory.GetFiles(mstrFolder, "*YTD*.csv").Single()))
+                End Sub)
         End Sub
 
     End Class

@@ -19,7 +19,10 @@ Namespace GALNETEC
             gobjGlobalData.CurrentEmployee = New Global.CYRITO.clsEmployee With {.PKEmployee = -1}
             gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
             gobjGlobalData.CurrentVariant = New Global.CYRITO.clsVariant
-            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "9010"}
+            ' The trial that the program's own first start on the fresh database set up.
+            gobjGlobalData.RegistrationDetails = FirstStart().RegistrationDetails
+            gobjGlobalData.DemoMode = FirstStart().DemoMode
+            gobjGlobalData.MaxEmployees = FirstStart().MaxEmployees
             gobjCYRITO = New Global.CYRITO.clsQTACBL
             gobjMessage = New Global.VALDEVEL.Message.clsMessage
             gObjReportValues = New clsReportValues
@@ -47,13 +50,14 @@ Namespace GALNETEC
             ' The program reads My.Application.Info.DirectoryPath & "\datafiles\payroll.ini".
             Dim strFolder As String = Path.Combine(New ApplicationServices.ApplicationBase().Info.DirectoryPath, "datafiles")
             Dim strName As String = ""
-            Directory.CreateDirectory(strFolder)
+            ' The shipped file beside the tests is put back afterwards.
+            Dim strShipped As String = File.ReadAllText(Path.Combine(strFolder, "payroll.ini"))
             File.WriteAllLines(Path.Combine(strFolder, "payroll.ini"), {"[Database]", "Datasource=localhost", "DatabaseName=TALMEVIK1819.mdf"})
             Try
                 Assert.True(modMain.GetDatabaseName(strName))
                 Assert.Equal("TALMEVIK1819", strName)
             Finally
-                File.Delete(Path.Combine(strFolder, "payroll.ini"))
+                File.WriteAllText(Path.Combine(strFolder, "payroll.ini"), strShipped)
             End Try
         End Sub
 
@@ -85,8 +89,7 @@ Namespace GALNETEC
             Assert.Equal("Free trial period over.", objMain.lblRecordsRemaining.Text)
 
             gobjGlobalData.DemoMode = False
-            gobjGlobalData.RegistrationDetails.RegistrationPINGroup3 = "8010"
-            gobjGlobalData.RegistrationDetails.LicenseExpiryDate = Today.AddMonths(-2)
+            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "8010", .LicenseExpiryDate = Today.AddMonths(-2)}
             objMain.PopulateRecordsRemaining()
             Assert.StartsWith("Licence Expired on ", objMain.lblRecordsRemaining.Text)
         End Sub

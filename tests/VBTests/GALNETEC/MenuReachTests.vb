@@ -19,7 +19,10 @@ Namespace GALNETEC
             gobjGlobalData.CurrentEmployee = New Global.CYRITO.clsEmployee With {.PKEmployee = -1}
             gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
             gobjGlobalData.CurrentVariant = New Global.CYRITO.clsVariant
-            gobjGlobalData.RegistrationDetails = New Global.CYRITO.clsRegistration With {.RegistrationPINGroup3 = "9010", .RegistrationPINGroup4 = "0005"}
+            ' The trial that the program's own first start on the fresh database set up.
+            gobjGlobalData.RegistrationDetails = FirstStart().RegistrationDetails
+            gobjGlobalData.DemoMode = FirstStart().DemoMode
+            gobjGlobalData.MaxEmployees = FirstStart().MaxEmployees
             gobjCYRITO = New Global.CYRITO.clsQTACBL
             gobjMessage = New Global.VALDEVEL.Message.clsMessage
         End Sub
@@ -111,6 +114,39 @@ Namespace GALNETEC
             OpensScreen(Sub() objMDI.ProcessUpdatesFromPortalToolStripMenuItem.PerformClick(), GetType(frmProcessUpdatesFromPortal))
             OpensScreen(Sub() objMDI.mnuDocumentUpload.PerformClick(), GetType(frmDocumentUpload))
             Assert.Equal(2, mcolMessages.Where(Function(strMessage) strMessage = "Unable to connect to remote server.").Count())
+        End Sub
+
+        <Fact>
+        Public Sub RegistrationMenu_RefusesAMadeUpPIN_AndKeepsTheTrial()
+            Dim blnRegisterEnabled As Boolean = True
+            Dim objTimer As New Timer With {.Interval = 100}
+
+            AddHandler objTimer.Tick,
+                Sub()
+                    Dim frm As frmRegistration = Application.OpenForms.OfType(Of frmRegistration)().FirstOrDefault()
+                    If frm Is Nothing OrElse Not frm.Visible Then Return
+                    objTimer.Stop()
+                    For intGroup As Integer = 0 To 3
+                        frm.txtRegistrationPin(CShort(intGroup)).Text = {"1234", "5678", "9010", "0005"}(intGroup)
+                    Next
+                    frm.cmdCheck.PerformClick()
+                    blnRegisterEnabled = frm.cmdRegister.Enabled
+                    mcolScreens.Add(frm)
+                    frm.Close()
+                End Sub
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    Dim intRegistrations As Integer = CInt(Execute("SELECT COUNT(*) FROM tblRegistration"))
+                    Dim objMDI As New frmMDI
+                    objTimer.Start()
+                    Answering.RunAnswering(Sub() objMDI.mnuAdmin(1).PerformClick(), mcolMessages)
+                    objTimer.Stop()
+
+                    Assert.Contains(mcolMessages, Function(strMessage) strMessage.StartsWith("Warning : PIN number is invalid"))
+                    Assert.False(blnRegisterEnabled)
+                    Assert.Equal(intRegistrations, CInt(Execute("SELECT COUNT(*) FROM tblRegistration")))
+                End Sub)
         End Sub
 
     End Class

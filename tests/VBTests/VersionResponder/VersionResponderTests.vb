@@ -105,5 +105,40 @@ Namespace VersionResponder
             Assert.Contains("frmVersionResponder_Load", File.ReadAllText(strErrorFile))
             Assert.Equal("", Requests())
         End Sub
+
+        ' No, once the update is downloaded, postpones it: a child process (the step ends the program) clicks it on
+        ' the program's window, pointed at the payroll database; the configuration row is then read as 010's start reads it.
+        <Fact>
+        Public Sub NoStoresTheReminderAndTheDownloadedFileInTheConfigurationRow()
+            Dim strDownloaded As String = Path.Combine(mstrData, "Downloads", "Setup1819.exe")
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    Dim strFolder As String = Path.GetDirectoryName(GetType(VersionResponderChild).Assembly.Location)
+                    Dim strCode As String = "var d = System.AppDomain.CreateDomain(""child"", null, new System.AppDomainSetup { ApplicationBase = """ & strFolder & """ }); " &
+                                            "d.SetData(""argument"", """ & strDownloaded & """); d.DoCallBack(VBTests.VersionResponder.VersionResponderChild.PostponeUpdate);"
+                    Using objProcess As Process = Process.Start(New ProcessStartInfo("csharp", "-r:""" & Path.Combine(strFolder, "VBTests.dll") & """ -e '" & strCode & "'") With {.UseShellExecute = False})
+                        Assert.True(objProcess.WaitForExit(60000))
+                    End Using
+                End Sub)
+
+            Dim objQTACBL As New Global.CYRITO.clsQTACBL With {.TorteTecDatabaseType = 1}
+            Dim colConfigurations As New Global.CYRITO.clsConfigurations
+            Dim strDataSource As String = Text.RegularExpressions.Regex.Match(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString(), "localhost,\d+").Value
+            Assert.True(objQTACBL.TorteTecOpenConnection("PAYROLL1819", "", "", "", strDataSource, "", "sa", "15", False))
+            Assert.True(objQTACBL.TorteTecSelectEntities("Configuration", Global.CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colConfigurations))
+            objQTACBL.TorteTecCloseConnection()
+            Assert.Equal(Today.AddDays(7), colConfigurations(1).VersionReminder)
+            Assert.Equal(strDownloaded, colConfigurations(1).LatestDownloadedVersion)
+        End Sub
+    End Class
+
+    ' The step of the program that ends it, run by NoStoresTheReminderAndTheDownloadedFileInTheConfigurationRow in a
+    ' process of its own: No on the program's window once the file named by the argument is downloaded.
+    Public Class VersionResponderChild
+        Public Shared Sub PostponeUpdate()
+            Dim frmWindow As New Global.VersionResponder.frmVersionResponder
+            GetType(Global.VersionResponder.frmVersionResponder).GetField("mstrDownLoadPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frmWindow, AppDomain.CurrentDomain.GetData("argument"))
+            GetType(Global.VersionResponder.frmVersionResponder).GetMethod("cmdNo_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmWindow, {frmWindow.Controls("cmdNo"), EventArgs.Empty})
+        End Sub
     End Class
 End Namespace

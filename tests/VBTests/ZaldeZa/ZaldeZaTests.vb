@@ -94,25 +94,29 @@ Namespace ZaldeZa
         End Sub
 
         <Fact>
-        Public Sub Start_ShowsTheWizardOnItsWarningFrame_AndLogsTheMissingTargetDatabase()
+        Public Sub Start_OnThisYearsDatabase_ShowsTheWizardOnItsWarningFrame_AndLogsTheOpenTarget()
             Dim strCaption As String = ""
             Dim colVisibleFrames As New List(Of Integer)
+            For Each strFile As String In mcolSettings
+                WriteIni(Path.GetDirectoryName(strFile), "PAYROLL1819")
+            Next
 
-            RunAnswering(Of frmMain)(AddressOf modMain.Main,
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub() RunAnswering(Of frmMain)(AddressOf modMain.Main,
                          Sub(objForm)
                              strCaption = objForm.Text
                              For intFrame As Integer = 0 To 5
                                  If objForm.fraWizard(intFrame).Visible Then colVisibleFrames.Add(intFrame)
                              Next
                              objForm.Close()
-                         End Sub)
+                         End Sub))
 
-            Assert.Equal("Year End Migration Utility from TALMEVIK1718 to TALMEVIK1819", strCaption)
+            Assert.Equal("Year End Migration Utility from PAYROLL1718 to PAYROLL1819", strCaption)
             Assert.Equal({0}, colVisibleFrames)
-            Assert.Contains(mcolMessages, Function(s) s.StartsWith("Can't connect to the TALMEVIK1819.mdf target database"))
+            Assert.DoesNotContain(mcolMessages, Function(s) s.StartsWith("Can't connect"))
             Dim strLog As String = Directory.GetFiles(Path.Combine(mstrProgramFolder, "Datafiles"), "TalmevikMigrationLog *.txt").
                                    OrderBy(Function(f) File.GetLastWriteTime(f)).Last()
-            Assert.Contains("*** NOTE *** [TALMEVIK1819.mdf]", File.ReadAllLines(strLog).Single(Function(l) l.Contains("Open Target Database Connection")))
+            Assert.DoesNotContain("*** NOTE ***", File.ReadAllLines(strLog).Single(Function(l) l.Contains("Open Target Database Connection")))
         End Sub
 
         <Fact>
@@ -180,22 +184,31 @@ Namespace ZaldeZa
         End Function
 
         <Fact>
-        Public Sub ListCompanies_StopsAtTheMissingSourceDatabase_WithTheProgramsMessage()
-            WriteIni(mstrSourceFolder, "TALMEVIK1718")
+        Public Sub ListCompanies_ListsLastYearsCompaniesFromItsDatabase()
+            WriteIni(mstrSourceFolder, "PAYROLL1718")
             StartLikeMain()
             gobjGlobalData.LogFileTextStream = gobjGlobalData.FileSystem_Renamed.CreateTextFile(Path.Combine(mstrSourceFolder, "log.txt"), True, False)
             gobjGlobalData.SourceINIFolder = mstrSourceFolder & "\"
             gobjGlobalData.SourceFolder = gobjGlobalData.SourceINIFolder
-            gobjGlobalData.SourceDBFile = "TALMEVIK1718"
-            gobjGlobalData.SourceDataSource = "localhost"
+            gobjGlobalData.SourceDBFile = "PAYROLL1718"
             gobjGlobalData.SourceDBProvider = "Microsoft.Jet.OLEDB.4.0"
+            Dim blnListed As Boolean = False
 
-            Dim blnListed As Boolean = True
-            RunAnswering(Sub() blnListed = CBool(CallPrivate(gfrmMainObject, "ListCompanies")))
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    ' Last year's database is made as this year's is: the script, then the upgrade's procedures.
+                    Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
+                        cnn.Open()
+                        GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
+                        frmUpgrade.UpdateSQL(cnn)
+                        Call New System.Data.SqlClient.SqlCommand("INSERT INTO tblCompany (strCompanyName) VALUES ('Last Year Ltd')", cnn).ExecuteNonQuery()
+                    End Using
+                    gobjGlobalData.SourceDataSource = Text.RegularExpressions.Regex.Match(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString(), "localhost,\d+").Value
+                    RunAnswering(Sub() blnListed = CBool(CallPrivate(gfrmMainObject, "ListCompanies")))
+                End Sub)
 
-            Assert.False(blnListed)
-            Assert.Equal(0, gfrmMainObject.lstCompanies.Items.Count)
-            Assert.Equal({"Can't connect to the TALMEVIK1718 source database in " & mstrSourceFolder & "\."}, mcolMessages)
+            Assert.True(blnListed, String.Join(vbCrLf, mcolMessages))
+            Assert.Contains("Last Year Ltd", gfrmMainObject.lstCompanies.Items.Cast(Of Object).Select(Function(o) o.ToString()))
         End Sub
 
         <Fact>
