@@ -186,13 +186,12 @@ Partial Module modCreateProcsNewStandard
       strsql = strsql & "" & vbNewLine
       strsql = strsql & "	SET @strTaxYear = DB_NAME()" & vbNewLine
       strsql = strsql & "" & vbNewLine
-      ' The tax year comes only from characters 5 and 6 of the database name, so every database
-      ' this runs against must keep its two-digit year there. The assignment above is
-      ' overwritten here.
-      strsql = strsql & "	SET @strTaxYear = SUBSTRING(DB_NAME(),5,2)" & vbNewLine
+      ' The tax year comes from the first two of the name's last four characters (the "1819" of
+      ' TALMEVIK1819 or PAYROLL1819). The assignment above is overwritten here.
+      strsql = strsql & "	SET @strTaxYear = SUBSTRING(DB_NAME(),LEN(DB_NAME())-3,2)" & vbNewLine
       strsql = strsql & "" & vbNewLine
       ' Style 103 reads dd/mm/yyyy, so '06/04/20' plus the two digits gives 6 April. With '18'
-      ' at characters 5 and 6 of the name this yields 6 April 2018. Only years 2000 to 2099 can
+      ' there this yields 6 April 2018. Only years 2000 to 2099 can
       ' come out of this.
       strsql = strsql & "	SET @dtmFirstDaytOfTaxYear = CONVERT(DATETIME,'06/04/20' + @strTaxYear,103)" & vbNewLine
       strsql = strsql & "" & vbNewLine

@@ -938,7 +938,9 @@ CREATE NONCLUSTERED INDEX [IX_tblPortalUserToCompany_lngWFKPortalUser] ON [tblPo
 "CREATE PROCEDURE [dbo].[qrySelectEmployeesForCompanyMainFieldsNoLeavers]
     @lngFKCompany int
 AS
-SELECT * FROM [tblEmployee]
+SELECT [tblEmployee].*, [strPayFrequency], [strPayrollStatus] FROM [tblEmployee]
+INNER JOIN [tblLUPayFrequency] ON [lngPKLUPayFrequency] = [lngFKLUPayFrequency]
+INNER JOIN [tblLUPayrollStatus] ON [lngPKLUPayrollStatus] = [lngFKLUPayrollStatus]
 WHERE [lngFKCompany] = @lngFKCompany
   AND ([dtmLeaveDate] IS NULL OR [dtmLeaveDate] <= '18000101')",
 "CREATE PROCEDURE [dbo].[qrySelectSelectTaxDistrictBlankRecord]
@@ -1159,8 +1161,11 @@ ORDER BY COUNT(*) DESC",
 "CREATE PROCEDURE [dbo].[qrySelectCompanyModePayFreq]
     @lngPKCompany int
 AS
-SELECT * FROM [tblCompany]
-WHERE [lngPKCompany] = @lngPKCompany",
+SELECT TOP 1 [tblLUPayFrequency].[strPayFrequency] FROM [tblEmployee]
+INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [tblEmployee].[lngFKLUPayFrequency]
+WHERE [tblEmployee].[lngFKCompany] = @lngPKCompany
+GROUP BY [tblLUPayFrequency].[strPayFrequency]
+ORDER BY COUNT(*) DESC",
 "CREATE PROCEDURE [dbo].[qrySelectDuplicateNICountForCompany]
     @lngFKCompany int
 AS
@@ -1428,6 +1433,26 @@ WHERE [lngPKEmployee] IN (SELECT [lngFKEmployee] FROM [tblPay] WHERE [lngFKRTILo
 AS
 UPDATE [tblEmployee] SET [strP451Status] = @strStatus
 WHERE [strP451CorrelationID] IN (SELECT [strRTICorrelationID] FROM [tblRTILog] WHERE [lngPKRTILog] = @lngFKRTILog)",
+"CREATE PROCEDURE [dbo].[qryReportCompanyTotals]
+AS
+SELECT [tblEmployee].[lngFKDivision], [tblEmployee].[lngFKDepartment], [tblEmployee].[lngFKLocation], [tblGeneralLedger].[strGLCode], [tblCompany].[strCompanyName], [tblLUPayFrequency].[strPayFrequency], SUM([tblPayAdditionDeduction].[dblAmount]) AS [dblAmount]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblEmployee].[lngFKCompany]
+INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+INNER JOIN [tblPayAdditionDeduction] ON [tblPayAdditionDeduction].[lngFKPay] = [tblPay].[lngPKPay]
+INNER JOIN [tblGeneralLedger] ON [tblGeneralLedger].[lngPKGeneralLedger] = [tblPayAdditionDeduction].[lngFKGeneralLedger]
+GROUP BY [tblEmployee].[lngFKDivision], [tblEmployee].[lngFKDepartment], [tblEmployee].[lngFKLocation], [tblGeneralLedger].[strGLCode], [tblCompany].[strCompanyName], [tblLUPayFrequency].[strPayFrequency]",
+"CREATE PROCEDURE [dbo].[qryReportCompanyTotalsGLCode]
+AS
+SELECT [tblGeneralLedger].[strGLCode], [tblGeneralLedger].[strGLDescription], SUM([tblPayAdditionDeduction].[dblAmount]) AS [dblAmount]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblEmployee].[lngFKCompany]
+INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+INNER JOIN [tblPayAdditionDeduction] ON [tblPayAdditionDeduction].[lngFKPay] = [tblPay].[lngPKPay]
+INNER JOIN [tblGeneralLedger] ON [tblGeneralLedger].[lngPKGeneralLedger] = [tblPayAdditionDeduction].[lngFKGeneralLedger]
+GROUP BY [tblGeneralLedger].[strGLCode], [tblGeneralLedger].[strGLDescription]",
 "CREATE PROCEDURE [dbo].[qryReportP11NIRTI]
     @lngPKEmployee int,
     @lngTaxWM int,
@@ -1857,6 +1882,10 @@ SELECT * FROM [tblPrinter] WHERE [lngPKPrinter] = @lngPKGeneric",
     @lngPKGeneric int
 AS
 SELECT * FROM [tblReport] WHERE [lngPKReport] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qrySelectRTILog]
+    @lngPKGeneric int
+AS
+SELECT * FROM [tblRTILog] WHERE [lngPKRTILog] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qrySelectSection]
     @lngPKGeneric int
 AS
@@ -6603,6 +6632,65 @@ UPDATE [tblEmployeeAdditionDeduction] SET
     [lngFKDepartment] = @lngFKDepartment,
     [lngFKEmployeeAdditionDeductionPreviousYear] = @lngFKEmployeeAdditionDeductionPreviousYear
 WHERE [lngPKEmployeeAdditionDeduction] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryUpdateEmployeeBFNI]
+    @lngFKEmployee int,
+    @lngFKLUNICode int,
+    @dblNIGross float,
+    @dblNIEe float,
+    @dblNIEr float,
+    @dblNITotal float,
+    @dblNIEeRebate float,
+    @dblNIErRebate float,
+    @dblNIEarnings float,
+    @dblLELToETEarnings float,
+    @dblETToUELEarnings float,
+    @dblAboveUEL float,
+    @dblUpToLELEarnings float,
+    @dblLELToEeTEarnings float,
+    @dblEeTToErTEarnings float,
+    @dblErTToUELEarnings float,
+    @lngNICodeOrder int,
+    @dblET2UAP float,
+    @dblUAP2UEL float,
+    @dblLELToSecTEarnings float,
+    @dblSecTToPriTEarnings float,
+    @dblPriTToUAPEarnings float,
+    @dblLELToPriTEarnings float,
+    @dblPriTToSecTEarnings float,
+    @dblSecTToUAPEarnings float,
+    @dblSecTToUELEarnings float,
+    @lngFKEmployeeBFNIPreviousYear int,
+    @lngPKGeneric int
+AS
+UPDATE [tblEmployeeBFNI] SET
+    [lngFKEmployee] = @lngFKEmployee,
+    [lngFKLUNICode] = @lngFKLUNICode,
+    [dblNIGross] = @dblNIGross,
+    [dblNIEe] = @dblNIEe,
+    [dblNIEr] = @dblNIEr,
+    [dblNITotal] = @dblNITotal,
+    [dblNIEeRebate] = @dblNIEeRebate,
+    [dblNIErRebate] = @dblNIErRebate,
+    [dblNIEarnings] = @dblNIEarnings,
+    [dblLELToETEarnings] = @dblLELToETEarnings,
+    [dblETToUELEarnings] = @dblETToUELEarnings,
+    [dblAboveUEL] = @dblAboveUEL,
+    [dblUpToLELEarnings] = @dblUpToLELEarnings,
+    [dblLELToEeTEarnings] = @dblLELToEeTEarnings,
+    [dblEeTToErTEarnings] = @dblEeTToErTEarnings,
+    [dblErTToUELEarnings] = @dblErTToUELEarnings,
+    [lngNICodeOrder] = @lngNICodeOrder,
+    [dblET2UAP] = @dblET2UAP,
+    [dblUAP2UEL] = @dblUAP2UEL,
+    [dblLELToSecTEarnings] = @dblLELToSecTEarnings,
+    [dblSecTToPriTEarnings] = @dblSecTToPriTEarnings,
+    [dblPriTToUAPEarnings] = @dblPriTToUAPEarnings,
+    [dblLELToPriTEarnings] = @dblLELToPriTEarnings,
+    [dblPriTToSecTEarnings] = @dblPriTToSecTEarnings,
+    [dblSecTToUAPEarnings] = @dblSecTToUAPEarnings,
+    [dblSecTToUELEarnings] = @dblSecTToUELEarnings,
+    [lngFKEmployeeBFNIPreviousYear] = @lngFKEmployeeBFNIPreviousYear
+WHERE [lngPKEmployeeBFNI] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryUpdateEmployeePensionFund]
     @lngFKEmployee int,
     @lngFKPensionFund int,
@@ -7519,6 +7607,79 @@ UPDATE [tblPreviousEmployment] SET
     [dblP45GP] = @dblP45GP,
     [lngFKPreviousEmploymentPreviousYear] = @lngFKPreviousEmploymentPreviousYear
 WHERE [lngPKPreviousEmployment] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryUpdateRTILog]
+    @lngFKCompany int,
+    @lngFKDivision int,
+    @lngFKDepartment int,
+    @lngFKLocation int,
+    @lngFKEmployee int,
+    @strRTIMessageType varchar(3),
+    @dtmDateCreated datetime,
+    @dtmDateSubmitted datetime,
+    @dtmDateResponseReceived datetime,
+    @lngStartPeriod int,
+    @lngEndPeriod int,
+    @strStatus varchar(1),
+    @strErrorMessage varchar(250),
+    @strRTICorrelationID varchar(50),
+    @lngFKLUPayFrequency int,
+    @strPKsOfCompaniesWithSameTaxRef varchar(max),
+    @dblFPSYTDTax float,
+    @dblFPSYTDStudentLoan float,
+    @dblFPSYTDErNI float,
+    @dblFPSYTDEeNI float,
+    @dblFPSYTDLiability float,
+    @dblFPSTPTax float,
+    @dblFPSTPStudentLoan float,
+    @dblFPSTPErNI float,
+    @dblFPSTPEeNI float,
+    @dblFPSTPLiability float,
+    @dblEPSCISDedn float,
+    @dblEPSNICHol float,
+    @dblEPSTotalRecovery float,
+    @dblEPSTotalCompensation float,
+    @dtmInactivityFromDate datetime,
+    @dtmInactivityToDate datetime,
+    @blnDeclarationsSubmitted bit,
+    @lngFKRTILogPreviousYear int,
+    @lngPKGeneric int
+AS
+UPDATE [tblRTILog] SET
+    [lngFKCompany] = @lngFKCompany,
+    [lngFKDivision] = @lngFKDivision,
+    [lngFKDepartment] = @lngFKDepartment,
+    [lngFKLocation] = @lngFKLocation,
+    [lngFKEmployee] = @lngFKEmployee,
+    [strRTIMessageType] = @strRTIMessageType,
+    [dtmDateCreated] = @dtmDateCreated,
+    [dtmDateSubmitted] = @dtmDateSubmitted,
+    [dtmDateResponseReceived] = @dtmDateResponseReceived,
+    [lngStartPeriod] = @lngStartPeriod,
+    [lngEndPeriod] = @lngEndPeriod,
+    [strStatus] = @strStatus,
+    [strErrorMessage] = @strErrorMessage,
+    [strRTICorrelationID] = @strRTICorrelationID,
+    [lngFKLUPayFrequency] = @lngFKLUPayFrequency,
+    [strPKsOfCompaniesWithSameTaxRef] = @strPKsOfCompaniesWithSameTaxRef,
+    [dblFPSYTDTax] = @dblFPSYTDTax,
+    [dblFPSYTDStudentLoan] = @dblFPSYTDStudentLoan,
+    [dblFPSYTDErNI] = @dblFPSYTDErNI,
+    [dblFPSYTDEeNI] = @dblFPSYTDEeNI,
+    [dblFPSYTDLiability] = @dblFPSYTDLiability,
+    [dblFPSTPTax] = @dblFPSTPTax,
+    [dblFPSTPStudentLoan] = @dblFPSTPStudentLoan,
+    [dblFPSTPErNI] = @dblFPSTPErNI,
+    [dblFPSTPEeNI] = @dblFPSTPEeNI,
+    [dblFPSTPLiability] = @dblFPSTPLiability,
+    [dblEPSCISDedn] = @dblEPSCISDedn,
+    [dblEPSNICHol] = @dblEPSNICHol,
+    [dblEPSTotalRecovery] = @dblEPSTotalRecovery,
+    [dblEPSTotalCompensation] = @dblEPSTotalCompensation,
+    [dtmInactivityFromDate] = @dtmInactivityFromDate,
+    [dtmInactivityToDate] = @dtmInactivityToDate,
+    [blnDeclarationsSubmitted] = @blnDeclarationsSubmitted,
+    [lngFKRTILogPreviousYear] = @lngFKRTILogPreviousYear
+WHERE [lngPKRTILog] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryUpdateRegistration]
     @strRegistrationName varchar(40),
     @strRegistrationCompany varchar(40),
@@ -7540,6 +7701,21 @@ UPDATE [tblRegistration] SET
     [dtmLicenseExpiryDate] = @dtmLicenseExpiryDate,
     [lngFKRegistrationPreviousYear] = @lngFKRegistrationPreviousYear
 WHERE [lngPKRegistration] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryUpdateSection]
+    @blnModifiable bit,
+    @strDescription varchar(35),
+    @strSection varchar(20),
+    @lngFKSectionPreviousYear int,
+    @lngenmSectionMigrationStatus int,
+    @lngPKGeneric int
+AS
+UPDATE [tblSection] SET
+    [blnModifiable] = @blnModifiable,
+    [strDescription] = @strDescription,
+    [strSection] = @strSection,
+    [lngFKSectionPreviousYear] = @lngFKSectionPreviousYear,
+    [lngenmSectionMigrationStatus] = @lngenmSectionMigrationStatus
+WHERE [lngPKSection] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryUpdateSubmission]
     @lngFKCompany int,
     @dtmFBIScheduleDateTime datetime,
@@ -7553,6 +7729,17 @@ UPDATE [tblSubmission] SET
     [strEOYFileName] = @strEOYFileName,
     [lngFKSubmissionPreviousYear] = @lngFKSubmissionPreviousYear
 WHERE [lngPKSubmission] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryUpdateTaxDistrict]
+    @strTaxDistrict varchar(12),
+    @strDescription varchar(50),
+    @lngFKTaxDistrictPreviousYear int,
+    @lngPKGeneric int
+AS
+UPDATE [tblTaxDistrict] SET
+    [strTaxDistrict] = @strTaxDistrict,
+    [strDescription] = @strDescription,
+    [lngFKTaxDistrictPreviousYear] = @lngFKTaxDistrictPreviousYear
+WHERE [lngPKTaxDistrict] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryUpdateUser]
     @strUserName varchar(15),
     @strPassword varchar(100),
@@ -8345,6 +8532,20 @@ SELECT [tblPortalJob].* FROM [tblPortalJob]
 INNER JOIN [tblPortalTransaction] ON [tblPortalTransaction].[lngPKPortalTransaction] = [tblPortalJob].[lngFKPortalTransaction]
 WHERE [tblPortalTransaction].[lngFKCompany] = @lngFKCompany
   AND [tblPortalJob].[lngenmJobStatus] = @lngValue",
+"CREATE PROCEDURE [dbo].[spxSelectPortalJobByCompanyAndEnumPayFrequencyAndTaxWM]
+    @lngenmTransactionType int,
+    @lngFKCompany int,
+    @lngTaxWM int,
+    @lngValue int,
+    @lngValue2 int
+AS
+SELECT [tblPortalJob].* FROM [tblPortalJob]
+INNER JOIN [tblPortalTransaction] ON [tblPortalTransaction].[lngPKPortalTransaction] = [tblPortalJob].[lngFKPortalTransaction]
+WHERE [tblPortalTransaction].[lngFKCompany] = @lngFKCompany
+  AND [tblPortalTransaction].[strURI] = CASE @lngenmTransactionType WHEN 1 THEN 'CompanyPayslips' WHEN 2 THEN 'CompanyP45s' WHEN 3 THEN 'CompanyP60s' END
+  AND [tblPortalJob].[lngTaxWM] = @lngTaxWM
+  AND [tblPortalJob].[lngenmPayFrequency] = @lngValue
+  AND [tblPortalJob].[lngenmJobStatus] = @lngValue2",
 "CREATE PROCEDURE [dbo].[spxSelectPortalJobByJobId]
     @strJobId varchar(max)
 AS

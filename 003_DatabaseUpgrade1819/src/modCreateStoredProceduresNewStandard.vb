@@ -86,12 +86,12 @@ SELECT [tblEmployee].*,
     [Division].[lngWPKDivision] AS [lngWFKDivision],
     [Department].[lngWPKDepartment] AS [lngWFKDepartment],
     [Location].[lngWPKLocation] AS [lngWFKLocation],
-    [PayrollGroup].[lngWPKPayrollGroup] AS [lngWFKPayrollGroup],
+    ISNULL([PayrollGroup].[lngWPKPayrollGroup], 0) AS [lngWFKPayrollGroup],
     [Company].[strID] AS [strCompanyId],
     [Division].[strID] AS [strDivisionId],
     [Department].[strID] AS [strDepartmentId],
     [Location].[strID] AS [strLocationId],
-    [PayrollGroup].[strID] AS [strPayrollGroupId],
+    ISNULL([PayrollGroup].[strID], '') AS [strPayrollGroupId],
     [Company].[lngFKSection] AS [lngFKSection]
 FROM [tblEmployee]
 LEFT JOIN [tblLUTitle] AS [LUTitle] ON [LUTitle].[lngPKLUTitle] = [tblEmployee].[lngFKLUTitle]
@@ -185,17 +185,19 @@ SELECT [tblPay].*,
     [Department].[lngWPKDepartment] AS [lngWFKDepartment],
     [Division].[lngWPKDivision] AS [lngWFKDivision],
     [Location].[lngWPKLocation] AS [lngWFKLocation],
-    [PayrollGroup].[lngWPKPayrollGroup] AS [lngWFKPayrollGroup],
+    ISNULL([PayrollGroup].[lngWPKPayrollGroup], 0) AS [lngWFKPayrollGroup],
     CAST([tblPay].[dblCFTotalTaxablePayTD] AS decimal(18,4)) AS [decCFTotalTaxablePayTD],
     CAST([tblPay].[dblBFTaxableBenefit] AS decimal(18,4)) AS [decBFTaxableBenefit],
     [Employee].[strID] AS [strEmployeeId],
     [Department].[strID] AS [strDepartmentId],
     [Division].[strID] AS [strDivisionId],
     [Location].[strID] AS [strLocationId],
-    [PayrollGroup].[strID] AS [strPayrollGroupId],
+    ISNULL([PayrollGroup].[strID], '') AS [strPayrollGroupId],
     [Employee].[lngFKCompany] AS [lngFKCompany],
-    [Company].[lngFKSection] AS [lngFKSection]
+    [Company].[lngFKSection] AS [lngFKSection],
+    CAST(LEFT([LUTaxYear].[strTaxYear], 4) AS int) AS [lngTaxYear]
 FROM [tblPay]
+LEFT JOIN [tblLUTaxYear] AS [LUTaxYear] ON [LUTaxYear].[lngPKLUTaxYear] = [tblPay].[lngFKLUTaxYear]
 LEFT JOIN [tblLUPayFrequency] AS [LUPayFrequency] ON [LUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
 LEFT JOIN [tblLUNICode] AS [LUNICode] ON [LUNICode].[lngPKLUNICode] = [tblPay].[lngFKLUNICode]
 LEFT JOIN [tblLUPaymentMethod] AS [LUPaymentMethod] ON [LUPaymentMethod].[lngPKLUPaymentMethod] = [tblPay].[lngFKLUPaymentMethod]
@@ -789,6 +791,10 @@ WHERE [lngPKAccountDB] = @lngPK",
 "CREATE PROCEDURE [dbo].[spSelectAllAccountDB]
 AS
 SELECT * FROM [tblAccountDB]",
+"CREATE PROCEDURE [dbo].[spSelect1Activity]
+    @lngPK int
+AS
+SELECT * FROM [tblActivity] WHERE [lngPKActivity] = @lngPK",
 "CREATE PROCEDURE [dbo].[spInsertActivity]
     @lngFKLUActivityType int,
     @lngFKLUPayFrequency int,
@@ -1108,8 +1114,9 @@ WHERE [lngFKCompany] = @lngFKCompany
 AS
 SELECT * FROM [tblAdditionDeduction] WHERE [strID] = @strGlobalId",
 "CREATE PROCEDURE [dbo].[spxSelectApprenticeLevyNIGrsByCompany]
+    @lngPKCompany int
 AS
-SELECT * FROM [vwApprenticeLevyNIGrsByCompany]",
+SELECT * FROM [vwApprenticeLevyNIGrsByCompany] WHERE [lngPKCompany] = @lngPKCompany",
 "CREATE PROCEDURE [dbo].[spxSelectApprenticeLevyNIGrsByCompanyAndPeriodSUM]
     @lngPKCompany int,
     @intPayPeriod int
@@ -1432,6 +1439,20 @@ AS
 SELECT * FROM [tblBatchProcessing]
 WHERE [lngFKCompany] = @lngFKCompany
   AND [lngenmBatchStatus] = @lngenmBatchStatus",
+"CREATE PROCEDURE [dbo].[spxSelectBatchProcessingLockedByFKUser]
+    @lngFKUser int
+AS
+SELECT * FROM [tblBatchProcessing]
+WHERE [lngFKProcessingUser] = @lngFKUser
+  AND [lngenmBatchStatus] = 1",
+"CREATE PROCEDURE [dbo].[spxSelectBatchProcessingLockedByFKUserAndFKCompany]
+    @lngFKUser int,
+    @lngFKCompany int
+AS
+SELECT * FROM [tblBatchProcessing]
+WHERE [lngFKProcessingUser] = @lngFKUser
+  AND [lngFKCompany] = @lngFKCompany
+  AND [lngenmBatchStatus] = 1",
 "CREATE PROCEDURE [dbo].[spxPopulatetblBatchProcess]
     @blnSearchAllCompaniesForEmployee bit
 AS
@@ -2717,6 +2738,104 @@ SELECT [tblCompany].* FROM [tblCompany]
 INNER JOIN [tblUserCompany] ON [tblUserCompany].[lngFKCompany] = [tblCompany].[lngPKCompany]
 WHERE [tblCompany].[lngFKSection] = @lngFKSection
   AND [tblUserCompany].[lngFKUser] = @lngFKUser",
+"CREATE PROCEDURE [dbo].[spxSelectEmploymentAllowanceTotals]
+    @lngStartPeriod int,
+    @lngEndPeriod int,
+    @lngFKUser int
+AS
+SELECT [tblEmployee].[lngFKCompany], [tblPay].[lngPayWM] AS [lngMonthlyPeriod], SUM([tblPay].[dblNIER]) AS [dblNIER]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblEmployee].[lngFKCompany]
+INNER JOIN [tblSelectionKey] ON [tblSelectionKey].[lngID] = [tblCompany].[lngPKCompany] AND [tblSelectionKey].[lngFKUser] = @lngFKUser AND [tblSelectionKey].[lngenmOperation] = 1
+WHERE [tblCompany].[lngEmploymentAllowance] <> 0
+  AND [tblPay].[lngPayStatus] = 3
+  AND [tblPay].[lngPayWM] BETWEEN @lngStartPeriod AND @lngEndPeriod
+GROUP BY [tblEmployee].[lngFKCompany], [tblPay].[lngPayWM]
+ORDER BY [tblEmployee].[lngFKCompany], [tblPay].[lngPayWM]",
+"CREATE PROCEDURE [dbo].[spxSelectSubContractorTotalsUsingtblSelectionKey]
+    @lngStartPeriod int,
+    @lngEndPeriod int,
+    @lngFKUser int
+AS
+SELECT [tblEmployee].[lngFKCompany], SUM([tblPay].[dblTax]) AS [dblSumofdblTax], [tblPay].[lngPayWM] AS [lngMonthlyPeriod]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblSelectionKey] ON [tblSelectionKey].[lngID] = [tblEmployee].[lngFKCompany] AND [tblSelectionKey].[lngFKUser] = @lngFKUser AND [tblSelectionKey].[lngenmOperation] = 1
+WHERE [tblEmployee].[blnSubcontractor] = 1
+  AND [tblPay].[lngPayStatus] = 3
+  AND [tblPay].[lngPayWM] BETWEEN @lngStartPeriod AND @lngEndPeriod
+GROUP BY [tblEmployee].[lngFKCompany], [tblPay].[lngPayWM]
+ORDER BY [tblEmployee].[lngFKCompany], [tblPay].[lngPayWM]",
+"CREATE PROCEDURE [dbo].[spxSelectIRPaymentsTotalsUsingtblSelectionKey]
+    @lngFKCompany int,
+    @lngFKDivision int,
+    @lngFKDepartment int,
+    @lngFKLocation int,
+    @lngenmPayFrequency int,
+    @lngStartPayPeriod int,
+    @lngEndPayPeriod int,
+    @lngFKUser int,
+    @strCompanyPKs varchar(max)
+AS
+SELECT [tblCompany].[lngPKCompany] AS [lngFKCompany], [tblCompany].[strCompanyName], [tblPay].[lngPayWM] AS [lngMonthlyPeriod],
+    SUM([tblPay].[dblTax]) AS [dblSumofdblTax], SUM([tblPay].[dblSLoanDedn]) AS [dblSumofSLoanDedn],
+    SUM([tblPay].[dblNIEE]) AS [dblNIEE], SUM([tblPay].[dblNIER]) AS [dblNIER], SUM([tblPay].[dblNIEeRebate]) AS [dblNIEeRebate],
+    SUM([tblPay].[dblNIErRebate]) AS [dblNIErRebate], SUM([tblPay].[dblNIErRefund]) AS [dblNIErRefund], SUM([tblPay].[dblNIEeRefund]) AS [dblNIEeRefund],
+    SUM([tblPay].[dblSMPReclaim]) AS [dblSMPReclaim], SUM([tblPay].[dblSAPReclaim]) AS [dblSAPReclaim],
+    SUM([tblPay].[dblOSPPReclaim]) AS [dblOSPPReclaim], SUM([tblPay].[dblSharedPLReclaim]) AS [dblSharedPLReclaim],
+    CAST(0 AS float) AS [dblSMPNIComp], CAST(0 AS float) AS [dblSAPNIComp], CAST(0 AS float) AS [dblOSPPNIComp], CAST(0 AS float) AS [dblSharedPLNIComp]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblEmployee].[lngFKCompany]
+INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+INNER JOIN [tblSelectionKey] ON [tblSelectionKey].[lngID] = [tblCompany].[lngPKCompany] AND [tblSelectionKey].[lngFKUser] = @lngFKUser AND [tblSelectionKey].[lngenmOperation] = 1
+WHERE [tblPay].[lngPayStatus] = 3
+  AND [tblLUPayFrequency].[lngenmPayFrequency] = @lngenmPayFrequency
+  AND [tblPay].[lngPayWM] BETWEEN @lngStartPayPeriod AND @lngEndPayPeriod
+  AND (@lngFKDivision = 0 OR [tblPay].[lngFKDivision] = @lngFKDivision)
+  AND (@lngFKDepartment = 0 OR [tblPay].[lngFKDepartment] = @lngFKDepartment)
+  AND (@lngFKLocation = 0 OR [tblPay].[lngFKLocation] = @lngFKLocation)
+GROUP BY [tblCompany].[lngPKCompany], [tblCompany].[strCompanyName], [tblPay].[lngPayWM]
+ORDER BY [tblCompany].[lngPKCompany], [tblPay].[lngPayWM]",
+"CREATE PROCEDURE [dbo].[spxSelectAllCompanyReportHMRCRemittance]
+    @lngFKCompany int,
+    @lngFKDivision int,
+    @lngFKDepartment int,
+    @lngFKLocation int,
+    @lngenmPayFrequency int,
+    @lngStartPayPeriod int,
+    @lngEndPayPeriod int,
+    @lngFKUser int,
+    @strCompanyPKs varchar(max)
+AS
+SELECT [tblCompany].[lngPKCompany], [tblCompany].[strClientNumber], [tblCompany].[strCompanyName], [tblCompany].[blnSERelief],
+    [tblCompany].[blnYTDIRRem], [tblCompany].[blnShowEeCostIRRem], [tblCompany].[strAccountOfficeRef], [tblCompany].[lngEmploymentAllowance],
+    [tblCompany].[lngenmApprenticeLevyClaimStatus], [tblPay].[lngFKLUPayFrequency], [tblLUPayFrequency].[strPayFrequency],
+    [tblEmployee].[lngPKEmployee], [tblEmployee].[strCurTaxCode], [tblEmployee].[blnSubcontractor], [tblPay].[lngPayStatus], [tblPay].[dtmPayDate],
+    [tblPay].[lngPayWM], [tblPay].[lngPayWM] AS [lngMonthlyPeriod], 'Month ' + CAST([tblPay].[lngPayWM] AS varchar(2)) AS [strMonthlyCaption],
+    [tblPay].[dblTax], [tblPay].[dblSLoanDedn], [tblPay].[dblSSP], [tblPay].[dblSMP], [tblPay].[dblSMPReclaim], [tblPay].[dblSPP], [tblPay].[dblSAP],
+    [tblPay].[dblSAPReclaim], [tblPay].[dblOSPP], [tblPay].[dblOSPPReclaim], [tblPay].[dblSharedPL], [tblPay].[dblSharedPLReclaim],
+    [tblPay].[dblNIEE], [tblPay].[dblNIER], [tblPay].[dblNIEeRebate], [tblPay].[dblNIErRebate], [tblPay].[dblNIEeRefund], [tblPay].[dblNIErRefund],
+    [tblPay].[dblNIEE] + [tblPay].[dblNIER] - [tblPay].[dblNIEeRebate] - [tblPay].[dblNIErRebate] - [tblPay].[dblNIEeRefund] - [tblPay].[dblNIErRefund] AS [dblNetNI],
+    [tblPay].[dblUKlessForiegnTaxDeduction], [tblPay].[blnForiegnTaxDeduction], [tblPay].[dblNetPay], [tblPay].[dblPensionDeductions], [tblPay].[dblOtherDeductions],
+    ISNULL([tblEOYTotal].[dblEmploymentAllowance], 0) AS [dblEmploymentAllowance], ISNULL([tblEOYTotal].[dblCISDeductions], 0) AS [dblCISDeductions],
+    ISNULL([tblEOYTotal].[dblOverpaymentWithheld], 0) AS [dblOverpaymentWithheld], ISNULL([tblEOYTotal].[dblTaxFunding], 0) AS [dblTaxFunding],
+    ISNULL([tblEOYTotal].[dblSAPSMPSPPSSPFunding], 0) AS [dblSAPSMPSPPSSPFunding], ISNULL([tblEOYTotal].[dblApprenticeLevyPaid], 0) AS [dblApprenticeLevyPaid],
+    ISNULL([tblEOYTotal].[dblApprenticeLevyCredit], 0) AS [dblApprenticeLevyCredit]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblEmployee].[lngFKCompany]
+INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+INNER JOIN [tblSelectionKey] ON [tblSelectionKey].[lngID] = [tblCompany].[lngPKCompany] AND [tblSelectionKey].[lngFKUser] = @lngFKUser AND [tblSelectionKey].[lngenmOperation] = 1
+LEFT JOIN [tblEOYTotal] ON [tblEOYTotal].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblEOYTotal].[lngMonthNumber] = [tblPay].[lngPayWM]
+WHERE [tblPay].[lngPayStatus] = 3
+  AND [tblLUPayFrequency].[lngenmPayFrequency] = @lngenmPayFrequency
+  AND [tblPay].[lngPayWM] BETWEEN @lngStartPayPeriod AND @lngEndPayPeriod
+  AND (@lngFKDivision = 0 OR [tblPay].[lngFKDivision] = @lngFKDivision)
+  AND (@lngFKDepartment = 0 OR [tblPay].[lngFKDepartment] = @lngFKDepartment)
+  AND (@lngFKLocation = 0 OR [tblPay].[lngFKLocation] = @lngFKLocation)
+ORDER BY [tblCompany].[strCompanyName], [tblPay].[lngPayWM], [tblEmployee].[lngPKEmployee]",
 "CREATE PROCEDURE [dbo].[spSelect1CompanyAELetters]
     @lngPK int
 AS
@@ -2834,6 +2953,10 @@ DELETE FROM [tblCompanyAELetters] WHERE [lngFKEmpOptIn] = @lngFK",
     @lngFK int
 AS
 DELETE FROM [tblCompanyAELetters] WHERE [lngFKCompanyAELettersPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForCompanyActivityByCompany]
+    @lngFK int
+AS
+SELECT * FROM [tblCompanyActivity] WHERE [lngFKCompany] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertCompanyActivity]
     @lngFKCompany int,
     @lngFKActivity int,
@@ -2843,6 +2966,10 @@ SET NOCOUNT ON
 INSERT INTO [tblCompanyActivity] ([lngFKCompany], [lngFKActivity], [lngFKCompanyActivityPreviousYear])
 VALUES (@lngFKCompany, @lngFKActivity, @lngFKCompanyActivityPreviousYear)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
+"CREATE PROCEDURE [dbo].[spSelectByFKForCompanyBeneficaryCredentialByCompany]
+    @lngFK int
+AS
+SELECT * FROM [tblCompanyBeneficaryCredential] WHERE [lngFKCompany] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertCompanyBeneficaryCredential]
     @lngFKCompany int,
     @lngFKCompanyBeneficaryCredentialPreviousYear int,
@@ -4331,6 +4458,13 @@ SELECT * FROM [tblCredential] WHERE [lngFKCredentialPreviousYear] = @lngFK",
     @lngFK int
 AS
 DELETE FROM [tblCredential] WHERE [lngFKCredentialPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectAllDatabaseEmailMessage]
+AS
+SELECT * FROM [tblDatabaseEmailMessage]",
+"CREATE PROCEDURE [dbo].[spDelete1DatabaseEmailMessage]
+    @lngPK int
+AS
+DELETE FROM [tblDatabaseEmailMessage] WHERE [lngPKDatabaseEmailMessage] = @lngPK",
 "CREATE PROCEDURE [dbo].[spSelectByFKForDatabaseEmailMessageByDatabaseEmailMessagePreviousYear]
     @lngFK int
 AS
@@ -5965,6 +6099,10 @@ UPDATE [tblEmployeeHoliday] SET
     [dblActualHolidayPayCreditsTaken] = @dblActualHolidayPayCreditsTaken,
     [lngFKEmployeeHolidayPreviousYear] = @lngFKEmployeeHolidayPreviousYear
 WHERE [lngPKEmployeeHoliday] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForEmployeeLoanBenefitInKindByEmployee]
+    @lngFK int
+AS
+SELECT * FROM [tblEmployeeLoanBenefitInKind] WHERE [lngFKEmployee] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertEmployeeLoanBenefitInKind]
     @lngFKEmployee int,
     @lngNumberOfJointBorrowers int,
@@ -6648,6 +6786,13 @@ WHERE [strDescription] LIKE @strDescription + '%'",
     @lngFK int
 AS
 SELECT * FROM [tblLUActivityGroup] WHERE [lngFKLUActivityGroupPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelect1LUActivityGroup]
+    @lngPK int
+AS
+SELECT * FROM [tblLUActivityGroup] WHERE [lngPKLUActivityGroup] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelectAllLUActivityGroup]
+AS
+SELECT * FROM [tblLUActivityGroup]",
 "CREATE PROCEDURE [dbo].[spInsertLUActivityGroup]
     @strActivityGroupName nvarchar(max),
     @strDescription nvarchar(max),
@@ -6661,6 +6806,13 @@ SELECT CAST(SCOPE_IDENTITY() AS int)",
     @lngFK int
 AS
 SELECT * FROM [tblLUActivityType] WHERE [lngFKLUActivityTypePreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelect1LUActivityType]
+    @lngPK int
+AS
+SELECT * FROM [tblLUActivityType] WHERE [lngPKLUActivityType] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelectAllLUActivityType]
+AS
+SELECT * FROM [tblLUActivityType]",
 "CREATE PROCEDURE [dbo].[spInsertLUActivityType]
     @strActivityTypeName nvarchar(max),
     @strDescription nvarchar(max),
@@ -6936,6 +7088,10 @@ DELETE FROM [tblLocation] WHERE [lngFKCompany] = @lngFK",
     @lngFK int
 AS
 DELETE FROM [tblLocation] WHERE [lngFKLocationPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForNESTContributionScheduleByCompany]
+    @lngFK int
+AS
+SELECT * FROM [tblNESTContributionSchedule] WHERE [lngFKCompany] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertNESTContributionSchedule]
     @lngFKCompany int,
     @lngFKBeneficiary int,
@@ -8541,8 +8697,20 @@ SELECT * FROM [tblPay] WHERE [lngFKEmployee] = @lngFK AND [lngPayStatus] <> 4",
 "CREATE PROCEDURE [dbo].[spxSelectPayDependancybystrID]
     @strID varchar(max)
 AS
-SELECT * FROM [tblPay]
-WHERE [strID] = @strID",
+SELECT
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayAdditionDeduction] AS [PayAD] INNER JOIN [tblAdditionDeduction] AS [AD] ON [AD].[lngPKAdditionDeduction] = [PayAD].[lngFKAdditionDeduction] INNER JOIN [tblDepartment] AS [Dep] ON [Dep].[lngPKDepartment] = [AD].[lngFKDepartment] WHERE [PayAD].[lngFKPay] = [tblPay].[lngPKPay] AND [Dep].[lngWPKDepartment] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKAdditionDeductionDepartmentMinMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayAdditionDeduction] AS [PayAD] INNER JOIN [tblAdditionDeduction] AS [AD] ON [AD].[lngPKAdditionDeduction] = [PayAD].[lngFKAdditionDeduction] WHERE [PayAD].[lngFKPay] = [tblPay].[lngPKPay] AND [AD].[lngWPKAdditionDeduction] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKAdditionDeductionMinMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayPensionFund] AS [PayPF] INNER JOIN [tblAEGroup] AS [AE] ON [AE].[lngPKAEGroup] = [PayPF].[lngFKAEGroup] WHERE [PayPF].[lngFKPay] = [tblPay].[lngPKPay] AND [AE].[lngWPKAEGroup] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKAEGroupMinMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblDepartment] AS [Dep] WHERE [Dep].[lngPKDepartment] = [tblPay].[lngFKDepartment] AND [Dep].[lngWPKDepartment] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKDepartmentMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblDivision] AS [Div] WHERE [Div].[lngPKDivision] = [tblPay].[lngFKDivision] AND [Div].[lngWPKDivision] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKDivisionMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblLocation] AS [Loc] WHERE [Loc].[lngPKLocation] = [tblPay].[lngFKLocation] AND [Loc].[lngWPKLocation] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKLocationMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayAdditionDeduction] AS [PayAD] INNER JOIN [tblDepartment] AS [Dep] ON [Dep].[lngPKDepartment] = [PayAD].[lngFKDepartment] WHERE [PayAD].[lngFKPay] = [tblPay].[lngPKPay] AND [Dep].[lngWPKDepartment] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKPayAdditionDeductionDepartmentMinMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayPensionFund] AS [PayPF] INNER JOIN [tblPaymentSource] AS [PS] ON [PS].[lngPKPaymentSource] = [PayPF].[lngFKPaymentSource] WHERE [PayPF].[lngFKPay] = [tblPay].[lngPKPay] AND [PS].[lngWPKPaymentSource] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKPaymentSourceMinMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayrollGroup] AS [PG] WHERE [PG].[lngPKPayrollGroup] = [tblPay].[lngFKPayrollGroup] AND [PG].[lngWPKPayrollGroup] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKPayrollGroupMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayPensionFund] AS [PayPF] INNER JOIN [tblPensionFund] AS [PF] ON [PF].[lngPKPensionFund] = [PayPF].[lngFKPensionFund] WHERE [PayPF].[lngFKPay] = [tblPay].[lngPKPay] AND [PF].[lngWPKPensionFund] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKPensionFundMinMissing],
+    CAST(CASE WHEN EXISTS (SELECT 1 FROM [tblPayPensionFund] AS [PayPF] INNER JOIN [tblPensionFund] AS [PF] ON [PF].[lngPKPensionFund] = [PayPF].[lngFKPensionFund] INNER JOIN [tblBeneficiary] AS [Ben] ON [Ben].[lngPKBeneficiary] = [PF].[lngFKBeneficiary] WHERE [PayPF].[lngFKPay] = [tblPay].[lngPKPay] AND [Ben].[lngWPKBeneficiary] = 0) THEN 1 ELSE 0 END AS bit) AS [blnWPKWPKBeneficiaryMinMissing]
+FROM [tblPay]
+WHERE [tblPay].[strID] = @strID",
 "CREATE PROCEDURE [dbo].[spSelect1PayAEO]
     @lngPK int
 AS
@@ -9351,6 +9519,10 @@ DELETE FROM [tblPaySMP] WHERE [lngFKPay] = @lngFK",
     @lngPK int
 AS
 SELECT * FROM [tblPaySPP] WHERE [lngPKPaySPP] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPaySPPByPay]
+    @lngFK int
+AS
+SELECT * FROM [tblPaySPP] WHERE [lngFKPay] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertPaySPP]
     @lngFKPay int,
     @dtmSPPStartDate datetime,
@@ -9938,6 +10110,10 @@ INNER JOIN [tblBeneficiary] ON [tblBeneficiary].[lngPKBeneficiary] = [tblPension
 INNER JOIN [tblBeneficiaryType] ON [tblBeneficiaryType].[lngPKBeneficiaryType] = [tblBeneficiary].[lngFKBeneficiaryType]
 WHERE [tblBeneficiaryType].[strBeneficiaryType] = @strBeneficiaryType
   AND [tblPensionFund].[lngFKCompany] = @lngFKCompany",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPensionFundtoCredentialByPensionFund]
+    @lngFK int
+AS
+SELECT * FROM [tblPensionFundtoCredential] WHERE [lngFKPensionFund] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertPensionFundtoCredential]
     @lngFKPensionFund int,
     @lngFKCredential int,
@@ -10272,6 +10448,10 @@ DELETE FROM [tblPerson] WHERE [lngFKLUTitle] = @lngFK",
     @lngFK int
 AS
 DELETE FROM [tblPerson] WHERE [lngFKPersonPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPlannedPeriodByPlannedResource]
+    @lngFK int
+AS
+SELECT * FROM [tblPlannedPeriod] WHERE [lngFKPlannedResource] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertPlannedPeriod]
     @lngFKPlannedResource int,
     @dtmStartTime datetime,
@@ -10283,6 +10463,10 @@ SET NOCOUNT ON
 INSERT INTO [tblPlannedPeriod] ([lngFKPlannedResource], [dtmStartTime], [dtmEndTime], [dblDuration], [lngFKPlannedPeriodPreviousYear])
 VALUES (@lngFKPlannedResource, @dtmStartTime, @dtmEndTime, @dblDuration, @lngFKPlannedPeriodPreviousYear)
 SELECT CAST(SCOPE_IDENTITY() AS int)",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPlannedResourceByUser]
+    @lngFK int
+AS
+SELECT * FROM [tblPlannedResource] WHERE [lngFKUser] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertPlannedResource]
     @dtmActivityDate datetime,
     @lngenmAbsenceType int,
@@ -11176,6 +11360,10 @@ SELECT * FROM [tblRole] WHERE [lngenmInvoicingPermissions] = @lngenm",
     @lngFK int
 AS
 DELETE FROM [tblRole] WHERE [lngFKRolePreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForScheduledPeriodByResourceSchedule]
+    @lngFK int
+AS
+SELECT * FROM [tblScheduledPeriod] WHERE [lngFKResourceSchedule] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertScheduledPeriod]
     @lngFKResourceSchedule int,
     @dtmStartTime datetime,
@@ -12848,6 +13036,10 @@ AS
 SELECT * FROM [tblUserCompany]
 WHERE [lngFKUser] = @lngFKUser
   AND [lngFKCompany] = @lngFKCompany",
+"CREATE PROCEDURE [dbo].[spSelectByFKForUserCompetencyByUser]
+    @lngFK int
+AS
+SELECT * FROM [tblUserCompetency] WHERE [lngFKUser] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertUserCompetency]
 AS
 SET NOCOUNT ON
@@ -13000,6 +13192,9 @@ WHERE [lngFKReport] = @lngFKReport
     @lngFK int
 AS
 SELECT * FROM [tblUserTeam] WHERE [lngFKUserTeamPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectAllUserTeam]
+AS
+SELECT * FROM [tblUserTeam]",
 "CREATE PROCEDURE [dbo].[spInsertUserTeam]
     @lngFKUser int,
     @lngFKTeam int,

@@ -47,10 +47,10 @@ Partial Public Class clsQTACBL
 
                 Case enmConfigurationUpdateFields.configupdateMAMUTConnectionString
 
-                    strSQL = "strMAMUTIniLocation =' " & Replace(vobjConfiguration.MAMUTIniLocation, "'", "''") & "', " & _
+                    strSQL = "strMAMUTIniLocation = '" & Replace(vobjConfiguration.MAMUTIniLocation, "'", "''") & "', " & _
                             "strMAMUTServerName = '" & Replace(vobjConfiguration.MAMUTServerName, "'", "''") & "', " & _
-                            "strMAMUTServerName = '" & Replace(vobjConfiguration.MAMUTInstanceName, "'", "''") & "', " & _
-                            "strMAMUTServerName = " & vobjConfiguration.MAMUTSystemDatabaseID
+                            "strMAMUTInstanceName = '" & Replace(vobjConfiguration.MAMUTInstanceName, "'", "''") & "', " & _
+                            "lngMAMUTSystemDatabaseID = " & vobjConfiguration.MAMUTSystemDatabaseID
 
                 Case enmConfigurationUpdateFields.configupdateSageJournalPath
 
@@ -129,7 +129,8 @@ Partial Public Class clsQTACBL
                     strSQL = strSQL & "lngMinimumPasswordLength = " & CStr(vobjConfiguration.MinimumPasswordLength) & ", "
                     strSQL = strSQL & "lngenmPasswordPolicy = " & CStr(vobjConfiguration.enmPasswordPolicy) & ", "
                     strSQL = strSQL & "lngenmPasswordChangeFrequency = " & CStr(vobjConfiguration.enmPasswordChangeFrequency) & ", "
-                    strSQL = strSQL & "lngenmAutomatedReportsExportFolderStructure = " & CStr(vobjConfiguration.enmAutomatedReportsExportFolderStructure)
+                    strSQL = strSQL & "lngenmAutomatedReportsExportFolderStructure = " & CStr(vobjConfiguration.enmAutomatedReportsExportFolderStructure) & ", "
+                    strSQL = strSQL & "lngenmLockControls = " & CStr(vobjConfiguration.enmLockControls)
 
 
             End Select

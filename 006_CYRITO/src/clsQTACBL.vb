@@ -532,6 +532,7 @@ PROC_ERR:
             End With
 
         End If
+        TorteTecLockUnlockEmployee = rblnOK
 
 PROC_EXIT:
         Exit Function
@@ -617,6 +618,8 @@ PROC_ERR:
             End If  'rblnOK
 
         End If  'rblnOK
+
+        TorteTecLockUnlockCompany = rblnOK
 
 PROC_EXIT:
         Exit Function

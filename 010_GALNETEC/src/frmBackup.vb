@@ -576,7 +576,7 @@ LocalErr:
 			
 			If File.Exists(My.Application.Info.DirectoryPath & "\BackupAndRestore1819EXE.exe") Then
 				' The BackupAndRestore1819EXE.exe file exists
-				objResponse = Process.Start(My.Application.Info.DirectoryPath & "\BackupAndRestore1819EXE.exe")
+				objResponse = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "BackupAndRestore1819EXE.exe"))
 				' Responding is read straight after Process.Start, so it only reflects the
 				' process's state at that moment.
 				If Not (objResponse.Responding) Then

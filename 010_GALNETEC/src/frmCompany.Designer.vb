@@ -39,6 +39,9 @@ Partial Class frmCompany
     Public WithEvents txtAuthenticationValue As System.Windows.Forms.TextBox
     Public WithEvents cmdOK As System.Windows.Forms.Button
     Public WithEvents cmdCancel As System.Windows.Forms.Button
+    Public WithEvents cmdNew As System.Windows.Forms.Button
+    Public WithEvents lblPayFrequency As System.Windows.Forms.Label
+    Public WithEvents cboPayFrequency As System.Windows.Forms.ComboBox
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -68,6 +71,9 @@ Partial Class frmCompany
         Me.txtAuthenticationValue = New System.Windows.Forms.TextBox()
         Me.cmdOK = New System.Windows.Forms.Button()
         Me.cmdCancel = New System.Windows.Forms.Button()
+        Me.cmdNew = New System.Windows.Forms.Button()
+        Me.lblPayFrequency = New System.Windows.Forms.Label()
+        Me.cboPayFrequency = New System.Windows.Forms.ComboBox()
         Me.SuspendLayout()
         '
         'lblGeneral
@@ -140,7 +146,7 @@ Partial Class frmCompany
         '
         'lblTaxNI
         '
-        Me.lblTaxNI.Location = New System.Drawing.Point(12, 150)
+        Me.lblTaxNI.Location = New System.Drawing.Point(12, 176)
         Me.lblTaxNI.Name = "lblTaxNI"
         Me.lblTaxNI.Size = New System.Drawing.Size(456, 17)
         Me.lblTaxNI.TabIndex = 9
@@ -148,7 +154,7 @@ Partial Class frmCompany
         '
         'lblTaxDistrict
         '
-        Me.lblTaxDistrict.Location = New System.Drawing.Point(12, 177)
+        Me.lblTaxDistrict.Location = New System.Drawing.Point(12, 203)
         Me.lblTaxDistrict.Name = "lblTaxDistrict"
         Me.lblTaxDistrict.Size = New System.Drawing.Size(150, 17)
         Me.lblTaxDistrict.TabIndex = 10
@@ -156,20 +162,20 @@ Partial Class frmCompany
         '
         'cboTaxDistrict
         '
-        Me.cboTaxDistrict.Location = New System.Drawing.Point(170, 174)
+        Me.cboTaxDistrict.Location = New System.Drawing.Point(170, 200)
         Me.cboTaxDistrict.Name = "cboTaxDistrict"
         Me.cboTaxDistrict.Size = New System.Drawing.Size(100, 21)
         Me.cboTaxDistrict.TabIndex = 11
         '
         'lblTaxDistrictName
         '
-        Me.lblTaxDistrictName.Location = New System.Drawing.Point(276, 177)
+        Me.lblTaxDistrictName.Location = New System.Drawing.Point(276, 203)
         Me.lblTaxDistrictName.Name = "lblTaxDistrictName"
         Me.lblTaxDistrictName.Size = New System.Drawing.Size(192, 17)
         '
         'lblTaxRef
         '
-        Me.lblTaxRef.Location = New System.Drawing.Point(12, 204)
+        Me.lblTaxRef.Location = New System.Drawing.Point(12, 230)
         Me.lblTaxRef.Name = "lblTaxRef"
         Me.lblTaxRef.Size = New System.Drawing.Size(150, 17)
         Me.lblTaxRef.TabIndex = 12
@@ -177,14 +183,14 @@ Partial Class frmCompany
         '
         'txtTaxRef
         '
-        Me.txtTaxRef.Location = New System.Drawing.Point(170, 201)
+        Me.txtTaxRef.Location = New System.Drawing.Point(170, 227)
         Me.txtTaxRef.Name = "txtTaxRef"
         Me.txtTaxRef.Size = New System.Drawing.Size(298, 21)
         Me.txtTaxRef.TabIndex = 13
         '
         'lblAccountOfficeRef
         '
-        Me.lblAccountOfficeRef.Location = New System.Drawing.Point(12, 231)
+        Me.lblAccountOfficeRef.Location = New System.Drawing.Point(12, 257)
         Me.lblAccountOfficeRef.Name = "lblAccountOfficeRef"
         Me.lblAccountOfficeRef.Size = New System.Drawing.Size(150, 17)
         Me.lblAccountOfficeRef.TabIndex = 14
@@ -192,14 +198,14 @@ Partial Class frmCompany
         '
         'txtAccountOfficeRef
         '
-        Me.txtAccountOfficeRef.Location = New System.Drawing.Point(170, 228)
+        Me.txtAccountOfficeRef.Location = New System.Drawing.Point(170, 254)
         Me.txtAccountOfficeRef.Name = "txtAccountOfficeRef"
         Me.txtAccountOfficeRef.Size = New System.Drawing.Size(298, 21)
         Me.txtAccountOfficeRef.TabIndex = 15
         '
         'lblCMECReference
         '
-        Me.lblCMECReference.Location = New System.Drawing.Point(12, 258)
+        Me.lblCMECReference.Location = New System.Drawing.Point(12, 284)
         Me.lblCMECReference.Name = "lblCMECReference"
         Me.lblCMECReference.Size = New System.Drawing.Size(150, 17)
         Me.lblCMECReference.TabIndex = 16
@@ -207,14 +213,14 @@ Partial Class frmCompany
         '
         'txtCMECReference
         '
-        Me.txtCMECReference.Location = New System.Drawing.Point(170, 255)
+        Me.txtCMECReference.Location = New System.Drawing.Point(170, 281)
         Me.txtCMECReference.Name = "txtCMECReference"
         Me.txtCMECReference.Size = New System.Drawing.Size(298, 21)
         Me.txtCMECReference.TabIndex = 17
         '
         'lblFBI
         '
-        Me.lblFBI.Location = New System.Drawing.Point(12, 285)
+        Me.lblFBI.Location = New System.Drawing.Point(12, 311)
         Me.lblFBI.Name = "lblFBI"
         Me.lblFBI.Size = New System.Drawing.Size(456, 17)
         Me.lblFBI.TabIndex = 18
@@ -222,7 +228,7 @@ Partial Class frmCompany
         '
         'lblSenderId
         '
-        Me.lblSenderId.Location = New System.Drawing.Point(12, 312)
+        Me.lblSenderId.Location = New System.Drawing.Point(12, 338)
         Me.lblSenderId.Name = "lblSenderId"
         Me.lblSenderId.Size = New System.Drawing.Size(150, 17)
         Me.lblSenderId.TabIndex = 19
@@ -230,14 +236,14 @@ Partial Class frmCompany
         '
         'txtSenderId
         '
-        Me.txtSenderId.Location = New System.Drawing.Point(170, 309)
+        Me.txtSenderId.Location = New System.Drawing.Point(170, 335)
         Me.txtSenderId.Name = "txtSenderId"
         Me.txtSenderId.Size = New System.Drawing.Size(298, 21)
         Me.txtSenderId.TabIndex = 20
         '
         'lblAuthenticationValue
         '
-        Me.lblAuthenticationValue.Location = New System.Drawing.Point(12, 339)
+        Me.lblAuthenticationValue.Location = New System.Drawing.Point(12, 365)
         Me.lblAuthenticationValue.Name = "lblAuthenticationValue"
         Me.lblAuthenticationValue.Size = New System.Drawing.Size(150, 17)
         Me.lblAuthenticationValue.TabIndex = 21
@@ -245,14 +251,14 @@ Partial Class frmCompany
         '
         'txtAuthenticationValue
         '
-        Me.txtAuthenticationValue.Location = New System.Drawing.Point(170, 336)
+        Me.txtAuthenticationValue.Location = New System.Drawing.Point(170, 362)
         Me.txtAuthenticationValue.Name = "txtAuthenticationValue"
         Me.txtAuthenticationValue.Size = New System.Drawing.Size(298, 21)
         Me.txtAuthenticationValue.TabIndex = 22
         '
         'cmdOK
         '
-        Me.cmdOK.Location = New System.Drawing.Point(280, 369)
+        Me.cmdOK.Location = New System.Drawing.Point(280, 395)
         Me.cmdOK.Name = "cmdOK"
         Me.cmdOK.Size = New System.Drawing.Size(90, 27)
         Me.cmdOK.TabIndex = 23
@@ -260,15 +266,39 @@ Partial Class frmCompany
         '
         'cmdCancel
         '
-        Me.cmdCancel.Location = New System.Drawing.Point(378, 369)
+        Me.cmdCancel.Location = New System.Drawing.Point(378, 395)
         Me.cmdCancel.Name = "cmdCancel"
         Me.cmdCancel.Size = New System.Drawing.Size(90, 27)
         Me.cmdCancel.TabIndex = 24
         Me.cmdCancel.Text = "&Cancel"
         '
+        'cmdNew
+        '
+        Me.cmdNew.Location = New System.Drawing.Point(12, 395)
+        Me.cmdNew.Name = "cmdNew"
+        Me.cmdNew.Size = New System.Drawing.Size(90, 27)
+        Me.cmdNew.TabIndex = 25
+        Me.cmdNew.Text = "&New"
+        '
+        'lblPayFrequency
+        '
+        Me.lblPayFrequency.Location = New System.Drawing.Point(12, 149)
+        Me.lblPayFrequency.Name = "lblPayFrequency"
+        Me.lblPayFrequency.Size = New System.Drawing.Size(150, 17)
+        Me.lblPayFrequency.TabIndex = 26
+        Me.lblPayFrequency.Text = "Pay frequency"
+        '
+        'cboPayFrequency
+        '
+        Me.cboPayFrequency.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPayFrequency.Location = New System.Drawing.Point(170, 146)
+        Me.cboPayFrequency.Name = "cboPayFrequency"
+        Me.cboPayFrequency.Size = New System.Drawing.Size(150, 21)
+        Me.cboPayFrequency.TabIndex = 9
+        '
         'frmCompany
         '
-        Me.ClientSize = New System.Drawing.Size(480, 408)
+        Me.ClientSize = New System.Drawing.Size(480, 434)
         Me.Controls.Add(Me.lblGeneral)
         Me.Controls.Add(Me.lblCompanyName)
         Me.Controls.Add(Me.txtCompanyName)
@@ -295,6 +325,9 @@ Partial Class frmCompany
         Me.Controls.Add(Me.txtAuthenticationValue)
         Me.Controls.Add(Me.cmdOK)
         Me.Controls.Add(Me.cmdCancel)
+        Me.Controls.Add(Me.cmdNew)
+        Me.Controls.Add(Me.lblPayFrequency)
+        Me.Controls.Add(Me.cboPayFrequency)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False

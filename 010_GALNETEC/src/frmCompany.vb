@@ -3,9 +3,10 @@ Option Explicit On
 
 ''' <summary>
 ''' Company maintenance: shows the current company (gobjGlobalData.CurrentCompany) and saves it
-''' through the business layer; with no company selected it creates one, with a user-company row for
-''' every user and its twelve end of year total rows. gobjGlobalData.CompanyTab picks the part of
-''' the screen that takes the focus (1 tax and NI, 3 or 10 File by Internet).
+''' through the business layer; with no company selected, or after New, it creates one (Monthly unless
+''' another pay frequency is chosen) with the rows a new company needs and its twelve end of year total
+''' rows. gobjGlobalData.CompanyTab picks the part of the screen that takes the focus (1 tax and NI,
+''' 3 or 10 File by Internet).
 ''' </summary>
 Partial Friend Class frmCompany
     Inherits System.Windows.Forms.Form
@@ -38,7 +39,15 @@ Partial Friend Class frmCompany
             End With
         End If
 
-        ' The tax districts are read last, so that the company shows even when they cannot be read.
+        ' The pay frequencies, the company's selected (Monthly for a new one), then the tax districts,
+        ' read last so that the company shows even when they cannot be read.
+        Dim colLUPayFrequencys As New CYRITO.clsLUPayFrequencys
+        If SelectLUPayFrequencyRecords(colLUPayFrequencys) Then
+            For i = 1 To colLUPayFrequencys.Count
+                cboPayFrequency.Items.Add(New DataItem(CStr(colLUPayFrequencys.Item(i).PKLUPayFrequency), colLUPayFrequencys.Item(i).PayFrequency))
+            Next i
+        End If
+        SelectPayFrequency(If(mblnNewCompany, gobjGlobalData.PayFrequencyMonthlyPK, gobjGlobalData.CurrentCompany.FKLUPayFrequency))
         If gobjCYRITO.TorteTecSelectEntities("TaxDistrict", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, mcolTaxDistricts) Then
             For i = 1 To mcolTaxDistricts.Count
                 cboTaxDistrict.Items.Add(New DataItem(CStr(mcolTaxDistricts.Item(i).PKTaxDistrict), mcolTaxDistricts.Item(i).TaxDistrict))
@@ -49,6 +58,14 @@ Partial Friend Class frmCompany
 ErrHandler:
         If UCase(Err.Source) = "GALNETEC" Then Err.Source = "frmCompany.Load"
         DisplayErrorMessage(Err)
+    End Sub
+
+    ''' <summary>Selects the pay frequency whose key is vlngFKLUPayFrequency, else Monthly.</summary>
+    Private Sub SelectPayFrequency(ByVal vlngFKLUPayFrequency As Long)
+        Dim i As Integer
+        For i = 0 To cboPayFrequency.Items.Count - 1
+            If CLng(CType(cboPayFrequency.Items(i), DataItem).ID) = vlngFKLUPayFrequency OrElse (cboPayFrequency.SelectedIndex = -1 AndAlso CType(cboPayFrequency.Items(i), DataItem).ToString() = "Monthly") Then cboPayFrequency.SelectedIndex = i
+        Next i
     End Sub
 
     ''' <summary>The typed text picks the first district it begins; the district's name shows beside it.</summary>
@@ -89,6 +106,7 @@ ErrHandler:
             .ClientNumber = Trim(txtClientNumber.Text)
             .Address1 = Trim(txtAddress1.Text)
             .Postcode = Trim(txtPostcode.Text)
+            If cboPayFrequency.SelectedIndex <> -1 Then .FKLUPayFrequency = CLng(CType(cboPayFrequency.SelectedItem, DataItem).ID)
             If cboTaxDistrict.SelectedIndex <> -1 Then .FKTaxDistrict = CLng(CType(cboTaxDistrict.SelectedItem, DataItem).ID)
             .TaxRef = Trim(txtTaxRef.Text)
             .AccountOfficeRef = Trim(txtAccountOfficeRef.Text)
@@ -100,7 +118,7 @@ ErrHandler:
         If mblnNewCompany Then
             If Not gobjCYRITO.TorteTecInsertEntity("Company", objCompany, lngPKCompany) Then Exit Sub
             objCompany.PKCompany = lngPKCompany
-            If Not InsertUserCompany(CInt(lngPKCompany)) Then DisplayWarningMessage("The users could not be given the new company.")
+            If Not InsertCompanyRows(CInt(lngPKCompany)) Then DisplayWarningMessage("The calendars, users and (None) rows of the new company could not be created.")
             If Not InsertEOYTotals(CInt(lngPKCompany)) Then DisplayWarningMessage("The end of year totals of the new company could not be created.")
             gobjGlobalData.CurrentCompany = objCompany
         ElseIf Not gobjCYRITO.TorteTecUpdateEntity("Company", objCompany) Then
@@ -114,7 +132,26 @@ ErrHandler:
         DisplayErrorMessage(Err)
     End Sub
 
-    ''' <summary>Gives every user a user-company row for company vlngPKCompany.</summary>
+    ''' <summary>
+    ''' Makes the rows every new company needs, as the business layer makes them for a company that
+    ''' comes from the portal: its pay calendars, its (None) division, department, location, payment
+    ''' source, payroll group and AE group, every user's rights to it, its link and its extension.
+    ''' </summary>
+    Private Function InsertCompanyRows(ByVal vintPKCompany As Integer) As Boolean
+        Dim strConnection As String = ""
+        Dim lsMessages As New List(Of VALRAVAN.clsBLLMessage)
+
+        Call New VALRAVAN.clsConnection().GetConnectionString(strConnection)
+        Using cnn As New SqlClient.SqlConnection(strConnection)
+            cnn.Open()
+            Dim trn As SqlClient.SqlTransaction = cnn.BeginTransaction()
+            If Not New VALRAVAN.clsPortalCompany().SavePortalCompanyRelatedTables(vintPKCompany, 0, lsMessages, cnn, trn) Then Return False
+            trn.Commit()
+        End Using
+        Return True
+    End Function
+
+    ''' <summary>Gives every user a user-company row, with full rights, for company vlngPKCompany.</summary>
     Public Function InsertUserCompany(ByVal vlngPKCompany As Integer) As Boolean
         Dim colUsers As New CYRITO.clsUsers
         Dim objUserCompany As CYRITO.clsUserCompany
@@ -125,6 +162,8 @@ ErrHandler:
             objUserCompany = New CYRITO.clsUserCompany
             objUserCompany.FKUser = colUsers.Item(i).PKUser
             objUserCompany.FKCompany = vlngPKCompany
+            objUserCompany.CompanyView = True : objUserCompany.CompanyEdit = True : objUserCompany.EmployeeView = True
+            objUserCompany.EmployeeEdit = True : objUserCompany.EmployeeDelete = True : objUserCompany.EmployeeBackProcess = True
             If Not gobjCYRITO.TorteTecInsertEntity("UserCompany", objUserCompany) Then Return False
         Next i
         Return True
@@ -142,6 +181,19 @@ ErrHandler:
         Next lngMonth
         Return True
     End Function
+
+    ''' <summary>Starts a further company: the fields are cleared and OK creates it.</summary>
+    Private Sub cmdNew_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdNew.Click
+        mblnNewCompany = True
+        Me.Text = "New Company"
+        For Each txtField As TextBox In {txtCompanyName, txtClientNumber, txtAddress1, txtPostcode, txtTaxRef, txtAccountOfficeRef, txtCMECReference, txtSenderId, txtAuthenticationValue}
+            txtField.Text = ""
+        Next
+        cboTaxDistrict.SelectedIndex = -1
+        cboPayFrequency.SelectedIndex = -1
+        SelectPayFrequency(gobjGlobalData.PayFrequencyMonthlyPK)
+        Me.ActiveControl = txtCompanyName
+    End Sub
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.Cancel

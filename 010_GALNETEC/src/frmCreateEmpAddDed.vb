@@ -10,14 +10,15 @@ Imports GalneRen.Generic.Constants.clsDefaultColumnValues
 Partial Friend Class frmCreateEmpAddDed
     Inherits System.Windows.Forms.Form
 
+    Private mcolAdditionDeductions As New CYRITO.clsAdditionDeductions
+
     Private Sub frmCreateEmpAddDed_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim colAdditionDeductions As New CYRITO.clsAdditionDeductions
         Dim objAdditionDeduction As CYRITO.clsAdditionDeduction
 
         On Error GoTo ErrHandler
         lblCompany.Text = gobjGlobalData.CurrentCompany.CompanyName
-        gobjCYRITO.TorteTecSelectEntityByFK("AdditionDeduction", "Company", CInt(gobjGlobalData.CurrentCompany.PKCompany), colAdditionDeductions)
-        For Each objAdditionDeduction In colAdditionDeductions.CollectionObj
+        gobjCYRITO.TorteTecSelectEntityByFK("AdditionDeduction", "Company", CInt(gobjGlobalData.CurrentCompany.PKCompany), mcolAdditionDeductions)
+        For Each objAdditionDeduction In mcolAdditionDeductions.CollectionObj
             cboAdditionDeduction.Items.Add(New DataItem(CStr(objAdditionDeduction.PKAdditionDeduction), objAdditionDeduction.ShortDesc & " " & objAdditionDeduction.Description))
         Next
         If cboAdditionDeduction.Items.Count > 0 Then cboAdditionDeduction.SelectedIndex = 0
@@ -60,7 +61,14 @@ ErrHandler:
                     .Value = CDbl(txtValue.Text)
                     .RBStartDate = dtm_DEFAULT_VALUE_SETTING
                 End With
-                If gobjCYRITO.TorteTecInsertEntity("EmployeeAdditionDeduction", objEmployeeAdditionDeduction) Then intAdded += 1
+                If gobjCYRITO.TorteTecInsertEntity("EmployeeAdditionDeduction", objEmployeeAdditionDeduction) Then
+                    intAdded += 1
+                    If mcolAdditionDeductions.Item(cboAdditionDeduction.SelectedIndex + 1).Addition Then
+                        WriteAuditAddition(gobjGlobalData.CurrentCompany, objEmployee, objEmployeeAdditionDeduction, "INSERT")
+                    Else
+                        WriteAuditDeduction(gobjGlobalData.CurrentCompany, objEmployee, objEmployeeAdditionDeduction, "INSERT")
+                    End If
+                End If
             End If
         Next
         lblResult.Text = intAdded & " employees were given " & cboAdditionDeduction.Text & "."

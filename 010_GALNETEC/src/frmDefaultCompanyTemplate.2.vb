@@ -588,6 +588,8 @@ PopulateFixedValueCombosError:
             .Items.Insert(1, "Table")
 
         End With
+        ' The NI method takes the same two choices (0 Exact, 1 Table).
+        cboNIMethod.Items.AddRange(New Object() {"Exact", "Table"})
 
         Cursor.Current = myCursor
         Exit Sub

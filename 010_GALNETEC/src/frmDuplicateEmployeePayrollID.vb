@@ -15,9 +15,9 @@ Public Class frmDuplicateEmployeePayrollID
             gobjGlobalData.PayrollIdSame = False
         End If
 
-        ' The form is hidden, not closed; the answer is passed back only through
-        ' gobjGlobalData.PayrollIdSame.
-        Me.Hide()
+        ' The answer is passed back only through gobjGlobalData.PayrollIdSame. The dialog ends by
+        ' its result: under Mono a hidden modal dialog leaves the main window disabled.
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
 
 CleanUp:
         Exit Sub

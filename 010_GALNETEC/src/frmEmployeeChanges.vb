@@ -24,6 +24,8 @@ Partial Friend Class frmEmployeeChanges
         Dim colEmployees As New CYRITO.clsEmployees
         Dim colLUPayFrequencys As New CYRITO.clsLUPayFrequencys
         Dim lngFKLUPayFrequency As Long
+        Dim colLUPayrollStatuss As New CYRITO.clsLUPayrollStatuss
+        Dim colLUNICodes As New CYRITO.clsLUNICodes
         Dim i As Integer
 
         On Error GoTo ErrHandler
@@ -54,6 +56,14 @@ Partial Friend Class frmEmployeeChanges
                 .FKCompany = gobjGlobalData.CurrentCompany.PKCompany
                 .FKLUPaymentMethod = gobjGlobalData.FKLUPaymentMethod
                 .FKBankAccount = gobjGlobalData.FKBankAccount
+                ' As the employee import starts one: in the company's (None) division, department and
+                ' location, active, on NI letter A, in the mode (payroll or calculator) of the user.
+                .QPayMode = gobjGlobalData.CurrentUser.QPayMode
+                gobjCYRITO.TorteTecSelectPrimaryKeyNone("Division", .FKCompany, .FKDivision)
+                gobjCYRITO.TorteTecSelectPrimaryKeyNone("Department", .FKCompany, .FKDepartment)
+                gobjCYRITO.TorteTecSelectPrimaryKeyNone("Location", .FKCompany, .FKLocation)
+                If SelectLUPayrollStatusRecords(colLUPayrollStatuss) Then IdentifyLUPayrollStatusRecord("Active", colLUPayrollStatuss, .FKLUPayrollStatus)
+                If SelectLUNICodeRecords(colLUNICodes) Then IdentifyLUNICodeRecord("A", colLUNICodes, .FKLUNICode)
             End With
             lngFKLUPayFrequency = PayFrequencyPK(gobjGlobalData.PayFrequency)
             chkCumulative.Checked = True

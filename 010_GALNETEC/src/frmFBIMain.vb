@@ -6,8 +6,8 @@ Option Explicit On
 ''' GovTalk document, its header data and the company, enables tmrRunSubmission and shows the form
 ''' hidden; the timer sends the document (to the test gateway on a developer machine), polls for the
 ''' answer at the interval the gateway asks (at once with NoDelay), moves the pending XML file to
-''' Sent, and closes the form. A failure moves it to Failed and is raised to the schedule screen or
-''' shown.
+''' Sent, stores the answer on the submission's RTI log, and closes the form. A failure moves it to
+''' Failed and is raised to the schedule screen or shown.
 ''' </summary>
 Partial Friend Class frmFBIMain
     Inherits System.Windows.Forms.Form
@@ -54,9 +54,11 @@ Partial Friend Class frmFBIMain
             End With
             If GovTalkResponse.Header.MessageDetails.Qualifier <> "response" Then Throw New ApplicationException("HMRC has not answered the submission yet.")
             RenameXMLFile(qgXMLFileType.qgXMLPending, qgXMLFileType.qgXMLSent, CompanyName_Renamed)
+            If PKTRILog > 0 Then StoreRTIStatus(PKTRILog, "S", objAcknowledgement.Header.MessageDetails.CorrelationID, "")
             lblStatus.Text = "Sent"
         Catch ex As Exception
             RenameXMLFile(qgXMLFileType.qgXMLPending, qgXMLFileType.qgXMLFailed, CompanyName_Renamed)
+            If PKTRILog > 0 Then StoreRTIStatus(PKTRILog, "F", "", ex.Message)
             If Not Schedule Then gobjMessage.DisplayExceptionError(ex)
         Finally
             Me.Close()

@@ -313,7 +313,7 @@ ErrLabel:
 		Dim lobjFormsColl As System.Windows.Forms.FormCollection = System.Windows.Forms.Application.OpenForms
 		' frmMdi must be open once a matching history record is found, because its combos are set
 		' below.
-		Dim lfrmMDI As frmMDI = DirectCast(lobjFormsColl.Item("frmMdi"), frmMDI)
+		Dim lfrmMDI As frmMDI = DirectCast(lobjFormsColl.Item("frmMDI"), frmMDI)
 
 		lobjPayHistorys = New CYRITO.clsPayHistorys
 

@@ -299,7 +299,7 @@ L0:
 		Dim objOldCursor As Cursor = System.Windows.Forms.Cursor.Current
 		System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
 		Dim colOpenForms As FormCollection = Application.OpenForms
-		Dim objMDI As frmMDI = CType(colOpenForms("frmMdi"), frmMDI)
+		Dim objMDI As frmMDI = CType(colOpenForms("frmMDI"), frmMDI)
 		With objMDI.cboCalcType
 			.Items.Clear()
 			If gobjGlobalData.CurrentCompany IsNot Nothing Then

@@ -2,13 +2,9 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' The portal settings.
+''' The portal settings of the version 1 menu: the same portal login and connection test as frmSettings.
 ''' </summary>
 Partial Friend Class frmPortalSettings
-    Inherits System.Windows.Forms.Form
-
-    Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
-        Me.Close()
-    End Sub
+    Inherits frmSettings
 
 End Class

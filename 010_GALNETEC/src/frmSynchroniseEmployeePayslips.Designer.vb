@@ -15,12 +15,24 @@ Partial Class frmSynchroniseEmployeePayslips
     Private components As System.ComponentModel.IContainer
     Public WithEvents lblEmployee As System.Windows.Forms.Label
     Public WithEvents txtEmployeeName As System.Windows.Forms.TextBox
+    Public WithEvents lblPayFrequency As System.Windows.Forms.Label
+    Public WithEvents cboPayFrequency As System.Windows.Forms.ComboBox
+    Public WithEvents lblPayPeriod As System.Windows.Forms.Label
+    Public WithEvents cboPayPeriod As System.Windows.Forms.ComboBox
+    Public WithEvents lstResults As System.Windows.Forms.ListBox
+    Public WithEvents cmdRun As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.lblEmployee = New System.Windows.Forms.Label()
         Me.txtEmployeeName = New System.Windows.Forms.TextBox()
+        Me.lblPayFrequency = New System.Windows.Forms.Label()
+        Me.cboPayFrequency = New System.Windows.Forms.ComboBox()
+        Me.lblPayPeriod = New System.Windows.Forms.Label()
+        Me.cboPayPeriod = New System.Windows.Forms.ComboBox()
+        Me.lstResults = New System.Windows.Forms.ListBox()
+        Me.cmdRun = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -29,29 +41,81 @@ Partial Class frmSynchroniseEmployeePayslips
         Me.lblEmployee.Location = New System.Drawing.Point(12, 15)
         Me.lblEmployee.Name = "lblEmployee"
         Me.lblEmployee.Size = New System.Drawing.Size(150, 17)
-        Me.lblEmployee.TabIndex = 0
         Me.lblEmployee.Text = "Employee"
         '
         'txtEmployeeName
         '
+        Me.txtEmployeeName.ReadOnly = True
         Me.txtEmployeeName.Location = New System.Drawing.Point(170, 12)
         Me.txtEmployeeName.Name = "txtEmployeeName"
         Me.txtEmployeeName.Size = New System.Drawing.Size(298, 21)
-        Me.txtEmployeeName.TabIndex = 1
+        Me.txtEmployeeName.TabIndex = 0
+        '
+        'lblPayFrequency
+        '
+        Me.lblPayFrequency.Location = New System.Drawing.Point(12, 45)
+        Me.lblPayFrequency.Name = "lblPayFrequency"
+        Me.lblPayFrequency.Size = New System.Drawing.Size(150, 17)
+        Me.lblPayFrequency.Text = "Pay Frequency"
+        '
+        'cboPayFrequency
+        '
+        Me.cboPayFrequency.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPayFrequency.Location = New System.Drawing.Point(170, 42)
+        Me.cboPayFrequency.Name = "cboPayFrequency"
+        Me.cboPayFrequency.Size = New System.Drawing.Size(200, 21)
+        Me.cboPayFrequency.TabIndex = 1
+        '
+        'lblPayPeriod
+        '
+        Me.lblPayPeriod.Location = New System.Drawing.Point(12, 75)
+        Me.lblPayPeriod.Name = "lblPayPeriod"
+        Me.lblPayPeriod.Size = New System.Drawing.Size(150, 17)
+        Me.lblPayPeriod.Text = "Pay Period"
+        '
+        'cboPayPeriod
+        '
+        Me.cboPayPeriod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPayPeriod.Location = New System.Drawing.Point(170, 72)
+        Me.cboPayPeriod.Name = "cboPayPeriod"
+        Me.cboPayPeriod.Size = New System.Drawing.Size(80, 21)
+        Me.cboPayPeriod.TabIndex = 2
+        '
+        'lstResults
+        '
+        Me.lstResults.HorizontalScrollbar = True
+        Me.lstResults.Location = New System.Drawing.Point(12, 102)
+        Me.lstResults.Name = "lstResults"
+        Me.lstResults.Size = New System.Drawing.Size(456, 160)
+        Me.lstResults.TabIndex = 3
+        '
+        'cmdRun
+        '
+        Me.cmdRun.Location = New System.Drawing.Point(282, 274)
+        Me.cmdRun.Name = "cmdRun"
+        Me.cmdRun.Size = New System.Drawing.Size(90, 27)
+        Me.cmdRun.TabIndex = 4
+        Me.cmdRun.Text = "&Synchronise"
         '
         'cmdClose
         '
-        Me.cmdClose.Location = New System.Drawing.Point(378, 45)
+        Me.cmdClose.Location = New System.Drawing.Point(378, 274)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 2
+        Me.cmdClose.TabIndex = 5
         Me.cmdClose.Text = "&Close"
         '
         'frmSynchroniseEmployeePayslips
         '
-        Me.ClientSize = New System.Drawing.Size(480, 84)
+        Me.ClientSize = New System.Drawing.Size(480, 313)
         Me.Controls.Add(Me.lblEmployee)
         Me.Controls.Add(Me.txtEmployeeName)
+        Me.Controls.Add(Me.lblPayFrequency)
+        Me.Controls.Add(Me.cboPayFrequency)
+        Me.Controls.Add(Me.lblPayPeriod)
+        Me.Controls.Add(Me.cboPayPeriod)
+        Me.Controls.Add(Me.lstResults)
+        Me.Controls.Add(Me.cmdRun)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

@@ -2,10 +2,40 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Synchronises payslips for several companies.
+''' Synchronises payslips for several companies (version 2): each company that synchronises with the
+''' portal uploads its payslips of the pay period not yet sent, as a job, and the web keys of the
+''' job's results are written back.
 ''' </summary>
 Partial Friend Class frmSynchroniseGlobalPayslips
     Inherits System.Windows.Forms.Form
+
+    Private ReadOnly mobjPayService As New CyteFen.Concrete.PayService(New CyteFen.Factory.BllFactory, New CyteFen.Concrete.TempSyncService())
+    Private menmPayFrequency As GalneRen.Payroll.Enums.PayFrequency
+
+    Private Sub frmSynchroniseGlobalPayslips_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Call PopulatePayFrequencies(cboPayFrequency)
+    End Sub
+
+    Private Sub cboPayFrequency_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboPayFrequency.SelectedIndexChanged
+        menmPayFrequency = PopulatePayPeriodsOfFrequency(cboPayFrequency, cboPayPeriod)
+    End Sub
+
+    Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
+        Dim dtCompany As New IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable
+
+        Call New VALRAVAN.clsCompany().GetCompanyRows(dtCompany)
+        Call RunPortalJob(Me, lstResults,
+            Sub(lsBLLMessage)
+                For Each drCompany In dtCompany.Where(Function(dr) dr.lngenmPortalSynchronisation = clsDataStructures.enmPortalSynchronisationType.UseCyteFen)
+                    Dim lsCompanyMessage As New List(Of VALRAVAN.clsBLLMessage)
+                    Dim objPayments = mobjPayService.BuildCompanyPayDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany, menmPayFrequency, CInt(cboPayPeriod.Text))
+                    If mobjPayService.ExecutePayslipSubmission(objPayments, New VALRAVAN.Classes.Selection.clsPortalSyncSelection(gobjGlobalData.CustomerId, CInt(gobjGlobalData.CurrentUser.PKUser), drCompany.strCompanyName, drCompany.lngPKCompany, drCompany.strID, New VALRAVAN.Classes.Selection.clsPayPeriod(CInt(cboPayPeriod.Text), menmPayFrequency)), lsCompanyMessage) Then
+                        Call CheckPortalJob(GalneRen.Portal.Enums.PortalTransactionType.CompanyPayslips, Sub(objJob) CyteFen.Concrete.PortalJobService.ProcessPayslipUploadJob(objJob, mobjPayService, lsCompanyMessage), lsCompanyMessage, lstResults, drCompany.lngPKCompany)
+                    End If
+                    Call ListBLLMessages(drCompany.strCompanyName, lsCompanyMessage, lstResults)
+                Next
+            End Sub)
+    End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click
         Me.Close()

@@ -51,9 +51,9 @@ Module modEnums
 
     Public Enum qgModificationActionEnum
         qgModificationActionSave = 0
-        qgModificationActionSaveNew = 1
+        qgModificationActionSaveNew = qgModificationActionSave
         qgModificationActionClose = 2
-        qgModificationActionCloseForm = 3
+        qgModificationActionCloseForm = qgModificationActionClose
         qgModificationActionUndo = 4
         qgModificationActionAddNew = 5
         qgModificationActionDelete = 6
@@ -249,6 +249,7 @@ Module modEnums
     Public Enum qgRTISubmissionTypeEnum
         EmployerPaySummeryWithBithDate = 0
         EndOfYearResubmission = 1
+        FullPaymentSubmission = 2
     End Enum
 
     Public Enum qgMainMenuItem

@@ -215,8 +215,12 @@ Module modGeneric
         Next
     End Sub
 
+    ''' <summary>
+    ''' An e-mail address of the form name@domain.tld; a blank one passes, as the imports that check
+    ''' it store an address only when one is given.
+    ''' </summary>
     Public Function ValidateEmailAddress(ByVal vstrEmailAddress As String) As Boolean
-        If vstrEmailAddress Is Nothing Then Return False
+        If vstrEmailAddress Is Nothing OrElse vstrEmailAddress.Trim() = "" Then Return True
         Return Regex.IsMatch(vstrEmailAddress.Trim(), "^[^@\s]+@[^@\s]+\.[^@\s]+$")
     End Function
 

@@ -34,4 +34,59 @@ Module modJobScreens
         Next
     End Sub
 
+    ''' <summary>Runs a screen's portal job under the wait cursor, then lists the messages it gave.</summary>
+    Public Sub RunPortalJob(ByVal frmScreen As Form, ByVal lstResults As ListBox, ByVal vRun As Action(Of List(Of clsBLLMessage)))
+        Dim lsBLLMessage As New List(Of clsBLLMessage)
+
+        Try
+            frmScreen.Cursor = Cursors.WaitCursor
+            lstResults.Items.Clear()
+            vRun(lsBLLMessage)
+            Call ListBLLMessages("", lsBLLMessage, lstResults)
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        Finally
+            frmScreen.Cursor = Cursors.Default
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Records a job that the portal gave the current company under its transaction type, as the
+    ''' payslip, P45 and P60 services record theirs, so that its status can be checked.
+    ''' </summary>
+    Public Function SavePortalJob(ByVal objJob As CyteFen.Models.Job, ByVal enmTransactionType As GalneRen.Portal.Enums.PortalTransactionType, ByVal intTaxWM As Integer, ByVal intPayFrequency As Integer, ByVal lsBLLMessage As List(Of clsBLLMessage)) As Boolean
+        Dim intPKPortalTransaction As Integer
+        Dim intPKPortalJob As Integer
+
+        If objJob Is Nothing Then Return False
+        Return New clsPortalTransaction().CreateNewTransactionInTalmevik("", enmTransactionType.ToString(), "", "", CInt(gobjGlobalData.CurrentUser.PKUser), CInt(gobjGlobalData.CurrentCompany.PKCompany), "", GalneRen.Portal.Enums.PortalSubmissionStatus.Submitted, intPKPortalTransaction, lsBLLMessage) AndAlso
+            New clsPortalJob().SaveRow(CyteFen.Concrete.PortalJobService.GetNewRowFromJob(objJob, intPKPortalTransaction, intTaxWM, intPayFrequency), intPKPortalJob, lsBLLMessage)
+    End Function
+
+    ''' <summary>
+    ''' Asks the portal for the latest job of the transaction type of the company (the current one unless
+    ''' given) and, once the portal has run it, hands it to vProcessJob, which records its results.
+    ''' </summary>
+    Public Sub CheckPortalJob(ByVal enmTransactionType As GalneRen.Portal.Enums.PortalTransactionType, ByVal vProcessJob As Action(Of CyteFen.Models.Job), ByVal lsBLLMessage As List(Of clsBLLMessage), ByVal lstResults As ListBox, Optional ByVal intPKCompany As Integer = 0)
+        Dim dtPortalTransaction As New IXVENOR.Datasets.Standard.dstPortalTransaction.tblPortalTransactionDataTable
+        Dim dtPortalJob As New IXVENOR.Datasets.Standard.dstPortalJob.tblPortalJobDataTable
+        Dim drPortalTransaction As IXVENOR.Datasets.Standard.dstPortalTransaction.tblPortalTransactionRow = Nothing
+        Dim objJob As CyteFen.Models.Job = Nothing
+
+        If New clsPortalTransaction().GetRowsByFKCompany(If(intPKCompany = 0, CInt(gobjGlobalData.CurrentCompany.PKCompany), intPKCompany), dtPortalTransaction) Then
+            drPortalTransaction = dtPortalTransaction.Where(Function(dr) dr.strURI = enmTransactionType.ToString()).OrderBy(Function(dr) dr.lngPKPortalTransaction).LastOrDefault()
+        End If
+        If drPortalTransaction IsNot Nothing AndAlso New clsPortalJob().GetRowsByFKPortalTransaction(drPortalTransaction.lngPKPortalTransaction, dtPortalJob) Then
+            objJob = CyteFen.Concrete.PortalJobService.GetJob(dtPortalJob(0).strJobId, CInt(gobjGlobalData.CurrentUser.PKUser), lsBLLMessage)
+        End If
+
+        If objJob Is Nothing Then
+            If lsBLLMessage.Count = 0 Then lstResults.Items.Add("The company has no portal job of this kind.")
+        ElseIf objJob.lngenmJobStatus = VALRAVAN.Classes.WebAPI.DTOs.Response.JobStatus.[New] Then
+            lstResults.Items.Add("The portal has not run the job yet: check its status again later.")
+        Else
+            vProcessJob(objJob)
+        End If
+    End Sub
+
 End Module

@@ -703,7 +703,7 @@ Partial Module modMain
             Dim objDBUpgradeProcess As New Process
 
             strAppPath = My.Application.Info.DirectoryPath
-            objDBUpgradeProcess = Process.Start(strAppPath & "\DatabaseUpgrade1819EXE.exe")
+            objDBUpgradeProcess = Process.Start(Path.Combine(strAppPath, "DatabaseUpgrade1819EXE.exe"))
 
             If Not objDBUpgradeProcess.Responding Then
               strMessage = "The Database Upgrade could not be run"
@@ -1280,8 +1280,9 @@ Partial Module modMain
 
           'Version Responder
           objVersionResponder = New Process()
+          ' Path.Combine, as for the upgrade: Mono gives a started program the folder of the path as written.
 
-          objVersionResponder = Process.Start(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe", strVersionResponseString)
+          objVersionResponder = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "VersionResponder1819.exe"), strVersionResponseString)
 
           If objVersionResponder.Responding = False Then
             System.Windows.Forms.Application.DoEvents()
@@ -1303,7 +1304,7 @@ Partial Module modMain
 
           objVersionResponderNewBulletin = New Process()
 
-          objVersionResponderNewBulletin = Process.Start(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe", strVersionResponseString)
+          objVersionResponderNewBulletin = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "VersionResponder1819.exe"), strVersionResponseString)
 
           If objVersionResponderNewBulletin.Responding = False Then
 
@@ -1373,7 +1374,7 @@ L4:
 
       If File.Exists(My.Application.Info.DirectoryPath & "\DatabaseUpgrade1819EXE.exe") Then
 
-        DBUpgradeProcess = Process.Start(My.Application.Info.DirectoryPath & "\DatabaseUpgrade1819EXE.exe")
+        DBUpgradeProcess = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "DatabaseUpgrade1819EXE.exe"))
 
         If DBUpgradeProcess.Responding = False Then
 

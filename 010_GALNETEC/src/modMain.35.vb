@@ -19,7 +19,7 @@ Partial Module modMain
       On Error GoTo SetNewCompanyVbErr
       With Application.OpenForms
          lfrmMain = CType(.Item("frmMain"), frmMain)
-         lfrmMDI = CType(.Item("frmMdi"), frmMDI)
+         lfrmMDI = CType(.Item("frmMDI"), frmMDI)
       End With
       With lfrmMain
          ' SelectedIndex is -1 when nothing is picked in the combo. vblnSetToCurrentCompany

@@ -26,5 +26,21 @@ namespace VALRAVAN
         {
             return new clsDatabaseEmailMessageValidate().ValidateDatabaseEmailMessage(vdrDatabaseEmailMessage, ref rlsBLLMessage) && new clsDALDatabaseEmailMessage().InsertRow(vdrDatabaseEmailMessage, ref rintPKRowJustInserted);
         }
+
+        /// <summary>
+        /// Fills the caller's table with all the database's rows.
+        /// </summary>
+        public bool GetDatabaseEmailMessageRows(ref dstDatabaseEmailMessage.tblDatabaseEmailMessageDataTable rdtDatabaseEmailMessage)
+        {
+            return new clsDALDatabaseEmailMessage().SelectRows(ref rdtDatabaseEmailMessage);
+        }
+
+        /// <summary>
+        /// Deletes the row with key vintPK.
+        /// </summary>
+        public bool DeleteDatabaseEmailMessageRow(int vintPK)
+        {
+            return new clsDALDatabaseEmailMessage().DeleteRow(vintPK);
+        }
     }
 }

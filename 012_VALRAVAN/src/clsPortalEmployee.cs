@@ -62,6 +62,21 @@ namespace VALRAVAN
         }
 
         /// <summary>
+        /// The version 2 result, which carries the employee's global id: the local employee is
+        /// found by it, as the company and its records are.
+        /// </summary>
+        public bool UpdateEmployeeWPK(VALRAVAN.Classes.WebAPI.DTOs.Response.SaveResultDto objResult, ref List<clsBLLMessage> lsBLLMessage)
+        {
+            clsEmployee objEmployee = new clsEmployee();
+            dstEmployee.tblEmployeeDataTable dtEmployee = new dstEmployee.tblEmployeeDataTable();
+
+            if (!objEmployee.GetEmployeeRowByGlobalId(objResult.strId, ref dtEmployee) || dtEmployee.Count == 0) return false;
+            dtEmployee[0].lngWPKEmployee = (int)objResult.lngWPK;
+            dtEmployee[0].lngenmPortalRowStatus = (int)PortalRowStatus.Sent;
+            return objEmployee.UpdateRow(dtEmployee[0], ref lsBLLMessage);
+        }
+
+        /// <summary>
         /// Copies each column of the portal row that the local table also holds, but the local key.
         /// </summary>
         public bool TransferPortalEmployeeValuesToEmployee(ref dstxPortalEmployee.vwPortalEmployeeRow rdrEmployeePortal, ref dstEmployee.tblEmployeeRow rdrEmployee)

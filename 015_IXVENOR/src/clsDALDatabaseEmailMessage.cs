@@ -104,5 +104,46 @@ namespace IXVENOR
             }
             return blnSuccessful;
         } //InsertRow()
+        //------------------------------------------------------------------------
+        // <summary>
+        // Runs spSelectAllDatabaseEmailMessage
+        // </summary>
+        //------------------------------------------------------------------------
+        public bool SelectRows(ref IXVENOR.Datasets.Standard.dstDatabaseEmailMessage.tblDatabaseEmailMessageDataTable rdtDatabaseEmailMessage)
+        {
+            bool blnSuccessful = true;
+            string strConnection = "";
+
+            clsConnection objConnection = new clsConnection();
+            blnSuccessful = objConnection.GetConnectionString(ref strConnection);
+
+            using (SqlConnection en = new SqlConnection(strConnection))
+            {
+                SqlCommand cmd = new SqlCommand("spSelectAllDatabaseEmailMessage", en);
+                cmd.CommandType = CommandType.StoredProcedure;
+                en.Open();
+                rdtDatabaseEmailMessage.Load(cmd.ExecuteReader());
+            }
+            return blnSuccessful && rdtDatabaseEmailMessage.Rows.Count > 0;
+        } //SelectRows()
+        //------------------------------------------------------------------------
+        // <summary>
+        // Runs spDelete1DatabaseEmailMessage
+        // </summary>
+        //------------------------------------------------------------------------
+        public bool DeleteRow(int vintPK)
+        {
+            string strConnection = "";
+
+            new clsConnection().GetConnectionString(ref strConnection);
+            using (SqlConnection en = new SqlConnection(strConnection))
+            {
+                SqlCommand cmd = new SqlCommand("spDelete1DatabaseEmailMessage", en);
+                cmd.CommandType = CommandType.StoredProcedure;
+                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                en.Open();
+                return cmd.ExecuteNonQuery() > 0;
+            }
+        } //DeleteRow()
     }
 }

@@ -551,7 +551,7 @@ ErrorHandler:
 
 		Const CSTBLNAME As String = "PensionFund"
 
-		gobjGlobalData.SourceAEGroups.Clear()
+		If gobjGlobalData.SourceAEGroups IsNot Nothing Then gobjGlobalData.SourceAEGroups.Clear()
 
 		Call SelectSourceAEGroupRecords(vlngSourcePKCompany, gobjGlobalData.SourceAEGroups)
 

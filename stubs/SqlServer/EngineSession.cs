@@ -52,7 +52,8 @@ namespace SqlServer
         readonly Dictionary<string, Cursor> cursors = new Dictionary<string, Cursor>(StringComparer.OrdinalIgnoreCase);
         readonly Dictionary<string, string> attached = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
         readonly HashSet<string> usedParams = new HashSet<string>();
-        bool nocount, fmtOnly, ddlInTransaction;
+        // browse: SET NO_BROWSETABLE ON, as SqlClient sends it for CommandBehavior.KeyInfo; only then do results carry their base tables and keys.
+        bool nocount, fmtOnly, browse, ddlInTransaction;
         object lastIdentity = DBNull.Value;
         long rowCount;
         int lastError, fetchStatus = -1, tranDepth;

@@ -111,6 +111,7 @@ namespace SqlServer
                 case PredicateSetStatement pss:
                     if ((pss.Options & SetOptions.NoCount) != 0) nocount = pss.IsOn;
                     if ((pss.Options & SetOptions.FmtOnly) != 0) fmtOnly = pss.IsOn;
+                    if ((pss.Options & SetOptions.NoBrowsetable) != 0) browse = pss.IsOn;
                     return;
                 case SetCommandStatement _: case SetIdentityInsertStatement _: case SetTransactionIsolationLevelStatement _: case SetRowCountStatement _: case WaitForStatement _: case SetOnOffStatement _:
                     return;
@@ -295,6 +296,7 @@ namespace SqlServer
                 if (info.Type == SqlType.Decimal && info.Precision == 0) info.Precision = 38;
                 return info;
             }).ToList();
+            if (!browse) cols.ForEach(c => { c.BaseTable = ""; c.Key = false; });
             sink.Columns(cols);
             foreach (var r in rows) sink.Row(r.Select((v, i) => Types.FromDb(v, cols[i])).ToArray());
             sink.Done(frame.InProc, nocount ? (long?)null : rows.Count, false);

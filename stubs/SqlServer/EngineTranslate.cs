@@ -952,6 +952,8 @@ namespace SqlServer
                     var right = TableRef(qj.SecondTableReference);
                     var kind = qj.QualifiedJoinType == QualifiedJoinType.LeftOuter ? " LEFT JOIN " : qj.QualifiedJoinType == QualifiedJoinType.Inner ? " INNER JOIN " : " LEFT JOIN ";
                     if (left == null) { conds.Add(Bool(qj.SearchCondition)); return right; }
+                    // SQLite's UPDATE … FROM cannot name the target in a join's ON: an inner join's condition goes to the WHERE.
+                    if (qj.QualifiedJoinType == QualifiedJoinType.Inner) { conds.Add(Bool(qj.SearchCondition)); return left + ", " + right; }
                     return left + kind + right + " ON " + Bool(qj.SearchCondition);
                 }
             }

@@ -4655,6 +4655,12 @@ GO
 INSERT INTO [dbo].[tblConfiguration] ([lngFKVariant], [strVersion], [lngEnumFeatureSet], [lngMinimumPasswordLength]) VALUES
     (1, '11.1', 0, 6)
 GO
+INSERT INTO [dbo].[tblReport] ([lngReportNumber], [strReportName], [blnAutomatedReport], [strReportFileName], [strQueryName], [strReportDescription]) VALUES
+    (2001, 'HMRC Remittance Report', 1, 'HMRCRemittance.rdlc', 'spxSelectReportHMRCRemittance', 'The tax, student loan and NI due to HMRC for the tax months chosen')
+GO
+INSERT INTO [dbo].[tblReport] ([lngReportNumber], [strReportName], [blnPayslipReport]) VALUES
+    (14, 'Payslip QC01', 1)
+GO
 INSERT INTO [dbo].[tblLUTaxYear] ([lngSortOrder], [blnModifiable], [strTaxYear]) VALUES
     (1, 0, '2018-2019')
 GO
@@ -4796,6 +4802,9 @@ INSERT INTO [dbo].[tblLUAEOIssuingBody] ([strAEOIssuingBody]) VALUES
 GO
 INSERT INTO [dbo].[tblTaxDistrict] ([strTaxDistrict], [strDescription]) VALUES
     ('', '')
+GO
+INSERT INTO [dbo].[tblBankAccount] ([blnBlank]) VALUES
+    (1)
 GO
 INSERT INTO [dbo].[tblPeriodWeek] ([lngFKLUTaxYear], [lngWeekNumber], [dtmWeekStartDate], [dtmWeekEndDate], [dtmPayDate]) VALUES
     (1, 1, '20180331', '20180406', '20180406'),

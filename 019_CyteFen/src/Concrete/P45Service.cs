@@ -75,7 +75,7 @@ namespace CyteFen.Concrete
         public bool ExecuteP45Submission(CustomerP45sDto objCustomerP45sDto,
             clsPortalSyncSelection objPortalSyncSelection, ref List<clsBLLMessage> lsBLLMessage)
         {
-            string strTransactionTypeReturns = PortalTransactionType.P45s.ToString();
+            string strTransactionTypeReturns = PortalTransactionType.CompanyP45s.ToString();
             var objclsPortalTransaction = new clsPortalTransaction();
             int lngPortalTransaction = 0;
 
@@ -150,7 +150,7 @@ namespace CyteFen.Concrete
             // wrongly report no pending job.
             if (enumPayFrequency == 0) throw new InvalidOperationException();
 
-            if (!objQtacClsPortalJob.GetRowsByCompanyAndEnumPayFrequencyAndTaxWM(PortalTransactionType.P45s,
+            if (!objQtacClsPortalJob.GetRowsByCompanyAndEnumPayFrequencyAndTaxWM(PortalTransactionType.CompanyP45s,
                 this._objPortalSyncSelection.lngPKCompany, this._objPortalSyncSelection.objPayPeriod.lngTaxWM,
                 (int) enumPayFrequency, 1,
                 ref objPortTblPortalJobTable)) return null;

@@ -70,7 +70,7 @@ namespace CyteFen.Concrete
         public bool ExecuteP60Submission(CustomerP60sDto objCustomerP60sDto,
             clsPortalSyncSelection objPortalSyncSelection, ref List<clsBLLMessage> lsBLLMessage)
         {
-            string strTransactionTypeReturns = PortalTransactionType.P60s.ToString();
+            string strTransactionTypeReturns = PortalTransactionType.CompanyP60s.ToString();
             var objclsPortalTransaction = new clsPortalTransaction();
             int lngPortalTransaction = 0;
 
@@ -134,7 +134,7 @@ namespace CyteFen.Concrete
             dstPortalJob.tblPortalJobDataTable objPortTblPortalJobTable =
                 new dstPortalJob.tblPortalJobDataTable();
             if (!objQtacClsPortalJob.GetRowsByCompanyAndEnumPayFrequencyAndTaxWM(
-                PortalTransactionType.P60s,
+                PortalTransactionType.CompanyP60s,
                 this._objPortalSyncSelection.lngPKCompany, 0, 0, 1,
                 ref objPortTblPortalJobTable)) return null;
             return objPortTblPortalJobTable;

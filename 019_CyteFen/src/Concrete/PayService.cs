@@ -134,7 +134,7 @@ namespace CyteFen.Concrete
             clsPortalSyncSelection objPortalSyncSelection, 
             ref List<clsBLLMessage> lsBLLMessage)
         {
-            string strTransactionType = PortalTransactionType.Payslip.ToString();
+            string strTransactionType = PortalTransactionType.CompanyPayslips.ToString();
             clsPortalTransaction objBllPortalTransaction = new clsPortalTransaction();
             int lngPKPortalTransaction = 0; 
             
@@ -227,7 +227,7 @@ namespace CyteFen.Concrete
             // The query is scoped to payslip jobs for the same company, tax week or month, and
             // frequency. Jobs for other periods therefore do not block this submission.
             if (!objBllPortalJob.GetRowsByCompanyAndEnumPayFrequencyAndTaxWM(
-                PortalTransactionType.Payslip,
+                PortalTransactionType.CompanyPayslips,
                 _objPortalSyncSelection.lngPKCompany,
                 _objPortalSyncSelection.objPayPeriod.lngTaxWM,
                 (int)enmPayFrequency ,

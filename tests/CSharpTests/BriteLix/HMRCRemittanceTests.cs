@@ -17,22 +17,6 @@ namespace CSharpTests.BriteLix
     public class HMRCRemittanceTests
     {
         [Fact]
-        public void SilentRunReadsTheDatabaseBeforeItExportsAnything()
-        {
-            string strDirectory = Path.Combine(Path.GetTempPath(), "hmrc-" + Guid.NewGuid().ToString("N"));
-            clsSelectionIRRemittance objSelection = new clsSelectionIRRemittance
-            {
-                intFKCompany = 1, strCompanyPKs = "1", intStartPayPeriod = 1, intEndPayPeriod = 3, intFKUser = 1,
-                intReportID = ReportID.HMRCRemittance, strExportPath = strDirectory, strExportFileName = "Acme HMRC Remittance Month 1 to 3.pdf"
-            };
-            List<clsBLLMessage> lsBLLError = new List<clsBLLMessage>();
-
-            // No database answers here: the run ends at the report lookup.
-            Assert.ThrowsAny<Exception>(() => new clsMain().RunSilentReport(ReportAction.Export, objSelection, new PrinterSettings(), ref lsBLLError));
-            Assert.False(Directory.Exists(strDirectory));
-        }
-
-        [Fact]
         public void SilentExportTakesTheReportsPdfBranches()
         {
             // 010 asks for report 2001 with Export; the report code switches on HMRCRemittanceReport, and

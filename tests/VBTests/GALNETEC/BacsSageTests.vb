@@ -3,9 +3,9 @@ Imports GALNETEC
 
 Namespace GALNETEC
 
-    ' The BACS file screen (the file's name and place, and the format and values its OK hands on) and
-    ' the Sage 50 journal export (the journal file of the chosen month), on the company and run that
-    ' the program holds; their data reads end at SQL Server's absence with the screens' own messages.
+    ' The BACS file screen: on the SQL Server stand-in's payroll database it shows the company's saved
+    ' file format and names the file for the run; its OK saves the format and narrative chosen on the
+    ' company and hands on the values of the run. (The Sage journal export is a job of ReportJobsTests.)
     Public Class BacsSageTests
         Implements IDisposable
 
@@ -30,36 +30,42 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
-        Public Sub BACSFile_IsNamedForTheRun_AndOKHandsOnTheChosenBanksValues()
-            Dim frm As New frmBACS With {.BacsMode = True}
+        Public Sub BACSFile_ShowsTheCompanysSavedFormat_AndOKSavesTheChosenBanksFormatAndNarrative()
             Dim strTomorrow As String = Today.AddDays(1).ToString("dd/MM/yyyy")
 
-            RunAnswering(Sub() frm.Show())
-            ' Company name without the characters a file name cannot hold, W for weekly, the period
-            ' in two digits and today's date; the company's saved format is then read from the database.
-            Assert.Equal(Global.GALNETEC.My.MyProject.Application.Info.DirectoryPath & "\Bacs\AB PayrollW03" & Today.ToString("ddMMyy") & ".txt", frm.lblDestination.Text)
-            Assert.Equal("AB PayrollW03" & Today.ToString("ddMMyy") & ".txt", gobjGlobalData.FileName)
-            Assert.Equal(1, mcolMessages.Count)
-            Assert.Contains("The connection cannot be used", mcolMessages(0))
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    Dim intPKCompany As Integer = CInt(Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection, lngFKLUBACSFileFormat) SELECT 'A/B Payroll', 1, lngPKLUBACSFileFormat " &
+                                                               "FROM tblLUBACSFileFormat WHERE strBACSFileFormat = 'HSBC'", "SELECT MAX(lngPKCompany) FROM tblCompany"))
+                    Dim colCompanys As New Global.CYRITO.clsCompanys
+                    Assert.True(gobjCYRITO.TorteTecSelectEntity("Company", intPKCompany, colCompanys))
+                    gobjGlobalData.CurrentCompany = colCompanys.Item(1)
+                    gObjReportValues = New clsReportValues With {.PayFrequency = "Weekly", .TaxPeriodStart = 3}
+                    Dim frm As New frmBACS With {.BacsMode = True}
 
-            ' Lloyds Commercial Online suggests tomorrow as the processing date.
-            RunAnswering(Sub() frm.radLloydsCOL.Checked = True)
-            Assert.Equal(strTomorrow, frm.mecProcessing.Text)
-            frm.txtReference.Text = "PAYW03"
-            frm.txtRemitters.Text = "ACME WAGES"
-            mcolMessages.Clear()
-            RunAnswering(Sub() frm.cmdOK.PerformClick())
+                    RunAnswering(Sub() frm.Show())
+                    Assert.True(frm.optBACSHSBC.Checked)
+                    ' Company name without the characters a file name cannot hold, W for weekly, the period
+                    ' in two digits and today's date.
+                    Assert.Equal(Global.GALNETEC.My.MyProject.Application.Info.DirectoryPath & "\Bacs\AB PayrollW03" & Today.ToString("ddMMyy") & ".txt", frm.lblDestination.Text)
 
-            Assert.Equal(strTomorrow, gObjReportValues.ProcessingDate)
-            Assert.Equal("PAYW03", gObjReportValues.Reference)
-            Assert.Equal("ACME WAGES", gobjGlobalData.CurrentCompany.RemittersNarrative)
-            ' The company's save finds no database (after the business layer's retries); the
-            ' format is handed on, and its lookup in the format list ends at the database's absence
-            ' with the error, the screen staying open.
-            Assert.Equal(25, gobjGlobalData.BACSFormat)
-            Assert.Equal(1, mcolMessages.Count)
-            Assert.Contains("The connection cannot be used", mcolMessages(0))
-            Assert.True(frm.Visible)
+                    ' Lloyds Commercial Online suggests tomorrow as the processing date.
+                    RunAnswering(Sub() frm.radLloydsCOL.Checked = True)
+                    Assert.Equal(strTomorrow, frm.mecProcessing.Text)
+                    frm.txtReference.Text = "PAYW03"
+                    frm.txtRemitters.Text = "ACME WAGES"
+                    RunAnswering(Sub() frm.cmdOK.PerformClick())
+
+                    Assert.Empty(mcolMessages)
+                    Assert.Equal(strTomorrow, gObjReportValues.ProcessingDate)
+                    Assert.Equal("PAYW03", gObjReportValues.Reference)
+                    Assert.Equal(25, gobjGlobalData.BACSFormat)
+                    Assert.False(frm.Visible)
+                    Assert.Equal("ACME WAGES", CStr(Execute("SELECT strRemittersNarrative FROM tblCompany WHERE lngPKCompany = " & intPKCompany)))
+                    Assert.Equal("New Lloyds Commercial Banking", CStr(Execute("SELECT strBACSFileFormat FROM tblLUBACSFileFormat INNER JOIN tblCompany " &
+                                                                               "ON lngPKLUBACSFileFormat = lngFKLUBACSFileFormat WHERE lngPKCompany = " & intPKCompany)))
+                End Sub)
         End Sub
 
         <Fact>
@@ -82,52 +88,6 @@ Namespace GALNETEC
                           "You must enter a date more than 2 days into the future."}, mcolMessages)
             ' A refused date is not handed on.
             Assert.True(String.IsNullOrEmpty(gObjReportValues.ProcessingDate))
-        End Sub
-
-        <Fact>
-        Public Sub SageJournal_IsWrittenToTheConfiguredFolder_ForTheChosenMonthsCompanyTotals()
-            Dim strFolder As String = Path.Combine(Path.GetTempPath(), "sagejournal")
-            Dim frm As New frmSageJournalExport
-
-            gobjGlobalData.CurrentCompany.CompanyName = "Acme Ltd"
-            gobjGlobalData.CurrentConfiguration.SageJournalPath = strFolder
-            ' Built as the menu item builds it; its first read, the company's pay frequency, ends at
-            ' the database's absence, after the twelve months are listed.
-            RunAnswering(Sub()
-                             Try
-                                 frm.Show()
-                             Catch ex As Exception
-                                 mcolMessages.Add(ex.Message)
-                             End Try
-                         End Sub)
-            Assert.Equal(12, frm.cboPayPeriod.Items.Count)
-            RunAnswering(Sub() frm.cboPayPeriod.SelectedIndex = 2)
-            Assert.Equal(strFolder & "\" & "7 Acme Ltd 3.csv", frm.lblDestination.Text)
-
-            ' A journal date that is no date stops the export before anything is read or written.
-            frm.mecJournalDate.Text = "31/13/2018"
-            mcolMessages.Clear()
-            RunAnswering(Sub() frm.cmdExport.PerformClick())
-            Assert.Equal({"Journal date is not a valid date."}, mcolMessages)
-            Assert.False(Directory.Exists(strFolder))
-
-            ' What the export runs after its P32 check: the journal file is created and the month's
-            ' company totals are asked for.
-            Try
-                RunAnswering(Sub() frm.CreateSageJournal())
-                Assert.True(File.Exists(Path.Combine(strFolder, "7 Acme Ltd 3.csv")))
-                Assert.Equal(29, gObjReportValues.ReportId)
-                Assert.Equal(7, gObjReportValues.CompanyId)
-                Assert.Equal("Monthly", gObjReportValues.PayFrequency)
-                Assert.Equal(3, gObjReportValues.TaxPeriodStart)
-                Assert.Equal(3, gObjReportValues.TaxPeriodEnd)
-                Assert.True(gObjReportValues.SageJournal)
-                Assert.Equal("02,18,03,06", gObjReportValues.SelectionCode)
-                Assert.Equal(2, mcolMessages.Count)
-                Assert.Contains("The connection cannot be used", mcolMessages(1))
-            Finally
-                If Directory.Exists(strFolder) Then Directory.Delete(strFolder, True)
-            End Try
         End Sub
 
     End Class

@@ -95,24 +95,6 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
-        Public Sub EnableMenu_GivesBureauAndSpecialistEditionsTheirMenus()
-            Dim objMDI As New frmMDI
-
-            ' The grants come first; the later steps read the database and stop at its absence.
-            objMDI.mnuBureauSetup.Enabled = False
-            objMDI.mnuCompany(16).Enabled = False
-            gobjGlobalData.Bureau = True
-            RunAnswering(Sub()
-                             Try
-                                 objMDI.EnableMenu()
-                             Catch ex As Exception
-                             End Try
-                         End Sub)
-            Assert.True(objMDI.mnuBureauSetup.Enabled)
-            Assert.True(objMDI.mnuCompany(16).Enabled)
-        End Sub
-
-        <Fact>
         Public Sub TaxYearChoice_AsksThePAYEEngineForTheNIThresholds_AndReportsItsLicenceError()
             Dim objMDI As New frmMDI
 

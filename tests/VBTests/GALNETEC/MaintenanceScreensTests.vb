@@ -31,26 +31,6 @@ Namespace GALNETEC
             DisposeOpenForms()
         End Sub
 
-        ' Runs vClick on the payroll database and, once its screen of type T is open, vWork on it.
-        Private Sub OnScreen(Of T As Form)(ByVal vClick As Action, ByVal vWork As Action(Of T))
-            Dim objTimer As New Timer With {.Interval = 100}
-            AddHandler objTimer.Tick,
-                Sub()
-                    Dim frmScreen As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                    If frmScreen IsNot Nothing Then
-                        objTimer.Stop()
-                        vWork(frmScreen)
-                        frmScreen.Close()
-                    End If
-                End Sub
-            UsingPayrollDatabase(
-                Sub()
-                    Assert.True(ConnectToDatabase())
-                    objTimer.Start()
-                    Answering.RunAnswering(vClick, mcolMessages)
-                    objTimer.Stop()
-                End Sub)
-        End Sub
 
         <Fact>
         Public Sub AdminBankMaintenance_AddsASortCode_FindsItAsItIsTyped_AndRenamesTheBank()
@@ -67,7 +47,7 @@ Namespace GALNETEC
                     frmScreen.txtBankName.Text = "HSBC"
                     frmScreen.cmdSave.PerformClick()
                     colShown.Add(frmScreen.lblBankName.Text)
-                End Sub)
+                End Sub, mcolMessages)
             ' The new code is found again in the list, and its name and branch show beside it.
             Assert.Equal({"40-11-22", "Midland", "Bristol", "HSBC"}, colShown)
             UsingPayrollDatabase(Sub() Assert.Equal("HSBC", CStr(Execute("SELECT strBankName FROM tblLUBank WHERE strBankSortCode = '40-11-22'"))))
@@ -105,7 +85,7 @@ Namespace GALNETEC
                     frmScreen.txtDescription.Text = "Summer holiday"
                     frmScreen.cmdSave.PerformClick()
                     colPIW.Add(frmScreen.lvwAbsences.Items(0).Text)
-                End Sub)
+                End Sub, mcolMessages)
             Assert.Equal({"AuthorisedHoliday"}, colPIW)
             ' A sickness starting four weeks after the earlier one's PIW began continues that PIW.
             OnScreen(Of frmAbsenceRecording)(Sub() objMDI.AbsenceMaintenance(),
@@ -114,7 +94,7 @@ Namespace GALNETEC
                     frmScreen.dtpSickEnd.Value = #6/8/2018#
                     frmScreen.cmdCalculatePIW.PerformClick()
                     colPIW = frmScreen.lstPIW.Items.Cast(Of String)().ToList()
-                End Sub)
+                End Sub, mcolMessages)
             Assert.Equal("Period of incapacity: 07/05/2018 to 08/06/2018 (linked to an earlier period)", colPIW(0))
             UsingPayrollDatabase(Sub() Assert.Equal(9, CInt(Execute("SELECT lngenmAbsenceType FROM tblEmployeeAbsence WHERE lngFKEmployee = " & intPKEmployee & " AND strAbsenceDescription = 'Summer holiday'"))))
             objMDI.Dispose()
@@ -133,7 +113,7 @@ Namespace GALNETEC
                     frmScreen.txtSection.Text = "North"
                     frmScreen.txtDescription.Text = "Northern clients"
                     frmScreen.cmdSave.PerformClick()
-                End Sub)
+                End Sub, mcolMessages)
             Assert.Contains("The section (None) cannot be changed.", mcolMessages)
             UsingPayrollDatabase(Sub() Assert.Equal("Northern clients", CStr(Execute("SELECT strDescription FROM tblSection WHERE strSection = 'North'"))))
             objMDI.Dispose()
@@ -150,7 +130,7 @@ Namespace GALNETEC
                     frmScreen.cboPrinter.SelectedItem = "Office Laser"
                     frmScreen.cboDuplex.SelectedItem = "Vertical"
                     frmScreen.cmdOK.PerformClick()
-                End Sub)
+                End Sub, mcolMessages)
             Assert.Equal("Office Laser", gobjGlobalData.CrystalPrinter)
             Assert.Equal("2", gobjGlobalData.Duplex)
             objMDI.Dispose()
@@ -164,7 +144,7 @@ Namespace GALNETEC
             objMDI.cboTaxYear.Items.Add("2018-2019")
             objMDI.cboTaxYear.SelectedIndex = 0
             OnScreen(Of frmTaxPeriods)(Sub() objMDI.mnuHelp_Click(objMDI.mnuHelp(1), EventArgs.Empty),
-                Sub(frmScreen) colPeriods = frmScreen.lvwPeriods.Items.Cast(Of ListViewItem)().Select(Function(o) String.Join(" ", o.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(p) p.Text))).ToList())
+                Sub(frmScreen) colPeriods = frmScreen.lvwPeriods.Items.Cast(Of ListViewItem)().Select(Function(o) String.Join(" ", o.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(p) p.Text))).ToList(), mcolMessages)
             Assert.Equal("Week 1 06/04/2018 12/04/2018 06/04/2018", colPeriods(0))
             Assert.Equal("Week 53 05/04/2019 05/04/2019 05/04/2019", colPeriods(52))
             Assert.Equal("Month 12 06/03/2019 05/04/2019 ", colPeriods(64))
@@ -186,7 +166,7 @@ Namespace GALNETEC
                     frmScreen.lstBatches.SelectedIndex = 0
                     colInput = frmScreen.lvwBatchInput.Items.Cast(Of ListViewItem)().Select(Function(o) o.SubItems(3).Text).ToList()
                     frmScreen.cmdOK.PerformClick()
-                End Sub)
+                End Sub, mcolMessages)
             Assert.Equal({"120.00"}, colInput)
             Assert.Equal(5, gobjGlobalData.BatchCode)
             objMDI.Dispose()

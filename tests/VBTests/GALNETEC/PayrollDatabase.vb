@@ -72,10 +72,37 @@ Namespace GALNETEC
                         End Sub, New List(Of String))
                 End Using
             End Using
-            ' A new user's first start of the program on it, which begins the trial.
+            ' A new user's first start of the program on it, which begins the trial; the version check that it would start
+            ' against the version service is put off (VersionResponderTests start one with the service running).
+            Using cnn As New SqlConnection("Data Source=localhost," & strLine.Substring(18) & ";Initial Catalog=PAYROLL1819;User ID=sa;Password=x;Pooling=false")
+                cnn.Open()
+                Call New SqlCommand("UPDATE tblConfiguration SET dtmVersionReminder = '2099-12-31'", cnn).ExecuteNonQuery()
+            End Using
             UsingPort(CInt(strLine.Substring(18)), AddressOf StartAsANewUser)
             Return CInt(strLine.Substring(18))
         End Function
+
+        ' Runs vClick on the payroll database and, once its screen of type T is shown, vWork on it; the messages
+        ' shown on the way are kept in rcolMessages.
+        Friend Sub OnScreen(Of T As Windows.Forms.Form)(ByVal vClick As Action, ByVal vWork As Action(Of T), ByVal rcolMessages As List(Of String))
+            Dim objTimer As New Windows.Forms.Timer With {.Interval = 100}
+            AddHandler objTimer.Tick,
+                Sub()
+                    Dim frmScreen As T = Windows.Forms.Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                    If frmScreen IsNot Nothing AndAlso frmScreen.Visible Then
+                        objTimer.Stop()
+                        vWork(frmScreen)
+                        frmScreen.Close()
+                    End If
+                End Sub
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(Global.GALNETEC.ConnectToDatabase())
+                    objTimer.Start()
+                    Answering.RunAnswering(vClick, rcolMessages)
+                    objTimer.Stop()
+                End Sub)
+        End Sub
 
     End Module
 

@@ -106,6 +106,30 @@ Namespace VersionResponder
             Assert.Equal("", Requests())
         End Sub
 
+        ' Ends the processes of the program that the payroll program started (the bulletin check waits for its user).
+        Private Shared Sub EndStarted(ByVal vstrProgram As String)
+            For Each strProcess As String In Directory.GetDirectories("/proc")
+                Try
+                    If File.ReadAllText(strProcess & "/cmdline").Contains(vstrProgram) Then Process.GetProcessById(CInt(Path.GetFileName(strProcess))).Kill()
+                Catch ex As Exception
+                End Try
+            Next
+        End Sub
+
+        ' The payroll program's start, with its version reminder due, starts the check and the bulletin from its own folder.
+        <Fact>
+        Public Sub PayrollProgramsStart_StartsTheVersionCheckAndTheBulletin()
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("UPDATE tblConfiguration SET dtmVersionReminder = '2018-04-06' WHERE lngPKConfiguration = 1")
+
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    Global.VBTests.GALNETEC.ProgramStart.StartAsANewUser()
+                    Assert.True(WaitForRequest("FilenameAndWriteToDB 1819 NoRegN " & Environment.MachineName))
+                    Assert.True(WaitForRequest("BulletinSubject 1819"))
+                    EndStarted(Path.Combine(mstrProgramFolder, "VersionResponder1819.exe"))
+                End Sub)
+        End Sub
+
         ' No, once the update is downloaded, postpones it: a child process (the step ends the program) clicks it on
         ' the program's window, pointed at the payroll database; the configuration row is then read as 010's start reads it.
         <Fact>

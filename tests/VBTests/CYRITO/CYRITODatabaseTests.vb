@@ -1,0 +1,44 @@
+Imports System.Data.SqlClient
+Imports CYRITO
+Imports VBTests.GALNETEC
+
+Namespace CYRITO
+
+    ' The business layer (006) over its data-access object (008) and the ADODB stand-in, on the payroll
+    ' database of the SQL Server stand-in (PayrollDatabase.vb), connected as the payroll program connects it.
+    Public Class CYRITODatabaseTests
+        Implements IDisposable
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            ' PayrollDatabase's first start of the program leaves its forms; Mono's finalizer cannot dispose them.
+            DisposeOpenForms()
+        End Sub
+
+        <Fact>
+        Public Sub ACompanyInsertedAndUpdatedThroughTheLayersIsReadBack()
+            Dim objBL As New clsQTACBL
+            Dim objCompany As New clsCompany
+            Dim lngPKCompany As Long
+            Dim colCompanys As New clsCompanys
+
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+
+            objCompany.CompanyName = "Layers Ltd"
+            objCompany.TaxRef = "123/L456"
+            Assert.True(objBL.TorteTecInsertEntity("Company", objCompany, lngPKCompany))
+            Assert.True(lngPKCompany > 0)
+            objCompany.PKCompany = lngPKCompany
+            objCompany.CompanyName = "Layers Group Ltd"
+            Assert.True(objBL.TorteTecUpdateEntity("Company", objCompany))
+
+            Assert.True(objBL.TorteTecSelectEntity("Company", CInt(lngPKCompany), colCompanys))
+            Assert.Equal(1, colCompanys.Count)
+            Assert.Equal("Layers Group Ltd", colCompanys(1).CompanyName)
+            Assert.Equal("123/L456", colCompanys(1).TaxRef)
+            Assert.Equal("Layers Group Ltd", Execute("SELECT strCompanyName FROM tblCompany WHERE lngPKCompany = " & lngPKCompany))
+        End Sub
+
+    End Class
+
+End Namespace

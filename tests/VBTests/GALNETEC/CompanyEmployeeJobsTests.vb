@@ -1,0 +1,258 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports GALNETEC
+
+Namespace GALNETEC
+
+    ' The Company and employee jobs, run from the program's start (Sub Main) on the payroll database of
+    ' the SQL Server stand-in (PayrollDatabase.vb), in the trial that the first start set up: once the
+    ' main window is open, the job's menu item or button is clicked, and each dialog it opens is filled
+    ' in and confirmed as the user does it.
+    Public Class CompanyEmployeeJobsTests
+        Implements IDisposable
+
+        Private ReadOnly mcolMessages As New List(Of String)
+        Private ReadOnly mcolDialogs As New Queue(Of KeyValuePair(Of Type, Action(Of Form)))
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            DisposeOpenForms()
+        End Sub
+
+        ' vWork on the dialog of type T when it shows, in the order the dialogs are expected.
+        Private Sub OnDialog(Of T As Form)(ByVal vWork As Action(Of T))
+            mcolDialogs.Enqueue(New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(objForm) vWork(DirectCast(objForm, T))))
+        End Sub
+
+        ' Starts the program and, once its main window is open, runs vWork on it and its pay screen;
+        ' message boxes are answered vAnswer (closed where None), the program's closing Tidyup, which
+        ' ends the process, is left out.
+        Private Sub RunProgram(ByVal vWork As Action(Of frmMDI, frmMain), Optional ByVal vAnswer As DialogResult = DialogResult.None)
+            FirstStart()
+            mcolMessages.Clear()
+            UsingPayrollDatabase(
+                Sub()
+                    Dim objTimer As New Timer With {.Interval = 100}
+                    AddHandler objTimer.Tick,
+                        Sub()
+                            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                If TypeOf objForm Is frmStartup OrElse TypeOf objForm Is frmOrderMessage Then
+                                    objForm.Close()
+                                ElseIf TypeOf objForm Is frmMDI AndAlso objForm.Visible AndAlso objForm.Tag Is Nothing AndAlso
+                                       Application.OpenForms.Cast(Of Form)().All(Function(objOpen) objOpen Is objForm OrElse objOpen.MdiParent Is objForm OrElse Not objOpen.Visible) Then
+                                    objForm.Tag = "started"
+                                    Try
+                                        mcolMessages.Clear()
+                                        vWork(DirectCast(objForm, frmMDI), DirectCast(Application.OpenForms("frmMain"), frmMain))
+                                    Finally
+                                        RemoveHandler objForm.FormClosing, DirectCast([Delegate].CreateDelegate(GetType(FormClosingEventHandler), objForm, "frmMDI_FormClosing"), FormClosingEventHandler)
+                                        Application.ExitThread()
+                                    End Try
+                                End If
+                            Next
+                        End Sub
+                    ' A timer of its own for the dialogs, as a timer does not tick again while its handler runs.
+                    Dim objDialogTimer As New Timer With {.Interval = 100}
+                    AddHandler objDialogTimer.Tick,
+                        Sub()
+                            Dim objDialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) mcolDialogs.Count > 0 AndAlso o.Visible AndAlso mcolDialogs.Peek().Key.IsInstanceOfType(o))
+                            If objDialog IsNot Nothing Then mcolDialogs.Dequeue().Value.Invoke(objDialog)
+                        End Sub
+                    objTimer.Start()
+                    objDialogTimer.Start()
+                    Answering.RunAnswering(AddressOf modMain.Main, mcolMessages, vAnswer)
+                    objTimer.Stop()
+                    objDialogTimer.Stop()
+                End Sub)
+            Assert.Empty(mcolDialogs)
+        End Sub
+
+        ' A company named vstrName (with client number vstrClient), added through Company Maintenance's
+        ' New; the pay screen then shows it in payroll mode.
+        Private Sub AddCompany(ByVal vobjMDI As frmMDI, ByVal vstrName As String, ByVal vstrClient As String)
+            OnDialog(Of frmCompany)(
+                Sub(frm)
+                    frm.cmdNew.PerformClick()
+                    frm.txtCompanyName.Text = vstrName
+                    frm.txtClientNumber.Text = vstrClient
+                    frm.txtAddress1.Text = "1 High Street"
+                    frm.txtPostcode.Text = "AB1 2CD"
+                    frm.txtTaxRef.Text = "123/AB456"
+                    frm.cmdOK.PerformClick()
+                End Sub)
+            vobjMDI.mnuCompany_Click(vobjMDI.mnuCompany(1), EventArgs.Empty)
+            vobjMDI.optQPay.PerformClick()
+        End Sub
+
+        ' An employee added with the pay screen's New Employee button.
+        Private Sub AddEmployee(ByVal vobjMain As frmMain, ByVal vstrStaffNo As String, ByVal vstrSurname As String)
+            OnDialog(Of frmEmployeeChanges)(
+                Sub(frm)
+                    frm.txtStaffNo.Text = vstrStaffNo
+                    frm.txtSurname.Text = vstrSurname
+                    frm.txtForenames.Text = "Ann"
+                    frm.txtNINumber.Text = "AB123456C"
+                    frm.mecDOB.Text = "01/02/1980"
+                    frm.mecJoinDate.Text = "01/04/2018"
+                    frm.txtTaxCode.Text = "1185L"
+                    frm.cmdOK.PerformClick()
+                End Sub)
+            vobjMain.cmdNewEmployee.PerformClick()
+        End Sub
+
+        ' Selects the employee's node in the pay screen's tree as the user clicks it.
+        Private Sub ClickEmployee(ByVal vobjMain As frmMain, ByVal vstrSurname As String)
+            Dim objNode As TreeNode = vobjMain.tvwCompany.Nodes(0).Nodes.Cast(Of TreeNode)().First(Function(o) o.Text.Contains(" " & vstrSurname & ","))
+
+            vobjMain.tvwCompany.SelectedNode = objNode
+            GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vobjMain.tvwCompany, {New TreeNodeMouseClickEventArgs(objNode, MouseButtons.Left, 1, 0, 0)})
+        End Sub
+
+        Private Function Employees(ByVal vobjMain As frmMain) As List(Of String)
+            Return vobjMain.tvwCompany.Nodes(0).Nodes.Cast(Of TreeNode)().Select(Function(o) o.Text).ToList()
+        End Function
+
+        <Fact>
+        Public Sub CompanyMaintenance_AddsACompanyWithTheRowsANewCompanyNeeds_AndRenamesIt()
+            Dim colShown As New List(Of String)
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Acme Widgets Ltd", "ACME01")
+                    colShown.Add(objMain.tvwCompany.Nodes(0).Text)
+                    OnDialog(Of frmCompany)(
+                        Sub(frm)
+                            colShown.Add(frm.txtCompanyName.Text)
+                            frm.txtCompanyName.Text = "Acme Widgets (UK) Ltd"
+                            frm.cmdOK.PerformClick()
+                        End Sub)
+                    objMDI.mnuCompany_Click(objMDI.mnuCompany(1), EventArgs.Empty)
+                    colShown.Add(objMain.tvwCompany.Nodes(0).Text)
+                End Sub)
+            Assert.Equal({"Acme Widgets Ltd", "Acme Widgets Ltd", "Acme Widgets (UK) Ltd"}, colShown)
+            Assert.Empty(mcolMessages)
+            ' The user sees it, its calendars are made and its (None) division, department and location are there.
+            Assert.Equal("ACME01 1 1 12 1 1 1", CStr(Execute("SELECT strClientNumber + ' ' + CAST(blnCompanyView AS varchar(9)) + ' ' + CAST(blnEmployeeEdit AS varchar(9)) + ' ' + " &
+                                                          "CAST((SELECT COUNT(*) FROM tblCompanyMonth WHERE lngFKCompany = lngPKCompany) AS varchar(9)) + ' ' + " &
+                                                          "CAST((SELECT COUNT(*) FROM tblDivision WHERE lngFKCompany = lngPKCompany AND strDivisionName = '(None)') AS varchar(9)) + ' ' + " &
+                                                          "CAST((SELECT COUNT(*) FROM tblDepartment WHERE lngFKCompany = lngPKCompany AND strDepartmentName = '(None)') AS varchar(9)) + ' ' + " &
+                                                          "CAST((SELECT COUNT(*) FROM tblLocation WHERE lngFKCompany = lngPKCompany AND strLocationName = '(None)') AS varchar(9)) " &
+                                                          "FROM tblCompany INNER JOIN tblUserCompany ON lngFKCompany = lngPKCompany WHERE strCompanyName = 'Acme Widgets (UK) Ltd' AND lngFKUser = 1")))
+        End Sub
+
+        <Fact>
+        Public Sub DivisionsDepartmentsLocations_AddsEach_AndRenamesADivisionUnderTheCompanysLock()
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Divisions Ltd", "DIV01")
+                    OnDialog(Of frmDivDepLoc)(
+                        Sub(frm)
+                            For Each objAdd In {New With {.Tab = 0, .Text = frm.txtDivisionDescription, .Name = "North"},
+                                                New With {.Tab = 1, .Text = frm.txtDepartmentDescription, .Name = "Sales"},
+                                                New With {.Tab = 2, .Text = frm.txtLocationDescription, .Name = "Leeds"}}
+                                frm.tabDivDepLocGL.SelectedIndex = objAdd.Tab
+                                frm.cmdAddNew.PerformClick()
+                                objAdd.Text.Text = objAdd.Name
+                                frm.cmdSave.PerformClick()
+                            Next
+                            ' A change to an existing division first locks the company for the user.
+                            frm.tabDivDepLocGL.SelectedIndex = 0
+                            frm.lstDivision.SelectedIndex = frm.lstDivision.FindStringExact("North")
+                            frm.txtDivisionDescription.Text = "Northern"
+                            frm.cmdSave.PerformClick()
+                            frm.cmdClose.PerformClick()
+                        End Sub)
+                    objMDI.mnuCompany_Click(objMDI.mnuCompany(3), EventArgs.Empty)
+                End Sub)
+            Assert.Empty(mcolMessages)
+            Assert.Equal("Northern Sales Leeds 0", CStr(Execute("SELECT (SELECT strDivisionName FROM tblDivision WHERE lngFKCompany = lngPKCompany AND blnModifiable = 1) + ' ' + " &
+                                                                "(SELECT strDepartmentName FROM tblDepartment WHERE lngFKCompany = lngPKCompany AND blnModifiable = 1) + ' ' + " &
+                                                                "(SELECT strLocationName FROM tblLocation WHERE lngFKCompany = lngPKCompany AND blnModifiable = 1) + ' ' + " &
+                                                                "CAST(blnLocked AS varchar(9)) FROM tblCompany WHERE strCompanyName = 'Divisions Ltd'")))
+        End Sub
+
+        <Fact>
+        Public Sub NewEmployee_IsSavedInTheCompanysNoneRows_TheTrialTakesASixth_AndAFiveEmployeeLicenceRefusesIt()
+            Dim colShown As New List(Of String)
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Staff Ltd", "STAFF1")
+                    For intEmployee As Integer = 1 To 6
+                        AddEmployee(objMain, "S" & intEmployee, "Worker" & intEmployee)
+                    Next
+                    colShown.AddRange(Employees(objMain))
+                    ' A registered licence for 5 employees (not the trial) is checked against the count.
+                    gobjGlobalData.DemoMode = False
+                    objMain.cmdNewEmployee.PerformClick()
+                    colShown.AddRange(mcolMessages)
+                End Sub)
+            ' The trial (DemoMode) is let through by the check (frmMain.43.vb), which holds for a licence.
+            Assert.Equal(7, colShown.Count)
+            Assert.Equal("(M00) Worker6, A. (S6)", colShown(5))
+            Assert.Equal("The maximum number of employees has been reached for the current license.", colShown(6))
+            Assert.Equal("6 6 1", CStr(Execute("SELECT CAST(COUNT(*) AS varchar(9)) + ' ' + CAST(SUM(blnQPayMode) AS varchar(9)) + ' ' + CAST(COUNT(DISTINCT lngFKDivision) AS varchar(9)) " &
+                                               "FROM tblEmployee INNER JOIN tblCompany ON lngFKCompany = lngPKCompany WHERE strCompanyName = 'Staff Ltd'")))
+        End Sub
+
+        <Fact>
+        Public Sub DuplicateEmployee_KeepsThePayrollIDWhenAsked_AndDeleteRemovesTheCopy()
+            Dim colShown As New List(Of String)
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Copy Ltd", "COPY1")
+                    AddEmployee(objMain, "C1", "Brown")
+                    ClickEmployee(objMain, "Brown")
+                    OnDialog(Of frmDuplicateEmployeePayrollID)(
+                        Sub(frm)
+                            frm.radPayrollIDSame.Checked = True
+                            frm.cmdOK.PerformClick()
+                        End Sub)
+                    objMDI.mnuEmployeeMaintenance_Click(objMDI.mnuEmployeeMaintenance(14), EventArgs.Empty)
+                    colShown.AddRange(Employees(objMain))
+                    colShown.Add(CStr(objMDI.Enabled))
+                    colShown.Add(CStr(Execute("SELECT COUNT(DISTINCT strID) FROM tblEmployee WHERE strStaffNo = 'C1'")))
+                    ' The copy is deleted once the user keys CONFIRM.
+                    ClickEmployee(objMain, "Brown (Duplicate)")
+                    OnDialog(Of frmEmployeeDelete)(
+                        Sub(frm)
+                            frm.txtConfirm.Text = "CONFIRM"
+                            frm.cmdOK.PerformClick()
+                        End Sub)
+                    objMDI.mnuEmployeeMaintenance_Click(objMDI.mnuEmployeeMaintenance(13), EventArgs.Empty)
+                    colShown.AddRange(Employees(objMain))
+                End Sub, DialogResult.Yes)
+            ' The main window is usable again once the dialog has answered.
+            Assert.Equal({"(M00) Brown, A. (C1)", "(M00) Brown (Duplicate), A. (C1)", "True", "1", "(M00) Brown, A. (C1)"}, colShown)
+            Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblEmployee WHERE strStaffNo = 'C1'")))
+        End Sub
+
+        <Fact>
+        Public Sub EmployeeCsvImport_CreatesTheEmployeesOfEmployeeCsv_InTheCurrentCompany()
+            Dim strFile As String = Path.Combine(Path.GetTempPath(), "employeecsv-" & Guid.NewGuid().ToString("N"), "Employee.csv")
+            Dim colShown As New List(Of String)
+
+            Directory.CreateDirectory(Path.GetDirectoryName(strFile))
+            File.WriteAllLines(strFile, {"StaffNo,Title,Surname,Forenames,Salutation,Gender,EmailAddress,Address1,Address2,Address3,Address4,Postcode,PhoneNumber,MaritalStatus,DOB,JoinDate,LeaveDate,Director,DirectorDate,CurTaxCode,CumulativeTaxBasis,CalculationType,NINumber,NICode,PayRate,Salaried,Salary,...,PaymentMethod,PayFrequency",
+                                         "I1,Mr,Green,Peter,,M,,3 Hill Road,,,,AB1 4GH,,,15/03/1985,01/05/2018,,N,,1185L,Y,,AB123459C,A,0,Y,24000" & New String(","c, 21) & "1,"})
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Import Ltd", "IMP1")
+                    ' As Batch Management's Employee Update opens it (a bureau edition's menu).
+                    Using frm As New frmCSVEmployeeImport With {.EmployeeImport = True}
+                        frm.Show()
+                        frm.txtFile.Text = strFile
+                        frm.cmdOK.PerformClick()
+                    End Using
+                    colShown.AddRange(mcolMessages)
+                End Sub)
+            Assert.Empty(colShown)
+            ' No anomaly: the blank e-mail address passes; the blank pay frequency is the company's (Monthly).
+            Assert.Equal(0, CInt(Execute("SELECT COUNT(*) FROM tblReportPayAnomaly")))
+            Assert.Equal("Green Peter AB123459C Import Ltd Monthly", CStr(Execute("SELECT strSurname + ' ' + strForenames + ' ' + strNINumber + ' ' + strCompanyName + ' ' + strPayFrequency " &
+                                                                                  "FROM tblEmployee INNER JOIN tblCompany ON lngFKCompany = lngPKCompany INNER JOIN tblLUPayFrequency ON tblEmployee.lngFKLUPayFrequency = lngPKLUPayFrequency WHERE strStaffNo = 'I1'")))
+        End Sub
+
+    End Class
+
+End Namespace

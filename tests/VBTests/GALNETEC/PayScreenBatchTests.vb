@@ -1,0 +1,207 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports GALNETEC
+
+Namespace GALNETEC
+
+    ' The pay screen (frmMain) and the Batch jobs, run from the program's start (Sub Main) on the
+    ' payroll database of the SQL Server stand-in (PayrollDatabase.vb), in the trial that the first
+    ' start set up: the start's screens are closed and, once the main window is open, the job is done
+    ' on it as the user does it.
+    Public Class PayScreenBatchTests
+        Implements IDisposable
+
+        Private ReadOnly mcolMessages As New List(Of String)
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            DisposeOpenForms()
+        End Sub
+
+        ' Starts the program on the payroll database and, once its main window is open, runs vWork on
+        ' it and its pay screen; the program's closing Tidyup, which ends the process, is left out.
+        Private Sub RunProgram(ByVal vWork As Action(Of frmMDI, frmMain))
+            FirstStart()
+            Dim colClosed As New List(Of Form)
+
+            UsingPayrollDatabase(
+                Sub()
+                    Dim objTimer As New Timer With {.Interval = 100}
+                    AddHandler objTimer.Tick,
+                        Sub()
+                            For Each objForm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                If TypeOf objForm Is frmStartup OrElse TypeOf objForm Is frmOrderMessage OrElse TypeOf objForm Is frmTaxCheck Then
+                                    colClosed.Add(objForm)
+                                    objForm.Close()
+                                ElseIf TypeOf objForm Is frmMDI AndAlso objForm.Visible AndAlso
+                                       Application.OpenForms.Cast(Of Form)().All(Function(objOpen) objOpen Is objForm OrElse objOpen.MdiParent Is objForm OrElse Not objOpen.Visible) Then
+                                    objTimer.Stop()
+                                    Try
+                                        vWork(DirectCast(objForm, frmMDI), DirectCast(Application.OpenForms("frmMain"), frmMain))
+                                    Finally
+                                        RemoveHandler objForm.FormClosing, DirectCast([Delegate].CreateDelegate(GetType(FormClosingEventHandler), objForm, "frmMDI_FormClosing"), FormClosingEventHandler)
+                                        Application.ExitThread()
+                                    End Try
+                                End If
+                            Next
+                        End Sub
+                    objTimer.Start()
+                    Answering.RunAnswering(AddressOf modMain.Main, mcolMessages)
+                    objTimer.Stop()
+                End Sub)
+            ' Mono's finalizer cannot dispose a form that a dialog left undisposed.
+            DisposeOpenForms(colClosed)
+        End Sub
+
+        ' The program's one company, created as the company.csv import creates one (with its calendar
+        ' accepted), and its monthly employee in its (None) division, department and location.
+        Private Sub AddCompanyAndEmployee()
+            Const vstrCompanyName As String = "Pay Ltd"
+            Dim strFolder As String = Path.Combine(Path.GetTempPath(), "payscreen-" & Guid.NewGuid().ToString("N"))
+
+            FirstStart()
+            If CInt(Execute("SELECT COUNT(*) FROM tblCompany")) > 0 Then Return
+            Directory.CreateDirectory(strFolder)
+            File.WriteAllLines(Path.Combine(strFolder, "company.csv"), {"CompanyName,Address1", vstrCompanyName & ",1 High Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly,PAY1"})
+            gobjGlobalData = New clsGlobalData With {.TaxYear = "2018-2019", .ApplicationTitle = "Payroll"}
+            gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany
+            gobjGlobalData.CurrentUser = New Global.CYRITO.clsUser With {.PKUser = 1}
+            gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
+            gobjGlobalData.CurrentVariant = New Global.CYRITO.clsVariant With {.CSVEmployeeImportPath = strFolder}
+            gobjCYRITO = New Global.CYRITO.clsQTACBL
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    Using frm As New frmCompanyUpdate With {.ImportExportOption = qgImportExportOption.qgCompanyUpdateImport}
+                        Answering.RunAnswering(Sub()
+                                                   frm.Show()
+                                                   frm.chkCreateNewCompanies.Checked = True
+                                                   frm.cmdImport.PerformClick()
+                                               End Sub, mcolMessages)
+                    End Using
+                    Execute("INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, strStaffNo, strNINumber, strCurTaxCode, dtmDOB, dtmJoinDate, lngFKLUPayFrequency, lngFKLUPayrollStatus, lngFKLUNICode, blnQPayMode, blnSalaried, dblSalary, lngFKDivision, lngFKDepartment, lngFKLocation) " &
+                            "SELECT lngPKCompany, 'Ann', 'Smith', 'E1', 'AB123456C', '1185L', '19800101', '20150401', 1, 1, 1, 1, 1, 24000, " &
+                            "(SELECT MAX(lngPKDivision) FROM tblDivision WHERE lngFKCompany = lngPKCompany), (SELECT MAX(lngPKDepartment) FROM tblDepartment WHERE lngFKCompany = lngPKCompany), " &
+                            "(SELECT MAX(lngPKLocation) FROM tblLocation WHERE lngFKCompany = lngPKCompany) FROM tblCompany WHERE strCompanyName = '" & vstrCompanyName & "'")
+                End Sub)
+            Directory.Delete(strFolder, True)
+        End Sub
+
+        ' Clicks the employee's node in the pay screen's tree as the user clicks it.
+        Private Sub ClickEmployee(ByVal vobjMain As frmMain)
+            Dim objNode As TreeNode = vobjMain.tvwCompany.Nodes(0).Nodes(0)
+
+            vobjMain.tvwCompany.SelectedNode = objNode
+            GetType(TreeView).GetMethod("OnNodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(vobjMain.tvwCompany, {New TreeNodeMouseClickEventArgs(objNode, MouseButtons.Left, 1, 0, 0)})
+        End Sub
+
+        <Fact>
+        Public Sub PayScreen_OpenAndPayTakesTheEmployeesAdditionsAndDeductions_CalculateAndMultiPeriodEndInTheEnginesLicenceError_AndAPaidPeriodCloses()
+            Dim colShown As New List(Of String)
+            Dim intPKEmployee As Integer
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(
+                Sub()
+                    intPKEmployee = CInt(Execute("SELECT MAX(lngPKEmployee) FROM tblEmployee"))
+                    Execute("INSERT INTO tblAdditionDeduction (lngFKCompany, strDescription, strShortDesc, blnAddition, blnTax, blnNIC) SELECT lngFKCompany, 'Bonus', 'BON', 1, 1, 1 FROM tblEmployee WHERE lngPKEmployee = " & intPKEmployee,
+                            "INSERT INTO tblEmployeeAdditionDeduction (lngFKAdditionDeduction, lngFKEmployee, dblValue) SELECT MAX(lngPKAdditionDeduction), " & intPKEmployee & ", 150 FROM tblAdditionDeduction",
+                            "INSERT INTO tblAdditionDeduction (lngFKCompany, strDescription, strShortDesc, blnAddition) SELECT lngFKCompany, 'Union', 'UNI', 0 FROM tblEmployee WHERE lngPKEmployee = " & intPKEmployee,
+                            "INSERT INTO tblEmployeeAdditionDeduction (lngFKAdditionDeduction, lngFKEmployee, dblValue) SELECT MAX(lngPKAdditionDeduction), " & intPKEmployee & ", 10 FROM tblAdditionDeduction")
+                End Sub)
+            RunProgram(
+                Sub(objMDI, objMain)
+                    objMDI.optQPay.PerformClick()
+                    ClickEmployee(objMain)
+                    ' Open and Pay fills the pay screen, then reads the minimum wage from the PAYE engine.
+                    mcolMessages.Clear()
+                    objMDI.tbrMain_OpenandPayEmployee.PerformClick()
+                    colShown.AddRange(mcolMessages)
+                    colShown.AddRange({objMDI.cboTaxYear.Text, objMDI.cboPayFrequency.Text, objMain.txtTaxCode.Text, objMain.lblAdditions.Text, objMain.lblDeductions.Text})
+                    mcolMessages.Clear()
+                    objMain.txtBasicPay.Text = "2000.00"
+                    objMain.cmdCalculate.PerformClick()
+                    colShown.AddRange(mcolMessages)
+                    colShown.Add(CStr(objMain.Calculated))
+                    ' The multi-period run calculates each period as Calculate does.
+                    mcolMessages.Clear()
+                    OnDialog(Of frmMultiPeriod)(Sub() objMain.cmdMultiPeriod.PerformClick(),
+                                                Sub(frmDialog)
+                                                    frmDialog.cboToPayPeriod.Text = "3"
+                                                    frmDialog.cmdCalculate.PerformClick()
+                                                End Sub)
+                    colShown.AddRange(mcolMessages)
+                End Sub)
+            Assert.Equal({"Error -2147221503 in frmMain.GetNationalMinimumWage" & vbNewLine & vbNewLine & "Error 1 occured in PAYE1819.DLL",
+                          "2018-2019", "Monthly", "1185L", "150.00", "10.00",
+                          "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL", "False",
+                          "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL"}, colShown)
+
+            ' The pay that the engine would have calculated and saved, closed from the toolbar.
+            UsingPayrollDatabase(Sub() Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUNICode, lngTaxWM, lngPayWM, dtmPayDate, dblBasicPay, dblGrossPay, dblTax, dblNetPay, lngPayStatus) VALUES (" & intPKEmployee & ", 1, 1, 1, 1, '20180430', 2000, 2150, 263.2, 1725.52, 2)",
+                                               "UPDATE tblEmployee SET lngLastPayStatus = 2, lngLastPayWM = 1, lngLastTaxWM = 1 WHERE lngPKEmployee = " & intPKEmployee))
+            RunProgram(
+                Sub(objMDI, objMain)
+                    objMDI.optQPay.PerformClick()
+                    ClickEmployee(objMain)
+                    mcolMessages.Clear()
+                    objMDI.tbrMain_CloseEmployee.PerformClick()
+                    colShown = New List(Of String)(mcolMessages)
+                End Sub)
+            Assert.Empty(colShown)
+            UsingPayrollDatabase(Sub() Assert.Equal("3 3", CStr(Execute("SELECT CAST(lngPayStatus AS varchar(9)) + ' ' + CAST(lngLastPayStatus AS varchar(9)) FROM tblPay INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee WHERE lngPKEmployee = " & intPKEmployee))))
+        End Sub
+
+        ' Runs vClick and, once its dialog of type T is shown, vWork on it.
+        Private Sub OnDialog(Of T As Form)(ByVal vClick As Action, ByVal vWork As Action(Of T))
+            Dim frmShown As T = Nothing
+            Dim objTimer As New Timer With {.Interval = 100}
+            AddHandler objTimer.Tick,
+                Sub()
+                    Dim frmDialog As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
+                    If frmDialog IsNot Nothing AndAlso frmDialog.Visible Then
+                        objTimer.Stop()
+                        frmShown = frmDialog
+                        vWork(frmDialog)
+                        If frmDialog.Visible Then frmDialog.Close()
+                    End If
+                End Sub
+            objTimer.Start()
+            vClick()
+            objTimer.Stop()
+            If frmShown IsNot Nothing Then frmShown.Dispose()
+        End Sub
+
+        <Fact>
+        Public Sub Batch_ImportsTheBatchFileForTheCompanysEmployee_AndListsItToProcess()
+            Dim strFile As String = Path.Combine(Path.GetTempPath(), "batch-" & Guid.NewGuid().ToString("N") & ".csv")
+            Dim colShown As New List(Of String)
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(Sub() Execute("INSERT INTO tblAdditionDeduction (lngFKCompany, strDescription, strShortDesc, blnAddition, blnTax, blnNIC) SELECT MAX(lngPKCompany), 'Overtime', 'OVT', 1, 1, 1 FROM tblCompany"))
+            File.WriteAllLines(strFile, {"EMP NO,TAXWM,SHORTCODE,AMOUNT,;", "E1,1,OVT,150.00,;"})
+            RunProgram(
+                Sub(objMDI, objMain)
+                    objMDI.optQPay.PerformClick()
+                    ClickEmployee(objMain)
+                    ' The trial leaves the Batch menu disabled; its items are clicked as the bureau edition's user clicks them.
+                    colShown.Add(CStr(objMDI.mnuBureau.Enabled))
+                    gobjGlobalData.CurrentVariant.BatchPath = strFile
+                    mcolMessages.Clear()
+                    OnDialog(Of frmImport)(Sub() objMDI.mnuBatchMaintenance_Click(objMDI.mnuBatchMaintenance(2), EventArgs.Empty),
+                                           Sub(frmDialog) frmDialog.cmdImport.PerformClick())
+                    colShown.AddRange(mcolMessages)
+                    mcolMessages.Clear()
+                    OnDialog(Of frmBatchListToProcess)(Sub() objMDI.mnuBatchMaintenance_Click(objMDI.mnuBatchMaintenance(5), EventArgs.Empty),
+                                                       Sub(frmDialog) colShown.AddRange(frmDialog.lstBatchList.Items.Cast(Of Object)().Select(Function(objItem) frmDialog.lstBatchList.GetItemText(objItem))))
+                    colShown.AddRange(mcolMessages)
+                End Sub)
+            File.Delete(strFile)
+            ' The batch list offers the imported batch by its number.
+            Assert.Equal({"False", "Successful Import of Batch 1", "1"}, colShown)
+            Assert.Equal("E1 150 1", CStr(Execute("SELECT strStaffNo + ' ' + CAST(CAST(dblAmount AS int) AS varchar(9)) + ' ' + CAST(lngBatchCode AS varchar(9)) FROM tblTempBatchInput INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee " &
+                                            "INNER JOIN tblAdditionDeduction ON lngPKAdditionDeduction = lngFKAdditionDeduction WHERE strShortDesc = 'OVT'")))
+        End Sub
+
+    End Class
+
+End Namespace
