@@ -1453,6 +1453,15 @@ INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [t
 INNER JOIN [tblPayAdditionDeduction] ON [tblPayAdditionDeduction].[lngFKPay] = [tblPay].[lngPKPay]
 INNER JOIN [tblGeneralLedger] ON [tblGeneralLedger].[lngPKGeneralLedger] = [tblPayAdditionDeduction].[lngFKGeneralLedger]
 GROUP BY [tblGeneralLedger].[strGLCode], [tblGeneralLedger].[strGLDescription]",
+"CREATE PROCEDURE [dbo].[qryReportBACSFileListing]
+AS
+SELECT [tblEmployee].[strStaffNo], [tblEmployee].[strSurname], [tblEmployee].[strForenames], [tblLUBank].[strBankSortCode], [tblBankAccount].[strBankAccountNo], [tblBankAccount].[strBankAccountName], [tblPay].[lngTaxWM], [tblPay].[dtmPayDate], [tblPay].[dblNetPay]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblLUPaymentMethod] ON [tblLUPaymentMethod].[lngPKLUPaymentMethod] = [tblPay].[lngFKLUPaymentMethod]
+LEFT JOIN [tblBankAccount] ON [tblBankAccount].[lngPKBankAccount] = [tblEmployee].[lngFKBankAccount]
+LEFT JOIN [tblLUBank] ON [tblLUBank].[lngPKLUBank] = [tblBankAccount].[lngFKLUBank]
+WHERE [tblLUPaymentMethod].[lngenmPaymentMethod] = 6",
 "CREATE PROCEDURE [dbo].[qryReportP11NIRTI]
     @lngPKEmployee int,
     @lngTaxWM int,
@@ -8581,6 +8590,20 @@ AS
 SELECT * FROM [vwPortalLocation]
 WHERE [lngenmPortalRowStatus] <> @lngenmPortalRowStatus
   AND [lngFKCompany] = @lngFKCompany",
+"CREATE PROCEDURE [dbo].[spxSelectAllPortalP45ByCompany]
+    @lngPKCompany int,
+    @lngFKLUPayFrequency int,
+    @lngTaxWM int
+AS
+SELECT * FROM [vwPortalP45]
+WHERE [lngFKCompany] = @lngPKCompany
+  AND [lngFKLUPayFrequency] = @lngFKLUPayFrequency
+  AND [lngTaxWM] = @lngTaxWM",
+"CREATE PROCEDURE [dbo].[spxSelectAllPortalP45ByEmployee]
+    @lngPKEmployee int
+AS
+SELECT * FROM [vwPortalP45]
+WHERE [lngFKEmployee] = @lngPKEmployee",
 "CREATE PROCEDURE [dbo].[spxSelectPortalPay]
     @lngPK int
 AS

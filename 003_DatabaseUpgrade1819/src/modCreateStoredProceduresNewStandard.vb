@@ -135,6 +135,53 @@ SELECT [tblLocation].*,
     [Company].[strID] AS [strCompanyId]
 FROM [tblLocation]
 LEFT JOIN [tblCompany] AS [Company] ON [Company].[lngPKCompany] = [tblLocation].[lngFKCompany]",
+"CREATE VIEW [dbo].[vwPortalP45]
+AS
+SELECT [tblPay].[lngFKEmployee],
+    [tblPay].[lngFKLUPayFrequency],
+    [Employee].[lngFKCompany] AS [lngFKCompany],
+    [tblPay].[blnCumulativeTaxBasis],
+    [tblPay].[blnCalculateStudentLoan] AS [blnStudentLoan],
+    CAST([tblPay].[dblBFTax] + [tblPay].[dblTax] AS decimal(18,4)) AS [decTotalTaxInThisEmployment],
+    CAST([tblPay].[dblP45Tax] + [tblPay].[dblBFTax] + [tblPay].[dblTax] AS decimal(18,4)) AS [decTotalTaxToDate],
+    CAST([tblPay].[dblBFTaxGrs] + [tblPay].[dblTaxGrs] AS decimal(18,4)) AS [decTotalTaxablePayInThisEmployment],
+    CAST([tblPay].[dblP45GP] + [tblPay].[dblBFTaxGrs] + [tblPay].[dblTaxGrs] AS decimal(18,4)) AS [decTotalTaxablePayToDate],
+    [tblPay].[dtmCreationDate] AS [dtmCreated],
+    [Employee].[dtmDOB],
+    [tblPay].[dtmPayDate] AS [dtmDatePrinted],
+    [Employee].[dtmLeaveDate],
+    [tblPay].[lngTaxWM],
+    [Employee].[lngWPKEmployee] AS [lngWFKEmployee],
+    [Employee].[lngGender] AS [lngenmGender],
+    [LUPayFrequency].[lngenmPayFrequency] AS [lngenmPayFrequency],
+    [Company].[strCompanyName],
+    [Employee].[strAddress1] AS [strEmployeeAddress1],
+    [Employee].[strAddress2] AS [strEmployeeAddress2],
+    [Employee].[strAddress3] AS [strEmployeeAddress3],
+    [Employee].[strAddress4] AS [strEmployeeAddress4],
+    [Employee].[strID] AS [strEmployeeId],
+    [Employee].[strPostcode] AS [strEmployeePostcode],
+    [Company].[strAddress1] AS [strEmployerAddress1],
+    [Company].[strAddress2] AS [strEmployerAddress2],
+    [Company].[strAddress3] AS [strEmployerAddress3],
+    [Company].[strAddress4] AS [strEmployerAddress4],
+    [Company].[strPostcode] AS [strEmployerPostcode],
+    [Company].[strID] AS [strCompanyId],
+    [Employee].[strForenames],
+    [Employee].[strNINumber],
+    [Employee].[strStaffNo],
+    [Employee].[strSurname],
+    [tblPay].[strTaxCode],
+    ISNULL([TaxDistrict].[strTaxDistrict], '') AS [strTaxDistrict],
+    [Company].[strTaxRef],
+    ISNULL([LUTitle].[strTitle], '') AS [strTitle]
+FROM [tblPay]
+INNER JOIN [tblEmployee] AS [Employee] ON [Employee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblCompany] AS [Company] ON [Company].[lngPKCompany] = [Employee].[lngFKCompany]
+LEFT JOIN [tblLUPayFrequency] AS [LUPayFrequency] ON [LUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+LEFT JOIN [tblTaxDistrict] AS [TaxDistrict] ON [TaxDistrict].[lngPKTaxDistrict] = [Company].[lngFKTaxDistrict]
+LEFT JOIN [tblLUTitle] AS [LUTitle] ON [LUTitle].[lngPKLUTitle] = [Employee].[lngFKLUTitle]
+WHERE [tblPay].[blnLeaverInPeriod] = 1",
 "CREATE VIEW [dbo].[vwPortalPay]
 AS
 SELECT [tblPay].*,

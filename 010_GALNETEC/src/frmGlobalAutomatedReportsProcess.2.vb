@@ -81,14 +81,14 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
             clsComboBox.PopulateSections(clsComboBox)
 
             'Set the default value to the current company section
-            cboSection.SelectedValue = (gobjGlobalData.CurrentCompany.FKSection)
+            cboSection.SelectedValue = CInt(gobjGlobalData.CurrentCompany.FKSection)
 
             'Companies
             clsDataGridView.lstControl = lstCompanies
             clsDataGridView.PopulateCompaniesByUserAndSection(clsDataGridView, cboSection.SelectedValue, gobjGlobalData.CurrentUser.PKUser)
             ' Clear first so that only the current company ends up selected.
             lstCompanies.ClearSelected()
-            lstCompanies.SelectedValue = gobjGlobalData.CurrentCompany.PKCompany
+            lstCompanies.SelectedValue = CInt(gobjGlobalData.CurrentCompany.PKCompany)
 
             'Set visibility
             pnlNotification.Visible = False

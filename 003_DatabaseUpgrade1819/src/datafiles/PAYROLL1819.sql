@@ -4656,7 +4656,8 @@ INSERT INTO [dbo].[tblConfiguration] ([lngFKVariant], [strVersion], [lngEnumFeat
     (1, '11.1', 0, 6)
 GO
 INSERT INTO [dbo].[tblReport] ([lngReportNumber], [strReportName], [blnAutomatedReport], [strReportFileName], [strQueryName], [strReportDescription]) VALUES
-    (2001, 'HMRC Remittance Report', 1, 'HMRCRemittance.rdlc', 'spxSelectReportHMRCRemittance', 'The tax, student loan and NI due to HMRC for the tax months chosen')
+    (2001, 'HMRC Remittance Report', 1, 'HMRCRemittance.rdlc', 'spxSelectReportHMRCRemittance', 'The tax, student loan and NI due to HMRC for the tax months chosen'),
+    (24, 'BACS File Listing', 1, 'BACSFileListing.rpt', 'qryReportBACSFileListing', 'The pays made by BACS, with the bank details and net pay of each employee')
 GO
 INSERT INTO [dbo].[tblReport] ([lngReportNumber], [strReportName], [blnPayslipReport]) VALUES
     (14, 'Payslip QC01', 1)
