@@ -1462,6 +1462,23 @@ INNER JOIN [tblLUPaymentMethod] ON [tblLUPaymentMethod].[lngPKLUPaymentMethod] =
 LEFT JOIN [tblBankAccount] ON [tblBankAccount].[lngPKBankAccount] = [tblEmployee].[lngFKBankAccount]
 LEFT JOIN [tblLUBank] ON [tblLUBank].[lngPKLUBank] = [tblBankAccount].[lngFKLUBank]
 WHERE [tblLUPaymentMethod].[lngenmPaymentMethod] = 6",
+"CREATE PROCEDURE [dbo].[qryReportEmailPayslip]
+AS
+SELECT [tblEmployee].[strStaffNo], [tblEmployee].[strSurname], [tblEmployee].[strForenames], [tblEmployee].[strNINumber], [tblPay].[lngTaxWM], [tblPay].[dtmPayDate], [tblPay].[strTaxCode], [tblPay].[dblGrossPay], [tblPay].[dblTax], [tblPay].[dblNIEE], [tblPay].[dblPensionDeductions], [tblPay].[dblOtherDeductions], [tblPay].[dblNetPay], [tblPay].[strPayslipMessage]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]",
+"CREATE PROCEDURE [dbo].[qryReportP45PlainPaper]
+AS
+SELECT [tblEmployee].[strStaffNo], [tblEmployee].[strSurname], [tblEmployee].[strForenames], [tblEmployee].[strNINumber], [tblEmployee].[dtmLeaveDate], [tblPay].[strTaxCode], [tblPay].[lngTaxWM], [tblPay].[dtmPayDate], [tblPay].[dblCFTotalTaxablePayTD], [tblPay].[dblBFTax] + [tblPay].[dblTax] AS [dblTaxTD]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+WHERE [tblPay].[blnLeaverInPeriod] = 1",
+"CREATE PROCEDURE [dbo].[qryReportP60Electronic]
+AS
+SELECT [tblEmployee].[strStaffNo], [tblEmployee].[strSurname], [tblEmployee].[strForenames], [tblEmployee].[strNINumber], MAX([tblPay].[strTaxCode]) AS [strTaxCode], SUM([tblPay].[dblGrossPay]) AS [dblGrossPay], SUM([tblPay].[dblTax]) AS [dblTax], SUM([tblPay].[dblNIEE]) AS [dblNIEE]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+GROUP BY [tblEmployee].[strStaffNo], [tblEmployee].[strSurname], [tblEmployee].[strForenames], [tblEmployee].[strNINumber]",
 "CREATE PROCEDURE [dbo].[qryReportP11NIRTI]
     @lngPKEmployee int,
     @lngTaxWM int,
@@ -1935,6 +1952,10 @@ DELETE FROM [tblDivision] WHERE [lngPKDivision] = @lngPKGeneric",
     @lngPKGeneric int
 AS
 DELETE FROM [tblEOYValidation] WHERE [lngPKEOYValidation] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryDeleteP38A]
+    @lngPKGeneric int
+AS
+DELETE FROM [tblP38A] WHERE [lngPKP38A] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryDeleteEmployee]
     @lngPKGeneric int
 AS
@@ -2903,6 +2924,27 @@ VALUES (@lngFKEmployee, @lngFKDepartment, @dblAllocationPercentage, @lngDepartme
 AS
 INSERT INTO [tblDivision] ([lngFKCompany], [blnModifiable], [strDivisionName], [strShortCode], [strDivisionGLCode], [strLogoLocation], [lngenmPortalRowStatus], [lngWPKDivision], [lngFKDivisionPreviousYear], [lngenmPortalStatus], [strID])
 VALUES (@lngFKCompany, @blnModifiable, @strDivisionName, @strShortCode, @strDivisionGLCode, @strLogoLocation, @lngenmPortalRowStatus, @lngWPKDivision, @lngFKDivisionPreviousYear, @lngenmPortalStatus, @strID)",
+"CREATE PROCEDURE [dbo].[qryInsertP38A]
+    @lngFKCompany int,
+    @strSurname varchar(35),
+    @strForenames varchar(35),
+    @strAddress1 varchar(35),
+    @strAddress2 varchar(35),
+    @strAddress3 varchar(35),
+    @strAddress4 varchar(35),
+    @strPostcode varchar(8),
+    @strCountry varchar(35),
+    @strNINumber varchar(10),
+    @strWorkType varchar(35),
+    @dtmStartDate datetime,
+    @dtmEndDate datetime,
+    @dblTotalPay float,
+    @strSection varchar(35),
+    @lngFKP38ACorrelationID int,
+    @lngFKP38APreviousYear int
+AS
+INSERT INTO [tblP38A] ([lngFKCompany], [strSurname], [strForenames], [strAddress1], [strAddress2], [strAddress3], [strAddress4], [strPostcode], [strCountry], [strNINumber], [strWorkType], [dtmStartDate], [dtmEndDate], [dblTotalPay], [strSection], [lngFKP38ACorrelationID], [lngFKP38APreviousYear])
+VALUES (@lngFKCompany, @strSurname, @strForenames, @strAddress1, @strAddress2, @strAddress3, @strAddress4, @strPostcode, @strCountry, @strNINumber, @strWorkType, @dtmStartDate, @dtmEndDate, @dblTotalPay, @strSection, @lngFKP38ACorrelationID, @lngFKP38APreviousYear)",
 "CREATE PROCEDURE [dbo].[qryInsertEOYTotal]
     @lngFKCompany int,
     @lngMonthNumber int,
@@ -6051,6 +6093,45 @@ UPDATE [tblDivision] SET
     [lngenmPortalStatus] = @lngenmPortalStatus,
     [strID] = @strID
 WHERE [lngPKDivision] = @lngPKGeneric",
+"CREATE PROCEDURE [dbo].[qryUpdateP38A]
+    @lngFKCompany int,
+    @strSurname varchar(35),
+    @strForenames varchar(35),
+    @strAddress1 varchar(35),
+    @strAddress2 varchar(35),
+    @strAddress3 varchar(35),
+    @strAddress4 varchar(35),
+    @strPostcode varchar(8),
+    @strCountry varchar(35),
+    @strNINumber varchar(10),
+    @strWorkType varchar(35),
+    @dtmStartDate datetime,
+    @dtmEndDate datetime,
+    @dblTotalPay float,
+    @strSection varchar(35),
+    @lngFKP38ACorrelationID int,
+    @lngFKP38APreviousYear int,
+    @lngPKGeneric int
+AS
+UPDATE [tblP38A] SET
+    [lngFKCompany] = @lngFKCompany,
+    [strSurname] = @strSurname,
+    [strForenames] = @strForenames,
+    [strAddress1] = @strAddress1,
+    [strAddress2] = @strAddress2,
+    [strAddress3] = @strAddress3,
+    [strAddress4] = @strAddress4,
+    [strPostcode] = @strPostcode,
+    [strCountry] = @strCountry,
+    [strNINumber] = @strNINumber,
+    [strWorkType] = @strWorkType,
+    [dtmStartDate] = @dtmStartDate,
+    [dtmEndDate] = @dtmEndDate,
+    [dblTotalPay] = @dblTotalPay,
+    [strSection] = @strSection,
+    [lngFKP38ACorrelationID] = @lngFKP38ACorrelationID,
+    [lngFKP38APreviousYear] = @lngFKP38APreviousYear
+WHERE [lngPKP38A] = @lngPKGeneric",
 "CREATE PROCEDURE [dbo].[qryUpdateEOYTotal]
     @lngFKCompany int,
     @lngMonthNumber int,
@@ -8604,6 +8685,13 @@ WHERE [lngFKCompany] = @lngPKCompany
 AS
 SELECT * FROM [vwPortalP45]
 WHERE [lngFKEmployee] = @lngPKEmployee",
+"CREATE PROCEDURE [dbo].[spxSelectPortalP60s]
+    @lngPKCompany int = NULL,
+    @lngPKEmployee int = NULL
+AS
+SELECT * FROM [vwPortalP60]
+WHERE [lngFKCompany] = ISNULL(@lngPKCompany, [lngFKCompany])
+  AND [lngFKEmployee] = ISNULL(@lngPKEmployee, [lngFKEmployee])",
 "CREATE PROCEDURE [dbo].[spxSelectPortalPay]
     @lngPK int
 AS

@@ -182,6 +182,67 @@ LEFT JOIN [tblLUPayFrequency] AS [LUPayFrequency] ON [LUPayFrequency].[lngPKLUPa
 LEFT JOIN [tblTaxDistrict] AS [TaxDistrict] ON [TaxDistrict].[lngPKTaxDistrict] = [Company].[lngFKTaxDistrict]
 LEFT JOIN [tblLUTitle] AS [LUTitle] ON [LUTitle].[lngPKLUTitle] = [Employee].[lngFKLUTitle]
 WHERE [tblPay].[blnLeaverInPeriod] = 1",
+"CREATE VIEW [dbo].[vwPortalP60]
+AS
+SELECT [Employee].[lngPKEmployee] AS [lngFKEmployee],
+    [Employee].[lngFKCompany],
+    [Company].[strID] AS [strCompanyId],
+    [Employee].[lngWPKEmployee] AS [lngWFKEmployee],
+    [Pays].[dtmCreated],
+    [Employee].[strSurname],
+    [Employee].[strForenames] AS [strForename],
+    [Employee].[strNINumber],
+    [Employee].[strStaffNo],
+    CAST([Pays].[dblP45GP] AS decimal(18,4)) AS [decTaxablePayPreviousEmployment],
+    CAST([Pays].[dblP45Tax] AS decimal(18,4)) AS [decTaxPreviousEmployment],
+    CAST([Pays].[dblTaxGrs] AS decimal(18,4)) AS [decTaxablePayCurrentEmployment],
+    CAST([Pays].[dblTax] AS decimal(18,4)) AS [decTaxCurrentEmployment],
+    CAST([Pays].[dblP45GP] + [Pays].[dblTaxGrs] AS decimal(18,4)) AS [decTotalTaxablePayForYear],
+    CAST([Pays].[dblP45Tax] + [Pays].[dblTax] AS decimal(18,4)) AS [decTotalTaxForYear],
+    [Employee].[strCurTaxCode] AS [strTaxCode],
+    ISNULL([LUNICode].[strNICode], '') AS [strNICode],
+    ISNULL((SELECT [NICode].[strNICode],
+            CAST(SUM([tblPayNI].[dblUP2LELEarn]) AS decimal(18,2)) AS [decEarningsAtLEL],
+            CAST(SUM([tblPayNI].[dblLEL2ETEarn]) AS decimal(18,2)) AS [decEarningsLELToPT],
+            CAST(SUM([tblPayNI].[dblET2UELEarn]) AS decimal(18,2)) AS [decEarningsPTToUEL],
+            CAST(SUM([tblPayNI].[dblNIEE]) AS decimal(18,2)) AS [decEmployeeContributions]
+        FROM [tblPayNI]
+        INNER JOIN [tblPay] AS [NIPay] ON [NIPay].[lngPKPay] = [tblPayNI].[lngFKPay]
+        INNER JOIN [tblLUNICode] AS [NICode] ON [NICode].[lngPKLUNICode] = [tblPayNI].[lngFKLUNICode]
+        WHERE [NIPay].[lngFKEmployee] = [Employee].[lngPKEmployee] AND [NIPay].[lngPayStatus] <> 4
+        GROUP BY [NICode].[strNICode]
+        FOR XML PATH('NICBand'), ROOT('NICBands')), '') AS [xmlNICBands],
+    (SELECT CAST([Pays].[dblSMP] AS decimal(18,2)) AS [decSMP], CAST([Pays].[dblSPP] AS decimal(18,2)) AS [decSPP],
+            CAST([Pays].[dblSAP] AS decimal(18,2)) AS [decSAP], CAST([Pays].[dblSharedPL] AS decimal(18,2)) AS [decShPP]
+        FOR XML PATH('StatutoryPay')) AS [xmlStatutoryPay],
+    CAST([Pays].[dblSLoanDedn] AS decimal(18,4)) AS [decStudentLoan],
+    ISNULL([LUTitle].[strTitle], '') AS [strTitle],
+    [Employee].[strAddress1] AS [strEmployeeAddress1],
+    [Employee].[strAddress2] AS [strEmployeeAddress2],
+    [Employee].[strAddress3] AS [strEmployeeAddress3],
+    [Employee].[strAddress4] AS [strEmployeeAddress4],
+    [Employee].[strPostcode] AS [strEmployeePostcode],
+    ISNULL([TaxDistrict].[strTaxDistrict], '') AS [strTaxDistrict],
+    [Company].[strTaxRef],
+    [Company].[strAddress1] AS [strEmployerAddress1],
+    [Company].[strAddress2] AS [strEmployerAddress2],
+    [Company].[strAddress3] AS [strEmployerAddress3],
+    [Company].[strAddress4] AS [strEmployerAddress4],
+    [Company].[strPostcode] AS [strEmployerPostcode],
+    [Company].[strCompanyName],
+    [Employee].[strID] AS [strEmployeeId]
+FROM (SELECT [lngFKEmployee], MAX([dtmCreationDate]) AS [dtmCreated], MAX([dblP45GP]) AS [dblP45GP], MAX([dblP45Tax]) AS [dblP45Tax],
+        SUM([dblTaxGrs]) AS [dblTaxGrs], SUM([dblTax]) AS [dblTax], SUM([dblSLoanDedn]) AS [dblSLoanDedn],
+        SUM([dblSMP]) AS [dblSMP], SUM([dblSPP]) AS [dblSPP], SUM([dblSAP]) AS [dblSAP], SUM([dblSharedPL]) AS [dblSharedPL]
+    FROM [tblPay]
+    WHERE [lngPayStatus] <> 4
+    GROUP BY [lngFKEmployee]) AS [Pays]
+INNER JOIN [tblEmployee] AS [Employee] ON [Employee].[lngPKEmployee] = [Pays].[lngFKEmployee]
+INNER JOIN [tblCompany] AS [Company] ON [Company].[lngPKCompany] = [Employee].[lngFKCompany]
+LEFT JOIN [tblLUNICode] AS [LUNICode] ON [LUNICode].[lngPKLUNICode] = [Employee].[lngFKLUNICode]
+LEFT JOIN [tblTaxDistrict] AS [TaxDistrict] ON [TaxDistrict].[lngPKTaxDistrict] = [Company].[lngFKTaxDistrict]
+LEFT JOIN [tblLUTitle] AS [LUTitle] ON [LUTitle].[lngPKLUTitle] = [Employee].[lngFKLUTitle]
+WHERE [Employee].[dtmLeaveDate] IS NULL OR [Employee].[dtmLeaveDate] <= '18000101'",
 "CREATE VIEW [dbo].[vwPortalPay]
 AS
 SELECT [tblPay].*,
@@ -484,7 +545,30 @@ SELECT [tblActivityDetail].[lngFKSection] AS [lngPKSection], [tblActivityDetail]
 FROM [tblActivityDetail]
 INNER JOIN [tblActivity] ON [tblActivity].[lngPKActivity] = [tblActivityDetail].[lngFKActivity]
 LEFT JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblActivityDetail].[lngFKCompany]
-LEFT JOIN [tblUser] ON [tblUser].[lngPKUser] = [tblActivityDetail].[lngFKAssignedTo]"}
+LEFT JOIN [tblUser] ON [tblUser].[lngPKUser] = [tblActivityDetail].[lngFKAssignedTo]",
+"CREATE VIEW [dbo].[vwCompanyInvoiceStatus]
+AS
+SELECT [tblCompany].[lngPKCompany], [tblCompany].[lngFKSection], [tblCompany].[strCompanyName],
+    ISNULL((SELECT CONVERT(varchar(10), MAX([tblInvoice].[dtmInvoiceDate]), 103) FROM [tblInvoice] WHERE [tblInvoice].[lngFKCompany] = [tblCompany].[lngPKCompany]), '') AS [strLastInvoiceDate],
+    ISNULL((SELECT CONVERT(varchar(10), MIN([tblPay].[dtmPayDate]), 103) FROM [tblPay] INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+     WHERE [tblEmployee].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblPay].[lngenmInvoiceStatus] = 0), '') AS [strPredictedNextInvoiceDue],
+    (SELECT COUNT(*) FROM [tblPay] INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+     WHERE [tblEmployee].[lngFKCompany] = [tblCompany].[lngPKCompany] AND [tblPay].[lngenmInvoiceStatus] = 0) AS [lngPaysToInvoice]
+FROM [tblCompany]
+WHERE [tblCompany].[blnEnableInvoicing] = 1",
+"CREATE VIEW [dbo].[vwInvoiceDashboard]
+AS
+SELECT [tblCompany].[strClientNumber], [tblCompany].[strCompanyName], [tblInvoice].[strInvoiceNumber],
+    CONVERT(varchar(10), [tblInvoice].[dtmInvoiceDate], 103) AS [strInvoiceDate],
+    CONVERT(varchar(20), CAST([tblInvoice].[dblTotalGross] AS decimal(18,2))) AS [strTotalGross],
+    CONVERT(varchar(20), CAST([tblInvoice].[dblDiscountAmount] AS decimal(18,2))) AS [strDiscountAmount],
+    CONVERT(varchar(20), CAST([tblInvoice].[dblTotalGross] - [tblInvoice].[dblDiscountAmount] AS decimal(18,2))) AS [strGrossLessDiscount],
+    CONVERT(varchar(20), CAST([tblInvoice].[dblVAT] AS decimal(18,2))) AS [strVAT],
+    CONVERT(varchar(20), CAST([tblInvoice].[dblTotalNet] AS decimal(18,2))) AS [strTotalNet],
+    [tblCompany].[lngFKSection], [tblCompany].[lngPKCompany], [tblInvoice].[dtmInvoiceDate], [tblInvoice].[dblTotalNet],
+    [tblInvoice].[lngenmStatus], [tblInvoice].[dtmPaymentDueDate]
+FROM [tblInvoice]
+INNER JOIN [tblCompany] ON [tblCompany].[lngPKCompany] = [tblInvoice].[lngFKCompany]"}
 
   ' Named, with their parameters, after the SqlClient callers and their parameter classes.
   Public ReadOnly gstrStoredProceduresNewStandard() As String = {
@@ -5176,6 +5260,21 @@ INNER JOIN [tblCompanyEmailMessage] ON [tblCompanyEmailMessage].[lngFKEmailMessa
 WHERE [tblCompanyEmailMessage].[lngenmRecipient] = @lngValue
   AND [tblCompanyEmailMessage].[lngenmFeatureAction] = @lngValue2
   AND [tblCompanyEmailMessage].[lngFKCompany] = @lngFKCompany",
+"CREATE PROCEDURE [dbo].[spxSelectEmployeesForEmailP45ByCompany]
+    @lngFKCompany int,
+    @blnAlreadySent bit,
+    @lngFKLUPayFrequnecy int,
+    @lngTaxWM int
+AS
+SELECT [tblEmployee].[lngFKDivision], [tblEmployee].[lngFKDepartment], [tblEmployee].[lngFKLocation], [tblEmployee].[lngPKEmployee], [tblEmployee].[strForenames], [tblEmployee].[strSurname], [tblLUPayFrequency].[strPayFrequency], [tblPay].[lngPayWM]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+INNER JOIN [tblLUPayFrequency] ON [tblLUPayFrequency].[lngPKLUPayFrequency] = [tblPay].[lngFKLUPayFrequency]
+WHERE [tblEmployee].[lngFKCompany] = @lngFKCompany
+  AND [tblPay].[blnLeaverInPeriod] = 1
+  AND [tblPay].[lngFKLUPayFrequency] = @lngFKLUPayFrequnecy
+  AND [tblPay].[lngTaxWM] = @lngTaxWM
+  AND ([tblPay].[blnP45Printed] = 0 OR @blnAlreadySent = 1)",
 "CREATE PROCEDURE [dbo].[spSelect1Employee]
     @lngPK int
 AS
@@ -6687,6 +6786,63 @@ SELECT CAST(SCOPE_IDENTITY() AS int)",
     @strInvoiceNumber varchar(max)
 AS
 SELECT * FROM [tblInvoice] WHERE [strInvoiceNumber] = @strInvoiceNumber",
+"CREATE PROCEDURE [dbo].[spInsertInvoice]
+    @strInvoiceNumber nvarchar(255),
+    @dblVATRate float,
+    @dblVAT float,
+    @dblDiscountAmount float,
+    @dblTotalGross float,
+    @dblTotalNet float,
+    @dtmInvoiceDate datetime,
+    @dtmPaymentDueDate datetime,
+    @dtmDateSent datetime,
+    @lngenmStatus int,
+    @lngenmSendMethod int,
+    @lngenmInvoiceType int,
+    @strInvoiceMessage nvarchar(255),
+    @strCreditedInvoiceNumber nvarchar(255),
+    @lngFKCompany int,
+    @strInvoicePrefix nvarchar(255),
+    @strInvoiceSuffix nvarchar(255),
+    @lngFKUserApproved int,
+    @lngFKUserSent int,
+    @lngFKUserCancelled int,
+    @dtmApproved datetime,
+    @dtmSent datetime,
+    @dtmPaid datetime,
+    @dtmCancelled datetime,
+    @lngFKUserPaid int,
+    @dtmDateCreated datetime,
+    @lngFKInvoicePreviousYear int
+AS
+SET NOCOUNT ON
+INSERT INTO [tblInvoice] ([strInvoiceNumber], [dblVATRate], [dblVAT], [dblDiscountAmount], [dblTotalGross], [dblTotalNet], [dtmInvoiceDate], [dtmPaymentDueDate],
+    [dtmDateSent], [lngenmStatus], [lngenmSendMethod], [lngenmInvoiceType], [strInvoiceMessage], [strCreditedInvoiceNumber], [lngFKCompany], [strInvoicePrefix],
+    [strInvoiceSuffix], [lngFKUserApproved], [lngFKUserSent], [lngFKUserCancelled], [dtmApproved], [dtmSent], [dtmPaid], [dtmCancelled], [lngFKUserPaid],
+    [dtmDateCreated], [lngFKInvoicePreviousYear])
+VALUES (@strInvoiceNumber, @dblVATRate, @dblVAT, @dblDiscountAmount, @dblTotalGross, @dblTotalNet, @dtmInvoiceDate, @dtmPaymentDueDate,
+    @dtmDateSent, @lngenmStatus, @lngenmSendMethod, @lngenmInvoiceType, @strInvoiceMessage, @strCreditedInvoiceNumber, @lngFKCompany, @strInvoicePrefix,
+    @strInvoiceSuffix, @lngFKUserApproved, @lngFKUserSent, @lngFKUserCancelled, @dtmApproved, @dtmSent, @dtmPaid, @dtmCancelled, @lngFKUserPaid,
+    @dtmDateCreated, @lngFKInvoicePreviousYear)
+SELECT CAST(SCOPE_IDENTITY() AS int)",
+"CREATE PROCEDURE [dbo].[spxSelectUninvoicedPayPeriodsByCompany]
+    @lngFKCompany int
+AS
+SELECT [tblPay].[lngFKLUPayFrequency], [tblPay].[lngPayWM], MAX([tblPay].[dtmPayDate]) AS [dtmPayDate], COUNT(*) AS [lngPays]
+FROM [tblPay]
+INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+WHERE [tblEmployee].[lngFKCompany] = @lngFKCompany AND [tblPay].[lngenmInvoiceStatus] = 0
+GROUP BY [tblPay].[lngFKLUPayFrequency], [tblPay].[lngPayWM]
+ORDER BY [tblPay].[lngFKLUPayFrequency], [tblPay].[lngPayWM]",
+"CREATE PROCEDURE [dbo].[spxUpdatePayInvoiceStatusByCompanyAndPeriod]
+    @lngFKCompany int,
+    @lngFKLUPayFrequency int,
+    @lngPayWM int,
+    @lngenmInvoiceStatus int
+AS
+UPDATE [tblPay] SET [lngenmInvoiceStatus] = @lngenmInvoiceStatus
+WHERE [lngenmInvoiceStatus] = 0 AND [lngFKLUPayFrequency] = @lngFKLUPayFrequency AND [lngPayWM] = @lngPayWM
+  AND [lngFKEmployee] IN (SELECT [lngPKEmployee] FROM [tblEmployee] WHERE [lngFKCompany] = @lngFKCompany)",
 "CREATE PROCEDURE [dbo].[spSelect1InvoiceItem]
     @lngPK int
 AS
@@ -6901,8 +7057,9 @@ SELECT * FROM [tblLUPayFrequency]",
     @lngPKCompany int
 AS
 SELECT * FROM [tblLUPayFrequency]
-WHERE [lngPKLUPayFrequency] IN (SELECT [lngFKLUPayFrequency] FROM [tblEmployee]
-    WHERE [lngFKCompany] = @lngPKCompany AND [blnSalaried] = 1 AND [dblStdHours] = 0)",
+WHERE [lngPKLUPayFrequency] IN (SELECT [tblPayHistory].[lngFKPayFrequency] FROM [tblPayHistory]
+    INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPayHistory].[lngFKEmployee]
+    WHERE [tblEmployee].[lngFKCompany] = @lngPKCompany AND [tblPayHistory].[blnSalaried] = 1 AND [tblPayHistory].[dblStdHours] = 0)",
 "CREATE PROCEDURE [dbo].[spSelectByFKForLUPaymentMethodByLUPaymentMethodPreviousYear]
     @lngFK int
 AS
@@ -9055,6 +9212,7 @@ FROM [tblPayHistory]
 INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPayHistory].[lngFKEmployee]
 WHERE [tblEmployee].[lngFKCompany] = @lngFKCompany
   AND [tblPayHistory].[lngFKPayFrequency] = @lngFKLUPayFrequency
+  AND [tblPayHistory].[blnSalaried] = 1 AND [tblPayHistory].[dblStdHours] = 0
 SELECT @@ROWCOUNT",
 "CREATE PROCEDURE [dbo].[spxSelectPayHistoryMostRecentByFKEmployee]
     @lngFK int
@@ -10291,6 +10449,24 @@ DELETE FROM [tblPensionSyncTransaction] WHERE [lngFKPensionSyncTransactionPrevio
     @lngValue int
 AS
 SELECT * FROM [tblPensionSyncTransaction] WHERE [lngenmStatus] = @lngValue",
+"CREATE PROCEDURE [dbo].[spxSelectPendingPensionSyncTransactionByCompanyPayPeriod]
+    @lngPKCompany int,
+    @lngPayWM int,
+    @lngFKLUPayFrequency int
+AS
+SELECT * FROM [tblPensionSyncTransaction] WHERE [lngenmStatus] = 1 AND [lngTaxPeriod] = @lngPayWM AND [lngFKLUPayFrequency] = @lngFKLUPayFrequency
+AND [lngPKPensionSyncTransaction] IN (SELECT [tblPensionSyncSubmissionPayLink].[lngFKPensionSyncTransaction] FROM [tblPensionSyncSubmissionPayLink]
+INNER JOIN [tblPay] ON [tblPay].[lngPKPay] = [tblPensionSyncSubmissionPayLink].[lngFKPay] INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+WHERE [tblEmployee].[lngFKCompany] = @lngPKCompany)",
+"CREATE PROCEDURE [dbo].[spxSelectPendingPensionSyncTransactionByCompanyStatusAndDestination]
+    @lngPKCompany int,
+    @lngStatus int,
+    @lngDestination int
+AS
+SELECT * FROM [tblPensionSyncTransaction] WHERE [lngenmStatus] = @lngStatus AND [lngenmDestination] = @lngDestination
+AND [lngPKPensionSyncTransaction] IN (SELECT [tblPensionSyncSubmissionPayLink].[lngFKPensionSyncTransaction] FROM [tblPensionSyncSubmissionPayLink]
+INNER JOIN [tblPay] ON [tblPay].[lngPKPay] = [tblPensionSyncSubmissionPayLink].[lngFKPay] INNER JOIN [tblEmployee] ON [tblEmployee].[lngPKEmployee] = [tblPay].[lngFKEmployee]
+WHERE [tblEmployee].[lngFKCompany] = @lngPKCompany)",
 "CREATE PROCEDURE [dbo].[spSelect1PeriodMonth]
     @lngPK int
 AS

@@ -13,24 +13,88 @@ Partial Class frmEmailP60
     End Sub
 
     Private components As System.ComponentModel.IContainer
+    Public WithEvents lblCompanyCaption As System.Windows.Forms.Label
+    Public WithEvents lblCompany As System.Windows.Forms.Label
+    Public WithEvents lblPayFrequency As System.Windows.Forms.Label
+    Public WithEvents cboPayFrequency As System.Windows.Forms.ComboBox
+    Public WithEvents lblResult As System.Windows.Forms.Label
+    Public WithEvents cmdSend As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Me.lblCompanyCaption = New System.Windows.Forms.Label()
+        Me.lblCompany = New System.Windows.Forms.Label()
+        Me.lblPayFrequency = New System.Windows.Forms.Label()
+        Me.cboPayFrequency = New System.Windows.Forms.ComboBox()
+        Me.lblResult = New System.Windows.Forms.Label()
+        Me.cmdSend = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
+        'lblCompanyCaption
+        '
+        Me.lblCompanyCaption.Location = New System.Drawing.Point(12, 15)
+        Me.lblCompanyCaption.Size = New System.Drawing.Size(150, 17)
+        Me.lblCompanyCaption.Text = "Company"
+        Me.lblCompanyCaption.Name = "lblCompanyCaption"
+        Me.lblCompanyCaption.TabIndex = 0
+        '
+        'lblCompany
+        '
+        Me.lblCompany.Location = New System.Drawing.Point(170, 15)
+        Me.lblCompany.Size = New System.Drawing.Size(298, 17)
+        Me.lblCompany.Name = "lblCompany"
+        Me.lblCompany.TabIndex = 1
+        '
+        'lblPayFrequency
+        '
+        Me.lblPayFrequency.Location = New System.Drawing.Point(12, 45)
+        Me.lblPayFrequency.Size = New System.Drawing.Size(150, 17)
+        Me.lblPayFrequency.Text = "Pay frequency"
+        Me.lblPayFrequency.Name = "lblPayFrequency"
+        Me.lblPayFrequency.TabIndex = 2
+        '
+        'cboPayFrequency
+        '
+        Me.cboPayFrequency.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPayFrequency.Location = New System.Drawing.Point(170, 42)
+        Me.cboPayFrequency.Size = New System.Drawing.Size(180, 21)
+        Me.cboPayFrequency.Name = "cboPayFrequency"
+        Me.cboPayFrequency.TabIndex = 3
+        '
+        'lblResult
+        '
+        Me.lblResult.Location = New System.Drawing.Point(12, 69)
+        Me.lblResult.Size = New System.Drawing.Size(456, 17)
+        Me.lblResult.Name = "lblResult"
+        Me.lblResult.TabIndex = 4
+        '
+        'cmdSend
+        '
+        Me.cmdSend.Location = New System.Drawing.Point(282, 94)
+        Me.cmdSend.Size = New System.Drawing.Size(90, 27)
+        Me.cmdSend.Text = "&Send"
+        Me.cmdSend.Name = "cmdSend"
+        Me.cmdSend.TabIndex = 5
+        '
         'cmdClose
         '
-        Me.cmdClose.Location = New System.Drawing.Point(378, 18)
-        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.Location = New System.Drawing.Point(378, 94)
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 0
         Me.cmdClose.Text = "&Close"
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.TabIndex = 6
         '
         'frmEmailP60
         '
-        Me.ClientSize = New System.Drawing.Size(480, 57)
+        Me.ClientSize = New System.Drawing.Size(480, 133)
+        Me.Controls.Add(Me.lblCompanyCaption)
+        Me.Controls.Add(Me.lblCompany)
+        Me.Controls.Add(Me.lblPayFrequency)
+        Me.Controls.Add(Me.cboPayFrequency)
+        Me.Controls.Add(Me.lblResult)
+        Me.Controls.Add(Me.cmdSend)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

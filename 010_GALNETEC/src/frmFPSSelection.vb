@@ -33,11 +33,8 @@ Partial Friend Class frmFPSSelection
     Private Sub cmdSubmit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSubmit.Click
         Dim lngFKLUPayFrequency As Integer
         Dim lngPKEmployee As Integer = -1
-        Dim vntPKRTILog As Object = Nothing
-        Dim objGovTalkData As clsGovTalkData = Nothing
-        Dim xdocGovTalk As New MSXML2.DOMDocument30
-        Dim strFile As String = ""
-        Dim colRTILogs As New CYRITO.clsRTILogs
+        Dim blnAccepted As Boolean
+        Dim strStatus As String
 
         Try
             If Not IdentifyLUPayFrequencyRecord(cboPayFrequency.Text, mcolLUPayFrequencys, lngFKLUPayFrequency) Then
@@ -45,37 +42,10 @@ Partial Friend Class frmFPSSelection
                 Exit Sub
             End If
             If EmployeeFPS Then lngPKEmployee = CInt(gobjGlobalData.CurrentEmployee.PKEmployee)
-            If Not SubmitRTIDocument(qgRTISubmissionTypeEnum.FullPaymentSubmission, gobjGlobalData.CurrentCompany, lngFKLUPayFrequency, CInt(cboPeriod.Text), CInt(cboPeriod.Text),
-                                     False, False, New CYRITO.clsEmployees, vntPKRTILog, False, False, gobjGlobalData.FBITest, False, lngPKEmployee) Then Exit Sub
-            If Not CreateFPSFile(CInt(vntPKRTILog), lngFKLUPayFrequency, cboPayFrequency.Text, CInt(cboPeriod.Text), lngPKEmployee, objGovTalkData, strFile) Then
-                StoreRTIStatus(CInt(vntPKRTILog), "F", "", "No closed pay for the period")
-                lblStatus.Text = "There is no closed pay for " & cboPayFrequency.Text & " period " & cboPeriod.Text & "."
-                Exit Sub
-            End If
-
             lblStatus.Text = "Sending to HMRC..."
-            xdocGovTalk.load(strFile)
-            With New frmFBIMain
-                .xdocGovTalk = xdocGovTalk
-                .GovTalkData = objGovTalkData
-                .PKCompany = CInt(gobjGlobalData.CurrentCompany.PKCompany)
-                .CompanyName_Renamed = System.IO.Path.GetFileNameWithoutExtension(strFile).Substring(Len("Pending "))
-                .PKTRILog = CInt(vntPKRTILog)
-                .tmrRunSubmission.Enabled = True
-                .ShowDialog(Me)
-                .Dispose()
-            End With
-
-            If gobjCYRITO.TorteTecSelectEntity("RTILog", CInt(vntPKRTILog), colRTILogs) AndAlso colRTILogs.Count > 0 Then
-                With colRTILogs.Item(1)
-                    If .Status = "S" Then
-                        lblStatus.Text = "The FPS has been accepted by HMRC (correlation id " & .RTICorrelationID & ")."
-                        If EmployeeFPS Then gobjGlobalData.CurrentEmployee.FPSSubmitted = True
-                    Else
-                        lblStatus.Text = "The FPS has not been accepted: " & .ErrorMessage
-                    End If
-                End With
-            End If
+            strStatus = SubmitFPS(lngFKLUPayFrequency, cboPayFrequency.Text, CInt(cboPeriod.Text), lngPKEmployee, blnAccepted)
+            If strStatus <> "" Then lblStatus.Text = strStatus
+            If blnAccepted And EmployeeFPS Then gobjGlobalData.CurrentEmployee.FPSSubmitted = True
         Catch ex As Exception
             gobjMessage.DisplayExceptionError(ex)
         End Try

@@ -434,6 +434,7 @@ ErrHandler:
             gobjGlobalData.PayAllCompanies = True
 
             .FormCaption = strTitle
+            .GlobalRTIOption = vintGlobalRTIOption
 
             Call .ShowDialog()
 

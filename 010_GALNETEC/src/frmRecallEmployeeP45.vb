@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Opened from the employee pop-up menu for one employee: recalls the employee's P45. The caller
+''' Recalls from the portal (version 2) one employee's P45 and lists the portal's answer. The caller
 ''' hands over the employee's keys and name.
 ''' </summary>
 Partial Friend Class frmRecallEmployeeP45
@@ -19,6 +19,10 @@ Partial Friend Class frmRecallEmployeeP45
 
     Private Sub frmRecallEmployeeP45_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         txtEmployeeName.Text = EmployeeName
+    End Sub
+
+    Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
+        Call RunPortalJob(Me, lstResults, Sub(lsBLLMessage) Call New CyteFen.Concrete.P45Service(New CyteFen.Factory.BllFactory).RecallP45(EmployeeGlobalId, CInt(gobjGlobalData.CurrentUser.PKUser), lsBLLMessage))
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

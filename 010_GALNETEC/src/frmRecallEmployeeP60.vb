@@ -2,8 +2,8 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Opened from the employee pop-up menu for one employee: recalls the employee's P60. The caller
-''' hands over the employee's keys and name.
+''' Recalls from the portal (version 2) one employee's P60 of the tax year and lists the portal's
+''' answer. The caller hands over the employee's keys and name.
 ''' </summary>
 Partial Friend Class frmRecallEmployeeP60
     Inherits System.Windows.Forms.Form
@@ -19,6 +19,11 @@ Partial Friend Class frmRecallEmployeeP60
 
     Private Sub frmRecallEmployeeP60_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         txtEmployeeName.Text = EmployeeName
+    End Sub
+
+    Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
+        ' The tax year as the uploaded P60s carry it (CustomerP60sDto's 1819 for "2018-2019").
+        Call RunPortalJob(Me, lstResults, Sub(lsBLLMessage) Call New CyteFen.Concrete.P60Service(New CyteFen.Factory.BllFactory).RecallP60(EmployeeGlobalId, CInt(Mid(gobjGlobalData.TaxYear, 3, 2) & RightString(gobjGlobalData.TaxYear, 2)), CInt(gobjGlobalData.CurrentUser.PKUser), lsBLLMessage))
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

@@ -15,12 +15,16 @@ Partial Class frmRetrievePensionSyncUpdates
     Private components As System.ComponentModel.IContainer
     Public WithEvents lblProvider As System.Windows.Forms.Label
     Public WithEvents txtProvider As System.Windows.Forms.TextBox
+    Public WithEvents lstResults As System.Windows.Forms.ListBox
+    Public WithEvents cmdRetrieve As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Me.lblProvider = New System.Windows.Forms.Label()
         Me.txtProvider = New System.Windows.Forms.TextBox()
+        Me.lstResults = New System.Windows.Forms.ListBox()
+        Me.cmdRetrieve = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -34,24 +38,42 @@ Partial Class frmRetrievePensionSyncUpdates
         '
         'txtProvider
         '
+        Me.txtProvider.ReadOnly = True
         Me.txtProvider.Location = New System.Drawing.Point(170, 12)
         Me.txtProvider.Name = "txtProvider"
         Me.txtProvider.Size = New System.Drawing.Size(298, 21)
         Me.txtProvider.TabIndex = 1
         '
+        'lstResults
+        '
+        Me.lstResults.Location = New System.Drawing.Point(12, 39)
+        Me.lstResults.Name = "lstResults"
+        Me.lstResults.Size = New System.Drawing.Size(456, 120)
+        Me.lstResults.TabIndex = 2
+        '
+        'cmdRetrieve
+        '
+        Me.cmdRetrieve.Location = New System.Drawing.Point(282, 168)
+        Me.cmdRetrieve.Name = "cmdRetrieve"
+        Me.cmdRetrieve.Size = New System.Drawing.Size(90, 27)
+        Me.cmdRetrieve.TabIndex = 3
+        Me.cmdRetrieve.Text = "&Retrieve"
+        '
         'cmdClose
         '
-        Me.cmdClose.Location = New System.Drawing.Point(378, 45)
+        Me.cmdClose.Location = New System.Drawing.Point(378, 168)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 2
+        Me.cmdClose.TabIndex = 4
         Me.cmdClose.Text = "&Close"
         '
         'frmRetrievePensionSyncUpdates
         '
-        Me.ClientSize = New System.Drawing.Size(480, 84)
+        Me.ClientSize = New System.Drawing.Size(480, 207)
         Me.Controls.Add(Me.lblProvider)
         Me.Controls.Add(Me.txtProvider)
+        Me.Controls.Add(Me.lstResults)
+        Me.Controls.Add(Me.cmdRetrieve)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

@@ -2,7 +2,7 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Retrieves worker changes from a pension provider through PensionSync.
+''' Retrieves PensionSync's answers to the current company's submissions to a pension provider.
 ''' </summary>
 Partial Friend Class frmRetrievePensionSyncUpdates
     Inherits System.Windows.Forms.Form
@@ -12,6 +12,17 @@ Partial Friend Class frmRetrievePensionSyncUpdates
 
     Private Sub frmRetrievePensionSyncUpdates_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         txtProvider.Text = PensionSyncDestination.ToString()
+    End Sub
+
+    Private Sub cmdRetrieve_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRetrieve.Click
+        Try
+            Me.Cursor = Cursors.WaitCursor
+            Call RetrievePensionSyncUpdates(PensionSyncDestination, lstResults)
+        Catch ex As Exception
+            gobjMessage.DisplayExceptionError(ex)
+        Finally
+            Me.Cursor = Cursors.Default
+        End Try
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

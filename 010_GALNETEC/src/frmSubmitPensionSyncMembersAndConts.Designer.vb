@@ -17,6 +17,12 @@ Partial Class frmSubmitPensionSyncMembersAndConts
     Public WithEvents txtProvider As System.Windows.Forms.TextBox
     Public WithEvents lblSubmission As System.Windows.Forms.Label
     Public WithEvents txtSubmission As System.Windows.Forms.TextBox
+    Public WithEvents lblPayFrequency As System.Windows.Forms.Label
+    Public WithEvents cboPayFrequency As System.Windows.Forms.ComboBox
+    Public WithEvents lblPayPeriod As System.Windows.Forms.Label
+    Public WithEvents cboPayPeriod As System.Windows.Forms.ComboBox
+    Public WithEvents lstResults As System.Windows.Forms.ListBox
+    Public WithEvents cmdSubmit As System.Windows.Forms.Button
     Public WithEvents cmdClose As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
@@ -25,6 +31,12 @@ Partial Class frmSubmitPensionSyncMembersAndConts
         Me.txtProvider = New System.Windows.Forms.TextBox()
         Me.lblSubmission = New System.Windows.Forms.Label()
         Me.txtSubmission = New System.Windows.Forms.TextBox()
+        Me.lblPayFrequency = New System.Windows.Forms.Label()
+        Me.cboPayFrequency = New System.Windows.Forms.ComboBox()
+        Me.lblPayPeriod = New System.Windows.Forms.Label()
+        Me.cboPayPeriod = New System.Windows.Forms.ComboBox()
+        Me.lstResults = New System.Windows.Forms.ListBox()
+        Me.cmdSubmit = New System.Windows.Forms.Button()
         Me.cmdClose = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -38,6 +50,7 @@ Partial Class frmSubmitPensionSyncMembersAndConts
         '
         'txtProvider
         '
+        Me.txtProvider.ReadOnly = True
         Me.txtProvider.Location = New System.Drawing.Point(170, 12)
         Me.txtProvider.Name = "txtProvider"
         Me.txtProvider.Size = New System.Drawing.Size(298, 21)
@@ -53,26 +66,80 @@ Partial Class frmSubmitPensionSyncMembersAndConts
         '
         'txtSubmission
         '
+        Me.txtSubmission.ReadOnly = True
         Me.txtSubmission.Location = New System.Drawing.Point(170, 39)
         Me.txtSubmission.Name = "txtSubmission"
         Me.txtSubmission.Size = New System.Drawing.Size(298, 21)
         Me.txtSubmission.TabIndex = 3
         '
+        'lblPayFrequency
+        '
+        Me.lblPayFrequency.Location = New System.Drawing.Point(12, 69)
+        Me.lblPayFrequency.Name = "lblPayFrequency"
+        Me.lblPayFrequency.Size = New System.Drawing.Size(150, 17)
+        Me.lblPayFrequency.TabIndex = 4
+        Me.lblPayFrequency.Text = "Pay frequency"
+        '
+        'cboPayFrequency
+        '
+        Me.cboPayFrequency.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPayFrequency.Location = New System.Drawing.Point(170, 66)
+        Me.cboPayFrequency.Name = "cboPayFrequency"
+        Me.cboPayFrequency.Size = New System.Drawing.Size(298, 21)
+        Me.cboPayFrequency.TabIndex = 5
+        '
+        'lblPayPeriod
+        '
+        Me.lblPayPeriod.Location = New System.Drawing.Point(12, 96)
+        Me.lblPayPeriod.Name = "lblPayPeriod"
+        Me.lblPayPeriod.Size = New System.Drawing.Size(150, 17)
+        Me.lblPayPeriod.TabIndex = 6
+        Me.lblPayPeriod.Text = "Pay period"
+        '
+        'cboPayPeriod
+        '
+        Me.cboPayPeriod.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboPayPeriod.Location = New System.Drawing.Point(170, 93)
+        Me.cboPayPeriod.Name = "cboPayPeriod"
+        Me.cboPayPeriod.Size = New System.Drawing.Size(298, 21)
+        Me.cboPayPeriod.TabIndex = 7
+        '
+        'lstResults
+        '
+        Me.lstResults.Location = New System.Drawing.Point(12, 120)
+        Me.lstResults.Name = "lstResults"
+        Me.lstResults.Size = New System.Drawing.Size(456, 120)
+        Me.lstResults.TabIndex = 8
+        '
+        'cmdSubmit
+        '
+        Me.cmdSubmit.Location = New System.Drawing.Point(282, 249)
+        Me.cmdSubmit.Name = "cmdSubmit"
+        Me.cmdSubmit.Size = New System.Drawing.Size(90, 27)
+        Me.cmdSubmit.TabIndex = 9
+        Me.cmdSubmit.Text = "&Submit"
+        '
         'cmdClose
         '
-        Me.cmdClose.Location = New System.Drawing.Point(378, 72)
+        Me.cmdClose.Location = New System.Drawing.Point(378, 249)
         Me.cmdClose.Name = "cmdClose"
         Me.cmdClose.Size = New System.Drawing.Size(90, 27)
-        Me.cmdClose.TabIndex = 4
+        Me.cmdClose.TabIndex = 10
         Me.cmdClose.Text = "&Close"
         '
         'frmSubmitPensionSyncMembersAndConts
         '
-        Me.ClientSize = New System.Drawing.Size(480, 111)
+        Me.ClientSize = New System.Drawing.Size(480, 288)
         Me.Controls.Add(Me.lblProvider)
         Me.Controls.Add(Me.txtProvider)
         Me.Controls.Add(Me.lblSubmission)
         Me.Controls.Add(Me.txtSubmission)
+        Me.Controls.Add(Me.lblPayFrequency)
+        Me.Controls.Add(Me.cboPayFrequency)
+        Me.Controls.Add(Me.lblPayPeriod)
+        Me.Controls.Add(Me.cboPayPeriod)
+        Me.Controls.Add(Me.lstResults)
+        Me.Controls.Add(Me.cmdSubmit)
         Me.Controls.Add(Me.cmdClose)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False

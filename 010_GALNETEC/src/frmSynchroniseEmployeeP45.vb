@@ -2,8 +2,9 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Opened from the employee pop-up menu for one employee: synchronises the employee's P45. The
-''' caller hands over the employee's keys and name.
+''' Opened from the employee pop-up menu for one leaver (version 2): uploads the employee's P45, from
+''' 003's vwPortalP45, to the portal and lists the portal's answer. The caller hands over the
+''' employee's keys and name.
 ''' </summary>
 Partial Friend Class frmSynchroniseEmployeeP45
     Inherits System.Windows.Forms.Form
@@ -17,8 +18,22 @@ Partial Friend Class frmSynchroniseEmployeeP45
     ''' <summary>Forenames and surname, shown as the heading.</summary>
     Public Property EmployeeName As String
 
+    Private ReadOnly mobjP45Service As New CyteFen.Concrete.P45Service(New CyteFen.Factory.BllFactory)
+
     Private Sub frmSynchroniseEmployeeP45_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         txtEmployeeName.Text = EmployeeName
+    End Sub
+
+    Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
+        Call RunPortalJob(Me, lstResults,
+            Sub(lsBLLMessage)
+                Dim objP45 = mobjP45Service.BuildEmployeeP45DtoPayload(gobjGlobalData.CustomerId, PKEmployee)
+                If objP45 Is Nothing Then
+                    lstResults.Items.Add("The employee has no P45 to submit.")
+                Else
+                    mobjP45Service.SubmitEmployeeP45Dto(objP45, EmployeeGlobalId, CInt(gobjGlobalData.CurrentUser.PKUser), lsBLLMessage)
+                End If
+            End Sub)
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

@@ -2,7 +2,8 @@ Option Strict Off
 Option Explicit On
 
 ''' <summary>
-''' Opened from the employee pop-up menu for one employee: synchronises the employee's P60. The
+''' Opened from the employee pop-up menu for one employee (version 2): uploads the employee's P60 (the
+''' year's totals, from 003's spxSelectPortalP60s) to the portal and lists the portal's answer. The
 ''' caller hands over the employee's keys and name.
 ''' </summary>
 Partial Friend Class frmSynchroniseEmployeeP60
@@ -17,8 +18,22 @@ Partial Friend Class frmSynchroniseEmployeeP60
     ''' <summary>Forenames and surname, shown as the heading.</summary>
     Public Property EmployeeName As String
 
+    Private ReadOnly mobjP60Service As New CyteFen.Concrete.P60Service(New CyteFen.Factory.BllFactory)
+
     Private Sub frmSynchroniseEmployeeP60_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         txtEmployeeName.Text = EmployeeName
+    End Sub
+
+    Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
+        Call RunPortalJob(Me, lstResults,
+            Sub(lsBLLMessage)
+                Dim objP60 = mobjP60Service.BuildEmployeeP60DtoPayload(gobjGlobalData.CustomerId, PKEmployee)
+                If objP60 Is Nothing Then
+                    lstResults.Items.Add("The employee has no P60 to submit.")
+                Else
+                    mobjP60Service.SubmitEmployeeP60Dto(objP60, EmployeeGlobalId, CInt(gobjGlobalData.CurrentUser.PKUser), lsBLLMessage)
+                End If
+            End Sub)
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

@@ -377,4 +377,60 @@ Module modEmailing
 
     End Function
 
+    ''' <summary>
+    ''' The e-mail screens' job for one employee of the current company: report vintReportID of the
+    ''' periods as a PDF (GeneratePDFExport), protected with the employee's payslip password, sent to
+    ''' the employee's address with the company's message of venmFeature, through Outlook when the
+    ''' company's delivery method is the desktop, otherwise through the company's SMTP server. False
+    ''' when the employee has no valid address or message, or the PDF is not made or not sent.
+    ''' </summary>
+    Public Function EmailEmployeeReport(ByVal vlngPKEmployee As Integer, ByVal vintReportID As Integer, _
+                                        ByVal venmPayFrequency As GalneRen.Payroll.Enums.PayFrequency, _
+                                        ByVal vlngTaxPeriodStart As Integer, ByVal vlngTaxPeriodEnd As Integer, _
+                                        ByVal venmFeature As GalneRen.Payroll.Enums.EmailFunction, _
+                                        ByVal vstrFunctionSource As String) As Boolean
+
+        Dim dtCompany As New IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable
+        Dim dtEmployee As New IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeDataTable
+        Dim objSelection As New GalneRen.Payroll.clsSelectionEmailReport
+        Dim strSubject As String = ""
+        Dim strBody As String = ""
+        Dim strReportName As String = ""
+        Dim strPDF As String
+
+        Call New VALRAVAN.clsCompany().GetCompanyRow(CInt(gobjGlobalData.CurrentCompany.PKCompany), dtCompany)
+        Call New VALRAVAN.clsEmployee().GetEmployeeRow(vlngPKEmployee, dtEmployee)
+        If dtCompany.Rows.Count = 0 Or dtEmployee.Rows.Count = 0 Then Return False
+        If Not New VALRAVAN.clsValidate().ValidEmail(dtEmployee(0).strEmailAddress) Then Return False
+
+        GetReportName(vintReportID, strReportName)
+        With objSelection
+            .intFKCompany = dtCompany(0).lngPKCompany
+            .intPKEmployee = vlngPKEmployee
+            .enmPayFrequency = venmPayFrequency
+            .intStartPeriod = vlngTaxPeriodStart
+            .strUserDisplayName = gobjGlobalData.CurrentUser.DisplayName
+            .strReportName = strReportName
+        End With
+        Call New VALRAVAN.clsEmailMessage().GetEmailMessageByFeatureAndRecipient(GalneRen.Payroll.Enums.Recipient.Employee, venmFeature, dtCompany(0).lngPKCompany, strSubject, strBody)
+        Call New VALDEVEL.Email.clsEmail().ProcessEmailPlaceholders(False, objSelection, strSubject, strBody)
+        If strSubject.Trim = "" Or strBody.Trim = "" Then Return False
+
+        strPDF = System.IO.Path.Combine(System.IO.Path.GetTempPath(), strReportName & " " & dtEmployee(0).strSurname & " " & vlngPKEmployee & ".pdf")
+        System.IO.File.Delete(strPDF)
+        GeneratePDFExport(strPDF, vintReportID, GalneRen.Payroll.clsPayFrequency.GetPayFrequencyDescriptionFromEnum(venmPayFrequency), _
+                          vlngTaxPeriodStart, vlngTaxPeriodEnd, dtCompany(0).lngPKCompany, vlngPKEmployee, True)
+        If Not System.IO.File.Exists(strPDF) Then Return False
+        If dtEmployee(0).strEmailPassword <> "" Then PasswordProtectPDF(strPDF, dtEmployee(0).strEmailPassword)
+
+        With dtCompany(0)
+            If .lngEmailDeliveryMethodEnum = VALRAVAN.clsEnum.enmEmailDeliveryMethod.Desktop Then
+                Return SendEmailViaOutlook(dtEmployee(0).strEmailAddress, strSubject, strBody, vstrFunctionSource, strPDF, System.IO.Path.GetFileName(strPDF))
+            End If
+            Return SendEmailViaSMTP(.strEmailSmtpServer, .lngEmailSmtpPortNo, .strEmailLoginName, .strEmailLoginPassword, .strEmailSenderName, _
+                                    dtEmployee(0).strEmailAddress, strSubject, strBody, .strEmailSenderAddress, .blnEmailSmtpSSL, vstrFunctionSource, strPDF)
+        End With
+
+    End Function
+
 End Module

@@ -149,6 +149,51 @@ Module modRTI
         Return True
     End Function
 
+    ''' <summary>
+    ''' Submits the current company's Full Payment Submission of pay frequency vlngFKLUPayFrequency
+    ''' (named vstrPayFrequency) and tax period vintPeriod (of employee vlngPKEmployee only, unless
+    ''' -1): logs it, builds it from the period's closed pays, sends it to HMRC through frmFBIMain,
+    ''' which stores the answer on the log, and returns the outcome to show ("" when it could not be
+    ''' logged); rblnAccepted is True when HMRC accepted it.
+    ''' </summary>
+    Public Function SubmitFPS(ByVal vlngFKLUPayFrequency As Integer, ByVal vstrPayFrequency As String, ByVal vintPeriod As Integer, ByVal vlngPKEmployee As Integer,
+                              ByRef rblnAccepted As Boolean) As String
+        Dim vntPKRTILog As Object = Nothing
+        Dim objGovTalkData As clsGovTalkData = Nothing
+        Dim xdocGovTalk As New MSXML2.DOMDocument30
+        Dim strFile As String = ""
+        Dim colRTILogs As New CYRITO.clsRTILogs
+
+        rblnAccepted = False
+        If Not SubmitRTIDocument(qgRTISubmissionTypeEnum.FullPaymentSubmission, gobjGlobalData.CurrentCompany, vlngFKLUPayFrequency, vintPeriod, vintPeriod,
+                                 False, False, New CYRITO.clsEmployees, vntPKRTILog, False, False, gobjGlobalData.FBITest, False, vlngPKEmployee) Then Return ""
+        If Not CreateFPSFile(CInt(vntPKRTILog), vlngFKLUPayFrequency, vstrPayFrequency, vintPeriod, vlngPKEmployee, objGovTalkData, strFile) Then
+            StoreRTIStatus(CInt(vntPKRTILog), "F", "", "No closed pay for the period")
+            Return "There is no closed pay for " & vstrPayFrequency & " period " & vintPeriod & "."
+        End If
+
+        xdocGovTalk.load(strFile)
+        With New frmFBIMain
+            .xdocGovTalk = xdocGovTalk
+            .GovTalkData = objGovTalkData
+            .PKCompany = CInt(gobjGlobalData.CurrentCompany.PKCompany)
+            .CompanyName_Renamed = System.IO.Path.GetFileNameWithoutExtension(strFile).Substring(Len("Pending "))
+            .PKTRILog = CInt(vntPKRTILog)
+            .tmrRunSubmission.Enabled = True
+            .ShowDialog()
+            .Dispose()
+        End With
+
+        If gobjCYRITO.TorteTecSelectEntity("RTILog", CInt(vntPKRTILog), colRTILogs) AndAlso colRTILogs.Count > 0 Then
+            With colRTILogs.Item(1)
+                rblnAccepted = .Status = "S"
+                If rblnAccepted Then Return "The FPS has been accepted by HMRC (correlation id " & .RTICorrelationID & ")."
+                Return "The FPS has not been accepted: " & .ErrorMessage
+            End With
+        End If
+        Return ""
+    End Function
+
     ' The FPS pay frequency code of a pay frequency name.
     Private Function FPSPayFrequency(ByVal vstrPayFrequency As String) As FPS1819.FullPaymentSubmissionEmployeeEmploymentPaymentPayFreq
         Select Case UCase(vstrPayFrequency)

@@ -75,6 +75,53 @@ namespace VALDEVEL
         }
 
         /// <summary>
+        /// The companies that invoicing is enabled for, each with a colSelect box to build its
+        /// invoices, its last invoice's date, the first pay date that its next invoice charges and
+        /// how many pays wait for it.
+        /// </summary>
+        public void PopulateCompanyInvoiceStatusDataGrid(clsDataGridView vobjDataGridView, dstxCompanyInvoiceStatus.vwCompanyInvoiceStatusDataTable vdtCompanyInvoiceStatus)
+        {
+            DataGridView dgvGrid = vobjDataGridView.dgvControl;
+            AddSelectColumn(dgvGrid);
+            dgvGrid.DataSource = null;
+            SetBoundColumns(dgvGrid, vdtCompanyInvoiceStatus,
+                vdtCompanyInvoiceStatus.strCompanyNameColumn.ColumnName, "Company",
+                vdtCompanyInvoiceStatus.strLastInvoiceDateColumn.ColumnName, "Last Invoice Date");
+            foreach (string strColumn in new[] { "Predicted Next Invoice Due", "Next Invoice Status" })
+            {
+                if (dgvGrid.Columns[strColumn] != null)
+                    dgvGrid.Columns.Remove(strColumn);
+                dgvGrid.Columns.Add(strColumn, strColumn);
+            }
+            foreach (DataGridViewRow dgrRow in dgvGrid.Rows)
+            {
+                int intPays = Convert.ToInt32(dgrRow.Cells[vdtCompanyInvoiceStatus.lngPaysToInvoiceColumn.ColumnName].Value);
+                dgrRow.Cells["Predicted Next Invoice Due"].Value = dgrRow.Cells[vdtCompanyInvoiceStatus.strPredictedNextInvoiceDueColumn.ColumnName].Value;
+                dgrRow.Cells["Next Invoice Status"].Value = intPays > 0 ? intPays + " pay(s) to invoice" : "Up to date";
+            }
+            SetCompanyInvoiceStatusDataGridWidth(dgvGrid, vdtCompanyInvoiceStatus);
+        }
+
+        /// <summary>
+        /// The invoices with their company and amounts; FilterInvoiceDashboard narrows them.
+        /// </summary>
+        public void PopulateInvoiceDashboardDataGrid(clsDataGridView vobjDataGridView, dstxInvoiceDashboard.vwInvoiceDashboardDataTable vdtInvoiceDashboard)
+        {
+            vobjDataGridView.dgvControl.DataSource = null;
+            SetBoundColumns(vobjDataGridView.dgvControl, vdtInvoiceDashboard,
+                vdtInvoiceDashboard.strClientNumberColumn.ColumnName, "Client",
+                vdtInvoiceDashboard.strCompanyNameColumn.ColumnName, "Company",
+                vdtInvoiceDashboard.strInvoiceNumberColumn.ColumnName, "Invoice Number",
+                vdtInvoiceDashboard.strInvoiceDateColumn.ColumnName, "Invoice Date",
+                vdtInvoiceDashboard.strTotalGrossColumn.ColumnName, "Gross",
+                vdtInvoiceDashboard.strDiscountAmountColumn.ColumnName, "Discount",
+                vdtInvoiceDashboard.strGrossLessDiscountColumn.ColumnName, "Gross less Discount",
+                vdtInvoiceDashboard.strVATColumn.ColumnName, "VAT",
+                vdtInvoiceDashboard.strTotalNetColumn.ColumnName, "Total");
+            SetInvoiceDashboardDataGridWidth(vobjDataGridView.dgvControl, vdtInvoiceDashboard);
+        }
+
+        /// <summary>
         /// Business-layer messages, with their URL as a Link column.
         /// </summary>
         public void PopulateBLLErrorDataGrid(clsDataGridView vobjDataGridView, List<clsBLLMessage> vlsBLLMessages)

@@ -1,7 +1,7 @@
 // Stand-in for the Crystal Reports runtime (CrystalDecisions.*). A renderer is not rebuilt here:
 // these are the types that the parts import and that a cached report on a form is made of, and
-// the members the report runner calls. No report is drawn, printed or exported: the document
-// keeps its layout file and data, and the viewer lists the data it is handed.
+// the members the report runner calls. No report is drawn or printed, and an export is an empty
+// page: the document keeps its layout file and data, and the viewer lists the data it is handed.
 namespace CrystalDecisions.CrystalReports.Engine
 {
     public class ReportDocument : System.ComponentModel.Component
@@ -19,9 +19,13 @@ namespace CrystalDecisions.CrystalReports.Engine
             DataSource = val;
         }
 
-        // The renderer is not installed, so nothing is written or printed.
+        // The renderer is not installed: the export is a PDF of one empty page, so that the
+        // file the caller goes on with (attaches, protects) is there; nothing is printed.
         public void ExportToDisk(CrystalDecisions.Shared.ExportFormatType formatType, string fileName)
         {
+            var objPDF = new PdfSharp.Pdf.PdfDocument();
+            objPDF.AddPage();
+            objPDF.Save(fileName);
         }
 
         public void PrintToPrinter(int nCopies, bool collated, int startPageN, int endPageN)

@@ -454,11 +454,11 @@ namespace PortalService
                 case "companies/payslips/recall": return CompanyOr404(strId, c => Json(NewJob(intJOB_COMPLETE, Recall("Pay", c, null, vobjCall.Query))));
                 case "employees/payslips/recall": return EmployeeOr404(strId, e => Json(Recall("Pay", null, e, vobjCall.Query) + " payslip(s) recalled."));
                 case "companies/employees/p45s": return Chargeable(() => CompanyOr404(strId, c => Json(NewJob(intJOB_COMPLETE, UploadForms("P45", c, (JObject)objBody)))));
-                case "employees/p45s": return Chargeable(() => EmployeeOr404(strId, e => Json(UploadForms("P45", CompanyOf(e), (JObject)objBody))));
+                case "employees/p45s": return Chargeable(() => EmployeeOr404(strId, e => Json(Outcome(UploadForms("P45", CompanyOf(e), (JObject)objBody)))));
                 case "companies/p45s/recall": return CompanyOr404(strId, c => Json(NewJob(intJOB_COMPLETE, Recall("P45", c, null, vobjCall.Query))));
                 case "employees/p45s/recall": return EmployeeOr404(strId, e => Json(Recall("P45", null, e, vobjCall.Query) + " P45(s) recalled."));
                 case "companies/employees/p60s": return Chargeable(() => CompanyOr404(strId, c => Json(NewJob(intJOB_COMPLETE, UploadForms("P60", c, (JObject)objBody)))));
-                case "employees/p60": return Chargeable(() => EmployeeOr404(strId, e => Json(UploadForms("P60", CompanyOf(e), (JObject)objBody))));
+                case "employees/p60": return Chargeable(() => EmployeeOr404(strId, e => Json(Outcome(UploadForms("P60", CompanyOf(e), (JObject)objBody)))));
                 case "companies/p60s/recall": return CompanyOr404(strId, c => Json(NewJob(intJOB_COMPLETE, Recall("P60", c, null, vobjCall.Query))));
                 case "employees/p60s/recall": return EmployeeOr404(strId, e => Json(Recall("P60", null, e, vobjCall.Query) + " P60(s) recalled."));
                 case "reports": return Chargeable(() => UploadReport((JObject)objBody));
@@ -674,6 +674,12 @@ namespace PortalService
                         : Result(intRESULT_FAILED, 0, (string)objForm["strId"], "Employee " + lngEmployee + " is not on the portal for this company."));
                 }
             return arrResults;
+        }
+
+        /// <summary>An employee's own P45 or P60 upload is answered in words: its results' messages.</summary>
+        private static string Outcome(JArray varrResults)
+        {
+            return string.Join(" ", varrResults.Select(r => (string)r["strMessage"]));
         }
 
         /// <summary>

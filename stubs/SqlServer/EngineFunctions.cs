@@ -332,7 +332,7 @@ namespace SqlServer
         {
             if (Null(v)) return DBNull.Value;
             var to = Types.FromName(type, size, 38, scale);
-            ColumnInfo from = string.IsNullOrEmpty(fromType) ? null : Types.FromName(fromType, -1, 18, fromType.StartsWith("dec") ? ParseScale(fromType) : 0);
+            ColumnInfo from = string.IsNullOrEmpty(fromType) ? null : Types.FromName(fromType.Split('(')[0], -1, 18, fromType.StartsWith("dec") ? ParseScale(fromType) : 0);
             if (Types.IsString(to.Type))
             {
                 var s = ToText(v, from, style);

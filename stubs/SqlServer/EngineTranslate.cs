@@ -166,9 +166,36 @@ namespace SqlServer
                 }
                 var sql = sb.ToString();
                 if (inCompound && (limited || qs.OrderByClause != null)) sql = "SELECT * FROM (" + sql + ")";
+                if (qs.ForClause is XmlForClause) return ForXmlPath((XmlForClause)qs.ForClause, sql, cols);
                 return new Query { Sql = sql, Columns = cols, Assign = assign.Count > 0 ? assign : null };
             }
             finally { scope = saved; }
+        }
+
+        /// <summary>
+        /// FOR XML PATH('row'), ROOT('root'): the rows as one string, each an element holding one element
+        /// per named column (a NULL column left out); NULL when there are no rows.
+        /// </summary>
+        Query ForXmlPath(XmlForClause xml, string sql, List<ColumnInfo> cols)
+        {
+            Func<XmlForClauseOptions, string, string> option = (kind, name) =>
+            {
+                var o = xml.Options.FirstOrDefault(x => x.OptionKind == kind);
+                return o == null ? null : o.Value != null ? o.Value.Value : name;
+            };
+            string row = option(XmlForClauseOptions.Path, "row"), root = option(XmlForClauseOptions.Root, "root");
+            if (row == null) throw NotSupported(xml);
+            var parts = cols.Select((c, i) =>
+            {
+                var col = Q(c.Name.Length > 0 ? c.Name : "_c" + (i + 1));
+                var text = c.Type == SqlType.Decimal ? "printf('%." + c.Scale + "f', " + col + ")" : "replace(replace(replace(" + col + ", '&', '&amp;'), '<', '&lt;'), '>', '&gt;')";
+                return c.Name.Length > 0 ? "IFNULL('<" + c.Name + ">' || " + text + " || '</" + c.Name + ">', '')" : "IFNULL(" + text + ", '')";
+            });
+            string element = string.Join(" || ", parts);
+            if (row.Length > 0) element = "'<" + row + ">' || " + element + " || '</" + row + ">'";
+            string all = "group_concat(" + element + ", '')";
+            if (root != null) all = "'<" + root + ">' || " + all + " || '</" + root + ">'";
+            return new Query { Sql = "SELECT " + all + " FROM (" + sql + ")", Columns = new List<ColumnInfo> { Types.Of(SqlType.NVarChar) } };
         }
 
         void SelectElement(SelectElement el, List<string> items, List<ColumnInfo> cols, List<string> assign)

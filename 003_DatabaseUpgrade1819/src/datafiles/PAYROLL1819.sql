@@ -4662,6 +4662,11 @@ GO
 INSERT INTO [dbo].[tblReport] ([lngReportNumber], [strReportName], [blnPayslipReport]) VALUES
     (14, 'Payslip QC01', 1)
 GO
+INSERT INTO [dbo].[tblReport] ([lngReportNumber], [strReportName], [blnPayslipReport], [strReportFileName], [strQueryName], [strReportDescription]) VALUES
+    (195, 'Payslip (E-mail)', 1, 'EmailPayslip.rpt', 'qryReportEmailPayslip', 'The payslip of each employee e-mailed as a PDF'),
+    (163, 'P45 Plain Paper', 0, 'P45PlainPaper.rpt', 'qryReportP45PlainPaper', 'The P45 of a leaver on plain paper'),
+    (172, 'P60 Electronic', 0, 'P60Electronic.rpt', 'qryReportP60Electronic', 'The P60 of the tax year''s pay, tax and NI of each employee')
+GO
 INSERT INTO [dbo].[tblLUTaxYear] ([lngSortOrder], [blnModifiable], [strTaxYear]) VALUES
     (1, 0, '2018-2019')
 GO

@@ -18,9 +18,11 @@ namespace TelreNia.GenderPayGapData
             foreach (IGrouping<int, GenderPayGapEmployee> lsEmployee in ls.GroupBy(o => o.lngPKEmployee))
             {
                 // Basic pay, basic hours and statutory payments belong to the pay record, so each
-                // pay record counts once however many addition rows it has.
+                // pay record counts once however many addition rows it has. A salaried pay with no
+                // basic hours counts the standard hours of the employee's pay history for its period.
                 List<GenderPayGapEmployee> lsPay = lsEmployee.GroupBy(o => o.lngPKPay).Select(o => o.First()).ToList();
-                decimal decHours = lsPay.Sum(o => (decimal)o.dblBasicHrs) + lsEmployee.Where(o => o.blnHours).Sum(o => (decimal)o.dblNumberOfHours);
+                decimal decHours = lsPay.Sum(o => (decimal)(o.dblBasicHrs == 0 && o.dblPayHistoryForPeriodSalaried ? o.dblPayHistoryForPeriodStdHours : o.dblBasicHrs))
+                    + lsEmployee.Where(o => o.blnHours).Sum(o => (decimal)o.dblNumberOfHours);
                 decimal decPay = lsPay.Sum(o => (decimal)o.dblBasicPay) + lsEmployee.Sum(o => (decimal)o.dblAmount);
 
                 lsResult.Add(new clsGenderPayGapDataOutput

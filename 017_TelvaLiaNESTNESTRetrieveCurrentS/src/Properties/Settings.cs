@@ -19,6 +19,14 @@ namespace TelvaLia.Properties
             get { return (string)this["NESTServiceURL"]; }
         }
 
+        /// <summary>The PensionSync web service; intermediaries, their scopes and jobs are under this address.</summary>
+        [ApplicationScopedSetting]
+        [DefaultSettingValue("http://localhost:8095/pensionsync/")]
+        public string PensionSyncServiceURL
+        {
+            get { return (string)this["PensionSyncServiceURL"]; }
+        }
+
         /// <summary>How long an operation waits for NEST to process a request before leaving it pending.</summary>
         [ApplicationScopedSetting]
         [DefaultSettingValue("30")]

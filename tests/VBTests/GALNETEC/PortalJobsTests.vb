@@ -7,7 +7,9 @@ Namespace GALNETEC
     ' portal account of customer-1 holds company-1 (web key 100) with employee-1 (101), as uploaded
     ' before, and a change of the employee's surname that the portal's own users made and the payroll has
     ' not taken yet. The payroll database holds the company, its employee and the portal login, the
-    ' program's globals are those of its start on them, with the portal's API version 2.
+    ' program's globals are those of its start on them, with the portal's API version 2. Employees made
+    ' on the portal and new to the payroll may be added to its data (strNewEmployees, JSON objects each
+    ' after a comma).
     Friend NotInheritable Class PortalStandIn
         Implements IDisposable
 
@@ -16,11 +18,11 @@ Namespace GALNETEC
         Friend ReadOnly Messages As New List(Of String)
         Private ReadOnly mobjPortal As Global.PortalService.PortalService
 
-        Friend Sub New()
+        Friend Sub New(Optional ByVal strNewEmployees As String = "")
             File.WriteAllText(DataFile, "{""Accounts"": [{""strEmailAddress"": """ & EMAIL & """, ""strPassword"": """ & PASSWORD & """, ""intRole"": 1, ""intWPKPortalUser"": 7, ""intWPKPortalRegistration"": 3, ""strCustomerId"": ""customer-1""}]," &
                 """Customers"": [{""Id"": ""customer-1"", ""lngQUnits"": 50}], ""NextKey"": 1000, ""Records"": {" &
                 """Company"": [{""strId"": ""company-1"", ""lngWPKCompany"": 100, ""strCompanyName"": ""Portal Ltd"", ""_strCustomerId"": ""customer-1"", ""_enmState"": 2}]," &
-                """Employee"": [{""strId"": ""employee-1"", ""lngWPKEmployee"": 101, ""lngWFKCompany"": 100, ""strSurname"": ""Smith"", ""_strCustomerId"": ""customer-1"", ""_enmState"": 2}]," &
+                """Employee"": [{""strId"": ""employee-1"", ""lngWPKEmployee"": 101, ""lngWFKCompany"": 100, ""strSurname"": ""Smith"", ""_strCustomerId"": ""customer-1"", ""_enmState"": 2}" & strNewEmployees & "]," &
                 """TempUpdate"": [{""strId"": ""update-1"", ""lngWPKTempUpdate"": 102, ""lngWFKCompany"": 100, ""strTableName"": ""tblEmployee"", ""strFieldName"": ""strSurname"", ""strOldValue"": ""Smith"", ""strNewValue"": ""Smyth""," &
                 """strDataType"": ""System.String"", ""lngWebPrimaryKey"": 101, ""lngenmProcessState"": 0, ""_strCustomerId"": ""customer-1"", ""_enmState"": 2}]}}")
             mobjPortal = New Global.PortalService.PortalService(DataFile)

@@ -10,6 +10,8 @@ namespace VALRAVAN.Classes.WebAPI.Standard
         public int lngWFKCompany { get; set; }
         public string strSurname { get; set; }
         public string strForenames { get; set; }
+        public string strNINumber { get; set; }
+        public string strCurTaxCode { get; set; }
         public string strForeignCountry { get; set; }
         public bool blnIsUkResident { get; set; }
     }
