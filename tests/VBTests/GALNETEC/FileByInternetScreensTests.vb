@@ -113,9 +113,12 @@ Namespace GALNETEC
                     ' Month 2's closed pay recovered SMP.
                     AddClosedPay(intPKCompany, "CD654321A", "20180525", 92.5)
                     Dim objMDI As New frmMDI
+                    ' The menu leaves its closed dialog undisposed; Mono's finalizer can't dispose its date pickers.
+                    Dim frmShown As frmP38A = Nothing
 
                     OnScreen(Of frmP38A)(Sub() objMDI._mnuFBI_5.PerformClick(),
                         Sub(frmScreen)
+                            frmShown = frmScreen
                             frmScreen.cmdSave.PerformClick()
                             Assert.Contains("A Surname must be entered", String.Join(vbLf, mcolMessages))
                             frmScreen.txtSurname.Text = "Jones"
@@ -126,6 +129,7 @@ Namespace GALNETEC
                             frmScreen.cmdSave.PerformClick()
                             Assert.Equal("Jones, Bob - 850.00", Assert.Single(frmScreen.lstP38As.Items.Cast(Of String)()))
                         End Sub, mcolMessages)
+                    frmShown.Dispose()
                     Assert.Equal("Cleaner", CStr(Execute("SELECT strWorkType FROM tblP38A WHERE lngFKCompany = " & intPKCompany)))
 
                     OnScreen(Of frmFundDedPay)(Sub() objMDI._mnuFBI_3.PerformClick(),
