@@ -21,22 +21,12 @@ Partial Friend Class frmSynchroniseGlobalP45s
     End Sub
 
     Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
-        Dim dtCompany As New IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable
         Dim intPKLUPayFrequency As Integer
 
-        Call New VALRAVAN.clsCompany().GetCompanyRows(dtCompany)
         Call New VALRAVAN.clsLUPayFrequency().GetPayFrequencyPKFromDescription(cboPayFrequency.Text, intPKLUPayFrequency)
-        Call RunPortalJob(Me, lstResults,
-            Sub(lsBLLMessage)
-                For Each drCompany In dtCompany.Where(Function(dr) dr.lngenmPortalSynchronisation = clsDataStructures.enmPortalSynchronisationType.UseCyteFen)
-                    Dim lsCompanyMessage As New List(Of VALRAVAN.clsBLLMessage)
-                    Dim objP45s = mobjP45Service.BuildCompanyP45sDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany, intPKLUPayFrequency, CInt(cboPayPeriod.Text))
-                    If mobjP45Service.ExecuteP45Submission(objP45s, New VALRAVAN.Classes.Selection.clsPortalSyncSelection(gobjGlobalData.CustomerId, CInt(gobjGlobalData.CurrentUser.PKUser), drCompany.strCompanyName, drCompany.lngPKCompany, drCompany.strID, New VALRAVAN.Classes.Selection.clsPayPeriod(CInt(cboPayPeriod.Text), intPKLUPayFrequency)), lsCompanyMessage) Then
-                        Call CheckPortalJob(GalneRen.Portal.Enums.PortalTransactionType.CompanyP45s, Sub(objJob) CyteFen.Concrete.PortalJobService.ProcessP45UploadJob(objJob, CInt(cboPayPeriod.Text), menmPayFrequency, lsCompanyMessage), lsCompanyMessage, lstResults, drCompany.lngPKCompany)
-                    End If
-                    Call ListBLLMessages(drCompany.strCompanyName, lsCompanyMessage, lstResults)
-                Next
-            End Sub)
+        Call RunPortalJobForEachCompany(Me, lstResults, GalneRen.Portal.Enums.PortalTransactionType.CompanyP45s, Function() New VALRAVAN.Classes.Selection.clsPayPeriod(CInt(cboPayPeriod.Text), intPKLUPayFrequency),
+            Function(drCompany, objSelection, lsCompanyMessage) mobjP45Service.ExecuteP45Submission(mobjP45Service.BuildCompanyP45sDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany, intPKLUPayFrequency, CInt(cboPayPeriod.Text)), objSelection, lsCompanyMessage),
+            Sub(objJob, lsCompanyMessage) CyteFen.Concrete.PortalJobService.ProcessP45UploadJob(objJob, CInt(cboPayPeriod.Text), menmPayFrequency, lsCompanyMessage))
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

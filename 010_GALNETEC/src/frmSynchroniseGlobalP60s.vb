@@ -12,20 +12,9 @@ Partial Friend Class frmSynchroniseGlobalP60s
     Private ReadOnly mobjP60Service As New CyteFen.Concrete.P60Service(New CyteFen.Factory.BllFactory)
 
     Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
-        Dim dtCompany As New IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable
-
-        Call New VALRAVAN.clsCompany().GetCompanyRows(dtCompany)
-        Call RunPortalJob(Me, lstResults,
-            Sub(lsBLLMessage)
-                For Each drCompany In dtCompany.Where(Function(dr) dr.lngenmPortalSynchronisation = clsDataStructures.enmPortalSynchronisationType.UseCyteFen)
-                    Dim lsCompanyMessage As New List(Of VALRAVAN.clsBLLMessage)
-                    Dim objP60s = mobjP60Service.BuildCompanyP60sDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany)
-                    If mobjP60Service.ExecuteP60Submission(objP60s, New VALRAVAN.Classes.Selection.clsPortalSyncSelection(gobjGlobalData.CustomerId, CInt(gobjGlobalData.CurrentUser.PKUser), drCompany.strCompanyName, drCompany.lngPKCompany, drCompany.strID, New VALRAVAN.Classes.Selection.clsPayPeriod(0, 0)), lsCompanyMessage) Then
-                        Call CheckPortalJob(GalneRen.Portal.Enums.PortalTransactionType.CompanyP60s, Sub(objJob) CyteFen.Concrete.PortalJobService.ProcessP60UploadJob(objJob, lsCompanyMessage), lsCompanyMessage, lstResults, drCompany.lngPKCompany)
-                    End If
-                    Call ListBLLMessages(drCompany.strCompanyName, lsCompanyMessage, lstResults)
-                Next
-            End Sub)
+        Call RunPortalJobForEachCompany(Me, lstResults, GalneRen.Portal.Enums.PortalTransactionType.CompanyP60s, Function() New VALRAVAN.Classes.Selection.clsPayPeriod(0, 0),
+            Function(drCompany, objSelection, lsCompanyMessage) mobjP60Service.ExecuteP60Submission(mobjP60Service.BuildCompanyP60sDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany), objSelection, lsCompanyMessage),
+            Sub(objJob, lsCompanyMessage) CyteFen.Concrete.PortalJobService.ProcessP60UploadJob(objJob, lsCompanyMessage))
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

@@ -21,20 +21,9 @@ Partial Friend Class frmSynchroniseGlobalPayslips
     End Sub
 
     Private Sub cmdRun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRun.Click
-        Dim dtCompany As New IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable
-
-        Call New VALRAVAN.clsCompany().GetCompanyRows(dtCompany)
-        Call RunPortalJob(Me, lstResults,
-            Sub(lsBLLMessage)
-                For Each drCompany In dtCompany.Where(Function(dr) dr.lngenmPortalSynchronisation = clsDataStructures.enmPortalSynchronisationType.UseCyteFen)
-                    Dim lsCompanyMessage As New List(Of VALRAVAN.clsBLLMessage)
-                    Dim objPayments = mobjPayService.BuildCompanyPayDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany, menmPayFrequency, CInt(cboPayPeriod.Text))
-                    If mobjPayService.ExecutePayslipSubmission(objPayments, New VALRAVAN.Classes.Selection.clsPortalSyncSelection(gobjGlobalData.CustomerId, CInt(gobjGlobalData.CurrentUser.PKUser), drCompany.strCompanyName, drCompany.lngPKCompany, drCompany.strID, New VALRAVAN.Classes.Selection.clsPayPeriod(CInt(cboPayPeriod.Text), menmPayFrequency)), lsCompanyMessage) Then
-                        Call CheckPortalJob(GalneRen.Portal.Enums.PortalTransactionType.CompanyPayslips, Sub(objJob) CyteFen.Concrete.PortalJobService.ProcessPayslipUploadJob(objJob, mobjPayService, lsCompanyMessage), lsCompanyMessage, lstResults, drCompany.lngPKCompany)
-                    End If
-                    Call ListBLLMessages(drCompany.strCompanyName, lsCompanyMessage, lstResults)
-                Next
-            End Sub)
+        Call RunPortalJobForEachCompany(Me, lstResults, GalneRen.Portal.Enums.PortalTransactionType.CompanyPayslips, Function() New VALRAVAN.Classes.Selection.clsPayPeriod(CInt(cboPayPeriod.Text), menmPayFrequency),
+            Function(drCompany, objSelection, lsCompanyMessage) mobjPayService.ExecutePayslipSubmission(mobjPayService.BuildCompanyPayDtoPayload(gobjGlobalData.CustomerId, drCompany.lngPKCompany, menmPayFrequency, CInt(cboPayPeriod.Text)), objSelection, lsCompanyMessage),
+            Sub(objJob, lsCompanyMessage) CyteFen.Concrete.PortalJobService.ProcessPayslipUploadJob(objJob, mobjPayService, lsCompanyMessage))
     End Sub
 
     Private Sub cmdClose_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdClose.Click

@@ -51,6 +51,30 @@ Module modJobScreens
     End Sub
 
     ''' <summary>
+    ''' Runs a job for each company synchronised with the portal (the Global screens): vSubmit sends the
+    ''' company's job with its selection of the pay period that vPayPeriod gives;
+    ''' a job sent is checked and handed to vProcessJob. Each company's messages are listed after its name.
+    ''' </summary>
+    Public Sub RunPortalJobForEachCompany(ByVal frmScreen As Form, ByVal lstResults As ListBox, ByVal enmTransactionType As GalneRen.Portal.Enums.PortalTransactionType,
+                                          ByVal vPayPeriod As Func(Of VALRAVAN.Classes.Selection.clsPayPeriod),
+                                          ByVal vSubmit As Func(Of IXVENOR.Datasets.Standard.dstCompany.tblCompanyRow, VALRAVAN.Classes.Selection.clsPortalSyncSelection, List(Of clsBLLMessage), Boolean),
+                                          ByVal vProcessJob As Action(Of CyteFen.Models.Job, List(Of clsBLLMessage)))
+        Dim dtCompany As New IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable
+
+        Call New VALRAVAN.clsCompany().GetCompanyRows(dtCompany)
+        Call RunPortalJob(frmScreen, lstResults,
+            Sub(lsBLLMessage)
+                For Each drCompany In dtCompany.Where(Function(dr) dr.lngenmPortalSynchronisation = clsDataStructures.enmPortalSynchronisationType.UseCyteFen)
+                    Dim lsCompanyMessage As New List(Of clsBLLMessage)
+                    If vSubmit(drCompany, New VALRAVAN.Classes.Selection.clsPortalSyncSelection(gobjGlobalData.CustomerId, CInt(gobjGlobalData.CurrentUser.PKUser), drCompany.strCompanyName, drCompany.lngPKCompany, drCompany.strID, vPayPeriod()), lsCompanyMessage) Then
+                        Call CheckPortalJob(enmTransactionType, Sub(objJob) vProcessJob(objJob, lsCompanyMessage), lsCompanyMessage, lstResults, drCompany.lngPKCompany)
+                    End If
+                    Call ListBLLMessages(drCompany.strCompanyName, lsCompanyMessage, lstResults)
+                Next
+            End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Records a job that the portal gave the current company under its transaction type, as the
     ''' payslip, P45 and P60 services record theirs, so that its status can be checked.
     ''' </summary>
