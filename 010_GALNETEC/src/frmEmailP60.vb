@@ -17,7 +17,6 @@ Partial Friend Class frmEmailP60
     End Sub
 
     Private Sub cmdSend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSend.Click
-        Dim dtEmployee As New IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeDataTable
         Dim enmPayFrequency As GalneRen.Payroll.Enums.PayFrequency = CType(cboPayFrequency.SelectedValue, GalneRen.Payroll.Enums.PayFrequency)
         Dim intLastPeriod As Integer = If(GalneRen.Payroll.clsPayFrequency.GetWeekOrMonthDescriptionFromEnum(enmPayFrequency) = "Week", 52, 12)
         Dim intEmployees As Integer
@@ -25,13 +24,7 @@ Partial Friend Class frmEmailP60
 
         On Error GoTo ErrHandler
         Cursor = Cursors.WaitCursor
-        Call New VALRAVAN.clsEmployee().GetRowsByFKCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), dtEmployee)
-        For Each rowEmployee As IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeRow In dtEmployee
-            If rowEmployee.lngFKLUPayFrequency = CInt(enmPayFrequency) And rowEmployee.strEmailAddress <> "" Then
-                intEmployees += 1
-                If EmailEmployeeReport(rowEmployee.lngPKEmployee, 172, enmPayFrequency, 1, intLastPeriod, GalneRen.Payroll.Enums.EmailFunction.P60, "Email P60") Then intSent += 1
-            End If
-        Next
+        intSent = EmailPayFrequencyEmployeesReport(172, enmPayFrequency, 1, intLastPeriod, GalneRen.Payroll.Enums.EmailFunction.P60, "Email P60", intEmployees)
         Cursor = Cursors.Default
         lblResult.Text = intSent & " of " & intEmployees & " P60s e-mailed."
         Exit Sub

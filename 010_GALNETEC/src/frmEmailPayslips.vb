@@ -39,7 +39,6 @@ Partial Friend Class frmEmailPayslips
     End Sub
 
     Private Sub cmdSend_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdSend.Click
-        Dim dtEmployee As New IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeDataTable
         Dim intEmployees As Integer
         Dim intSent As Integer
 
@@ -49,14 +48,8 @@ Partial Friend Class frmEmailPayslips
             Exit Sub
         End If
         Cursor = Cursors.WaitCursor
-        Call New VALRAVAN.clsEmployee().GetRowsByFKCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), dtEmployee)
-        For Each rowEmployee As IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeRow In dtEmployee
-            If rowEmployee.lngFKLUPayFrequency = CInt(cboPayFrequency.SelectedValue) And rowEmployee.strEmailAddress <> "" Then
-                intEmployees += 1
-                If EmailEmployeeReport(rowEmployee.lngPKEmployee, 195, CType(cboPayFrequency.SelectedValue, GalneRen.Payroll.Enums.PayFrequency), CInt(cboPeriod.Text), CInt(cboPeriod.Text), _
-                                       GalneRen.Payroll.Enums.EmailFunction.Payslip, "Email Payslips") Then intSent += 1
-            End If
-        Next
+        intSent = EmailPayFrequencyEmployeesReport(195, CType(cboPayFrequency.SelectedValue, GalneRen.Payroll.Enums.PayFrequency), CInt(cboPeriod.Text), CInt(cboPeriod.Text),
+                                                   GalneRen.Payroll.Enums.EmailFunction.Payslip, "Email Payslips", intEmployees)
         Cursor = Cursors.Default
         lblResult.Text = intSent & " of " & intEmployees & " payslips e-mailed."
         Exit Sub

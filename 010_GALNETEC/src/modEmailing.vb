@@ -378,6 +378,28 @@ Module modEmailing
     End Function
 
     ''' <summary>
+    ''' E-mails the report (EmailEmployeeReport) to each employee of the current company on the pay frequency
+    ''' who has an e-mail address; returns how many were sent, and in rintEmployees how many there were.
+    ''' </summary>
+    Public Function EmailPayFrequencyEmployeesReport(ByVal vintReportID As Integer, ByVal venmPayFrequency As GalneRen.Payroll.Enums.PayFrequency, _
+                                                     ByVal vlngTaxPeriodStart As Integer, ByVal vlngTaxPeriodEnd As Integer, _
+                                                     ByVal venmFeature As GalneRen.Payroll.Enums.EmailFunction, _
+                                                     ByVal vstrFunctionSource As String, ByRef rintEmployees As Integer) As Integer
+        Dim dtEmployee As New IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeDataTable
+        Dim intSent As Integer
+
+        rintEmployees = 0
+        Call New VALRAVAN.clsEmployee().GetRowsByFKCompany(CInt(gobjGlobalData.CurrentCompany.PKCompany), dtEmployee)
+        For Each rowEmployee As IXVENOR.Datasets.Standard.dstEmployee.tblEmployeeRow In dtEmployee
+            If rowEmployee.lngFKLUPayFrequency = CInt(venmPayFrequency) And rowEmployee.strEmailAddress <> "" Then
+                rintEmployees += 1
+                If EmailEmployeeReport(rowEmployee.lngPKEmployee, vintReportID, venmPayFrequency, vlngTaxPeriodStart, vlngTaxPeriodEnd, venmFeature, vstrFunctionSource) Then intSent += 1
+            End If
+        Next
+        Return intSent
+    End Function
+
+    ''' <summary>
     ''' The e-mail screens' job for one employee of the current company: report vintReportID of the
     ''' periods as a PDF (GeneratePDFExport), protected with the employee's payslip password, sent to
     ''' the employee's address with the company's message of venmFeature, through Outlook when the
