@@ -398,17 +398,17 @@ ErrorHandler:
 
             Dim objProcess As System.Diagnostics.Process = New System.Diagnostics.Process()
 
-            objProcess.StartInfo = New System.Diagnostics.ProcessStartInfo(My.Application.Info.DirectoryPath & "\AutoEnrolmentControlCentre1819.exe")
+            objProcess.StartInfo = New System.Diagnostics.ProcessStartInfo(IO.Path.Combine(My.Application.Info.DirectoryPath, "AutoEnrolmentControlCentre1819.exe"))
             ' The argument string is "user,password". Spaces in the user name become slashes so it
             ' stays a single command-line token, e.g. "A B" is passed as "A/B". A comma is the
             ' only separator between the two values.
             objProcess.StartInfo.Arguments = gobjGlobalData.CurrentUser.UserName.Replace(" ", "/") & "," & gobjGlobalData.UserPassword
             objProcess.Start()
 
-            ' Responding is read straight after Start returns, so it reflects only the new
-            ' process's first moment. Start itself throws if the file cannot be launched, and this
-            ' handler has no error trap.
-            If objProcess.Responding = False Then
+            ' HasExited is read straight after Start returns, so it reflects only the new
+            ' process's first moment (Mono's Responding is always False). Start itself throws if
+            ' the file cannot be launched, and this handler has no error trap.
+            If objProcess.HasExited Then
                 strMessage = "Auto Enrolment Control Centre could not be run"
                 DisplayWarningMessage(strMessage)
             End If

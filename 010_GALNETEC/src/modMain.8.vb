@@ -114,8 +114,8 @@ PROC_ERR:
         Dim strMsg As String
         If Dir(My.Application.Info.DirectoryPath & "\CompanyImport1819.exe", vbNormal) <> "" Then
             Dim Process1 As New Process
-            Process1 = Process.Start(My.Application.Info.DirectoryPath & "\CompanyImport1819.exe")
-            If Process1.Responding = False Then
+            Process1 = Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "CompanyImport1819.exe"))
+            If Process1.HasExited Then
                 strMsg = My.Application.Info.DirectoryPath & "\CompanyImport1819.exe could not be run"
                 Call DisplayWarningMessage(strMsg)
             Else

@@ -6,9 +6,9 @@ Imports ZaldeZa
 Namespace ZaldeZa
 
     ' The year-end migration as a user runs it: ZaldeZa's start on this year's PAYROLL1819, last year's PAYROLL1718
-    ' (made by its script and 003's upgrade, its rows put in plainly) named by the payroll.ini of the folder chosen
-    ' in the wizard; each step's Continue, all companies selected, then Migrate. The rows are read back through this
-    ' year's data layer (CYRITO).
+    ' (made by its script and 003's upgrade, its rows put in plainly) named by the payroll.ini of the folder that this
+    ' year's configuration names (strMigrationPath); each step's Continue, all companies selected, then Migrate. The
+    ' rows are read back through this year's data layer (CYRITO).
     Public Class MigrationTests
 
         Private ReadOnly mstrProgramFolder As String = New ApplicationServices.ApplicationBase().Info.DirectoryPath
@@ -73,7 +73,6 @@ Namespace ZaldeZa
                 ctlNext = vobjForm.cmdEmpAllowContinue
             Else
                 ctlNext = vobjForm.cmdContinue(vobjForm.FrameIndex)
-                If vobjForm.FrameIndex = 0 Then vobjForm.txtSourceFolder.Text = mstrSourceFolder
                 If vobjForm.FrameIndex = 2 Then vobjForm.cmdSelectCompanies(0).PerformClick()
             End If
             If ctlNext IsNot Nothing Then
@@ -87,6 +86,13 @@ Namespace ZaldeZa
             Dim strDataSource As String = Regex.Match(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString(), "localhost,\d+").Value
             File.WriteAllLines(Path.Combine(mstrSourceFolder, "payroll.ini"), {"[Database]", "DatabaseName=PAYROLL1718", "Datasource=" & strDataSource, "UserID=sa", "Authentication=SQL", "ConnectionTimeout=5"})
             MakeLastYearsDatabase()
+            ' The installation names last year's folder in this year's configuration, as the README's setup does.
+            Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString())
+                cnn.Open()
+                Dim cmd As New System.Data.SqlClient.SqlCommand("UPDATE tblConfiguration SET strMigrationPath = @strMigrationPath", cnn)
+                cmd.Parameters.AddWithValue("@strMigrationPath", mstrSourceFolder)
+                cmd.ExecuteNonQuery()
+            End Using
 
             Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
                 Sub()
