@@ -42,6 +42,13 @@ Partial Class frmCompany
     Public WithEvents cmdNew As System.Windows.Forms.Button
     Public WithEvents lblPayFrequency As System.Windows.Forms.Label
     Public WithEvents cboPayFrequency As System.Windows.Forms.ComboBox
+    Public WithEvents lblCalendar As System.Windows.Forms.Label
+    Public WithEvents dgvCalendar As System.Windows.Forms.DataGridView
+    Public WithEvents colPeriod As System.Windows.Forms.DataGridViewTextBoxColumn
+    Public WithEvents colPeriodStart As System.Windows.Forms.DataGridViewTextBoxColumn
+    Public WithEvents colPeriodEnd As System.Windows.Forms.DataGridViewTextBoxColumn
+    Public WithEvents colPayDate As System.Windows.Forms.DataGridViewTextBoxColumn
+    Public WithEvents cmdAcceptAllDates As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
@@ -74,6 +81,14 @@ Partial Class frmCompany
         Me.cmdNew = New System.Windows.Forms.Button()
         Me.lblPayFrequency = New System.Windows.Forms.Label()
         Me.cboPayFrequency = New System.Windows.Forms.ComboBox()
+        Me.lblCalendar = New System.Windows.Forms.Label()
+        Me.dgvCalendar = New System.Windows.Forms.DataGridView()
+        Me.colPeriod = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colPeriodStart = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colPeriodEnd = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colPayDate = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.cmdAcceptAllDates = New System.Windows.Forms.Button()
+        CType(Me.dgvCalendar, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
         'lblGeneral
@@ -296,9 +311,66 @@ Partial Class frmCompany
         Me.cboPayFrequency.Size = New System.Drawing.Size(150, 21)
         Me.cboPayFrequency.TabIndex = 9
         '
+        'lblCalendar
+        '
+        Me.lblCalendar.Location = New System.Drawing.Point(486, 15)
+        Me.lblCalendar.Name = "lblCalendar"
+        Me.lblCalendar.Size = New System.Drawing.Size(402, 17)
+        Me.lblCalendar.Text = "Calendar"
+        '
+        'dgvCalendar
+        '
+        Me.dgvCalendar.AllowUserToAddRows = False
+        Me.dgvCalendar.AllowUserToDeleteRows = False
+        Me.dgvCalendar.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.colPeriod, Me.colPeriodStart, Me.colPeriodEnd, Me.colPayDate})
+        Me.dgvCalendar.Location = New System.Drawing.Point(486, 39)
+        Me.dgvCalendar.Name = "dgvCalendar"
+        Me.dgvCalendar.RowHeadersVisible = False
+        Me.dgvCalendar.Size = New System.Drawing.Size(402, 317)
+        Me.dgvCalendar.TabIndex = 27
+        '
+        'colPeriod
+        '
+        Me.colPeriod.HeaderText = "Period"
+        Me.colPeriod.Name = "colPeriod"
+        Me.colPeriod.ReadOnly = True
+        Me.colPeriod.Width = 80
+        '
+        'colPeriodStart
+        '
+        Me.colPeriodStart.DefaultCellStyle.Format = "dd/MM/yyyy"
+        Me.colPeriodStart.HeaderText = "Period start"
+        Me.colPeriodStart.Name = "colPeriodStart"
+        Me.colPeriodStart.ReadOnly = True
+        Me.colPeriodStart.Width = 100
+        '
+        'colPeriodEnd
+        '
+        Me.colPeriodEnd.DefaultCellStyle.Format = "dd/MM/yyyy"
+        Me.colPeriodEnd.HeaderText = "Period end"
+        Me.colPeriodEnd.Name = "colPeriodEnd"
+        Me.colPeriodEnd.ReadOnly = True
+        Me.colPeriodEnd.Width = 100
+        '
+        'colPayDate
+        '
+        Me.colPayDate.DefaultCellStyle.Format = "dd/MM/yyyy"
+        Me.colPayDate.HeaderText = "Pay date"
+        Me.colPayDate.Name = "colPayDate"
+        Me.colPayDate.ValueType = GetType(Date)
+        Me.colPayDate.Width = 100
+        '
+        'cmdAcceptAllDates
+        '
+        Me.cmdAcceptAllDates.Location = New System.Drawing.Point(486, 362)
+        Me.cmdAcceptAllDates.Name = "cmdAcceptAllDates"
+        Me.cmdAcceptAllDates.Size = New System.Drawing.Size(130, 27)
+        Me.cmdAcceptAllDates.TabIndex = 28
+        Me.cmdAcceptAllDates.Text = "&Accept all Dates"
+        '
         'frmCompany
         '
-        Me.ClientSize = New System.Drawing.Size(480, 434)
+        Me.ClientSize = New System.Drawing.Size(900, 434)
         Me.Controls.Add(Me.lblGeneral)
         Me.Controls.Add(Me.lblCompanyName)
         Me.Controls.Add(Me.txtCompanyName)
@@ -328,12 +400,16 @@ Partial Class frmCompany
         Me.Controls.Add(Me.cmdNew)
         Me.Controls.Add(Me.lblPayFrequency)
         Me.Controls.Add(Me.cboPayFrequency)
+        Me.Controls.Add(Me.lblCalendar)
+        Me.Controls.Add(Me.dgvCalendar)
+        Me.Controls.Add(Me.cmdAcceptAllDates)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "frmCompany"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Company Maintenance"
+        CType(Me.dgvCalendar, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
     End Sub

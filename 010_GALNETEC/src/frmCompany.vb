@@ -5,8 +5,10 @@ Option Explicit On
 ''' Company maintenance: shows the current company (gobjGlobalData.CurrentCompany) and saves it
 ''' through the business layer; with no company selected, or after New, it creates one (Monthly unless
 ''' another pay frequency is chosen) with the rows a new company needs and its twelve end of year total
-''' rows. gobjGlobalData.CompanyTab picks the part of the screen that takes the focus (1 tax and NI,
-''' 3 or 10 File by Internet).
+''' rows, filled first from the default company. Its calendar lists the tax months and weeks; Accept all
+''' Dates saves the changed pay dates and accepts the pay periods, which a pay needs.
+''' gobjGlobalData.CompanyTab picks the part of the screen that takes the focus (1 tax and NI,
+''' 2 calendar, 3 or 10 File by Internet).
 ''' </summary>
 Partial Friend Class frmCompany
     Inherits System.Windows.Forms.Form
@@ -54,6 +56,7 @@ Partial Friend Class frmCompany
                 If Not mblnNewCompany AndAlso mcolTaxDistricts.Item(i).PKTaxDistrict = gobjGlobalData.CurrentCompany.FKTaxDistrict Then cboTaxDistrict.SelectedIndex = i - 1
             Next i
         End If
+        PopulateCalendar()
         Exit Sub
 ErrHandler:
         If UCase(Err.Source) = "GALNETEC" Then Err.Source = "frmCompany.Load"
@@ -81,6 +84,8 @@ ErrHandler:
         Select Case gobjGlobalData.CompanyTab
             Case qgCompanyTabNumberEnum.qgTabTaxNI
                 Me.ActiveControl = cboTaxDistrict
+            Case qgCompanyTabNumberEnum.qgTabCalendar
+                Me.ActiveControl = dgvCalendar
             Case qgCompanyTabNumberEnum.qgTabFBI, 10
                 Me.ActiveControl = txtSenderId
             Case Else
@@ -99,7 +104,13 @@ ErrHandler:
             Exit Sub
         End If
 
-        If mblnNewCompany Then objCompany = New CYRITO.clsCompany Else objCompany = gobjGlobalData.CurrentCompany
+        If mblnNewCompany Then
+            objCompany = New CYRITO.clsCompany
+            gobjCYRITO.PopulateCompanyFromDefaultCompany(objCompany, gobjGlobalData.CurrentUser.FKCurrentSection)
+        Else
+            objCompany = gobjGlobalData.CurrentCompany
+            If Not SaveCalendar() Then Exit Sub
+        End If
         blnNameChanged = (objCompany.CompanyName <> Trim(txtCompanyName.Text))
         With objCompany
             .CompanyName = Trim(txtCompanyName.Text)
@@ -129,6 +140,57 @@ ErrHandler:
         Exit Sub
 ErrHandler:
         If UCase(Err.Source) = "GALNETEC" Then Err.Source = "frmCompany.cmdOK_Click"
+        DisplayErrorMessage(Err)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the company's calendar as the new company's rows made it: its tax months, then its weeks, each
+    ''' with its period start, period end and pay date (the one column that can be changed).
+    ''' </summary>
+    Private Sub PopulateCalendar()
+        Dim colCompanyMonths As New CYRITO.clsCompanyMonths
+        Dim colCompanyWeeks As New CYRITO.clsCompanyWeeks
+        Dim i As Integer
+
+        dgvCalendar.Rows.Clear()
+        cmdAcceptAllDates.Enabled = Not mblnNewCompany AndAlso Not gobjGlobalData.CurrentCompany.PayPeriodsAccepted
+        If mblnNewCompany Then Exit Sub
+        If gobjCYRITO.TorteTecSelectCompanyMonthsForCompany(gobjGlobalData.CurrentCompany.PKCompany, colCompanyMonths) Then
+            For i = 1 To colCompanyMonths.Count
+                With colCompanyMonths.Item(i)
+                    dgvCalendar.Rows(dgvCalendar.Rows.Add("Month " & .MonthNumber, .MonthStartDate, .MonthEndDate, .PayDate)).Tag = colCompanyMonths.Item(i)
+                End With
+            Next i
+        End If
+        If gobjCYRITO.TorteTecSelectCompanyWeeksForCompany(gobjGlobalData.CurrentCompany.PKCompany, colCompanyWeeks) Then
+            For i = 1 To colCompanyWeeks.Count
+                With colCompanyWeeks.Item(i)
+                    dgvCalendar.Rows(dgvCalendar.Rows.Add("Week " & .WeekNumber, .WeekStartDate, .WeekEndDate, .PayDate)).Tag = colCompanyWeeks.Item(i)
+                End With
+            Next i
+        End If
+    End Sub
+
+    ''' <summary>Saves, through the business layer, each calendar row whose pay date was changed.</summary>
+    Private Function SaveCalendar() As Boolean
+        For Each objRow As DataGridViewRow In dgvCalendar.Rows
+            If CDate(objRow.Cells(colPayDate.Index).Value) <> objRow.Tag.PayDate Then
+                objRow.Tag.PayDate = CDate(objRow.Cells(colPayDate.Index).Value)
+                If Not gobjCYRITO.TorteTecUpdateEntity(If(TypeOf objRow.Tag Is CYRITO.clsCompanyMonth, "CompanyMonth", "CompanyWeek"), objRow.Tag) Then Return False
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>Saves the changed pay dates and the company, its pay periods now accepted, as OK saves it.</summary>
+    Private Sub cmdAcceptAllDates_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdAcceptAllDates.Click
+        On Error GoTo ErrHandler
+        If Not SaveCalendar() Then Exit Sub
+        gobjGlobalData.CurrentCompany.PayPeriodsAccepted = True
+        If gobjCYRITO.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany) Then cmdAcceptAllDates.Enabled = False
+        Exit Sub
+ErrHandler:
+        If UCase(Err.Source) = "GALNETEC" Then Err.Source = "frmCompany.cmdAcceptAllDates_Click"
         DisplayErrorMessage(Err)
     End Sub
 
@@ -192,6 +254,7 @@ ErrHandler:
         cboTaxDistrict.SelectedIndex = -1
         cboPayFrequency.SelectedIndex = -1
         SelectPayFrequency(gobjGlobalData.PayFrequencyMonthlyPK)
+        PopulateCalendar()
         Me.ActiveControl = txtCompanyName
     End Sub
 

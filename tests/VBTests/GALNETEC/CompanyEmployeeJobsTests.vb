@@ -140,6 +140,50 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub OpenAndPay_OnANewCompanyOpensItsCalendar_WhoseAcceptAllDatesLetsItPayOnTheChangedPayDate_AndTheCompanyTakesTheDefaultCompany()
+            Dim colShown As New List(Of String)
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    ' A value changed in Admin > Default Company... is taken by the next new company.
+                    OnDialog(Of frmDefaultCompanyTemplate)(
+                        Sub(frm)
+                            frm.txtRounding.Text = "5"
+                            frm.cmdSave.PerformClick()
+                            ' Closing asks whether to lose the changes, although they were saved; Yes closes it.
+                            frm.cmdClose.PerformClick()
+                        End Sub)
+                    objMDI.mnuAdmin(6).PerformClick()
+                    AddCompany(objMDI, "Calendar Ltd", "CAL1")
+                    AddEmployee(objMain, "K1", "Clark")
+                    ClickEmployee(objMain, "Clark")
+                    ' Open and Pay refuses the pay and opens the calendar, where month 1's pay date is changed and the dates accepted.
+                    OnDialog(Of frmCompany)(
+                        Sub(frm)
+                            colShown.AddRange({frm.ActiveControl.Name, CStr(frm.dgvCalendar.Rows.Count), CStr(frm.dgvCalendar.Rows(0).Cells(3).FormattedValue)})
+                            frm.dgvCalendar.CurrentCell = frm.dgvCalendar.Rows(0).Cells(3)
+                            frm.dgvCalendar.BeginEdit(True)
+                            frm.dgvCalendar.EditingControl.Text = "27/04/2018"
+                            frm.dgvCalendar.EndEdit()
+                            frm.cmdAcceptAllDates.PerformClick()
+                            frm.cmdCancel.PerformClick()
+                        End Sub)
+                    mcolMessages.Clear()
+                    objMDI.tbrMain_OpenandPayEmployee.PerformClick()
+                    colShown.AddRange(mcolMessages)
+                    mcolMessages.Clear()
+                    objMDI.tbrMain_OpenandPayEmployee.PerformClick()
+                    colShown.AddRange(mcolMessages)
+                    colShown.AddRange({objMain.fraCalculations.Text, objMain.mecPayslipDate.Text})
+                End Sub, DialogResult.Yes)
+            Assert.Equal({"dgvCalendar", "65", "05/05/2018",
+                          "Payslip Dates and Pay Period End Dates have not been accepted" & vbCrLf & vbCrLf & "Please check then Accept all Dates in the Calendar tab of the Company maintenance form before performing a calculation",
+                          "Error -2147221503 in frmMain.GetNationalMinimumWage" & vbNewLine & vbNewLine & "Error 1 occured in PAYE1819.DLL",
+                          "Calculation for Clark, A. (K1)", "27/04/2018"}, colShown)
+            Assert.Equal("5 1", CStr(Execute("SELECT CAST(CAST(dblRounding AS int) AS varchar(9)) + ' ' + CAST(blnPayPeriodsAccepted AS varchar(9)) FROM tblCompany WHERE strCompanyName = 'Calendar Ltd'")))
+        End Sub
+
+        <Fact>
         Public Sub DivisionsDepartmentsLocations_AddsEach_AndRenamesADivisionUnderTheCompanysLock()
             RunProgram(
                 Sub(objMDI, objMain)
@@ -222,8 +266,9 @@ Namespace GALNETEC
                     objMDI.mnuEmployeeMaintenance_Click(objMDI.mnuEmployeeMaintenance(13), EventArgs.Empty)
                     colShown.AddRange(Employees(objMain))
                 End Sub, DialogResult.Yes)
-            ' The main window is usable again once the dialog has answered.
-            Assert.Equal({"(M00) Brown, A. (C1)", "(M00) Brown (Duplicate), A. (C1)", "True", "1", "(M00) Brown, A. (C1)"}, colShown)
+            ' The main window is usable again once the dialog has answered. The company is RTI-enabled, as the
+            ' default company makes it, so the brought-forward figures are added: the copy starts in period 1.
+            Assert.Equal({"(M00) Brown, A. (C1)", "(M01) Brown (Duplicate), A. (C1)", "True", "1", "(M00) Brown, A. (C1)"}, colShown)
             Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblEmployee WHERE strStaffNo = 'C1'")))
         End Sub
 

@@ -52,38 +52,32 @@ Namespace GALNETEC
             DisposeOpenForms(colClosed)
         End Sub
 
-        ' The program's one company, created as the company.csv import creates one (with its calendar
-        ' accepted), and its monthly employee in its (None) division, department and location.
+        ' The program's one company, made in Company Maintenance with its calendar's dates accepted, and its
+        ' monthly employee in its (None) division, department and location.
         Private Sub AddCompanyAndEmployee()
             Const vstrCompanyName As String = "Pay Ltd"
-            Dim strFolder As String = Path.Combine(Path.GetTempPath(), "payscreen-" & Guid.NewGuid().ToString("N"))
 
             FirstStart()
             If CInt(Execute("SELECT COUNT(*) FROM tblCompany")) > 0 Then Return
-            Directory.CreateDirectory(strFolder)
-            File.WriteAllLines(Path.Combine(strFolder, "company.csv"), {"CompanyName,Address1", vstrCompanyName & ",1 High Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly,PAY1"})
-            gobjGlobalData = New clsGlobalData With {.TaxYear = "2018-2019", .ApplicationTitle = "Payroll"}
-            gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany
-            gobjGlobalData.CurrentUser = New Global.CYRITO.clsUser With {.PKUser = 1}
-            gobjGlobalData.CurrentConfiguration = New Global.CYRITO.clsConfiguration
-            gobjGlobalData.CurrentVariant = New Global.CYRITO.clsVariant With {.CSVEmployeeImportPath = strFolder}
-            gobjCYRITO = New Global.CYRITO.clsQTACBL
+            RunProgram(
+                Sub(objMDI, objMain)
+                    OnDialog(Of frmCompany)(Sub() objMDI.mnuCompany_Click(objMDI.mnuCompany(1), EventArgs.Empty),
+                                            Sub(frmDialog)
+                                                frmDialog.txtCompanyName.Text = vstrCompanyName
+                                                frmDialog.txtAddress1.Text = "1 High Street"
+                                                frmDialog.txtPostcode.Text = "AB1 2CD"
+                                                frmDialog.cmdOK.PerformClick()
+                                            End Sub)
+                    OnDialog(Of frmCompany)(Sub() objMDI.mnuCompanyMaintenance(qgCompanyTabNumberEnum.qgTabCalendar),
+                                            Sub(frmDialog) frmDialog.cmdAcceptAllDates.PerformClick())
+                End Sub)
             UsingPayrollDatabase(
                 Sub()
-                    Assert.True(ConnectToDatabase())
-                    Using frm As New frmCompanyUpdate With {.ImportExportOption = qgImportExportOption.qgCompanyUpdateImport}
-                        Answering.RunAnswering(Sub()
-                                                   frm.Show()
-                                                   frm.chkCreateNewCompanies.Checked = True
-                                                   frm.cmdImport.PerformClick()
-                                               End Sub, mcolMessages)
-                    End Using
                     Execute("INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, strStaffNo, strNINumber, strCurTaxCode, dtmDOB, dtmJoinDate, lngFKLUPayFrequency, lngFKLUPayrollStatus, lngFKLUNICode, blnQPayMode, blnSalaried, dblSalary, lngFKDivision, lngFKDepartment, lngFKLocation) " &
                             "SELECT lngPKCompany, 'Ann', 'Smith', 'E1', 'AB123456C', '1185L', '19800101', '20150401', 1, 1, 1, 1, 1, 24000, " &
                             "(SELECT MAX(lngPKDivision) FROM tblDivision WHERE lngFKCompany = lngPKCompany), (SELECT MAX(lngPKDepartment) FROM tblDepartment WHERE lngFKCompany = lngPKCompany), " &
                             "(SELECT MAX(lngPKLocation) FROM tblLocation WHERE lngFKCompany = lngPKCompany) FROM tblCompany WHERE strCompanyName = '" & vstrCompanyName & "'")
                 End Sub)
-            Directory.Delete(strFolder, True)
         End Sub
 
         ' Clicks the employee's node in the pay screen's tree as the user clicks it.
