@@ -918,7 +918,7 @@ Module modGeneric
         Dim colOrder As New Collection
         Dim intIndex As Integer
 
-        colOrder.Add("PKReport")
+        colOrder.Add("lngPKReport")
         If gobjCYRITO.TorteTecSelectEntities("Report", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colReports, colOrder) Then
             For Each objReport In colReports.CollectionObj
                 If objReport.PayslipReport Then

@@ -202,6 +202,88 @@ Namespace GALNETEC
                                             "INNER JOIN tblAdditionDeduction ON lngPKAdditionDeduction = lngFKAdditionDeduction WHERE strShortDesc = 'OVT'")))
         End Sub
 
+        <Fact>
+        Public Sub PayPeriodPayslipsPrint_ShowsTheReportRunnersMessage_AndTheProgramGoesOn()
+            Dim colShown As New List(Of String)
+
+            AddCompanyAndEmployee()
+            RunProgram(
+                Sub(objMDI, objMain)
+                    objMDI.optQPay.PerformClick()
+                    ClickEmployee(objMain)
+                    objMDI.mnuReportsPayperiodPayslips.PerformClick()
+                    mcolMessages.Clear()
+                    ' An exception out of the click would end the program.
+                    Application.OpenForms.OfType(Of frmPayslip)().Single().cmdPrint.PerformClick()
+                    colShown.AddRange(mcolMessages)
+                End Sub)
+            ' The company has no payslip layout, so no report is chosen and the report runner says so.
+            Assert.Equal({"Report 0 is not set up in this payroll database."}, colShown)
+        End Sub
+
+        ' The menu items that the trial leaves enabled, under the menus it leaves enabled.
+        Private Shared Function EnabledItems(ByVal vcolItems As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
+            Return vcolItems.Cast(Of ToolStripItem)().Where(Function(objItem) TypeOf objItem Is ToolStripMenuItem AndAlso objItem.Available AndAlso objItem.Enabled).
+                   SelectMany(Function(objItem) If(DirectCast(objItem, ToolStripMenuItem).HasDropDownItems, EnabledItems(DirectCast(objItem, ToolStripMenuItem).DropDownItems), {objItem}))
+        End Function
+
+        ' Every menu item that the trial leaves enabled is clicked once, in payroll mode with the employee clicked, and
+        ' the screens it opens are closed; an exception out of a click, or one reaching the message loop, ends the
+        ' program. Left out: File > Exit and Data Conversion's Convert 1718 to 1819 and Company Import, which start
+        ' another program and close this one; Page Setup, whose error handler retries for ever with no printer
+        ' installed; Duplicate Company, whose open transaction holds the stand-in's database lock while a second
+        ' connection writes, until its lock timeout.
+        <Fact>
+        Public Sub EveryEnabledMenuItem_LeavesTheProgramRunning()
+            Dim colEnded As New List(Of String)
+            Dim colClosed As New List(Of Form)
+            Dim strItem As String = ""
+            Dim ThreadException As Threading.ThreadExceptionEventHandler = Sub(sender, e) colEnded.Add(strItem & ": " & e.Exception.Message)
+
+            AddCompanyAndEmployee()
+            AddHandler Application.ThreadException, ThreadException
+            Try
+                RunProgram(
+                    Sub(objMDI, objMain)
+                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuFilePageSetup, objMDI.mnuCompany(14)}
+                        Dim objTimer As New Timer With {.Interval = 100}
+                        Dim blnClosing As Boolean
+                        ' Closes the screens and dialogs the click opened, not again while one is closing; Default
+                        ' Company counts itself changed once it has loaded, so it is closed as it stands.
+                        AddHandler objTimer.Tick,
+                            Sub()
+                                If blnClosing Then Return
+                                blnClosing = True
+                                For Each objForm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(objOpen) objOpen.Visible AndAlso objOpen IsNot objMDI AndAlso objOpen IsNot objMain AndAlso
+                                                                                                          objOpen.GetType().Name <> "MessageBoxForm" AndAlso Not TypeOf objOpen Is Global.VALDEVEL.frmDisplayMessage).ToList()
+                                    If TypeOf objForm Is frmDefaultCompanyTemplate Then DirectCast(objForm, frmDefaultCompanyTemplate).Dirty = False
+                                    colClosed.Add(objForm)
+                                    objForm.Close()
+                                Next
+                                blnClosing = False
+                            End Sub
+                        objMDI.optQPay.PerformClick()
+                        ClickEmployee(objMain)
+                        objTimer.Start()
+                        ' Open and Pay leaves the pay screen open, which disables the other menus, so it comes last.
+                        For Each objItem As ToolStripItem In EnabledItems(objMDI.MainMenu1.Items).Except(colSkipped).OrderBy(Function(objEnabled) objEnabled Is objMDI.mnuEmployeeMaintenance(8)).ToList()
+                            strItem = objItem.Name
+                            Try
+                                objItem.PerformClick()
+                                Application.DoEvents()
+                            Catch ex As Exception
+                                colEnded.Add(strItem & ": " & ex.Message)
+                            End Try
+                        Next
+                        objTimer.Stop()
+                    End Sub)
+            Finally
+                RemoveHandler Application.ThreadException, ThreadException
+                DisposeOpenForms(colClosed)
+            End Try
+            Assert.Empty(colEnded)
+        End Sub
+
     End Class
 
 End Namespace
