@@ -298,6 +298,85 @@ Namespace GALNETEC
                                                                                   "FROM tblEmployee INNER JOIN tblCompany ON lngFKCompany = lngPKCompany INNER JOIN tblLUPayFrequency ON tblEmployee.lngFKLUPayFrequency = lngPKLUPayFrequency WHERE strStaffNo = 'I1'")))
         End Sub
 
+        ' The arguments of the process started from vstrExe, once a window titled vstrTitle shows (xwininfo, within a
+        ' minute); the process is then ended. Nothing when either is not seen.
+        Private Shared Function StartedWithWindow(ByVal vstrExe As String, ByVal vstrTitle As String) As String()
+            Dim strArguments() As String = Nothing
+            Dim intPID As Integer
+            Dim dtmUntil As Date = Now.AddMinutes(1)
+
+            Do While Now < dtmUntil
+                For Each strProcess As String In Directory.GetDirectories("/proc")
+                    Dim strCommand() As String = Nothing
+                    Try
+                        strCommand = File.ReadAllText(Path.Combine(strProcess, "cmdline")).Split(ChrW(0))
+                    Catch ex As IOException
+                    Catch ex As UnauthorizedAccessException
+                    End Try
+                    Dim intExe As Integer = If(strCommand Is Nothing, -1, Array.IndexOf(strCommand, vstrExe))
+                    If intExe >= 0 Then
+                        intPID = CInt(Path.GetFileName(strProcess))
+                        strArguments = strCommand.Skip(intExe + 1).Where(Function(s) s <> "").ToArray()
+                    End If
+                Next
+                If strArguments IsNot Nothing Then
+                    Dim objWindows As Process = Process.Start(New ProcessStartInfo("xwininfo", "-root -tree") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim blnShown As Boolean = objWindows.StandardOutput.ReadToEnd().Contains("""" & vstrTitle & """")
+                    objWindows.WaitForExit()
+                    If blnShown Then
+                        Process.GetProcessById(intPID).Kill()
+                        Return strArguments
+                    End If
+                End If
+                Threading.Thread.Sleep(500)
+            Loop
+            Return Nothing
+        End Function
+
+        ' The program's own folder, as its code reads it once it has started (a first read from here would name this
+        ' assembly's).
+        Private Shared Function ProgramFolder() As String
+            Return Global.GALNETEC.My.MyProject.Application.Info.DirectoryPath
+        End Function
+
+        <Fact>
+        Public Sub AutoEnrolmentControlCentre_StartsFromTheProgramsFolder_ForTheUserOfThePayroll()
+            Dim strFolder As String = Nothing
+            Dim strArguments() As String = Nothing
+            Dim strUser As String = Nothing
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    strFolder = ProgramFolder()
+                    strUser = gobjGlobalData.CurrentUser.UserName & "," & gobjGlobalData.UserPassword
+                    objMDI.mnuAutoEnrolmentControlCentre.PerformClick()
+                    strArguments = StartedWithWindow(Path.Combine(strFolder, "AutoEnrolmentControlCentre1819.exe"), "Auto Enrolment Control Centre")
+                End Sub)
+            Assert.True(File.Exists(Path.Combine(strFolder, "GALNETEC.exe")))
+            Assert.Equal({strUser}, strArguments)
+            Assert.Empty(mcolMessages)
+        End Sub
+
+        <Fact>
+        Public Sub CompanyImport_StartsFromTheProgramsFolder_AndThePayrollProgramCloses()
+            Dim strArguments() As String = Nothing
+            Dim blnClosed As Boolean = False
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    ' Without the program's closing Tidyup, which ends the process; in payroll mode, as Mono validates
+                    ' every control on closing and, without that handler, the calculator's empty tax code would keep
+                    ' the window open.
+                    RemoveHandler objMDI.FormClosing, DirectCast([Delegate].CreateDelegate(GetType(FormClosingEventHandler), objMDI, "frmMDI_FormClosing"), FormClosingEventHandler)
+                    objMDI.optQPay.PerformClick()
+                    objMDI.mnuAdminDataConversion(2).PerformClick()
+                    blnClosed = objMDI.IsDisposed
+                    strArguments = StartedWithWindow(Path.Combine(ProgramFolder(), "CompanyImport1819.exe"), "Company Import")
+                End Sub)
+            Assert.Empty(strArguments)
+            Assert.True(blnClosed)
+        End Sub
+
     End Class
 
 End Namespace

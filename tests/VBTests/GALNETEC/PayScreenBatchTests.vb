@@ -224,7 +224,8 @@ Namespace GALNETEC
         ' Every menu item that the trial leaves enabled is clicked once, in payroll mode with the employee clicked, and
         ' the screens it opens are closed; an exception out of a click, or one reaching the message loop, ends the
         ' program. Left out: File > Exit and Data Conversion's Convert 1718 to 1819 and Company Import, which start
-        ' another program and close this one; Page Setup, whose error handler retries for ever with no printer
+        ' another program and close this one; the Auto Enrolment Control Centre, another program (tested on its own
+        ' with the Company Import in CompanyEmployeeJobsTests); Page Setup, whose error handler retries for ever with no printer
         ' installed; Duplicate Company, whose open transaction holds the stand-in's database lock while a second
         ' connection writes, until its lock timeout.
         <Fact>
@@ -239,7 +240,7 @@ Namespace GALNETEC
             Try
                 RunProgram(
                     Sub(objMDI, objMain)
-                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuFilePageSetup, objMDI.mnuCompany(14)}
+                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuFilePageSetup, objMDI.mnuCompany(14), objMDI.mnuAutoEnrolmentControlCentre}
                         Dim objTimer As New Timer With {.Interval = 100}
                         Dim blnClosing As Boolean
                         ' Closes the screens and dialogs the click opened, not again while one is closing; Default
