@@ -577,9 +577,9 @@ LocalErr:
 			If File.Exists(My.Application.Info.DirectoryPath & "\BackupAndRestore1819EXE.exe") Then
 				' The BackupAndRestore1819EXE.exe file exists
 				objResponse = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "BackupAndRestore1819EXE.exe"))
-				' Responding is read straight after Process.Start, so it only reflects the
-				' process's state at that moment.
-				If Not (objResponse.Responding) Then
+				' HasExited is read straight after Process.Start, so it only reflects the
+				' process's state at that moment (Mono's Responding is always False).
+				If objResponse.HasExited Then
 					' Output error message about failing to run the Backup And Restore Utility
 					strRestorePath = "BackupAndRestore" & gobjGlobalData.TaxYear & "EXE.exe could not be run"
 					Call DisplayWarningMessage(strRestorePath)

@@ -39,6 +39,28 @@ ErrHandler:
         DisplayErrorMessage(Err)
     End Sub
 
+    ''' <summary>
+    ''' Mono's close validates every control (Form.WmClose calls ValidateChildren), the fields of the pay
+    ''' screen that isn't open included; as .NET's close, this validates only the field being edited.
+    ''' </summary>
+    Public Overrides Function ValidateChildren() As Boolean
+        Return ValidateEditedControl(If(ActiveMdiChild, Me))
+    End Function
+
+    ''' <summary>Validates the control being edited on vfrmForm, as .NET's close does; False when it refuses.</summary>
+    Friend Shared Function ValidateEditedControl(ByVal vfrmForm As Form) As Boolean
+        Dim ctlEdited As Control = vfrmForm.ActiveControl
+        Dim objArgs As New System.ComponentModel.CancelEventArgs
+
+        Do While TypeOf ctlEdited Is ContainerControl AndAlso DirectCast(ctlEdited, ContainerControl).ActiveControl IsNot Nothing
+            ctlEdited = DirectCast(ctlEdited, ContainerControl).ActiveControl
+        Loop
+        If ctlEdited Is Nothing OrElse Not ctlEdited.CausesValidation Then Return True
+        GetType(Control).GetMethod("OnValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlEdited, {objArgs})
+        If Not objArgs.Cancel Then GetType(Control).GetMethod("OnValidated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlEdited, {EventArgs.Empty})
+        Return Not objArgs.Cancel
+    End Function
+
 
     Private Sub frmMDI_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         On Error GoTo ErrHandler

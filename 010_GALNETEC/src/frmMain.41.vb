@@ -19,6 +19,11 @@ Partial Friend Class frmMain
       End If
    End Sub
 
+   ''' <summary>Its close (CloseMDIForm) validates only the field being edited, as .NET's does, not every field (see frmMDI).</summary>
+   Public Overrides Function ValidateChildren() As Boolean
+      Return frmMDI.ValidateEditedControl(Me)
+   End Function
+
 Private Sub frmMain_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
    ' Errors from Initialise are caught here and shown to the user, so the form still opens after a

@@ -705,7 +705,7 @@ Partial Module modMain
             strAppPath = My.Application.Info.DirectoryPath
             objDBUpgradeProcess = Process.Start(Path.Combine(strAppPath, "DatabaseUpgrade1819EXE.exe"))
 
-            If Not objDBUpgradeProcess.Responding Then
+            If objDBUpgradeProcess.HasExited Then
               strMessage = "The Database Upgrade could not be run"
               DisplayWarningMessage(strMessage)
               End
@@ -1363,8 +1363,8 @@ L4:
 
 
     ' This matches the error text for that missing stored procedure. The upgrade program is
-    ' started but not waited for. The warning shows only if the program is absent or not
-    ' responding.
+    ' started but not waited for. The warning shows only if the program is absent or has
+    ' already exited.
     If Err.Description = "Could not find stored procedure 'qrySelectLUTaxYear'." Then
 
       strMessage = "There has been a problem carrying out Database Upgrade. " & _
@@ -1376,7 +1376,7 @@ L4:
 
         DBUpgradeProcess = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "DatabaseUpgrade1819EXE.exe"))
 
-        If DBUpgradeProcess.Responding = False Then
+        If DBUpgradeProcess.HasExited Then
 
           DisplayWarningMessage(strMessage)
 

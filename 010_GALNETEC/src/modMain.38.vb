@@ -361,7 +361,7 @@ PROC_ERR:
 
                 objProcess = New Process
                 objProcess = Process.Start(gobjGlobalData.CurrentConfiguration.LatestDownloadedVersion)
-                If Not objProcess.Responding Then DisplayInformationMessage("Setup file is missing.")
+                If objProcess.HasExited Then DisplayInformationMessage("Setup file is missing.")
             Else
                 DisplayInformationMessage("Setup file is missing.")
             End If

@@ -52,11 +52,11 @@ Partial Module modMain
 
         If System.IO.File.Exists(lstrExePath & "\ZaldeZa.exe") Then
             Dim Process1 As New System.Diagnostics.Process
-            ' Process.Start returns Nothing when no new process is started; reading Responding
-            ' then raises an error that is handled at PROC_ERR.
-            Process1 = Process.Start(lstrExePath & "\ZaldeZa.exe")
+            ' Process.Start returns Nothing when no new process is started; reading HasExited
+            ' then raises an error that is handled at PROC_ERR (Mono's Responding is always False).
+            Process1 = Process.Start(IO.Path.Combine(lstrExePath, "ZaldeZa.exe"))
 
-            If Process1.Responding = False Then
+            If Process1.HasExited Then
                 lstrMessage = "ZaldeZa.exe could not be run"
                 Call DisplayWarningMessage(lstrMessage)
             Else

@@ -298,6 +298,26 @@ Namespace GALNETEC
                                                                                   "FROM tblEmployee INNER JOIN tblCompany ON lngFKCompany = lngPKCompany INNER JOIN tblLUPayFrequency ON tblEmployee.lngFKLUPayFrequency = lngPKLUPayFrequency WHERE strStaffNo = 'I1'")))
         End Sub
 
+        <Fact>
+        Public Sub FileExit_InPayrollModeWithAnEmployeeClicked_ClosesTheProgramWithNoMessage()
+            Dim blnClosed As Boolean = False
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Exit Ltd", "EXIT1")
+                    AddEmployee(objMain, "E1", "Evans")
+                    ClickEmployee(objMain, "Evans")
+                    mcolMessages.Clear()
+                    ' The program's closing up to its Tidyup, which ends the process.
+                    RemoveHandler objMDI.FormClosing, DirectCast([Delegate].CreateDelegate(GetType(FormClosingEventHandler), objMDI, "frmMDI_FormClosing"), FormClosingEventHandler)
+                    AddHandler objMDI.FormClosing, Sub(sender, e) e.Cancel = Not CloseMDIForm()
+                    objMDI.mnuFileExit.PerformClick()
+                    blnClosed = objMDI.IsDisposed
+                End Sub)
+            Assert.Empty(mcolMessages)
+            Assert.True(blnClosed)
+        End Sub
+
         ' The arguments of the process started from vstrExe, once a window titled vstrTitle shows (xwininfo, within a
         ' minute); the process is then ended. Nothing when either is not seen.
         Private Shared Function StartedWithWindow(ByVal vstrExe As String, ByVal vstrTitle As String) As String()
@@ -357,24 +377,43 @@ Namespace GALNETEC
             Assert.Empty(mcolMessages)
         End Sub
 
-        <Fact>
-        Public Sub CompanyImport_StartsFromTheProgramsFolder_AndThePayrollProgramCloses()
+        ' Clicks Admin > Data Conversion's item vintItem, without the program's closing Tidyup, which ends the process; the
+        ' arguments of vstrExe started from the program's folder once its window titled vstrTitle shows, when the payroll
+        ' program's window has closed meanwhile.
+        Private Function StartedByDataConversion(ByVal vintItem As Integer, ByVal vstrExe As String, ByVal vstrTitle As String) As String()
             Dim strArguments() As String = Nothing
-            Dim blnClosed As Boolean = False
 
             RunProgram(
                 Sub(objMDI, objMain)
-                    ' Without the program's closing Tidyup, which ends the process; in payroll mode, as Mono validates
-                    ' every control on closing and, without that handler, the calculator's empty tax code would keep
-                    ' the window open.
                     RemoveHandler objMDI.FormClosing, DirectCast([Delegate].CreateDelegate(GetType(FormClosingEventHandler), objMDI, "frmMDI_FormClosing"), FormClosingEventHandler)
-                    objMDI.optQPay.PerformClick()
-                    objMDI.mnuAdminDataConversion(2).PerformClick()
-                    blnClosed = objMDI.IsDisposed
-                    strArguments = StartedWithWindow(Path.Combine(ProgramFolder(), "CompanyImport1819.exe"), "Company Import")
+                    objMDI.mnuAdminDataConversion(vintItem).PerformClick()
+                    If objMDI.IsDisposed Then strArguments = StartedWithWindow(Path.Combine(ProgramFolder(), vstrExe), vstrTitle)
                 End Sub)
-            Assert.Empty(strArguments)
-            Assert.True(blnClosed)
+            Return strArguments
+        End Function
+
+        <Fact>
+        Public Sub CompanyImport_StartsFromTheProgramsFolder_AndThePayrollProgramCloses()
+            Assert.Empty(StartedByDataConversion(2, "CompanyImport1819.exe", "Company Import"))
+        End Sub
+
+        <Fact>
+        Public Sub Convert1718To1819_StartsTheYearEndMigrationFromTheProgramsFolder_AndThePayrollProgramCloses()
+            ' Its first window asks whether to use another drive for its log, as this machine has no C: drive.
+            Assert.Empty(StartedByDataConversion(1, "ZaldeZa.exe", "ZaldeZa"))
+            Assert.Empty(mcolMessages)
+        End Sub
+
+        <Fact>
+        Public Sub Main_OnADatabaseOfTheLastMinorVersion_RunsTheUpgradeProgramAndWaitsForIt_BeforeTheMainWindowOpens()
+            Dim blnOpened As Boolean = False
+
+            FirstStart()
+            Execute("UPDATE tblConfiguration SET strVersion = '11.1.0'")
+            ' No to the backup before the update; the program checks the version again once the upgrade has ended.
+            RunProgram(Sub(objMDI, objMain) blnOpened = True, DialogResult.No)
+            Assert.True(blnOpened)
+            Assert.Equal("11.2.0 1", CStr(Execute("SELECT strVersion + ' ' + CAST((SELECT COUNT(*) FROM tblAudit WHERE strChangeDescription LIKE '*** Database Upgraded to 11.2.0 from 11.1.%') AS varchar(9)) FROM tblConfiguration")))
         End Sub
 
     End Class
