@@ -50,6 +50,11 @@ namespace SqlServer
         public readonly string Name, Path;
         public readonly Dictionary<string, TableDef> Tables = new Dictionary<string, TableDef>(StringComparer.OrdinalIgnoreCase);
         public readonly Dictionary<string, ObjectDef> Objects = new Dictionary<string, ObjectDef>(StringComparer.OrdinalIgnoreCase);
+        /// <summary>The session whose transaction is open, if any: SQLite's one writer. Meanwhile every session's
+        /// requests run under Gate, the other sessions' on the owner's connection, so that they can write, as SQL Server
+        /// lets them where no lock of the owner's is in the way.</summary>
+        public Session Owner;
+        public readonly object Gate = new object();
         bool loaded;
 
         public Database(Engine engine, string name, string path) { Engine = engine; Name = name; Path = path; }

@@ -50,7 +50,7 @@ namespace SqlServer
         Frame frame = new Frame();
         readonly Dictionary<string, TableDef> temps = new Dictionary<string, TableDef>(StringComparer.OrdinalIgnoreCase);
         readonly Dictionary<string, Cursor> cursors = new Dictionary<string, Cursor>(StringComparer.OrdinalIgnoreCase);
-        readonly Dictionary<string, string> attached = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+        Dictionary<string, string> attached;
         readonly HashSet<string> usedParams = new HashSet<string>();
         // browse: SET NO_BROWSETABLE ON, as SqlClient sends it for CommandBehavior.KeyInfo; only then do results carry their base tables and keys.
         bool nocount, fmtOnly, browse, ddlInTransaction;
@@ -68,8 +68,9 @@ namespace SqlServer
 
         void Connect(Database database)
         {
-            if (conn != null) conn.Dispose();
-            attached.Clear();
+            // A USE while another session's connection is lent leaves that connection to it (see Request).
+            if (conn != null && (db.Owner ?? this) == this) conn.Dispose();
+            attached = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
             db = database;
             conn = Engine.Connect(db.Path);
             db.EnsureLoaded(conn);
@@ -94,7 +95,11 @@ namespace SqlServer
 
         public void Dispose()
         {
-            try { if (tranDepth > 0) Sql("ROLLBACK"); } catch (Exception) { }
+            lock (db.Gate)
+            {
+                try { if (tranDepth > 0) Sql("ROLLBACK"); } catch (Exception) { }
+                if (db.Owner == this) db.Owner = null;
+            }
             tranDepth = 0;
             conn.Dispose();
         }
@@ -156,7 +161,28 @@ namespace SqlServer
             lock (typeof(Session)) File.AppendAllText(ErrorLog, e.Number + " " + e.Procedure + ": " + e.Message + " | " + (text.Length > 300 ? text.Substring(0, 300) : text) + "\n");
         }
 
+        /// <summary>While a session's transaction is open, the requests run one at a time, the other sessions' on its connection.</summary>
         void Request(IResultSink sink, bool rpc, string request, Action run)
+        {
+            var database = db;
+            if (database.Owner == null) { Serve(sink, rpc, request, run); return; }
+            lock (database.Gate)
+            {
+                var owner = database.Owner;
+                if (owner == null || owner == this) { Serve(sink, rpc, request, run); return; }
+                var own = conn;
+                var ownAttached = attached;
+                conn = owner.conn; attached = owner.attached;
+                try { Serve(sink, rpc, request, run); }
+                finally
+                {
+                    if (conn == owner.conn) { conn = own; attached = ownAttached; }
+                    else own.Dispose();
+                }
+            }
+        }
+
+        void Serve(IResultSink sink, bool rpc, string request, Action run)
         {
             this.sink = sink;
             cancelled = false;

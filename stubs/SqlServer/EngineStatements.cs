@@ -634,21 +634,34 @@ namespace SqlServer
 
         public void BeginTransaction()
         {
-            if (tranDepth == 0) Raw("BEGIN IMMEDIATE");
+            if (tranDepth == 0)
+            {
+                Raw("BEGIN IMMEDIATE");
+                lock (db.Gate) if (db.Owner == null) db.Owner = this;
+            }
             tranDepth++;
         }
 
         public void CommitTransaction()
         {
             if (tranDepth == 0) throw new SqlError(3902, "The COMMIT TRANSACTION request has no corresponding BEGIN TRANSACTION.");
-            if (--tranDepth == 0) { Raw("COMMIT"); ddlInTransaction = false; savepoints.Clear(); }
+            if (--tranDepth == 0) { EndTransaction("COMMIT"); ddlInTransaction = false; savepoints.Clear(); }
+        }
+
+        void EndTransaction(string sql)
+        {
+            lock (db.Gate)
+            {
+                Raw(sql);
+                if (db.Owner == this) db.Owner = null;
+            }
         }
 
         public void RollbackTransaction()
         {
             if (tranDepth == 0) throw new SqlError(3903, "The ROLLBACK TRANSACTION request has no corresponding BEGIN TRANSACTION.");
             tranDepth = 0;
-            Raw("ROLLBACK");
+            EndTransaction("ROLLBACK");
             savepoints.Clear();
             if (ddlInTransaction) { db.Reload(conn); ddlInTransaction = false; }
         }

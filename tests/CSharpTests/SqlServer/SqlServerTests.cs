@@ -84,6 +84,23 @@ namespace CSharpTests.SqlServer
         }
 
         [Fact]
+        public void SecondConnectionInsertsWhileTheFirstConnectionsTransactionIsOpen()
+        {
+            using (SqlConnection cnn = Open())
+            using (SqlConnection cnnSecond = Open())
+            {
+                Scalar(cnn, "CREATE TABLE tblSqlSecond (lngPK int IDENTITY(1,1) PRIMARY KEY, strName nvarchar(50))");
+                using (SqlTransaction trn = cnn.BeginTransaction())
+                {
+                    Scalar(cnn, "INSERT INTO tblSqlSecond (strName) VALUES ('first')", trn);
+                    Assert.Equal(2, Scalar(cnnSecond, "INSERT INTO tblSqlSecond (strName) VALUES ('second') SELECT CAST(SCOPE_IDENTITY() AS int)"));
+                    trn.Commit();
+                }
+                Assert.Equal("first second", Scalar(cnnSecond, "SELECT MIN(strName) + ' ' + MAX(strName) FROM tblSqlSecond"));
+            }
+        }
+
+        [Fact]
         public void MissingTableGivesError208()
         {
             using (SqlConnection cnn = Open())
