@@ -97,6 +97,12 @@ ErrHandler:
         Dim objCompany As CYRITO.clsCompany
         Dim lngPKCompany As Long
         Dim blnNameChanged As Boolean
+        Dim objContact As New CYRITO.clsContact
+        Dim colLUTitles As New CYRITO.clsLUTitles
+        Dim colBankAccounts As New CYRITO.clsBankAccounts
+        Dim colPeriodWeeks As New CYRITO.clsPeriodWeeks
+        Dim intPKBankAccount As Integer
+        Dim intPKGeneralLedger As Integer
 
         On Error GoTo ErrHandler
         If Trim(txtCompanyName.Text) = "" Then
@@ -127,10 +133,17 @@ ErrHandler:
         End With
 
         If mblnNewCompany Then
-            If Not gobjCYRITO.TorteTecInsertEntity("Company", objCompany, lngPKCompany) Then Exit Sub
-            objCompany.PKCompany = lngPKCompany
-            If Not InsertCompanyRows(CInt(lngPKCompany)) Then DisplayWarningMessage("The calendars, users and (None) rows of the new company could not be created.")
-            If Not InsertEOYTotals(CInt(lngPKCompany)) Then DisplayWarningMessage("The end of year totals of the new company could not be created.")
+            ' As the company import makes a company, it has a contact of its own and the blank bank account, and
+            ' once inserted, a blank general ledger and its four-weekly calendar.
+            Using frmImport As New frmCompanyUpdate
+                If SelectLUTitleRecords(colLUTitles) AndAlso frmImport.InsertContactRecord(objContact, colLUTitles.Item(1).PKLUTitle) Then objCompany.FKContact = objContact.PKContact
+                If SelectBankAccountRecords(colBankAccounts) AndAlso IdentifyBlankBankAccountRecord(colBankAccounts, intPKBankAccount) Then objCompany.FKBankAccount = intPKBankAccount
+                If Not gobjCYRITO.TorteTecInsertEntity("Company", objCompany, lngPKCompany) Then Exit Sub
+                objCompany.PKCompany = lngPKCompany
+                If Not InsertCompanyRows(CInt(lngPKCompany)) Then DisplayWarningMessage("The calendars, users and (None) rows of the new company could not be created.")
+                If Not InsertEOYTotals(CInt(lngPKCompany)) Then DisplayWarningMessage("The end of year totals of the new company could not be created.")
+                If InsertBlankGeneralLedger(intPKGeneralLedger, CInt(lngPKCompany)) AndAlso frmImport.SelectTargetPeriodWeekRecordsForCurrentTaxYear(colPeriodWeeks) Then frmImport.InsertCompanyFourWeekRecords(CInt(lngPKCompany), colPeriodWeeks)
+            End Using
             gobjGlobalData.CurrentCompany = objCompany
         ElseIf Not gobjCYRITO.TorteTecUpdateEntity("Company", objCompany) Then
             Exit Sub

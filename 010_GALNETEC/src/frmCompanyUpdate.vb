@@ -64,8 +64,6 @@ Partial Friend Class frmCompanyUpdate
         Dim objCompanys As clsCompanys
         Dim objCompanys2 As clsCompanys
         Dim objCompanyFourWeek As clsCompanyFourWeek
-        Dim objCompanyFourWeek13 As clsCompanyFourWeek
-        Dim objCompanyFourWeeks As clsCompanyFourWeeks
         Dim objCompanyLink As clsCompanyLink
         Dim objCompanyMonth As clsCompanyMonth
         Dim objCompanyMonths As clsCompanyMonths
@@ -1766,32 +1764,6 @@ Partial Friend Class frmCompanyUpdate
                                             .PayDate = "05" & DateSeparator() & "04" & DateSeparator() & strYear
                                         End With
 
-                                        objCompanyFourWeeks = New clsCompanyFourWeeks
-                                        ' Four-weekly periods take weeks 4, 8 and so on up to 52,
-                                        ' which gives 13 periods. The extra period below is week
-                                        ' 56.
-                                        For fortnightNumber = 4 To 54 Step 4
-                                            objCompanyFourWeek = objCompanyFourWeeks.Add("")
-
-                                            With objCompanyFourWeek
-                                                .FKCompany = 0 ' this is set locally
-                                                .WeekNumber = fortnightNumber
-                                                .WeekStartDate = objPeriodWeeks(fortnightNumber).WeekStartDate
-                                                .WeekEndDate = objPeriodWeeks(fortnightNumber).WeekEndDate
-                                                .PayDate = objPeriodWeeks(fortnightNumber).PayDate
-                                            End With
-                                        Next fortnightNumber
-
-                                        ' create the 13th period
-                                        objCompanyFourWeek13 = objCompanyFourWeeks.Add("")
-                                        With objCompanyFourWeek13
-                                            .WeekNumber = objCompanyFourWeek.WeekNumber + 4
-                                            .WeekStartDate = DateAdd(DateInterval.Day, 1, objCompanyFourWeek.WeekEndDate)
-                                            strYear = RightString(FormatString(CStr(objCompanyFourWeek.PayDate), "dd/mm/yyyy"), 4)
-                                            .WeekEndDate = "05" & DateSeparator() & "04" & DateSeparator() & strYear
-                                            .PayDate = "05" & DateSeparator() & "04" & DateSeparator() & strYear
-                                        End With
-
                                         For Each objCompanyMonth In objCompanyMonths.CollectionObj
                                             objCompanyMonth.FKCompany = objCompany.PKCompany
                                             Call InsertCompanyMonthRecord(objCompanyMonth)
@@ -1804,10 +1776,7 @@ Partial Friend Class frmCompanyUpdate
                                             objCompanyTwoWeek.FKCompany = objCompany.PKCompany
                                             Call InsertCompanyTwoWeekRecord(objCompanyTwoWeek)
                                         Next
-                                        For Each objCompanyFourWeek In objCompanyFourWeeks.CollectionObj
-                                            objCompanyFourWeek.FKCompany = objCompany.PKCompany
-                                            Call InsertCompanyFourWeekRecord(objCompanyFourWeek)
-                                        Next
+                                        Call InsertCompanyFourWeekRecords(objCompany.PKCompany, objPeriodWeeks)
 
                                         ' The same key variable receives each "(None)" row key in
                                         ' turn, so only the last one is kept.
@@ -1957,6 +1926,52 @@ Partial Friend Class frmCompanyUpdate
 ExitFunction:
 
     End Function
+
+    ''' <summary>
+    ''' Creates company vlngPKCompany's four-weekly calendar, as the import creates it for a new company:
+    ''' the periods ending on weeks 4 to 52 of vcolPeriodWeeks, the tax year's period weeks, and a 13th
+    ''' period to 5 April.
+    ''' </summary>
+    Public Sub InsertCompanyFourWeekRecords(ByVal vlngPKCompany As Integer, ByVal vcolPeriodWeeks As clsPeriodWeeks)
+
+        Dim fortnightNumber As Integer
+        Dim objCompanyFourWeek As clsCompanyFourWeek
+        Dim objCompanyFourWeek13 As clsCompanyFourWeek
+        Dim objCompanyFourWeeks As clsCompanyFourWeeks
+        Dim strYear As String
+
+        objCompanyFourWeeks = New clsCompanyFourWeeks
+        ' Four-weekly periods take weeks 4, 8 and so on up to 52,
+        ' which gives 13 periods. The extra period below is week
+        ' 56.
+        For fortnightNumber = 4 To 54 Step 4
+            objCompanyFourWeek = objCompanyFourWeeks.Add("")
+
+            With objCompanyFourWeek
+                .FKCompany = 0 ' this is set locally
+                .WeekNumber = fortnightNumber
+                .WeekStartDate = vcolPeriodWeeks(fortnightNumber).WeekStartDate
+                .WeekEndDate = vcolPeriodWeeks(fortnightNumber).WeekEndDate
+                .PayDate = vcolPeriodWeeks(fortnightNumber).PayDate
+            End With
+        Next fortnightNumber
+
+        ' create the 13th period
+        objCompanyFourWeek13 = objCompanyFourWeeks.Add("")
+        With objCompanyFourWeek13
+            .WeekNumber = objCompanyFourWeek.WeekNumber + 4
+            .WeekStartDate = DateAdd(DateInterval.Day, 1, objCompanyFourWeek.WeekEndDate)
+            strYear = RightString(FormatString(CStr(objCompanyFourWeek.PayDate), "dd/mm/yyyy"), 4)
+            .WeekEndDate = "05" & DateSeparator() & "04" & DateSeparator() & strYear
+            .PayDate = "05" & DateSeparator() & "04" & DateSeparator() & strYear
+        End With
+
+        For Each objCompanyFourWeek In objCompanyFourWeeks.CollectionObj
+            objCompanyFourWeek.FKCompany = vlngPKCompany
+            Call InsertCompanyFourWeekRecord(objCompanyFourWeek)
+        Next
+
+    End Sub
 
 #End Region
 End Class

@@ -139,6 +139,24 @@ Namespace GALNETEC
                                                           "FROM tblCompany INNER JOIN tblUserCompany ON lngFKCompany = lngPKCompany WHERE strCompanyName = 'Acme Widgets (UK) Ltd' AND lngFKUser = 1")))
         End Sub
 
+        ' Company > Duplicate Company copies the current company, a company made in Company Maintenance, into a
+        ' "(Duplicate)" company with its calendars, its (None) division, department and location, its AE group, payment
+        ' source and payroll group; the business layer makes the groups on a connection of its own while the copy's
+        ' transaction is open.
+        <Fact>
+        Public Sub DuplicateCompany_CopiesACompanyMadeInCompanyMaintenance_WithItsCalendarsNoneRowsAndGroups()
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Brookside Bakery Ltd", "BAKE1")
+                    objMDI.mnuCompany_Click(objMDI.mnuCompany(14), EventArgs.Empty)
+                End Sub)
+            Assert.Empty(mcolMessages)
+            Assert.Equal("12 53 27 14 1 1 1 1 1 1", CStr(Execute("SELECT " & String.Join(" + ' ' + ", {"CompanyMonth", "CompanyWeek", "CompanyTwoWeek", "CompanyFourWeek"}.Select(Function(strTable) "CAST((SELECT COUNT(*) FROM tbl" & strTable & " WHERE lngFKCompany = lngPKCompany) AS varchar(9))").
+                                                                              Concat({"Division WHERE strDivisionName", "Department WHERE strDepartmentName", "Location WHERE strLocationName", "AEGroup WHERE strAEGroup", "PaymentSource WHERE strPaymentSource", "PayrollGroup WHERE strPayrollGroupName"}.
+                                                                                     Select(Function(strWhere) "CAST((SELECT COUNT(*) FROM tbl" & strWhere & " = '(None)' AND lngFKCompany = lngPKCompany) AS varchar(9))"))) &
+                                                                 " FROM tblCompany WHERE strCompanyName = 'Brookside Bakery Ltd (Duplicate)'")))
+        End Sub
+
         <Fact>
         Public Sub OpenAndPay_OnANewCompanyOpensItsCalendar_WhoseAcceptAllDatesLetsItPayOnTheChangedPayDate_AndTheCompanyTakesTheDefaultCompany()
             Dim colShown As New List(Of String)

@@ -226,8 +226,7 @@ Namespace GALNETEC
         ' program. Left out: File > Exit and Data Conversion's Convert 1718 to 1819 and Company Import, which start
         ' another program and close this one; the Auto Enrolment Control Centre, another program (tested on its own
         ' with the Company Import in CompanyEmployeeJobsTests); Page Setup, whose error handler retries for ever with no printer
-        ' installed; Duplicate Company, whose open transaction holds the stand-in's database lock while a second
-        ' connection writes, until its lock timeout.
+        ' installed.
         <Fact>
         Public Sub EveryEnabledMenuItem_LeavesTheProgramRunning()
             Dim colEnded As New List(Of String)
@@ -240,7 +239,7 @@ Namespace GALNETEC
             Try
                 RunProgram(
                     Sub(objMDI, objMain)
-                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuFilePageSetup, objMDI.mnuCompany(14), objMDI.mnuAutoEnrolmentControlCentre}
+                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuFilePageSetup, objMDI.mnuAutoEnrolmentControlCentre}
                         Dim objTimer As New Timer With {.Interval = 100}
                         Dim blnClosing As Boolean
                         ' Closes the screens and dialogs the click opened, not again while one is closing; Default
