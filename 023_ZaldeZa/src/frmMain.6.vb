@@ -95,6 +95,7 @@ ErrorHandler:
 
       Dim strMessage As String = "You must select at least one company."
       MsgBox(strMessage, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton1, gobjGlobalData.ApplicationTitle)
+      Exit Sub
 
     End If
 

@@ -221,6 +221,15 @@ Namespace ZaldeZa
         End Sub
 
         <Fact>
+        Public Sub PensionUpliftContinue_WithNoCompanySelected_AsksForOne_AndStaysOnTheWizard()
+            Dim strShown As String = RunChild("PensionUpliftContinueWithNoCompany", "")
+
+            Assert.Contains("You must select at least one company.", strShown)
+            Assert.DoesNotContain("Error", strShown)
+            Assert.Contains("open on frame 2, pension uplift step shown: True", strShown)
+        End Sub
+
+        <Fact>
         Public Sub CompanySelection_AllNoneAndInvert_CountTheSelectionAndEnableMigrate()
             StartLikeMain()
             gfrmMainObject.lstCompanies.Items.AddRange({"Acme Ltd", "Bolt Ltd", "Crane Ltd"})
@@ -338,6 +347,18 @@ Namespace ZaldeZa
             gobjGlobalData.SourceFolder = Path.GetTempPath()
             gfrmMainObject.GetType().GetMethod("CheckPayrolliniDatabaseName", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(gfrmMainObject, {Argument()})
             Console.WriteLine("checked")
+        End Sub
+
+        ' On the company list, Unselect All, then Continue on the list, the employment allowance note and the pension uplift step.
+        Public Shared Sub PensionUpliftContinueWithNoCompany()
+            Start()
+            gfrmMainObject.lstCompanies.Items.Add("Acme Ltd")
+            gfrmMainObject.FrameIndex = modEnums.QFrameIndex.QFrameListCompanies
+            gfrmMainObject.GetType().GetMethod("EnableFrames", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(gfrmMainObject, Nothing)
+            For Each ctlButton As Button In {gfrmMainObject.cmdSelectCompanies(1), gfrmMainObject.cmdContinue(2), gfrmMainObject.cmdEmpAllowContinue, gfrmMainObject.cmdPensionUpliftContinue}
+                ctlButton.PerformClick()
+            Next
+            Console.WriteLine("open on frame " & CInt(gfrmMainObject.FrameIndex) & ", pension uplift step shown: " & gfrmMainObject.fraWizardUpliftPensions.Visible)
         End Sub
 
     End Class
