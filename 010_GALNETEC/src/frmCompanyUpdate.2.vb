@@ -76,7 +76,7 @@ Partial Friend Class frmCompanyUpdate
           ' Answering No leaves the folder untouched and nothing is exported.
           lngResponse = MsgBox("Folder already exists. Do you wish to continue?", CInt(vbYesNo + vbApplicationModal), gobjGlobalData.ApplicationTitle)
           If lngResponse = MsgBoxResult.Yes Then
-            Directory.Delete(lstrFolderExportPath)
+            Directory.Delete(lstrFolderExportPath, True)
             Directory.CreateDirectory(lstrFolderExportPath)
             blnProceed = True
           Else

@@ -339,11 +339,10 @@ LocalErr:
 
         On Error GoTo LocalErr
 
-        Dim frmEmployeeImport As New frmCSVEmployeeImport
+        Dim frmEmployeeImport As New frmCompanyUpdate
 
         With frmEmployeeImport
-            ' The import form doubles as the export screen; False selects export mode.
-            .EmployeeImport = False
+            .ImportExportOption = qgImportExportOption.qgCompanyExport
             .ShowDialog()
         End With
         frmEmployeeImport.Close()

@@ -316,6 +316,40 @@ Namespace GALNETEC
                                                                                   "FROM tblEmployee INNER JOIN tblCompany ON lngFKCompany = lngPKCompany INNER JOIN tblLUPayFrequency ON tblEmployee.lngFKLUPayFrequency = lngPKLUPayFrequency WHERE strStaffNo = 'I1'")))
         End Sub
 
+        ' Admin > Data Conversion > Company CSV Export opens the company export (frmCompanyUpdate), whose Export writes the
+        ' current company's CSV files into the company's folder under the datafiles folder; a second export, Yes to the
+        ' folder question, deletes the first one's folder and files and writes them again.
+        <Fact>
+        Public Sub CompanyCsvExport_WritesTheCompanyAndItsEmployee_AndAgainOverTheLastExport()
+            Dim colShown As New List(Of String)
+            Dim strFolder As String = Nothing
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Export Ltd", "EXP1")
+                    AddEmployee(objMain, "X1", "Exporter")
+                    mcolMessages.Clear()
+                    For intExport As Integer = 1 To 2
+                        OnDialog(Of frmCompanyUpdate)(
+                            Sub(frm)
+                                strFolder = frm.lblDestination.Text
+                                colShown.Add(frm.Text & ": " & frm.cmdImport.Text)
+                                frm.cmdImport.PerformClick()
+                                frm.cmdClose.PerformClick()
+                            End Sub)
+                        objMDI.mnuAdminDataConversion(3).PerformClick()
+                    Next
+                    colShown.AddRange(mcolMessages)
+                End Sub, DialogResult.Yes)
+            Try
+                Assert.Equal({"Company Export: Export", "Company Export: Export", "Folder already exists. Do you wish to continue?", "Folder already exists. Do you wish to continue?"}, colShown)
+                Assert.StartsWith("Export Ltd,1 High Street,", File.ReadAllLines(Path.Combine(strFolder, "Company.csv"))(1))
+                Assert.StartsWith("X1,,Exporter,Ann,", File.ReadAllLines(Path.Combine(strFolder, "Employee.csv"))(1))
+            Finally
+                Directory.Delete(strFolder, True)
+            End Try
+        End Sub
+
         <Fact>
         Public Sub FileExit_InPayrollModeWithAnEmployeeClicked_ClosesTheProgramWithNoMessage()
             Dim blnClosed As Boolean = False
