@@ -228,7 +228,9 @@ PROC_ERR:
     ''' <summary>
     ''' Copies every readable property of the source entity into the target property of the same
     ''' name, where the target has one that can be written. Properties the target lacks are
-    ''' skipped. vstrEntityType names the source entity for the error source.
+    ''' skipped. vstrEntityType names the source entity for the error source. An object of another
+    ''' class (last year's) also gives its own key, PKxxx, to the target's FKxxxPreviousYear, xxx being
+    ''' vstrEntityType, where both are there.
     ''' </summary>
     Public Function CopyTableObjectValues(ByVal vstrEntityType As String, ByVal vobjSource As Object, ByRef robjTarget As Object) As Boolean
 
@@ -247,6 +249,14 @@ PROC_ERR:
                 End If
             End If
         Next objSourceProperty
+
+        If Not vobjSource.GetType() Is robjTarget.GetType() Then
+            objSourceProperty = vobjSource.GetType().GetProperty("PK" & vstrEntityType, BindingFlags.Public Or BindingFlags.Instance)
+            objTargetProperty = robjTarget.GetType().GetProperty("FK" & vstrEntityType & "PreviousYear", BindingFlags.Public Or BindingFlags.Instance)
+            If Not objSourceProperty Is Nothing And Not objTargetProperty Is Nothing Then
+                objTargetProperty.SetValue(robjTarget, CTypeDynamic(objSourceProperty.GetValue(vobjSource, Nothing), objTargetProperty.PropertyType), Nothing)
+            End If
+        End If
 
         CopyTableObjectValues = True
 

@@ -23,8 +23,8 @@ Namespace ZaldeZa
         End Function
 
         ' Last year's database: the script's, upgraded by 003 as the README has it, with a company, its employee,
-        ' pension fund, AE history and absence, and a user.
-        Private Shared Sub MakeLastYearsDatabase()
+        ' pension fund, AE history and absence, and a user; its company's key comes back.
+        Private Shared Function MakeLastYearsDatabase() As Integer
             Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
                 cnn.Open()
                 GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
@@ -55,7 +55,8 @@ Namespace ZaldeZa
                 Execute("PAYROLL1718", "INSERT INTO tblUserCompany (lngFKUser, lngFKCompany, blnEmployeeView, blnEmployeeEdit) VALUES (" & intFKUser & ", " & intCompany & ", 1, 1)")
                 Execute("PAYROLL1718", "INSERT INTO tblUserEmployee (lngFKUser, lngFKEmployee) VALUES (" & intFKUser & ", " & intEmployee & ")")
             Next
-        End Sub
+            Return intCompany
+        End Function
 
         ' The items of one of the data layer's 1-based collections.
         Private Shared Function Items(Of T)(ByVal vcolItems As Object) As List(Of T)
@@ -85,7 +86,7 @@ Namespace ZaldeZa
             Directory.CreateDirectory(mstrSourceFolder)
             Dim strDataSource As String = Regex.Match(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString(), "localhost,\d+").Value
             File.WriteAllLines(Path.Combine(mstrSourceFolder, "payroll.ini"), {"[Database]", "DatabaseName=PAYROLL1718", "Datasource=" & strDataSource, "UserID=sa", "Authentication=SQL", "ConnectionTimeout=5"})
-            MakeLastYearsDatabase()
+            Dim intLastYearsCompany As Integer = MakeLastYearsDatabase()
             ' The installation names last year's folder in this year's configuration, as the README's setup does.
             Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString())
                 cnn.Open()
@@ -140,10 +141,20 @@ Namespace ZaldeZa
                 Assert.True(objQTACBL.TorteTecSelectEntities("Company", Global.CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colCompanies))
                 Dim objCompany As Global.CYRITO.clsCompany = Items(Of Global.CYRITO.clsCompany)(colCompanies).Single(Function(c) c.CompanyName = "Hollins Joinery Ltd")
                 Assert.Equal("123/H456", objCompany.TaxRef)
+                Assert.Equal(intLastYearsCompany, CInt(objCompany.FKCompanyPreviousYear))
                 Dim colEmployees As New Global.CYRITO.clsEmployees
                 Assert.True(objQTACBL.TorteTecSelectEntityByFK("Employee", "Company", objCompany.PKCompany, colEmployees))
                 Dim objEmployee As Global.CYRITO.clsEmployee = Items(Of Global.CYRITO.clsEmployee)(colEmployees).Single()
                 Assert.Equal({"Marsh", "Alice", "AB123456C"}, {objEmployee.Surname, objEmployee.Forenames, objEmployee.NINumber})
+                ' Its levels are the company's migrated ones, its lookups this year's rows of last year's values.
+                Dim colDivisions As New Global.CYRITO.clsDivisions
+                Assert.True(objQTACBL.TorteTecSelectEntityByFK("Division", "Company", objCompany.PKCompany, colDivisions))
+                Assert.Equal(Items(Of Global.CYRITO.clsDivision)(colDivisions).Single().PKDivision, objEmployee.FKDivision)
+                Dim intLookup As Integer
+                For Each objLookup In {Tuple.Create("LUPayrollStatus", "Active", objEmployee.FKLUPayrollStatus), Tuple.Create("LUPayFrequency", "Monthly", objEmployee.FKLUPayFrequency), Tuple.Create("LUNICode", "A", objEmployee.FKLUNICode)}
+                    Assert.True(objQTACBL.TorteTecSelectPrimaryKey(objLookup.Item1, objLookup.Item2, intLookup))
+                    Assert.Equal(CLng(intLookup), objLookup.Item3)
+                Next
                 Dim colPensionFunds As New Global.CYRITO.clsPensionFunds
                 Assert.True(objQTACBL.TorteTecSelectEntityByFK("PensionFund", "Company", objCompany.PKCompany, colPensionFunds))
                 Assert.Contains("Joinery Workplace Pension", Items(Of Global.CYRITO.clsPensionFund)(colPensionFunds).Select(Function(p) p.PensionFundName))
@@ -156,7 +167,15 @@ Namespace ZaldeZa
                 Assert.Equal("Flu", tblAbsences.Single().strAbsenceDescription)
                 Dim colUsers As New Global.CYRITO.clsUsers
                 Assert.True(objQTACBL.TorteTecSelectEntities("User", Global.CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colUsers))
-                Assert.Contains("Bookkeeper", Items(Of Global.CYRITO.clsUser)(colUsers).Select(Function(u) u.UserName))
+                ' The users who may work on the company are this year's supervisor and the migrated user.
+                Dim colUserCompanies As New Global.CYRITO.clsUserCompanys
+                Assert.True(objQTACBL.TorteTecSelectEntityByFK("UserCompany", "Company", objCompany.PKCompany, colUserCompanies))
+                Assert.Equal(Items(Of Global.CYRITO.clsUser)(colUsers).Where(Function(u) u.UserName = "SVR" OrElse u.UserName = "Bookkeeper").Select(Function(u) u.PKUser).OrderBy(Function(k) k),
+                             Items(Of Global.CYRITO.clsUserCompany)(colUserCompanies).Select(Function(u) u.FKUser).OrderBy(Function(k) k))
+                ' Last year's titles are this year's shipped ones, not added again.
+                Dim colTitles As New Global.CYRITO.clsLUTitles
+                Assert.True(objQTACBL.TorteTecSelectEntities("LUTitle", Global.CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colTitles))
+                Assert.Equal(19, CInt(colTitles.Count))
             Finally
                 objQTACBL.TorteTecCloseConnection()
             End Try
