@@ -83,14 +83,13 @@ namespace BRASAVEL
                // empty case above sets lblnReturn to false.
                if (!lblnReturn)
                {
-                  // The result of this call is overwritten by the next line, so an empty or failed
-                  // lookup is not detected here; ldtCompanyWeek[0] below then relies on the table
-                  // holding a row.
+                  // The tax week lookup runs only when this call succeeds and returns a row, so
+                  // ldtCompanyWeek[0] below always has a row to read.
                   lblnReturn = lclsCompanyWeek.GetLastCompanyWeekRowByDate(
                      intPKCompany,
                      vdtmDate, 
                      ref ldtCompanyWeek);
-                  lblnReturn = this.GetTaxWMForNextYearFromPayslipDate(
+                  lblnReturn = lblnReturn && ldtCompanyWeek.Rows.Count > 0 && this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate, 
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
                      GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, 
@@ -124,7 +123,7 @@ namespace BRASAVEL
                   lblnReturn = lclsCompanyTwoWeek.GetLastCompanyTwoWeekRowByDate(
                      intPKCompany, 
                      vdtmDate, ref ldtCompanyTwoWeek);
-                  lblnReturn = this.GetTaxWMForNextYearFromPayslipDate(
+                  lblnReturn = lblnReturn && ldtCompanyTwoWeek.Rows.Count > 0 && this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate,
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
                      GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly, 
@@ -157,7 +156,7 @@ namespace BRASAVEL
                   lblnReturn = lclsCompanyFourWeek.GetLastCompanyFourWeekRowByDate(
                      intPKCompany, vdtmDate,
                      ref ldtCompanyFourWeek);
-                  lblnReturn = this.GetTaxWMForNextYearFromPayslipDate(
+                  lblnReturn = lblnReturn && ldtCompanyFourWeek.Rows.Count > 0 && this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate,
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
                      GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly, 
@@ -449,8 +448,8 @@ namespace BRASAVEL
             int vintFKCompany,
             ref DateTime rdtmLatestEndDate)
       {
-         // Starts as true, so a false result from either lookup is not passed back to the caller.
-         bool lblnReturn = true;
+         // Starts as false and is set to true only when both lookups succeed.
+         bool lblnReturn = false;
 
          clsDALPay lclsDALPay = new clsDALPay();
 
@@ -825,10 +824,10 @@ namespace BRASAVEL
                   {
                      while (true)
                      {
-                        // The decrement comes first and the loop stops at index 0, so row 0 is
-                        // never read. A table with one row leaves rdrPay as it was passed in.
+                        // The decrement comes first and the loop stops below index 0, so row 0 is
+                        // also read.
                         lintLoopCount--;
-                        if (lintLoopCount <= 0)
+                        if (lintLoopCount < 0)
                         {
                            break;
                         }
