@@ -136,6 +136,20 @@ namespace CSharpTests.CyteFen
         }
 
         [Fact]
+        public void APayslipsHolidayGoesUpWithTheCreditsTakenThisPeriodApartFromThoseBroughtForward()
+        {
+            int intPKPay = Convert.ToInt32(SqlServerHost.Execute("INSERT INTO tblPay (strID, lngTaxWM) VALUES ('pay-holiday', 6)", "SELECT lngPKPay FROM tblPay WHERE strID = 'pay-holiday'"));
+            SqlServerHost.Execute($"INSERT INTO tblPayHoliday (lngFKPay, dblHolidayPayCreditsTaken, dblBFHolidayPayCreditsTaken) VALUES ({intPKPay}, 2, 5)");
+            var objPayDto = new PayDto { PayHolidays = new List<PayHolidayDto>() };
+
+            new CyteFenClasses.Concrete.PayService(new CyteFenClasses.Factory.BllFactory(), new CyteFenClasses.Concrete.TempSyncService()).BuildPayHolidayDtoPayload(intPKPay, ref objPayDto);
+
+            PayHolidayDto objHoliday = Assert.Single(objPayDto.PayHolidays);
+            Assert.Equal(2m, objHoliday.decHolidayPayCreditsTaken);
+            Assert.Equal(5m, objHoliday.decBFHolidayPayCreditsTaken);
+        }
+
+        [Fact]
         public void RecallTakesBackThePeriodsPayslipsAndTheJobSaysHowMany()
         {
             var objPayments = JsonConvert.DeserializeObject(

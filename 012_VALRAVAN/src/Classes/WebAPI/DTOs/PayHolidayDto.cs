@@ -19,7 +19,7 @@ namespace VALRAVAN.Classes.WebAPI.DTOs
             this.blnHolidayHours = drPortalPayHolidayRow.blnHolidayHours;
             this.decHolsAllowance = drPortalPayHolidayRow.decHolsAllowance;
             this.decHolidayTaken = drPortalPayHolidayRow.decHolidayTaken;
-            this.decHolidayPayCreditsTaken = drPortalPayHolidayRow.decBFHolidayPayCreditsTaken;
+            this.decHolidayPayCreditsTaken = drPortalPayHolidayRow.decHolidayPayCreditsTaken;
             this.decBFHolidayPayCreditsAccrued = drPortalPayHolidayRow.decBFHolidayPayCreditsAccrued;
             this.decBFHolidayPayCreditsTaken = drPortalPayHolidayRow.decBFHolidayPayCreditsTaken;
             this.decHolidayPayCreditsAccruedThisPeriod = drPortalPayHolidayRow.decHolidayPayCreditsAccruedThisPeriod;
