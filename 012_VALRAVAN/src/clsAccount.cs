@@ -219,7 +219,7 @@ namespace VALRAVAN
 
         /// <summary>
         /// Same flow as SavePortalLogin, but returns a credential key instead of a flag. A return
-        /// of 0 means one of the inserts failed and a message was added.
+        /// of 0 means one of the saves failed.
         /// </summary>
         public int SavePortalLoginWithCustomerId(string vstrUsername, string vstrPassword, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -252,7 +252,10 @@ namespace VALRAVAN
                     rowCredential.strUsername = vstrUsername;
                     rowCredential.strPassword = vstrPassword;
 
-                    objBLLCredential.SaveRow(rowCredential, ref intPKNewCredential, ref rlsBLLMessage);
+                    if (!objBLLCredential.SaveRow(rowCredential, ref intPKNewCredential, ref rlsBLLMessage))
+                    {
+                        return 0;
+                    }
 
                     // Returns the key of the row read back, not the value handed out by SaveRow.
                     // On this path the row's own key identifies the existing credential.
@@ -505,12 +508,13 @@ namespace VALRAVAN
             int intPKInsertedAccountCompany = 0;
 
             string strConnectionString = "";
+            System.Data.SqlClient.SqlConnection qcnnSQLConnection = null;
 
             try
             {
                 objBLLConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection qcnnSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                qcnnSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
                 System.Data.SqlClient.SqlCommand qcmdSQLCommand = qcnnSQLConnection.CreateCommand();
                 qcnnSQLConnection.Open();
 
@@ -590,6 +594,11 @@ namespace VALRAVAN
                     qrtnSQLTransaction.Rollback();
                 throw ex;
             }
+            finally
+            {
+                if (qcnnSQLConnection != null)
+                    qcnnSQLConnection.Dispose();
+            }
             return blnRetValue;
         }
 
@@ -618,12 +627,13 @@ namespace VALRAVAN
             int intPKInsertedAccountBureau = 0;
 
             string strConnectionString = "";
+            System.Data.SqlClient.SqlConnection qcnnSQLConnection = null;
 
             try
             {
                 objBLLConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection qcnnSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                qcnnSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
                 System.Data.SqlClient.SqlCommand qcmdSQLCommand = qcnnSQLConnection.CreateCommand();
                 qcnnSQLConnection.Open();
 
@@ -694,6 +704,11 @@ namespace VALRAVAN
                     qrtnSQLTransaction.Rollback();
                 throw ex;
             }
+            finally
+            {
+                if (qcnnSQLConnection != null)
+                    qcnnSQLConnection.Dispose();
+            }
             return blnRetValue;
         }
 
@@ -722,12 +737,13 @@ namespace VALRAVAN
             int intPKInsertedAccountDB = 0;
 
             string strConnectionString = "";
+            System.Data.SqlClient.SqlConnection qcnnSQLConnection = null;
 
             try
             {
                 objBLLConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection qcnnSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                qcnnSQLConnection = new System.Data.SqlClient.SqlConnection(strConnectionString);
                 System.Data.SqlClient.SqlCommand qcmdSQLCommand = qcnnSQLConnection.CreateCommand();
                 qcnnSQLConnection.Open();
 
@@ -795,6 +811,11 @@ namespace VALRAVAN
                 if (qrtnSQLTransaction != null)
                     qrtnSQLTransaction.Rollback();
                 throw ex;
+            }
+            finally
+            {
+                if (qcnnSQLConnection != null)
+                    qcnnSQLConnection.Dispose();
             }
             return blnRetValue;
         }
