@@ -90,7 +90,8 @@ namespace VALRAVAN
             try
             {
                 // All company month rows are loaded once through GetCompanyMonthRows, with no
-                // filter on company or tax year. Later calls on the same instance reuse them.
+                // filter on company or tax year. Later calls on the same instance reuse them, and
+                // the lookup below picks the company's rows.
                 if (dtCompanyMonth == null)
                 {
                     dtCompanyMonth = new IXVENOR.Datasets.Standard.dstCompanyMonth.tblCompanyMonthDataTable();
@@ -113,12 +114,20 @@ namespace VALRAVAN
                         // The month start is exclusive and the month end is inclusive. A date
                         // exactly equal to a row's start instant does not match that row. If
                         // several rows match, the first in table order wins.
-                        dtmPayslipDate = dtCompanyMonth.AsEnumerable().Where(d => d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).FirstOrDefault().dtmPayDate;
-                        // The hour and minute of the given date are added to the pay date, and
-                        // seconds are dropped. For example, a pay date of 25 May 00:00 and a given
-                        // time of 14:30:45 give 25 May 14:30.
-                        dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
-                        dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
+                        var drMatchMonth = dtCompanyMonth.AsEnumerable().Where(d => d.lngFKCompany == vintPKCompany && d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).FirstOrDefault();
+                        if (drMatchMonth != null)
+                        {
+                            dtmPayslipDate = drMatchMonth.dtmPayDate;
+                            // The hour and minute of the given date are added to the pay date, and
+                            // seconds are dropped. For example, a pay date of 25 May 00:00 and a given
+                            // time of 14:30:45 give 25 May 14:30.
+                            dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
+                            dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
+                        }
+                        else
+                        {
+                            blnResult = false;
+                        }
                     }                    
                 }                
             }
@@ -399,7 +408,15 @@ namespace VALRAVAN
                     }
                     else if (!TestExpressionForMatchingPayDate(dtCompanyMonth, dtmDateInPeriod))
                     {
-                        rdtmPayPeriodEndDate = dtCompanyMonth.AsEnumerable().Where(d => d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).FirstOrDefault().dtmMonthEndDate;
+                        var drMatchMonth = dtCompanyMonth.AsEnumerable().Where(d => d.dtmMonthStartDate < dtmDateInPeriod && d.dtmMonthEndDate >= dtmDateInPeriod).FirstOrDefault();
+                        if (drMatchMonth != null)
+                        {
+                            rdtmPayPeriodEndDate = drMatchMonth.dtmMonthEndDate;
+                        }
+                        else
+                        {
+                            blnResult = false;
+                        }
                     }
                     else if (dtmDateInPeriod >= Convert.ToDateTime(dtCompanyMonth.AsEnumerable().Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault().dtmPayDate))
                     {
