@@ -748,7 +748,7 @@ namespace VALRAVAN
                         // the 5 April date of that year.
                         strCutOffDate = strCutOffDateFull.Substring(strCutOffDateFull.Length - 4);
                         strCutOffDate = "05/04/" + strCutOffDate;
-                        dtmCutOffDate = Convert.ToDateTime(strCutOffDate);
+                        dtmCutOffDate = DateTime.ParseExact(strCutOffDate, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture);
 
                         // Example: 12/04/2019 is after 05/04/2019, so the pay date becomes
                         // 05/04/2019. An earlier pay date is kept as it is. Only the pay date
@@ -822,12 +822,17 @@ namespace VALRAVAN
                             intTaxWeek += 1;
                         }
 
-                        // A row for this week and company must exist in the cached table.
-                        dtmPayslipDate = this.dtCompanyTwoWeek.Where(d => d.lngWeekNumber == intTaxWeek && d.lngFKCompany == vintPKCompany).FirstOrDefault().dtmPayDate;
-                        // Only hours and minutes are carried over. Seconds from dtmDateInPeriod
-                        // are dropped.
-                        dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
-                        dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
+                        // With no row for this week and company, false is returned.
+                        var drCompanyTwoWeek = this.dtCompanyTwoWeek.Where(d => d.lngWeekNumber == intTaxWeek && d.lngFKCompany == vintPKCompany).FirstOrDefault();
+                        blnSuccess = drCompanyTwoWeek != null;
+                        if (blnSuccess)
+                        {
+                            dtmPayslipDate = drCompanyTwoWeek.dtmPayDate;
+                            // Only hours and minutes are carried over. Seconds from dtmDateInPeriod
+                            // are dropped.
+                            dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
+                            dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
+                        }
                     }
                 }
             }
@@ -1089,10 +1094,9 @@ namespace VALRAVAN
                     }
                     else
                     {
-                        // IndexOf gives -1 when no row is found and 0 for the first row, so both
-                        // fall through to the next test. Only a pay-date match from the second row
-                        // onwards takes this branch.
-                        if (dtCompanyTwoWeek.Rows.IndexOf(dtCompanyTwoWeek.Where(c => c.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) > 0)
+                        // IndexOf gives -1 when no row is found, so only an unmatched date falls
+                        // through to the next test.
+                        if (dtCompanyTwoWeek.Rows.IndexOf(dtCompanyTwoWeek.Where(c => c.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) >= 0)
                         {
                             // This test holds whenever a row was found, because that row's pay
                             // date equals the date. The else branch below is therefore not
@@ -1106,7 +1110,7 @@ namespace VALRAVAN
                                 rdtmPayPeriodEndDate = dtCompanyTwoWeek.Where(c => c.dtmWeekStartDate < dtmDateInPeriod && c.dtmWeekEndDate >= dtmDateInPeriod).FirstOrDefault().dtmWeekEndDate;
                             }
                         }
-                        else if (dtCompanyTwoWeek.Rows.IndexOf(dtCompanyTwoWeek.Where(c => c.dtmPayDate > dtmDateInPeriod).FirstOrDefault()) > 0)
+                        else if (dtCompanyTwoWeek.Rows.IndexOf(dtCompanyTwoWeek.Where(c => c.dtmPayDate > dtmDateInPeriod).FirstOrDefault()) >= 0)
                         {
                             // A pay date later than the given date can never be on or before it,
                             // so this test never holds. The period is found by the date range
