@@ -68,9 +68,9 @@ namespace VALRAVAN
                         strYear = strYear.Substring(strYear.Length - 4);
 
                         string strPayWeek53SetTo = "05/04/" + strYear;
-                        // The date text is parsed with the current culture, so it reads as 5 April
-                        // only where the culture uses day-first dates.
-                        DateTime dtmPayWeek53SetTo = System.Convert.ToDateTime(strPayWeek53SetTo);
+                        // The date text is parsed as dd/MM/yyyy with the invariant culture, so it
+                        // always reads as 5 April.
+                        DateTime dtmPayWeek53SetTo = DateTime.ParseExact(strPayWeek53SetTo, "dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture);
 
                         // Week 53's pay date is only ever moved earlier, never later; a pay date
                         // already on or before 05/04 is left as it is.
