@@ -37,9 +37,9 @@ namespace VALRAVAN
                     }
                     else
                     {
-                        // A row in position 0 or no match at all both give an index of 0 or -1, so
-                        // week 1 falls through to the search below.
-                        if (dtCompanyWeek.Rows.IndexOf(dtCompanyWeek.Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) > 0)
+                        // No match at all gives an index of -1, so only an unmatched date falls
+                        // through to the search below.
+                        if (dtCompanyWeek.Rows.IndexOf(dtCompanyWeek.Where(d => d.dtmPayDate == dtmDateInPeriod).FirstOrDefault()) >= 0)
                         {
                             // The pay date was matched as equal just above, so this comparison is
                             // always true and the else branch is never reached.
@@ -54,10 +54,9 @@ namespace VALRAVAN
                         }
                         else
                         {
-                            // This is the first row whose pay date is after the date. If that row
-                            // is the first row in the table, or no row matches, no end date is
-                            // set.
-                            if (dtCompanyWeek.Rows.IndexOf(dtCompanyWeek.Where(d => d.dtmPayDate > dtmDateInPeriod).FirstOrDefault()) > 0)
+                            // This is the first row whose pay date is after the date. If no row
+                            // matches, no end date is set.
+                            if (dtCompanyWeek.Rows.IndexOf(dtCompanyWeek.Where(d => d.dtmPayDate > dtmDateInPeriod).FirstOrDefault()) >= 0)
                             {
                                 // The pay date here is later than the date by the filter above, so
                                 // this is never true and the range search below is always used.
