@@ -45,13 +45,18 @@ namespace VALRAVAN
                         intTaxWeek = clsDateInstance.GetTaxWeekNumberFromDate(dtmDateInPeriod);
 
                         // FirstOrDefault gives null when no row matches the week and company, and
-                        // reading dtmPayDate from it then throws.
-                        dtmPayslipDate = dtCompanyWeek.AsEnumerable().FirstOrDefault(d => d.lngWeekNumber == intTaxWeek && d.lngFKCompany == vintPKCompany).dtmPayDate;
-                        // The hours and minutes of the given date are added to the stored pay
-                        // date, so a 14:30 input gives a pay date at 14:30 if the stored date has
-                        // no time part.
-                        dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
-                        dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
+                        // the method then returns false.
+                        var rowCompanyWeek = dtCompanyWeek.AsEnumerable().FirstOrDefault(d => d.lngWeekNumber == intTaxWeek && d.lngFKCompany == vintPKCompany);
+                        blnRowFound = rowCompanyWeek != null;
+                        if (blnRowFound)
+                        {
+                            dtmPayslipDate = rowCompanyWeek.dtmPayDate;
+                            // The hours and minutes of the given date are added to the stored pay
+                            // date, so a 14:30 input gives a pay date at 14:30 if the stored date has
+                            // no time part.
+                            dtmPayslipDate = dtmPayslipDate.AddHours(dtmDateInPeriod.Hour);
+                            dtmPayslipDate = dtmPayslipDate.AddMinutes(dtmDateInPeriod.Minute);
+                        }
                     }
                 }
             }
