@@ -113,6 +113,10 @@ namespace VALRAVAN
                     strSurname = dtContact[0].strSurname;
                     strForename = dtContact[0].strForename;
                 }//if
+                else
+                {
+                    blnRowFound = false;
+                }//else
             }
             catch (SqlException exc)
             {
