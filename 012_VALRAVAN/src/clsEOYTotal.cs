@@ -50,7 +50,7 @@ namespace VALRAVAN
                     // transaction, so these rows commit or roll back with the rest of the company
                     // work. A failed validation adds messages to rlsBLLMessage but does not stop
                     // the loop.
-                    blnReturn = objEOYTotalBLL.InsertRow(drEOYTotal, ref intRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                    blnReturn &= objEOYTotalBLL.InsertRow(drEOYTotal, ref intRowJustInserted, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
                 }
             }
             catch (System.Data.SqlClient.SqlException objException)
