@@ -756,8 +756,12 @@ namespace VALRAVAN
                 {
                     // Assumes the table holds at least one row whenever the select reports
                     // success. If the select returns false, strMessage keeps whatever value the
-                    // caller passed in, yet this method still returns true.
+                    // caller passed in, and this method returns false.
                     strMessage = dtblEmailMessage[0].strMessage;
+                }
+                else
+                {
+                    blnFunctionReturn = false;
                 }
             }
             catch (SqlException ex)
@@ -771,8 +775,8 @@ namespace VALRAVAN
                 throw ex;
             }
 
-            // The return value is true unless an exception was raised, so a missing row is not
-            // reported as false here; callers must check strMessage themselves.
+            // The return value is false when the select reports failure, so a missing template is
+            // not reported as success.
             return blnFunctionReturn;
         }
 
