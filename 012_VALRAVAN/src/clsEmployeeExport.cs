@@ -51,11 +51,11 @@ namespace VALRAVAN
                 {
                     // Whatever name and append flag are passed in, the output always goes to
                     // Employee.csv in append mode, so repeated exports add rows to the same file.
-                    // The base call's result is ignored and true is always returned.
+                    // The base call's result is returned to the caller.
                     vstrFileName = "Employee.csv";
                     vblnAppend = true;
                     //Call generic function
-                    base.CreateCSVFile(vstrColumnHeaders, vstrData, vstrPath, vstrFileName,
+                    blnSuccess = base.CreateCSVFile(vstrColumnHeaders, vstrData, vstrPath, vstrFileName,
                                    vstrCompanyName, vblnAppend, ref rlsMessage);
                 }
                 catch (Exception ex)
