@@ -268,9 +268,9 @@ namespace VALRAVAN
                     }
                 }
 
-                // "> 25" lets an employee who is exactly 25 pass, even though the message says
-                // under 25; for example, age 25 is accepted and age 26 is rejected.
-                if (clsDate.Age(vdtmDOB, DateTime.Today, intMonths) > 25)
+                // ">= 25" rejects an employee who is 25 or older, matching the under 25 message;
+                // for example, age 24 is accepted and age 25 is rejected.
+                if (clsDate.Age(vdtmDOB, DateTime.Today, intMonths) >= 25)
                 {
                     if (strMessage.Length > 0)
                     {

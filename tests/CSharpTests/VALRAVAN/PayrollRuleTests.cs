@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Globalization;
 using GalneRen.AutoEnrolment.Enums;
 using VALRAVAN;
@@ -56,6 +57,17 @@ namespace CSharpTests.VALRAVAN
             Assert.Equal(2, clsEmployee.GetAECategoryFromAEHistoryEnum((Activities)2, 3));
             Assert.Equal(5, clsEmployee.GetAECategoryFromAEHistoryEnum((Activities)3, 3));
             Assert.Equal(3, clsEmployee.GetAECategoryFromAEHistoryEnum(Activities.Opted_Back_In, 3));
+        }
+
+        [Fact]
+        public void NICodeHIsForApprenticesUnder25()
+        {
+            List<clsBLLMessage> lsMessages = new List<clsBLLMessage>();
+            clsEmployeeValidate objValidate = new clsEmployeeValidate();
+
+            Assert.True(objValidate.ValidateNICodeH(true, DateTime.Today.AddYears(2), DateTime.Today.AddYears(-25).AddDays(1), ref lsMessages));
+            Assert.False(objValidate.ValidateNICodeH(true, DateTime.Today.AddYears(2), DateTime.Today.AddYears(-25), ref lsMessages));
+            Assert.Equal("Employee must be under 25 to have a H NI code.", Assert.Single(lsMessages).MessageDescription);
         }
     }
 }
