@@ -188,7 +188,7 @@ namespace VALRAVAN
                     robjEmpBF.dblSMP = float.Parse(objFullPaymentSubmissionEmployee.Employment[0].Payment.SMPYTD.ToString());
                     robjEmpBF.dblOSPP = float.Parse(objFullPaymentSubmissionEmployee.Employment[0].Payment.SPPYTD.ToString());
                     robjEmpBF.dblSAP = float.Parse(objFullPaymentSubmissionEmployee.Employment[0].Payment.SAPYTD.ToString());
-                    robjEmpBF.dblSharedPL = float.Parse(objFullPaymentSubmissionEmployee.Employment[0].Payment.SPPYTD.ToString());
+                    robjEmpBF.dblSharedPL = float.Parse(objFullPaymentSubmissionEmployee.Employment[0].Payment.ShPPYTD.ToString());
                     robjEmpBF.dblSloan = float.Parse(objFullPaymentSubmissionEmployee.Employment[0].FiguresToDate.StudentLoansTD.ToString());
 
 
@@ -443,7 +443,7 @@ namespace VALRAVAN
                     string[] arrAddress;
                     arrAddress = vobjFullPaymentSubmissionEmployee.EmployeeDetails.Address.Line;
 
-                    if (arrAddress.GetUpperBound(0) > 0)
+                    if (arrAddress.GetUpperBound(0) >= 0)
                     {
                         robjEmployee.strAddress1 = arrAddress[0];
                     }

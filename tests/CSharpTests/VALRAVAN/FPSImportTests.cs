@@ -22,7 +22,7 @@ namespace CSharpTests.VALRAVAN
    <Employment>{0}<DirectorsNIC>AN</DirectorsNIC><TaxWkOfApptOfDirector>3</TaxWkOfApptOfDirector>
     <FiguresToDate><TaxablePay>1000.00</TaxablePay><TotalTax>200.00</TotalTax></FiguresToDate>
     <Payment><PayFreq>M1</PayFreq><PmtDate>2018-04-30</PmtDate><MonthNo>1</MonthNo><PeriodsCovered>1</PeriodsCovered><HoursWorked>C</HoursWorked>
-     <TaxCode BasisNonCumulative=""yes"">1185L</TaxCode><TaxablePay>1000.00</TaxablePay><TaxDeductedOrRefunded>200.00</TaxDeductedOrRefunded></Payment>
+     <TaxCode BasisNonCumulative=""yes"">1185L</TaxCode><TaxablePay>1000.00</TaxablePay><TaxDeductedOrRefunded>200.00</TaxDeductedOrRefunded><SPPYTD>100.00</SPPYTD><ShPPYTD>250.00</ShPPYTD></Payment>
     <NIlettersAndValues><NIletter>A</NIletter><GrossEarningsForNICsInPd>1000.00</GrossEarningsForNICsInPd><GrossEarningsForNICsYTD>1000.00</GrossEarningsForNICsYTD>
      <AtLELYTD>503.00</AtLELYTD><LELtoPTYTD>199.00</LELtoPTYTD><PTtoUELYTD>298.00</PTtoUELYTD><TotalEmpNICInPd>40.00</TotalEmpNICInPd>
      <TotalEmpNICYTD>40.00</TotalEmpNICYTD><EmpeeContribnsInPd>35.00</EmpeeContribnsInPd><EmpeeContribnsYTD>35.00</EmpeeContribnsYTD></NIlettersAndValues>
@@ -109,6 +109,7 @@ namespace CSharpTests.VALRAVAN
             Assert.Equal("Monthly", fncEmployee("PayFrequency"));
 
             Assert.Equal(new[] { "E1", "1", "1000", "1000", "200" }, lsFiles[2][1].Split(',').Take(5));
+            Assert.Equal("250", lsFiles[2][1].Split(',')[19]);
             Assert.Equal(new[] { "E1", "A", "0", "35.00", "40.00", "75.00" }, lsFiles[3][1].Split(',').Take(6));
         }
 

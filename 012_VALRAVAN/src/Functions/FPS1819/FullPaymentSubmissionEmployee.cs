@@ -531,6 +531,8 @@ namespace VALRAVAN.Functions.FPS1819
         
         private decimal sAPYTDField;
         
+        private decimal shPPYTDField;
+        
         /// <remarks/>
         public FullPaymentSubmissionEmployeeEmploymentPaymentPayFreq PayFreq {
             get {
@@ -633,6 +635,16 @@ namespace VALRAVAN.Functions.FPS1819
             }
             set {
                 this.sAPYTDField = value;
+            }
+        }
+        
+        /// <remarks/>
+        public decimal ShPPYTD {
+            get {
+                return this.shPPYTDField;
+            }
+            set {
+                this.shPPYTDField = value;
             }
         }
     }
