@@ -9,8 +9,8 @@ namespace VALRAVAN
 public class clsLocation
 {
     /// <summary>
-    /// Inserts the default "(None)" location for a company. Unlike InsertRow, it skips validation
-    /// and GUID assignment, so the new row is stored with whatever strID the fresh DataRow holds.
+    /// Inserts the default "(None)" location for a company. Unlike InsertRow, it skips validation,
+    /// but it still assigns a GUID to strID before the insert.
     /// rlsBLLMessage is never written to. rintPKRowJustInserted receives the new key from the DAL.
     /// </summary>
     public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
@@ -26,6 +26,7 @@ public class clsLocation
             drLocation = (dstLocation.tblLocationRow)dtLocation.NewRow();
             drLocation.lngFKCompany = vintFKCompany;
             drLocation.strLocationName = "(None)";
+            this.InsertLocationGuid(ref drLocation);
             blnReturn = objDAL.InsertRow(drLocation, ref rintPKRowJustInserted);
         }
         catch (SqlException ex) {
@@ -54,6 +55,7 @@ public class clsLocation
             drLocation = (dstLocation.tblLocationRow)dtLocation.NewRow();
             drLocation.lngFKCompany = vintFKCompany;
             drLocation.strLocationName = "(None)";
+            this.InsertLocationGuid(ref drLocation);
             blnReturn = objDAL.InsertRow(drLocation, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
         }
         catch (SqlException ex) {
