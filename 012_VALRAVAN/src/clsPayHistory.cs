@@ -233,7 +233,8 @@ namespace VALRAVAN
 
                         // When a row is already in force on that date, it is edited in place and
                         // no new history row is added.
-                        if (!objBLLPayHistory.ApplyTempUpdateToPayHistoryRow(dtPayHistory[0], strEmployeeFieldName, strFieldName, strNewValue, ref rlsBLLMessage))
+                        blnSuccessful = objBLLPayHistory.ApplyTempUpdateToPayHistoryRow(dtPayHistory[0], strEmployeeFieldName, strFieldName, strNewValue, ref rlsBLLMessage);
+                        if (!blnSuccessful)
                         {
                             rlsBLLMessage.Add(new clsBLLMessage("Unable to update " + drTempUpdate.strTableName + "." + strFieldName + " with value " + strNewValue,
                                                                 clsEnum.enmMessageType.Critical));
@@ -243,7 +244,7 @@ namespace VALRAVAN
                     {
                         // When no row is in force on that date, a new history row is built from
                         // the most recent entry instead.
-                        objBLLPayHistory.CreatePayHistoryFromTempUpdateRecord(drTempUpdate, strFieldName, strNewValue, dtPayHistory, dtEmployee, ref rlsBLLMessage);
+                        blnSuccessful = objBLLPayHistory.CreatePayHistoryFromTempUpdateRecord(drTempUpdate, strFieldName, strNewValue, dtPayHistory, dtEmployee, ref rlsBLLMessage);
                     }
                 }
             }
@@ -326,8 +327,10 @@ namespace VALRAVAN
                     // by web key.
                     SetDefaultPayHistoryRecord((int)drTempUpdate.lngWebPrimaryKey, dtEmployee, ref drPayHistory);
                 }
-
-                drPayHistory = dtPayHistory[0];
+                else
+                {
+                    drPayHistory = dtPayHistory[0];
+                }
                 // The new entry takes effect from the time the temporary update was created, not
                 // from its date part.
                 drPayHistory.dtmStartDate = drTempUpdate.dtmCreated;
@@ -335,7 +338,7 @@ namespace VALRAVAN
                 //Sets the bit of data we want to update based on the employee change
                 drPayHistory = GetNewPayHistoryRow(drTempUpdate.strFieldName, strNewValue, drPayHistory);
 
-                objBLLPayHistory.SaveRow(drPayHistory, ref intPKRowJustInserted, ref rlsBLLMessage);
+                blnSuccessful = objBLLPayHistory.SaveRow(drPayHistory, ref intPKRowJustInserted, ref rlsBLLMessage);
             }
             catch (Exception error)
             {
