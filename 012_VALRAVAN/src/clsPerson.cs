@@ -68,6 +68,7 @@ namespace VALRAVAN
 
             int intPKPerson = 0;
             int intPKContactType = 0;
+            SqlConnection cnn = null;
             clsPersonValidate validate = new clsPersonValidate();
             clsContactTypeValidate validateContactType = new clsContactTypeValidate();
 
@@ -77,7 +78,7 @@ namespace VALRAVAN
                 // contactTypeClass. The inserts below go through the overloads that take no
                 // connection.
                 connClass.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                cnn = new SqlConnection(strConn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 trn = cnn.BeginTransaction();
@@ -116,6 +117,11 @@ namespace VALRAVAN
                             blnRetValue = false;
                         }
                     }
+                    else
+                    {
+                        trn.Rollback();
+                        blnRetValue = false;
+                    }
                 }
                 else
                 {
@@ -125,6 +131,13 @@ namespace VALRAVAN
             catch (Exception exc)
             {
                 throw exc;
+            }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Dispose();
+                }
             }
 
             return blnRetValue;
@@ -146,11 +159,12 @@ namespace VALRAVAN
             VALRAVAN.clsPerson personClass = new VALRAVAN.clsPerson();
             VALRAVAN.clsContactType contactTypeClass = new VALRAVAN.clsContactType();
             VALRAVAN.clsBLLMessage bllMessage = new clsBLLMessage();
+            SqlConnection cnn = null;
 
             try
             {
                 connClass.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                cnn = new SqlConnection(strConn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 trn = cnn.BeginTransaction();
@@ -181,6 +195,13 @@ namespace VALRAVAN
             {
                 throw exc;
             }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Dispose();
+                }
+            }
 
             return blnRetValue;
         }
@@ -198,11 +219,12 @@ namespace VALRAVAN
             string strConn = "";
             VALRAVAN.clsPerson personClass = new VALRAVAN.clsPerson();
             VALRAVAN.clsContactType contactTypeClass = new VALRAVAN.clsContactType();
+            SqlConnection cnn = null;
 
             try
             {
                 connClass.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                cnn = new SqlConnection(strConn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 trn = cnn.BeginTransaction();
@@ -222,11 +244,23 @@ namespace VALRAVAN
                         blnRetValue = false;
                     }
                 }
+                else
+                {
+                    trn.Rollback();
+                    blnRetValue = false;
+                }
 
             }
             catch (Exception exc)
             {
                 throw exc;
+            }
+            finally
+            {
+                if (cnn != null)
+                {
+                    cnn.Dispose();
+                }
             }
 
             return blnRetValue;
