@@ -190,9 +190,8 @@ namespace VALRAVAN
         }
 
         /// <summary>
-        /// Each target column that is currently null gets a fixed default (0, "" or false) instead
-        /// of the portal value. A column that already holds a value is overwritten with the portal
-        /// value. The method returns true unless an exception is thrown, and exceptions are
+        /// Each target column gets the portal value, or a fixed default (0, "" or false) when the
+        /// portal value is null. The method returns true unless an exception is thrown, and exceptions are
         /// rethrown, so false is never returned.
         /// </summary>
         public bool TransferPortalAdditionDeductionToAdditionDeduction(ref IXVENOR.Datasets.Extended.dstxPortalAdditionDeduction.vwPortalAdditionDeductionRow rdrAdditionDeductionPortal, ref IXVENOR.Datasets.Standard.dstAdditionDeduction.tblAdditionDeductionRow rdrAdditionDeduction)
@@ -200,32 +199,32 @@ namespace VALRAVAN
             bool blnRtn = true;
             try
             {
-                if (rdrAdditionDeduction.IsNull("lngFKCompany")) { rdrAdditionDeduction.lngFKCompany = 0; } else { rdrAdditionDeduction.lngFKCompany = rdrAdditionDeductionPortal.lngFKCompany; }
-                if (rdrAdditionDeduction.IsNull("strDescription")) { rdrAdditionDeduction.strDescription = ""; } else { rdrAdditionDeduction.strDescription = rdrAdditionDeductionPortal.strDescription; }
-                if (rdrAdditionDeduction.IsNull("strShortDesc")) { rdrAdditionDeduction.strShortDesc = ""; } else { rdrAdditionDeduction.strShortDesc = rdrAdditionDeductionPortal.strShortDesc; }
-                if (rdrAdditionDeduction.IsNull("blnAddition")) { rdrAdditionDeduction.blnAddition = false; } else { rdrAdditionDeduction.blnAddition = rdrAdditionDeductionPortal.blnAddition; }
-                if (rdrAdditionDeduction.IsNull("blnTax")) { rdrAdditionDeduction.blnTax = false; } else { rdrAdditionDeduction.blnTax = rdrAdditionDeductionPortal.blnTax; }
-                if (rdrAdditionDeduction.IsNull("blnNIC")) { rdrAdditionDeduction.blnNIC = false; } else { rdrAdditionDeduction.blnNIC = rdrAdditionDeductionPortal.blnNIC; }
-                if (rdrAdditionDeduction.IsNull("blnPension")) { rdrAdditionDeduction.blnPension = false; } else { rdrAdditionDeduction.blnPension = rdrAdditionDeductionPortal.blnPension; }
-                if (rdrAdditionDeduction.IsNull("blnHoliday")) { rdrAdditionDeduction.blnHoliday = false; } else { rdrAdditionDeduction.blnHoliday = rdrAdditionDeductionPortal.blnHoliday; }
-                if (rdrAdditionDeduction.IsNull("blnGrossUp")) { rdrAdditionDeduction.blnGrossUp = false; } else { rdrAdditionDeduction.blnGrossUp = rdrAdditionDeductionPortal.blnGrossUp; }
+                if (rdrAdditionDeductionPortal.IsNull("lngFKCompany")) { rdrAdditionDeduction.lngFKCompany = 0; } else { rdrAdditionDeduction.lngFKCompany = rdrAdditionDeductionPortal.lngFKCompany; }
+                if (rdrAdditionDeductionPortal.IsNull("strDescription")) { rdrAdditionDeduction.strDescription = ""; } else { rdrAdditionDeduction.strDescription = rdrAdditionDeductionPortal.strDescription; }
+                if (rdrAdditionDeductionPortal.IsNull("strShortDesc")) { rdrAdditionDeduction.strShortDesc = ""; } else { rdrAdditionDeduction.strShortDesc = rdrAdditionDeductionPortal.strShortDesc; }
+                if (rdrAdditionDeductionPortal.IsNull("blnAddition")) { rdrAdditionDeduction.blnAddition = false; } else { rdrAdditionDeduction.blnAddition = rdrAdditionDeductionPortal.blnAddition; }
+                if (rdrAdditionDeductionPortal.IsNull("blnTax")) { rdrAdditionDeduction.blnTax = false; } else { rdrAdditionDeduction.blnTax = rdrAdditionDeductionPortal.blnTax; }
+                if (rdrAdditionDeductionPortal.IsNull("blnNIC")) { rdrAdditionDeduction.blnNIC = false; } else { rdrAdditionDeduction.blnNIC = rdrAdditionDeductionPortal.blnNIC; }
+                if (rdrAdditionDeductionPortal.IsNull("blnPension")) { rdrAdditionDeduction.blnPension = false; } else { rdrAdditionDeduction.blnPension = rdrAdditionDeductionPortal.blnPension; }
+                if (rdrAdditionDeductionPortal.IsNull("blnHoliday")) { rdrAdditionDeduction.blnHoliday = false; } else { rdrAdditionDeduction.blnHoliday = rdrAdditionDeductionPortal.blnHoliday; }
+                if (rdrAdditionDeductionPortal.IsNull("blnGrossUp")) { rdrAdditionDeduction.blnGrossUp = false; } else { rdrAdditionDeduction.blnGrossUp = rdrAdditionDeductionPortal.blnGrossUp; }
                 // The portal stores multiplier and rate as decimal while the local record uses
                 // double, so very precise decimal values may round slightly.
-                if (rdrAdditionDeduction.IsNull("dblMultiplier")) { rdrAdditionDeduction.dblMultiplier = 0; } else { rdrAdditionDeduction.dblMultiplier = Convert.ToDouble(rdrAdditionDeductionPortal.decMultiplier); }
-                if (rdrAdditionDeduction.IsNull("dblOptionalRate")) { rdrAdditionDeduction.dblOptionalRate = 0; } else { rdrAdditionDeduction.dblOptionalRate = Convert.ToDouble(rdrAdditionDeductionPortal.decOptionalRate); }
-                if (rdrAdditionDeduction.IsNull("blnReducingBalance")) { rdrAdditionDeduction.blnReducingBalance = false; } else { rdrAdditionDeduction.blnReducingBalance = rdrAdditionDeductionPortal.blnReducingBalance; }
-                if (rdrAdditionDeduction.IsNull("blnCarryForwardDeficit")) { rdrAdditionDeduction.blnCarryForwardDeficit = false; } else { rdrAdditionDeduction.blnCarryForwardDeficit = rdrAdditionDeductionPortal.blnCarryForwardDeficit; }
-                if (rdrAdditionDeduction.IsNull("lngPayslipPriority")) { rdrAdditionDeduction.lngPayslipPriority = 0; } else { rdrAdditionDeduction.lngPayslipPriority = rdrAdditionDeductionPortal.lngPayslipPriority; }
-                if (rdrAdditionDeduction.IsNull("blnBACSDeduction")) { rdrAdditionDeduction.blnBACSDeduction = false; } else { rdrAdditionDeduction.blnBACSDeduction = rdrAdditionDeductionPortal.blnBACSDeduction; }
-                if (rdrAdditionDeduction.IsNull("blnHolidayCredits")) { rdrAdditionDeduction.blnHolidayCredits = false; } else { rdrAdditionDeduction.blnHolidayCredits = rdrAdditionDeductionPortal.blnHolidayCredits; }
-                if (rdrAdditionDeduction.IsNull("blnHolidayPay")) { rdrAdditionDeduction.blnHolidayPay = false; } else { rdrAdditionDeduction.blnHolidayPay = rdrAdditionDeductionPortal.blnHolidayPay; }
-                if (rdrAdditionDeduction.IsNull("blnCISDedn")) { rdrAdditionDeduction.blnCISDedn = false; } else { rdrAdditionDeduction.blnCISDedn = rdrAdditionDeductionPortal.blnCISDedn; }
-                if (rdrAdditionDeduction.IsNull("blnUmbrellaExp")) { rdrAdditionDeduction.blnUmbrellaExp = false; } else { rdrAdditionDeduction.blnUmbrellaExp = rdrAdditionDeductionPortal.blnUmbrellaExp; }
-                if (rdrAdditionDeduction.IsNull("blnVar")) { rdrAdditionDeduction.blnVar = false; } else { rdrAdditionDeduction.blnVar = rdrAdditionDeductionPortal.blnVar; }
-                if (rdrAdditionDeduction.IsNull("blnAttachableEarnings")) { rdrAdditionDeduction.blnAttachableEarnings = false; } else { rdrAdditionDeduction.blnAttachableEarnings = rdrAdditionDeductionPortal.blnAttachableEarnings; }
-                if (rdrAdditionDeduction.IsNull("blnQualifyingEarnings")) { rdrAdditionDeduction.blnQualifyingEarnings = false; } else { rdrAdditionDeduction.blnQualifyingEarnings = rdrAdditionDeductionPortal.blnQualifyingEarnings; }
-                if (rdrAdditionDeduction.IsNull("blnSalaryExchange")) { rdrAdditionDeduction.blnSalaryExchange = false; } else { rdrAdditionDeduction.blnSalaryExchange = rdrAdditionDeductionPortal.blnSalaryExchange; }
-                if (rdrAdditionDeduction.IsNull("lngWPKPortalAdditionDeduction")) { rdrAdditionDeduction.lngWPKAdditionDeduction = 0; } else { rdrAdditionDeduction.lngWPKAdditionDeduction = rdrAdditionDeductionPortal.lngWPKAdditionDeduction; }
+                if (rdrAdditionDeductionPortal.IsNull("decMultiplier")) { rdrAdditionDeduction.dblMultiplier = 0; } else { rdrAdditionDeduction.dblMultiplier = Convert.ToDouble(rdrAdditionDeductionPortal.decMultiplier); }
+                if (rdrAdditionDeductionPortal.IsNull("decOptionalRate")) { rdrAdditionDeduction.dblOptionalRate = 0; } else { rdrAdditionDeduction.dblOptionalRate = Convert.ToDouble(rdrAdditionDeductionPortal.decOptionalRate); }
+                if (rdrAdditionDeductionPortal.IsNull("blnReducingBalance")) { rdrAdditionDeduction.blnReducingBalance = false; } else { rdrAdditionDeduction.blnReducingBalance = rdrAdditionDeductionPortal.blnReducingBalance; }
+                if (rdrAdditionDeductionPortal.IsNull("blnCarryForwardDeficit")) { rdrAdditionDeduction.blnCarryForwardDeficit = false; } else { rdrAdditionDeduction.blnCarryForwardDeficit = rdrAdditionDeductionPortal.blnCarryForwardDeficit; }
+                if (rdrAdditionDeductionPortal.IsNull("lngPayslipPriority")) { rdrAdditionDeduction.lngPayslipPriority = 0; } else { rdrAdditionDeduction.lngPayslipPriority = rdrAdditionDeductionPortal.lngPayslipPriority; }
+                if (rdrAdditionDeductionPortal.IsNull("blnBACSDeduction")) { rdrAdditionDeduction.blnBACSDeduction = false; } else { rdrAdditionDeduction.blnBACSDeduction = rdrAdditionDeductionPortal.blnBACSDeduction; }
+                if (rdrAdditionDeductionPortal.IsNull("blnHolidayCredits")) { rdrAdditionDeduction.blnHolidayCredits = false; } else { rdrAdditionDeduction.blnHolidayCredits = rdrAdditionDeductionPortal.blnHolidayCredits; }
+                if (rdrAdditionDeductionPortal.IsNull("blnHolidayPay")) { rdrAdditionDeduction.blnHolidayPay = false; } else { rdrAdditionDeduction.blnHolidayPay = rdrAdditionDeductionPortal.blnHolidayPay; }
+                if (rdrAdditionDeductionPortal.IsNull("blnCISDedn")) { rdrAdditionDeduction.blnCISDedn = false; } else { rdrAdditionDeduction.blnCISDedn = rdrAdditionDeductionPortal.blnCISDedn; }
+                if (rdrAdditionDeductionPortal.IsNull("blnUmbrellaExp")) { rdrAdditionDeduction.blnUmbrellaExp = false; } else { rdrAdditionDeduction.blnUmbrellaExp = rdrAdditionDeductionPortal.blnUmbrellaExp; }
+                if (rdrAdditionDeductionPortal.IsNull("blnVar")) { rdrAdditionDeduction.blnVar = false; } else { rdrAdditionDeduction.blnVar = rdrAdditionDeductionPortal.blnVar; }
+                if (rdrAdditionDeductionPortal.IsNull("blnAttachableEarnings")) { rdrAdditionDeduction.blnAttachableEarnings = false; } else { rdrAdditionDeduction.blnAttachableEarnings = rdrAdditionDeductionPortal.blnAttachableEarnings; }
+                if (rdrAdditionDeductionPortal.IsNull("blnQualifyingEarnings")) { rdrAdditionDeduction.blnQualifyingEarnings = false; } else { rdrAdditionDeduction.blnQualifyingEarnings = rdrAdditionDeductionPortal.blnQualifyingEarnings; }
+                if (rdrAdditionDeductionPortal.IsNull("blnSalaryExchange")) { rdrAdditionDeduction.blnSalaryExchange = false; } else { rdrAdditionDeduction.blnSalaryExchange = rdrAdditionDeductionPortal.blnSalaryExchange; }
+                if (rdrAdditionDeductionPortal.IsNull("lngWPKAdditionDeduction")) { rdrAdditionDeduction.lngWPKAdditionDeduction = 0; } else { rdrAdditionDeduction.lngWPKAdditionDeduction = rdrAdditionDeductionPortal.lngWPKAdditionDeduction; }
             }
             catch (SqlException sqlExp)
             {
@@ -342,14 +341,14 @@ namespace VALRAVAN
             {
                 // Any exception after the transaction has begun undoes the partial write before
                 // the exception is passed on.
-                sqlTran.Rollback();
+                if (sqlTran != null) sqlTran.Rollback();
                 //if there was an error, show me where
                 blnRtn = false;
                 throw sqlExp;
             }
             catch (Exception exp)
             {
-                sqlTran.Rollback();
+                if (sqlTran != null) sqlTran.Rollback();
                 blnRtn = false;
                 throw exp;
             }
