@@ -942,6 +942,11 @@ namespace VALRAVAN
                             blnreturn = TransferPortalCompanyValuesToCompany(ref vdrPortalCompany, ref drCompany);
                         }
                     }
+                    else
+                    {
+                        rlsBLLMessage.Add(new clsBLLMessage("Error: The local company could not be found. ", clsEnum.enmMessageType.Critical));
+                        blnreturn = false;
+                    }
                 }
                 else
                 {
@@ -978,8 +983,10 @@ namespace VALRAVAN
 
                         // The commit covers the company row and, for a new company, every related
                         // default row created in the same transaction.
-                        tSQL.Commit();
-                        blnreturn = true;
+                        if (blnreturn)
+                        {
+                            tSQL.Commit();
+                        }
                     }
                     else
                     {
