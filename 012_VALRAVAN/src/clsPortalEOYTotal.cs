@@ -379,7 +379,7 @@ namespace VALRAVAN
                     // A stored portal key of 0 means the row was never uploaded, so it is not
                     // checked. A nonzero stored key must equal the incoming key, or the save is
                     // refused with a critical message.
-                    if (drwEOYTotal.lngWPKEOYTotal != vdrPortalEOYTotal.lngPKEOYTotal && drwEOYTotal.lngWPKEOYTotal > 0)
+                    if (drwEOYTotal.lngWPKEOYTotal != vdrPortalEOYTotal.lngWPKEOYTotal && drwEOYTotal.lngWPKEOYTotal > 0)
                     {
                         rlsBLLMessage.Add(new clsBLLMessage("Error: The Portal EOYTotal Keys do not match. ", clsEnum.enmMessageType.Critical));
                         blnReturn = false;
@@ -461,7 +461,7 @@ namespace VALRAVAN
         }
 
         /// <summary>
-        /// Sets the portal key and uploaded status on the employee pension fund row
+        /// Sets the portal key and uploaded status on the EOY total row
         /// </summary>
         /// <param name="vlngPK">Primary Key</param>
         /// <param name="vlngWPK">Portal Key</param>
@@ -472,20 +472,19 @@ namespace VALRAVAN
             , ref List<clsBLLMessage> rlsBLLMessage)
         {
             bool blnReturn = true;
-            clsEmployeePensionFund objPensionFund = new clsEmployeePensionFund();
-            dstEmployeePensionFund.tblEmployeePensionFundDataTable dtPensionFund = new dstEmployeePensionFund.tblEmployeePensionFundDataTable();
-            dstEmployeePensionFund.tblEmployeePensionFundRow drwPensionFund;
-            Int32 intRowsEffected = 0;
+            clsEOYTotal objEOYTotal = new clsEOYTotal();
+            dstEOYTotal.tblEOYTotalDataTable dtEOYTotal = new dstEOYTotal.tblEOYTotalDataTable();
+            dstEOYTotal.tblEOYTotalRow drwEOYTotal;
 
             try
             {
-                // Returns false without saving when no pension fund row has this key.
-                if (objPensionFund.GetEmployeePensionFundRow(vlngPK, ref dtPensionFund))
+                // Returns false without saving when no EOY total row has this key.
+                if (objEOYTotal.GetEOYTotalRow(vlngPK, ref dtEOYTotal))
                 {
-                    drwPensionFund = dtPensionFund[0] as dstEmployeePensionFund.tblEmployeePensionFundRow;
-                    drwPensionFund.lngWPKEmployeePensionFund = (int)vlngWPK;
-                    drwPensionFund.lngenmPortalRowStatus = 1;
-                    blnReturn = objPensionFund.SaveRow(drwPensionFund, ref intRowsEffected, ref rlsBLLMessage);
+                    drwEOYTotal = dtEOYTotal[0] as dstEOYTotal.tblEOYTotalRow;
+                    drwEOYTotal.lngWPKEOYTotal = (int)vlngWPK;
+                    drwEOYTotal.lngenmPortalRowStatus = 1;
+                    blnReturn = objEOYTotal.UpdateRow(drwEOYTotal, ref rlsBLLMessage);
                 }
                 else
                 {
