@@ -149,11 +149,12 @@ namespace VALRAVAN
             System.Data.SqlClient.SqlTransaction objTrans = null;
             int intRowsUpdated = 0;
             int intPK = 0;
+            System.Data.SqlClient.SqlConnection cnnSQL = null;
             try
             {
                 objConn.GetConnectionString(ref strConnectionString);
                 // Create the Connection
-                System.Data.SqlClient.SqlConnection cnnSQL = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                cnnSQL = new System.Data.SqlClient.SqlConnection(strConnectionString);
                 System.Data.SqlClient.SqlCommand cmdSQL = cnnSQL.CreateCommand();
                 // Open the connection
                 cnnSQL.Open();
@@ -222,6 +223,8 @@ namespace VALRAVAN
             // All done 
             finally
             {
+                if (cnnSQL != null)
+                    cnnSQL.Dispose();
             }
             return blnSuccess;
         }
