@@ -54,13 +54,14 @@ namespace VALRAVAN
             Datasets.Standard.dstPayAEO.tblPayAEORow rowPayAEO;
             string strcnn = "";
             SqlTransaction trn = null;
+            SqlConnection cnn = null;
             int intRowJustInserted = 0;
             int intPKPayAEO = 0;
 
             try
             {
                 objConn.GetConnectionString(ref strcnn);
-                SqlConnection cnn = new SqlConnection(strcnn);
+                cnn = new SqlConnection(strcnn);
                 SqlCommand cmd = cnn.CreateCommand();
                 cnn.Open();
                 // Everything saved below joins this transaction, so a failed save leaves no
@@ -125,6 +126,8 @@ namespace VALRAVAN
             }
             finally
             {
+                if (cnn != null)
+                    cnn.Dispose();
             }
 
             return blnRtn;
