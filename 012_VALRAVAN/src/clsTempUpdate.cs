@@ -1095,8 +1095,12 @@ namespace VALRAVAN
 
                     if (clsPayHistory.SavePayHistoryFromTempUpdateRecord(drTempUpdate, strFieldName, strNewValue, ref strSQLupdate, ref rlsBLLMessage))
                     {
-                        //Now we have the update string, we can update the local database
-                        blnSubReturn = clsDALDynamicSQL.UpdateRow(strSQLupdate);
+                        //Now we have the update string, we can update the local database; a new pay history row leaves none
+                        blnSubReturn = strSQLupdate == "" || clsDALDynamicSQL.UpdateRow(strSQLupdate);
+                    }
+                    else
+                    {
+                        blnSubReturn = false;
                     }
                 }
                 if (blnSubReturn == false)
