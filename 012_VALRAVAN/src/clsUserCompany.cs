@@ -806,6 +806,7 @@ namespace VALRAVAN
             {
                 //Get all the users in the system, create a rows for each in relation to the company set up
                 blnReturn = objUser.GetUserRows(ref dtUser);
+                bool blnRowsOk = blnReturn;
 
                 // blnReturn is overwritten here, so a false result from GetUserRows does not stop
                 // the loop. Only the default-permission fetch result survives if no user rows
@@ -904,7 +905,8 @@ namespace VALRAVAN
                         drUserCompany.blnEmployeeView = true;
                     }
                     //Insert and save
-                    blnReturn = objUserCompany.InsertRow(drUserCompany, ref intTempKey, ref rlsBLLMessage, ref rcnn, ref rtrnCompany);
+                    blnRowsOk = objUserCompany.InsertRow(drUserCompany, ref intTempKey, ref rlsBLLMessage, ref rcnn, ref rtrnCompany) && blnRowsOk;
+                    blnReturn = blnRowsOk;
                 }
             }
             catch (System.Data.SqlClient.SqlException ex)
