@@ -30,7 +30,7 @@ namespace IXVENOR.Lists.StoredProcedure
             bool blnPopulated = true;
             try
             {
-                SqlDataReader result = rcmd.ExecuteReader();
+                using (SqlDataReader result = rcmd.ExecuteReader())
                 while (result.Read())
                 {
                     RowsExist rowsexist = new RowsExist();
