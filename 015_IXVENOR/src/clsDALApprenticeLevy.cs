@@ -31,7 +31,8 @@ namespace IXVENOR
                 // This result is kept as the return value unless the empty-result check below sets
                 // it to false.
                 blnSuccessInd = objclsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objConn = new SqlConnection(strConnectionString);
+                using (SqlConnection objConn = new SqlConnection(strConnectionString))
+                {
 
                 //Create a SQLCommand object
                 SqlCommand objSelectCommand = new SqlCommand();
@@ -48,7 +49,11 @@ namespace IXVENOR
                 objConn.Open();
 
                 // Fill the datatable                                                    
-                rdtApprenticeLevyNIGrsByCompany.Load(objSelectCommand.ExecuteReader());
+                using (SqlDataReader objReader = objSelectCommand.ExecuteReader())
+                {
+                    rdtApprenticeLevyNIGrsByCompany.Load(objReader);
+                }
+                }
 
                 // An empty result is reported as false rather than as an error.
                 if  (rdtApprenticeLevyNIGrsByCompany.Rows.Count == 0)
