@@ -101,18 +101,20 @@ namespace IXVENOR {
                 // open connection
                 tblcmdSelect.Connection = tblcnnSelect;
                 tblcnnSelect.Open();
-
-                // execute query
-                rdtCISMonthlyReturn.Load(tblcmdSelect.ExecuteReader());
-                // Load adds to whatever the table already holds, merging on the primary key if the
-                // table defines one. So false here means "not found" only when the table started
-                // with no rows. One row gives true, and so does more than one.
-                if (rdtCISMonthlyReturn.Rows.Count == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    rdtCISMonthlyReturn.Load(tblcmdSelect.ExecuteReader());
+                    // Load adds to whatever the table already holds, merging on the primary key if the
+                    // table defines one. So false here means "not found" only when the table started
+                    // with no rows. One row gives true, and so does more than one.
+                    if (rdtCISMonthlyReturn.Rows.Count == 0) {
+                        tblnReturn = false;
+                    }
                 }
-
-                // close connection
-                tblcnnSelect.Close();
+                finally {
+                    // close connection
+                    tblcnnSelect.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -162,18 +164,20 @@ namespace IXVENOR {
                 // open connection
                 tblcmdSelect.Connection = tblcnnSelect;
                 tblcnnSelect.Open();
-
-                // execute query
-                PopulateList(ref tblcmdSelect,
-                             ref rlsCISMonthlyReturn);
-                // This counts the whole list, including any items the caller passed in. So false
-                // means "nothing found" only when the list started empty.
-                if (rlsCISMonthlyReturn.Count == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    PopulateList(ref tblcmdSelect,
+                                 ref rlsCISMonthlyReturn);
+                    // This counts the whole list, including any items the caller passed in. So false
+                    // means "nothing found" only when the list started empty.
+                    if (rlsCISMonthlyReturn.Count == 0) {
+                        tblnReturn = false;
+                    }
                 }
-
-                // close connection
-                tblcnnSelect.Close();
+                finally {
+                    // close connection
+                    tblcnnSelect.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -268,16 +272,18 @@ namespace IXVENOR {
                 // open connection
                 tblcmdSelect.Connection = tblcnnSelect;
                 tblcnnSelect.Open();
-
-                // execute query
-                PopulateList(ref tblcmdSelect,
-                             ref rlsCISMonthlyReturn);
-                if (rlsCISMonthlyReturn.Count == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    PopulateList(ref tblcmdSelect,
+                                 ref rlsCISMonthlyReturn);
+                    if (rlsCISMonthlyReturn.Count == 0) {
+                        tblnReturn = false;
+                    }
                 }
-
-                // close connection
-                tblcnnSelect.Close();
+                finally {
+                    // close connection
+                    tblcnnSelect.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -333,15 +339,17 @@ namespace IXVENOR {
                 // open connection
                 tblcmdDelete.Connection = tblcnnDelete;
                 tblcnnDelete.Open();
-
-                // execute query
-                tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
-                if (tblintRowsAffected == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
+                    if (tblintRowsAffected == 0) {
+                        tblnReturn = false;
+                    }
                 }
-                
-                // close connection
-                tblcnnDelete.Close();
+                finally {
+                    // close connection
+                    tblcnnDelete.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -453,12 +461,14 @@ namespace IXVENOR {
                 // open connection
                 tblcmdInsert.Connection = tblcnnInsert;
                 tblcnnInsert.Open();
-
-                // execute query
-                rintPKRowJustInserted = (int)tblcmdInsert.ExecuteScalar();
-
-                // close connection
-                tblcnnInsert.Close();
+                try {
+                    // execute query
+                    rintPKRowJustInserted = (int)tblcmdInsert.ExecuteScalar();
+                }
+                finally {
+                    // close connection
+                    tblcnnInsert.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -510,12 +520,14 @@ namespace IXVENOR {
                 // open connection
                 tblcmdInsert.Connection = tblcnnInsert;
                 tblcnnInsert.Open();
-
-                // execute query
-                rintPKRowJustInserted = (int)tblcmdInsert.ExecuteScalar();
-
-                // close connection
-                tblcnnInsert.Close();
+                try {
+                    // execute query
+                    rintPKRowJustInserted = (int)tblcmdInsert.ExecuteScalar();
+                }
+                finally {
+                    // close connection
+                    tblcnnInsert.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -674,17 +686,19 @@ namespace IXVENOR {
                 // open connection
                 tblcmdUpdate.Connection = tblcnnUpdate;
                 tblcnnUpdate.Open();
-
-                // execute query
-                tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
-                // When nothing matches, zero rows are affected and the method returns false rather
-                // than throwing. Callers must check the result to see that nothing changed.
-                if (tblintRowsAffected == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
+                    // When nothing matches, zero rows are affected and the method returns false rather
+                    // than throwing. Callers must check the result to see that nothing changed.
+                    if (tblintRowsAffected == 0) {
+                        tblnReturn = false;
+                    }
                 }
-
-                // close connection
-                tblcnnUpdate.Close();
+                finally {
+                    // close connection
+                    tblcnnUpdate.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -735,15 +749,17 @@ namespace IXVENOR {
                 // open connection
                 tblcmdUpdate.Connection = tblcnnUpdate;
                 tblcnnUpdate.Open();
-
-                // execute query
-                tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
-                if (tblintRowsAffected == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
+                    if (tblintRowsAffected == 0) {
+                        tblnReturn = false;
+                    }
                 }
-
-                // close connection
-                tblcnnUpdate.Close();
+                finally {
+                    // close connection
+                    tblcnnUpdate.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
@@ -1144,16 +1160,19 @@ namespace IXVENOR {
                 // open connection
                 tblcmdDelete.Connection = tblcnnDelete;
                 tblcnnDelete.Open();
-
-                // execute query
-                tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
-                // A zero count is not treated as an error. Callers that need to know whether
-                // anything was removed must check the result.
-                if (tblintRowsAffected == 0) {
-                    tblnReturn = false;
+                try {
+                    // execute query
+                    tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
+                    // A zero count is not treated as an error. Callers that need to know whether
+                    // anything was removed must check the result.
+                    if (tblintRowsAffected == 0) {
+                        tblnReturn = false;
+                    }
                 }
-                // close connection
-                tblcnnDelete.Close();
+                finally {
+                    // close connection
+                    tblcnnDelete.Close();
+                }
             }
             catch (SqlException de) {
                 tblnReturn = false;
