@@ -79,6 +79,8 @@ namespace IXVENOR
                 cmdSqlCommand.Connection = cnnSqlConnection;
 
                 cnnSqlConnection.Open();
+                try
+                {
 
                 // DataTable.Load adds to rows already in rdtCompanyIndex; if the table has a
                 // primary key, an incoming row with a matching key is merged into the existing row
@@ -93,7 +95,11 @@ namespace IXVENOR
                     blnSuccess = false;
                 }
 
-                cnnSqlConnection.Close();
+                }
+                finally
+                {
+                    cnnSqlConnection.Close();
+                }
             }
             catch (SqlException errSQL)
             {
@@ -133,6 +139,8 @@ namespace IXVENOR
                 cmdSqlCommand.Connection = cnnSqlConnection;
 
                 cnnSqlConnection.Open();
+                try
+                {
 
                 PopulateList(ref cmdSqlCommand, ref rlsCompanyIndex);
 
@@ -142,7 +150,11 @@ namespace IXVENOR
                 {
                     blnSuccess = false;
                 }
-                cnnSqlConnection.Close();
+                }
+                finally
+                {
+                    cnnSqlConnection.Close();
+                }
             }
             catch (SqlException errSQL)
             {
@@ -269,6 +281,8 @@ namespace IXVENOR
                 cmdSqlCommand.Connection = cnnSqlConnection;
 
                 cnnSqlConnection.Open();
+                try
+                {
 
                 // ExecuteNonQuery returns -1 if the procedure suppresses row counts with SET
                 // NOCOUNT ON. The check below only catches 0, so in that case the method returns
@@ -280,7 +294,11 @@ namespace IXVENOR
                     blnSuccess = false;
                 }
 
-                cnnSqlConnection.Close();
+                }
+                finally
+                {
+                    cnnSqlConnection.Close();
+                }
             }
             catch (SqlException errSQL)
             {
@@ -370,6 +388,8 @@ namespace IXVENOR
                 cmdSqlCommand.Connection = cnnSqlConnection;
 
                 cnnSqlConnection.Open();
+                try
+                {
 
                 // ExecuteScalar takes the first column of the first row the procedure returns. The
                 // (int) unboxing requires that value to be an int. No result set gives null and
@@ -377,7 +397,11 @@ namespace IXVENOR
                 // SCOPE_IDENTITY(), throws InvalidCastException.
                 rintPKRowJustInserted = (int)cmdSqlCommand.ExecuteScalar();
 
-                cnnSqlConnection.Close();
+                }
+                finally
+                {
+                    cnnSqlConnection.Close();
+                }
             }
             catch (SqlException errSQL)
             {
@@ -554,6 +578,8 @@ namespace IXVENOR
                 cmdSqlCommand.Connection = cnnSqlConnection;
 
                 cnnSqlConnection.Open();
+                try
+                {
 
                 // The update is committed on its own as soon as this call returns, since no
                 // transaction is attached to this connection.
@@ -564,7 +590,11 @@ namespace IXVENOR
                     blnSuccess = false;
                 }
 
-                cnnSqlConnection.Close();
+                }
+                finally
+                {
+                    cnnSqlConnection.Close();
+                }
             }
             catch (SqlException errSQL)
             {
