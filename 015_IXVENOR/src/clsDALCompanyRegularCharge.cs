@@ -26,7 +26,8 @@ namespace IXVENOR
         {                  
             // The reader is consumed while the caller's connection is still open, so callers must
             // not close it before this returns.
-            SqlDataReader rdr = rcmd.ExecuteReader();
+            using (SqlDataReader rdr = rcmd.ExecuteReader())
+            {
             while (rdr.Read())
             {
                 // Each field is unboxed with a direct cast, so every column must be non-NULL and
@@ -44,6 +45,7 @@ namespace IXVENOR
                 // Items are appended and the list is never cleared, so entries the caller passed
                 // in stay ahead of the new ones.
                 rlsCompanyRegularCharge.Add(item);                              
+            }
             }
         }
         catch (SqlException ex)
@@ -121,7 +123,8 @@ namespace IXVENOR
         clsConnection cls = new clsConnection();
         bln = cls.GetConnectionString(ref strConnString);
         
-        SqlConnection cnn = new SqlConnection(strConnString);
+        using (SqlConnection cnn = new SqlConnection(strConnString))
+        {
         SqlCommand cmd = new SqlCommand();
         cmd.CommandType = CommandType.StoredProcedure;
         strProcName = "spSelect1CompanyRegularCharge";
@@ -137,6 +140,7 @@ namespace IXVENOR
             bln = false;   
         }
         cnn.Close();
+        }
         }
         catch (SqlException ex)
         {
@@ -199,7 +203,8 @@ namespace IXVENOR
         clsConnection cls = new clsConnection();
         bln = cls.GetConnectionString(ref strConnString);
         
-        SqlConnection cnn = new SqlConnection(strConnString);
+        using (SqlConnection cnn = new SqlConnection(strConnString))
+        {
         SqlCommand cmd = new SqlCommand();
         cmd.CommandType = CommandType.StoredProcedure;
         strProcName = "spSelectAllCompanyRegularCharge";
@@ -212,6 +217,7 @@ namespace IXVENOR
             bln = false;   
         }
         cnn.Close();
+        }
         }
         catch (SqlException ex)
         {
@@ -239,7 +245,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spDelete1CompanyRegularCharge";
@@ -256,6 +263,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -280,7 +288,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spDeleteAllCompanyRegularCharge";
@@ -295,6 +304,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
              }
             catch (SqlException ex)
             {
@@ -319,7 +329,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spInsertCompanyRegularCharge";
@@ -333,6 +344,7 @@ namespace IXVENOR
             // zero-row check, insert returns true whenever nothing is thrown.
             rintPKRowJustInserted = (Int32)cmd.ExecuteScalar();
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -357,7 +369,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spInsertCompanyRegularCharge";
@@ -367,6 +380,7 @@ namespace IXVENOR
             cnn.Open();
             rintPKRowJustInserted = (Int32)cmd.ExecuteScalar();
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -462,7 +476,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spUpdateCompanyRegularCharge";
@@ -478,6 +493,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -503,7 +519,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spUpdateCompanyRegularCharge";
@@ -517,6 +534,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -731,7 +749,8 @@ namespace IXVENOR
         clsConnection cls = new clsConnection();
         bln = cls.GetConnectionString(ref strConnString);
         
-        SqlConnection cnn = new SqlConnection(strConnString);
+        using (SqlConnection cnn = new SqlConnection(strConnString))
+        {
         SqlCommand cmd = new SqlCommand();
         cmd.CommandType = CommandType.StoredProcedure;
         strProcName = "spSelectByFKForCompanyRegularChargeByCompany";
@@ -745,6 +764,7 @@ namespace IXVENOR
             bln = false;   
         }
         cnn.Close();
+        }
         }
         catch (SqlException ex)
         {
@@ -768,7 +788,8 @@ namespace IXVENOR
         clsConnection cls = new clsConnection();
         bln = cls.GetConnectionString(ref strConnString);
         
-        SqlConnection cnn = new SqlConnection(strConnString);
+        using (SqlConnection cnn = new SqlConnection(strConnString))
+        {
         SqlCommand cmd = new SqlCommand();
         cmd.CommandType = CommandType.StoredProcedure;
         strProcName = "spSelectByFKForCompanyRegularChargeByLURegularCharge";
@@ -782,6 +803,7 @@ namespace IXVENOR
             bln = false;   
         }
         cnn.Close();
+        }
         }
         catch (SqlException ex)
         {
@@ -805,7 +827,8 @@ namespace IXVENOR
         clsConnection cls = new clsConnection();
         bln = cls.GetConnectionString(ref strConnString);
         
-        SqlConnection cnn = new SqlConnection(strConnString);
+        using (SqlConnection cnn = new SqlConnection(strConnString))
+        {
         SqlCommand cmd = new SqlCommand();
         cmd.CommandType = CommandType.StoredProcedure;
         strProcName = "spSelectByFKForCompanyRegularChargeByCompanyRegularChargePreviousYear";
@@ -819,6 +842,7 @@ namespace IXVENOR
             bln = false;   
         }
         cnn.Close();
+        }
         }
         catch (SqlException ex)
         {
@@ -888,7 +912,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spDeleteByFKForCompanyRegularChargeByCompany";
@@ -902,6 +927,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -930,7 +956,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spDeleteByFKForCompanyRegularChargeByLURegularCharge";
@@ -944,6 +971,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
@@ -972,7 +1000,8 @@ namespace IXVENOR
             clsConnection cls = new clsConnection();
             bln = cls.GetConnectionString(ref strConnString);
             
-            SqlConnection cnn = new SqlConnection(strConnString);
+            using (SqlConnection cnn = new SqlConnection(strConnString))
+            {
             SqlCommand cmd = new SqlCommand();
             cmd.CommandType = CommandType.StoredProcedure;
             strProcName = "spDeleteByFKForCompanyRegularChargeByCompanyRegularChargePreviousYear";
@@ -986,6 +1015,7 @@ namespace IXVENOR
                 bln = false;
             }
             cnn.Close();
+            }
             }
             catch (SqlException ex)
             {
