@@ -82,7 +82,7 @@ namespace IXVENOR {
 				// false even when rows are found, because nothing below sets it back to true.
 				blnSuccess = wobjClsConn.GetConnectionString(ref connectionString);
 
-				SqlConnection wcnn = new SqlConnection(connectionString);
+				using (SqlConnection wcnn = new SqlConnection(connectionString)) {
 				SqlCommand wcmd = new SqlCommand();
 				wcmd.CommandType = CommandType.StoredProcedure;
 				strProcName = "spSelect1EmployeeSharedPL";
@@ -101,6 +101,7 @@ namespace IXVENOR {
 					blnSuccess = false;
 
 				wcnn.Close();
+				}
 
 			} catch (SqlException sqlex) {
 				blnSuccess = false;
@@ -128,7 +129,7 @@ namespace IXVENOR {
 
 				blnSuccess = wobjClsConn.GetConnectionString(ref connectionString);
 
-				SqlConnection wcnn = new SqlConnection(connectionString);
+				using (SqlConnection wcnn = new SqlConnection(connectionString)) {
 				SqlCommand wcmd = new SqlCommand();
 				wcmd.CommandType = CommandType.StoredProcedure;
 				strProcName = "spSelect1EmployeeSharedPL";
@@ -145,6 +146,7 @@ namespace IXVENOR {
 					blnSuccess = false;
 
 				wcnn.Close();
+				}
 
 			} catch (SqlException sqlex) {
 				blnSuccess = false;
@@ -253,7 +255,7 @@ namespace IXVENOR {
 
 				blnSuccess = wobjClsConn.GetConnectionString(ref connectionString);
 
-				SqlConnection wcnn = new SqlConnection(connectionString);
+				using (SqlConnection wcnn = new SqlConnection(connectionString)) {
 				SqlCommand wcmd = new SqlCommand();
 				wcmd.CommandType = CommandType.StoredProcedure;
 				strProcName = "spDelete1EmployeeSharedPL";
@@ -270,6 +272,7 @@ namespace IXVENOR {
 					blnSuccess = false;
 
 				wcnn.Close();
+				}
 
 			} catch (SqlException sqlex) {
 				blnSuccess = false;
@@ -340,7 +343,7 @@ namespace IXVENOR {
 				// up as an exception.
 				blnSuccess = wobjClsConn.GetConnectionString(ref connectionString);
 
-				SqlConnection wcnn = new SqlConnection(connectionString);
+				using (SqlConnection wcnn = new SqlConnection(connectionString)) {
 				SqlCommand wcmd = new SqlCommand();
 				wcmd.CommandType = CommandType.StoredProcedure;
 				strProcName = "spInsertEmployeeSharedPL";
@@ -356,6 +359,7 @@ namespace IXVENOR {
 				rintPKRowJustInserted = (int)wcmd.ExecuteScalar();
 
 				wcnn.Close();
+				}
 
 			} catch (SqlException sqlex) {
 				blnSuccess = false;
@@ -490,7 +494,7 @@ namespace IXVENOR {
 				clsConnection wobjClsConn = new clsConnection();
 				blnSuccess = wobjClsConn.GetConnectionString(ref connectionString);
 
-				SqlConnection wcnn = new SqlConnection(connectionString);
+				using (SqlConnection wcnn = new SqlConnection(connectionString)) {
 				SqlCommand wcmd = new SqlCommand();
 				wcmd.CommandType = CommandType.StoredProcedure;
 				strProcName = "spUpdateEmployeeSharedPL";
@@ -510,6 +514,7 @@ namespace IXVENOR {
 					blnSuccess = false;
 
 				wcnn.Close();
+				}
 
 			} catch (SqlException sqlex) {
 				blnSuccess = false;
