@@ -129,6 +129,7 @@ namespace IXVENOR
             catch (SqlException ex)
             {
                 blnReturn = false;
+                throw ex;
             }
             catch (Exception ex)
             {
