@@ -774,6 +774,7 @@ namespace IXVENOR
                     myNotificationUpdate.strTotalPreviousPayCurrency = dtrNotificationUpdate["strTotalPreviousPayCurrency"].ToString();
                     myNotificationUpdate.dblTotalPreviousTax = (double)dtrNotificationUpdate["dblTotalPreviousTax"];
                     myNotificationUpdate.strTotalPreviousTaxCurrency = dtrNotificationUpdate["strTotalPreviousTaxCurrency"].ToString();
+                    myNotificationUpdate.XMLFile = dtrNotificationUpdate["XMLFile"].ToString();
                     myNotificationUpdate.dtmStudentLoanStartDate = (DateTime)dtrNotificationUpdate["dtmStudentLoanStartDate"];
                     myNotificationUpdate.dtmSLoanStopDate = (DateTime)dtrNotificationUpdate["dtmSLoanStopDate"];
                     myNotificationUpdate.blnProcessed = (bool)dtrNotificationUpdate["blnProcessed"];

@@ -292,6 +292,8 @@ namespace IXVENOR
 				else
 					rcmd.Parameters.Add("@strTotalPreviousTaxCurrency", SqlDbType.NVarChar).Value =vobjNotificationUpdate.strTotalPreviousTaxCurrency;
 
+				rcmd.Parameters.Add("@XMLFile", SqlDbType.Xml).Value =(object)vobjNotificationUpdate.XMLFile ?? "";
+
 				rcmd.Parameters.Add("@dtmStudentLoanStartDate", SqlDbType.DateTime).Value =vobjNotificationUpdate.dtmStudentLoanStartDate;
 
 				rcmd.Parameters.Add("@dtmSLoanStopDate", SqlDbType.DateTime).Value =vobjNotificationUpdate.dtmSLoanStopDate;

@@ -47,6 +47,7 @@ namespace IXVENOR.Lists.Table
         private string strTotalPreviousPayCurrencyField;
         private double dblTotalPreviousTaxField;
         private string strTotalPreviousTaxCurrencyField;
+        private string XMLFileField;
         private DateTime dtmStudentLoanStartDateField;
         /// <summary>
         /// Student loan start and stop dates both begin at the shared default, so an unset stop
@@ -81,6 +82,7 @@ namespace IXVENOR.Lists.Table
         public string strTotalPreviousPayCurrency { get { return strTotalPreviousPayCurrencyField; } set { strTotalPreviousPayCurrencyField = value; } }
         public double dblTotalPreviousTax { get { return dblTotalPreviousTaxField; } set { dblTotalPreviousTaxField = value; } }
         public string strTotalPreviousTaxCurrency { get { return strTotalPreviousTaxCurrencyField; } set { strTotalPreviousTaxCurrencyField = value; } }
+        public string XMLFile { get { return XMLFileField; } set { XMLFileField = value; } }
         public DateTime dtmStudentLoanStartDate { get { return dtmStudentLoanStartDateField; } set { dtmStudentLoanStartDateField = value; } }
         public DateTime dtmSLoanStopDate { get { return dtmSLoanStopDateField; } set { dtmSLoanStopDateField = value; } }
         public bool blnProcessed { get { return blnProcessedField; } set { blnProcessedField = value; } }
@@ -112,6 +114,7 @@ namespace IXVENOR.Lists.Table
             strTotalPreviousPayCurrency = "";
             dblTotalPreviousTax = 0;
             strTotalPreviousTaxCurrency = "";
+            XMLFile = "";
             dtmStudentLoanStartDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING;
             dtmSLoanStopDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING;
             blnProcessed = false;
