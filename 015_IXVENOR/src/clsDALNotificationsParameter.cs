@@ -18,8 +18,8 @@ namespace IXVENOR
         /// <summary>
         /// Row overload. Every column is checked with IsNull before it is read, because reading a
         /// typed dataset property whose column holds DBNull throws instead of returning a default.
-        /// A null integer becomes 0, a null float becomes 0.0, a null bit becomes false, and other
-        /// nulls become an empty string. The method either returns true or rethrows. Parameters are
+        /// A null integer becomes 0, a null float 0.0, a null bit false, a null date the shared default
+        /// date, and other nulls an empty string. The method either returns true or rethrows. Parameters are
         /// appended with Add and never replaced, so the command must not already hold any of these
         /// names, or the second call adds duplicates.
         /// </summary>
@@ -52,11 +52,10 @@ namespace IXVENOR
                     rcmd.Parameters.Add("@lngFKCompany", SqlDbType.Int).Value = vdrNotifications.lngFKCompany;
 		        }   
 
-                // Date columns fall back to an empty string rather than a DateTime. The value
-                // reaches the DateTime parameter as given.
+                // Date columns fall back to the shared default date, as the row defaults set it.
                 if (vdrNotifications.IsNull("datIssueDate"))
                 {
-                    rcmd.Parameters.Add("@datIssueDate", SqlDbType.DateTime).Value = "";
+                    rcmd.Parameters.Add("@datIssueDate", SqlDbType.DateTime).Value = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
 		        }   
                 else
                 {
@@ -65,7 +64,7 @@ namespace IXVENOR
 
                 if (vdrNotifications.IsNull("datReceivedDate"))
                 {
-                    rcmd.Parameters.Add("@datReceivedDate", SqlDbType.DateTime).Value = "";
+                    rcmd.Parameters.Add("@datReceivedDate", SqlDbType.DateTime).Value = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
 		        }   
                 else
                 {
@@ -193,7 +192,7 @@ namespace IXVENOR
 
                 if (vdrNotifications.IsNull("datDateDue"))
                 {
-                    rcmd.Parameters.Add("@datDateDue", SqlDbType.DateTime).Value = "";
+                    rcmd.Parameters.Add("@datDateDue", SqlDbType.DateTime).Value = clsDefaultColumnValues.dtm_DEFAULT_VALUE;
 		        }   
                 else
                 {
