@@ -28,7 +28,7 @@ namespace IXVENOR
             {
                 // The command's connection must already be open. Rows are appended to whatever the
                 // list already holds, never replacing it.
-                SqlDataReader dr = rcmd.ExecuteReader();
+                using (SqlDataReader dr = rcmd.ExecuteReader())
 
                 while (dr.Read())
                 {
