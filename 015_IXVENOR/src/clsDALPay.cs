@@ -23,7 +23,8 @@ namespace IXVENOR
                 // This result carries through to the return value unless the row check below sets
                 // it to false.
                 blnSuccess = objclsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQLConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQLConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -42,6 +43,7 @@ namespace IXVENOR
                 if (rdtPay.Rows.Count == 0)
                 { blnSuccess = false; }
                 objSQLConnection.Close();
+                }
             }
             catch (SqlException oExSQL)
             {
@@ -74,7 +76,8 @@ namespace IXVENOR
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccess = objclsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQLConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQLConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
 
@@ -90,6 +93,7 @@ namespace IXVENOR
                 if (rdtPayDependency.Rows.Count == 0)
                 { blnSuccess = false; }
                 objSQLConnection.Close();
+                }
             }
             catch (SqlException oExSQL)
             {
@@ -125,7 +129,8 @@ namespace IXVENOR
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccess = objclsConnection.GetConnectionString(ref strConnectionString);
-                SqlConnection objSQLConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objSQLConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objSQLCommand = new SqlCommand();
                 objSQLCommand.CommandType = System.Data.CommandType.StoredProcedure;
                 strStoredProcedureName = "spxUpdateCloseAll30ForPayPeriod";
@@ -163,6 +168,7 @@ namespace IXVENOR
                 { blnSuccess = false; }
 
                 objSQLConnection.Close();
+                }
             }
             catch (SqlException oExSQL)
             {
