@@ -92,7 +92,8 @@ namespace IXVENOR
             {
                 clsConnection objConn = new clsConnection();
                 blnFound = objConn.GetConnectionString(ref connString);
-                SqlConnection newConn = new SqlConnection(connString);
+                using (SqlConnection newConn = new SqlConnection(connString))
+                {
 
                 SqlCommand comm = new SqlCommand();
                 comm.CommandType = CommandType.StoredProcedure;
@@ -122,6 +123,7 @@ namespace IXVENOR
                 }
 
                 newConn.Close();
+                }
 
             }
             catch (SqlException sqlex)
