@@ -31,6 +31,7 @@ namespace BriteLix
 
         /// <summary></summary>
         VALDEVEL.Message.clsMessage mobjMessage = new VALDEVEL.Message.clsMessage();
+        private bool mblnExportFailed = false;
         /// <summary></summary>
         public frmSSRSViewer()
         {
@@ -156,6 +157,7 @@ namespace BriteLix
                     {
                         objBLLMessages.ConvertSharedMessageToBLLMessage(lsMessages, ref lsBLLMessages);
                         mlsBLLError = lsBLLMessages;
+                        mblnExportFailed = true;
                     }
 
                     Close();
@@ -183,9 +185,9 @@ namespace BriteLix
 
             try
             {
-                // Post-processing runs only for interactive runs; in a silent run it is left to
-                // the caller.
-                if (!mobjReportData.blnRunSilently)
+                // Post-processing runs only for interactive runs whose export did not fail; in a
+                // silent run it is left to the caller.
+                if (!mobjReportData.blnRunSilently && !mblnExportFailed)
                 {
                     objReports.PostReportProcessing(mobjReportData.intReportID, mobjSelection, false, ref lsBLLMessages);
                     mlsBLLError = lsBLLMessages;
