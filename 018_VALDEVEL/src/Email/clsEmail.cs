@@ -46,6 +46,7 @@ namespace VALDEVEL.Email
                     objBLLError.MessageDescription = "No email subject specified.";
                     objBLLError.MessageType = clsEnum.enmMessageType.Error;
                     rlsBLLError.Add(objBLLError);
+                    blnSuccessful = false;
                 }
 
                 //If there is no email body specified.
@@ -54,6 +55,7 @@ namespace VALDEVEL.Email
                     objBLLError.MessageDescription = "No email body specified.";
                     objBLLError.MessageType = clsEnum.enmMessageType.Error;
                     rlsBLLError.Add(objBLLError);
+                    blnSuccessful = false;
                 }
 
                 if (blnSuccessful)
@@ -169,6 +171,14 @@ namespace VALDEVEL.Email
 
                         }
                     }
+                    else
+                    {
+                        objBLLError.MessageDescription = "Company not found.";
+                        objBLLError.MessageType = clsEnum.enmMessageType.Error;
+                        rlsBLLError.Add(objBLLError);
+
+                        blnSuccessful = false;
+                    }
                 }
 
             }
@@ -201,11 +211,11 @@ namespace VALDEVEL.Email
             {
                 //If there is no email subject specified.
                 if (vstrSubject == "")
-                { rlsBLLError.Add(new clsBLLMessage("No email subject specified.", clsEnum.enmMessageType.Error)); }
+                { rlsBLLError.Add(new clsBLLMessage("No email subject specified.", clsEnum.enmMessageType.Error)); blnSuccessful = false; }
 
                 //If there is no email body specified.
                 if (vstrBody == "")
-                { rlsBLLError.Add(new clsBLLMessage("No email body specified.", clsEnum.enmMessageType.Error)); }
+                { rlsBLLError.Add(new clsBLLMessage("No email body specified.", clsEnum.enmMessageType.Error)); blnSuccessful = false; }
 
                 if (blnSuccessful)
                 {
@@ -305,6 +315,11 @@ namespace VALDEVEL.Email
 
                         }
                     }
+                    else
+                    {
+                        rlsBLLError.Add(new clsBLLMessage("Company not found.", clsEnum.enmMessageType.Error));
+                        blnSuccessful = false;
+                    }
 
                     //Create the audit.
                     if (blnSuccessful)
@@ -378,7 +393,7 @@ namespace VALDEVEL.Email
                         blnSuccessful = false;
                     }
                     //Else if it is a desktop email.
-                    else if (drowCompany.lngEmailDeliveryMethodEnum == (long)clsEnum.enmEmailDeliveryMethod.Desktop)
+                    else if (blnSuccessful && drowCompany.lngEmailDeliveryMethodEnum == (long)clsEnum.enmEmailDeliveryMethod.Desktop)
                     {
                         // Outlook receives the whole recipient string as its To line, so every
                         // address is a direct recipient here rather than a carbon copy.
@@ -387,12 +402,13 @@ namespace VALDEVEL.Email
                             // Messages reported by the Outlook call are copied into rlsBLLError so
                             // the caller and the audit see them.
                             objBLLError.ConvertSharedMessageToBLLMessage(lsMessage, ref rlsBLLError);
+                            rlsBLLError.Add(new clsBLLMessage("Unable to send via Outlook.", clsEnum.enmMessageType.Warning));
 
                             blnSuccessful = false;
                         }
                     }
                     //Else it is an SMTP email.
-                    else
+                    else if (blnSuccessful)
                     {
                         try
                         { SendEmailViaSMTP(drowCompany.strEmailSmtpServer, drowCompany.lngEmailSmtpPortNo, drowCompany.strEmailLoginName, drowCompany.strEmailLoginPassword, drowCompany.strEmailSenderName, vstrRecipient, vstrSubject, vstrBody.Replace(Environment.NewLine, "</br>"), drowCompany.strEmailSenderAddress, drowCompany.blnEmailSmtpSSL, vlsAttachmentLocations); }
