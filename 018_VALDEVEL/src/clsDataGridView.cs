@@ -311,9 +311,9 @@ namespace VALDEVEL
                         {
                             chkSelect = (DataGridViewCheckBoxCell)dgrRow.Cells["colSelect"];
 
-                            // This uses reference equality on object values, so a boxed false that
-                            // is not the same instance as FalseValue counts as ticked.
-                            if (chkSelect.Value == chkSelect.FalseValue || chkSelect.Value == null)
+                            // Values are compared by value, so a boxed false or a value equal to
+                            // FalseValue counts as unticked.
+                            if (object.Equals(chkSelect.Value, chkSelect.FalseValue) || false.Equals(chkSelect.Value) || chkSelect.Value == null)
                             {
                                 dgrRow.DefaultCellStyle.BackColor = ColorTranslator.FromHtml("#FDD1D1");
                                 dgrRow.Cells["colView"].Value = Properties.Resources.view_icon_red_bg_soft;
@@ -383,9 +383,9 @@ namespace VALDEVEL
                 if (vobjInvoiceFilters.strCompanyReference != "" && vobjInvoiceFilters.strCompanyReference != null)
                 {
                     CheckAndAddAndStatementToRowFilter(ref strRowFilter, blnFilter);
-                    // The reference is joined into the filter unquoted, so the DataView expression
-                    // parser reads it as a number or a name, not as a string literal.
-                    strRowFilter = strRowFilter + dtFiltered.strClientNumberColumn.ColumnName + " = " + vobjInvoiceFilters.strCompanyReference;
+                    // The reference is joined into the filter as a quoted string literal, with
+                    // single quotes doubled.
+                    strRowFilter = strRowFilter + dtFiltered.strClientNumberColumn.ColumnName + " = '" + vobjInvoiceFilters.strCompanyReference.Replace("'", "''") + "'";
                     blnFilter = true;
                 }
                 if (vobjInvoiceFilters.dtmInvoiceDateFrom > GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING)
