@@ -562,14 +562,16 @@ namespace VALDEVEL
         private void txtEEPensionContributionFrom_Leave(object sender, System.EventArgs e)
         {
             // An empty box becomes "0.00" so later double.Parse calls never see an empty string.
-            // Other text is reformatted to two decimals with the current culture.
+            // Other text is reformatted to two decimals with the current culture, and text that
+            // is not a number, such as a lone ".", becomes "0.00" as well.
             if (txtEEPensionContributionFrom.Text == "")
             {
                 txtEEPensionContributionFrom.Text = "0.00";
             }
             else
             {
-                double dblEmployeeContribuitonFrom = System.Convert.ToDouble(txtEEPensionContributionFrom.Text);
+                double dblEmployeeContribuitonFrom;
+                double.TryParse(txtEEPensionContributionFrom.Text, out dblEmployeeContribuitonFrom);
                 txtEEPensionContributionFrom.Text = string.Format("{0:n2}", dblEmployeeContribuitonFrom);
             }
         }
@@ -589,7 +591,8 @@ namespace VALDEVEL
             }
             else
             {
-                double dblEmployeeContribution = System.Convert.ToDouble(txtEEPensionContributionTo.Text);
+                double dblEmployeeContribution;
+                double.TryParse(txtEEPensionContributionTo.Text, out dblEmployeeContribution);
                 txtEEPensionContributionTo.Text = string.Format("{0:n2}", dblEmployeeContribution);
             }
         }
@@ -609,7 +612,8 @@ namespace VALDEVEL
             }
             else
             {
-                double dblEmployerContribution = System.Convert.ToDouble(txtERPensionContributionFrom.Text);
+                double dblEmployerContribution;
+                double.TryParse(txtERPensionContributionFrom.Text, out dblEmployerContribution);
                 txtERPensionContributionFrom.Text = string.Format("{0:n2}", dblEmployerContribution);
             }
         }
@@ -629,7 +633,8 @@ namespace VALDEVEL
             }
             else
             {
-                double dblEmployerContribution = System.Convert.ToDouble(txtERPensionContributionTo.Text);
+                double dblEmployerContribution;
+                double.TryParse(txtERPensionContributionTo.Text, out dblEmployerContribution);
                 txtERPensionContributionTo.Text = string.Format("{0:n2}", dblEmployerContribution);
             }
         }
