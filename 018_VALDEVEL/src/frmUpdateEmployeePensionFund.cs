@@ -401,16 +401,22 @@ namespace VALDEVEL
         }
         private void ConvertEEPercentageToDouble()
         {
-            double doubleEEPercentage = System.Convert.ToDouble(txtEmployeeRate.Text);
-            txtEmployeeRate.Text = string.Format("{0:n2}", doubleEEPercentage);
+            double doubleEEPercentage;
+            if (double.TryParse(txtEmployeeRate.Text, out doubleEEPercentage))
+            {
+                txtEmployeeRate.Text = string.Format("{0:n2}", doubleEEPercentage);
+            }
         }
 
 
 
         private void ConvertERPercentageToDouble()
         {
-            double doubleERPercentage = System.Convert.ToDouble(txtEmployerRate.Text);
-            txtEmployerRate.Text = string.Format("{0:n2}", doubleERPercentage);
+            double doubleERPercentage;
+            if (double.TryParse(txtEmployerRate.Text, out doubleERPercentage))
+            {
+                txtEmployerRate.Text = string.Format("{0:n2}", doubleERPercentage);
+            }
         }
         private void txtERPercentage_Leave(object sender, EventArgs e)
         {
