@@ -598,7 +598,10 @@ namespace CyteFen.Complex
             }
 
             // Now set the transaction as successful
-            CyteFen.clsMain.SetPortalTransactionToSuccessful(pTransactionLogKey, ref rlsMessages);
+            if (blnSuccess)
+            {
+                CyteFen.clsMain.SetPortalTransactionToSuccessful(pTransactionLogKey, ref rlsMessages);
+            }
 
             return blnSuccess;
         }
@@ -625,7 +628,10 @@ namespace CyteFen.Complex
                 CyteFen.clsMain.SetTransactionToFailed(pTransactionLogKey, ref rlsMessages);
                 blnSuccess = false;
             }
-            CyteFen.clsMain.SetPortalTransactionToSuccessful(pTransactionLogKey, ref rlsMessages);
+            if (blnSuccess)
+            {
+                CyteFen.clsMain.SetPortalTransactionToSuccessful(pTransactionLogKey, ref rlsMessages);
+            }
 
             return blnSuccess;
         }
