@@ -637,14 +637,16 @@ namespace CyteFen.Complex
 
                 if(clsWebApi.SubmitObjectToPortal(lsNewRecordsKeysAndSyncState, lngFKUser, uri, Action.Sync, ref strJSONNewRecords, ref result, ref rlsMessage))
                 {
-                    // A submit call that returns false leaves blnTransactionSuccess true. Only a
-                    // reply that is not "SUCCESS" or an exception clears it here.
+                    // A submit call that returns false, a reply that is not "SUCCESS", or an
+                    // exception clears blnTransactionSuccess.
                     if (result != "SUCCESS")
                     {
                         rlsMessage.Add(new clsBLLMessage("Error", "", "Failed to update portal with record's download state.", VALRAVAN.clsEnum.enmMessageType.Warning));
                         blnTransactionSuccess = false;
                     }
                 }
+                else
+                    blnTransactionSuccess = false;
 
             }
             catch (System.Net.WebException wex)
@@ -1347,6 +1349,8 @@ namespace CyteFen.Complex
 
                     UpdateEntityPrimaryKeyInTempNewRecord("Company", drCompany.lngPKCompany, drCompany.lngWPKCompany, drTempNewRecord, ref lsNewRecordsKeysAndSyncState, ref rlsBLLMessage);
                 }
+                else
+                    functionReturnValue = false;
 
             }
             catch (Exception ex)
@@ -1407,6 +1411,8 @@ namespace CyteFen.Complex
                     {
                         functionReturnValue = false;
                     }
+                else
+                    functionReturnValue = false;
             }
             catch (Exception ex)
             {
@@ -2947,8 +2953,8 @@ namespace CyteFen.Complex
         #region Employee
 
         /// <summary>
-        /// Saves the employees inside a company graph. Their pension funds are not saved here, only
-        /// the employee rows.
+        /// Saves the employees inside a company graph. Each saved employee's pension funds are
+        /// saved after it.
         /// </summary>
         private bool SaveEmployees(List<EmployeeComplete> lsEmployees, ref List<NewRecordsKeysAndSyncState> lsNewRecordsKeysAndSyncState, ref List<clsBLLMessage> rlsBLLMessage)
         {
@@ -2966,6 +2972,7 @@ namespace CyteFen.Complex
                     if (obBLLEmployee.SaveRow(drEmployee, ref intPKJustInserted, ref rlsBLLMessage))
                     {
                         AddToNewRecordsRowSyncStateList("Employee", intPKJustInserted , oComplete .Employee .lngWPKEmployee , 0, Portal.Enums.RowSyncState.SynchronisedSuccessfully, Portal.Enums.RowState.Downloaded, ref lsNewRecordsKeysAndSyncState);
+                        if (!SaveEmployeePensionFunds(oComplete.EmployeePensionFunds, ref lsNewRecordsKeysAndSyncState, ref rlsBLLMessage)) functionReturnValue = false;
                     }
                     else
                     {
