@@ -98,8 +98,8 @@ namespace CyteFen.Concrete
             }
 
             // The transaction is created as Pending before the payload is checked, so from here on
-            // every early exit must leave it in a final state. The empty-payload return below only
-            // adds a message and leaves it Pending.
+            // every early exit must leave it in a final state. The empty-payload return below marks
+            // it Failed and adds a message.
             if (
                 !objclsPortalTransaction.CreateNewTransactionInTalmevik("", strTransactionTypeReturns, "", "",
                     objPortalSyncSelection.lngPKUser, objPortalSyncSelection.lngPKCompany, "",
@@ -114,6 +114,8 @@ namespace CyteFen.Concrete
                 // empty, indexing it throws, and the catch below marks the transaction Failed.
                 if ((object) objCustomerP45sDto == null || objCustomerP45sDto.CompanyP45s[0].P45s.Count == 0)
                 {
+                    objclsPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.Failed,
+                        lngPortalTransaction, ref lsBLLMessage);
                     lsBLLMessage.Add(new clsBLLMessage("No data found", objPortalSyncSelection.strCompanyName,
                         "No P45s to submit for this period", enmMessageType.warning));
                     return false;
@@ -159,7 +161,7 @@ namespace CyteFen.Concrete
 
         /// <summary>
         /// Submits the stored payload, then saves the returned job locally against the transaction.
-        /// Returns false only when the portal gives no job.
+        /// Returns false when the portal gives no job or the job cannot be saved locally.
         /// </summary>
         private bool ExecuteP45UploadJob(int lngPKPortalTransaction, ref List<clsBLLMessage> lsBLLMessage)
         {
@@ -192,10 +194,11 @@ namespace CyteFen.Concrete
                 lsBLLMessage.Add(new clsBLLMessage("Error saving job to local DB", enmMessageType.warning));
                 lsBLLMessage.Add(new clsBLLMessage("Error saving job", this._objPortalSyncSelection.strCompanyName,
                     "Error saving job to local DB", enmMessageType.warning));
+                return false;
             }
 
-            // This runs even when SaveRow failed just above, so the status set to Failed there is
-            // replaced with Pending and the method still returns true.
+            // This runs only when SaveRow succeeded, so the transaction stays Pending and the
+            // method returns true.
             objclsPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.Pending,
                 lngPKPortalTransaction, ref lsBLLMessage);
             lsBLLMessage.Add(new clsBLLMessage("Job in progress", this._objPortalSyncSelection.strCompanyName,
