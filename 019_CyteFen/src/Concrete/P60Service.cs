@@ -91,8 +91,8 @@ namespace CyteFen.Concrete
                 return false;
             }
 
-            // From here the transaction exists as Pending. The no-data return below leaves it
-            // Pending, and exceptions mark it Failed.
+            // From here the transaction exists as Pending. The no-data return below and
+            // exceptions mark it Failed.
             if (
                 !objclsPortalTransaction.CreateNewTransactionInTalmevik("", strTransactionTypeReturns, "", "",
                     objPortalSyncSelection.lngPKUser, objPortalSyncSelection.lngPKCompany, "",
@@ -108,6 +108,8 @@ namespace CyteFen.Concrete
                 if ((object) objCustomerP60sDto == null ||
                     objCustomerP60sDto.CompanyP60s[0].P60s.Count == 0)
                 {
+                    objclsPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.Failed,
+                        lngPortalTransaction, ref lsBLLMessage);
                     lsBLLMessage.Add(new clsBLLMessage("No data found", objPortalSyncSelection.strCompanyName,
                         "No P60s to submit for this period", enmMessageType.warning));
                     return false;
@@ -167,10 +169,10 @@ namespace CyteFen.Concrete
                 lsBLLMessage.Add(new clsBLLMessage("Error saving job to local DB", enmMessageType.warning));
                 lsBLLMessage.Add(new clsBLLMessage("Error saving job", this._objPortalSyncSelection.strCompanyName,
                     "Error saving job to local DB", enmMessageType.warning));
+                return false;
             }
 
-            // This runs after a failed SaveRow as well, overwriting Failed with Pending, and the
-            // method returns true.
+            // This runs only after a successful SaveRow, and the method returns true.
             objclsPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.Pending,
                 lngPKPortalTransaction, ref lsBLLMessage);
             lsBLLMessage.Add(new clsBLLMessage("Job in progress", this._objPortalSyncSelection.strCompanyName,
