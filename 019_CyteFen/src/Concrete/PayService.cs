@@ -175,6 +175,9 @@ namespace CyteFen.Concrete
                 if (objCustomerPaymentsDto == null 
                 || objCustomerPaymentsDto.CompanyPayments[0].Payments.Count == 0)
                 {
+                    objBllPortalTransaction.UpdateTransactionSubmissionStatus(PortalSubmissionStatus.FailedOnSubmitted, lngPKPortalTransaction, 
+                        ref lsBLLMessage);
+
                     lsBLLMessage.Add(new clsBLLMessage("No data found", 
                         objPortalSyncSelection.strCompanyName,
                         "No payslips to submit for this period",
