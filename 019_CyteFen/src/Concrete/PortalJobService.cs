@@ -150,10 +150,10 @@ namespace CyteFen.Concrete
             //get results
             else
             {
-                var objSaveResults = Newtonsoft.Json.JsonConvert.DeserializeObject<List<SaveResultDto>>(objJob.strData);
-                // An empty result list returns before the local job is updated, so the stored job
+                var objSaveResults = objJob.strData == null ? null : Newtonsoft.Json.JsonConvert.DeserializeObject<List<SaveResultDto>>(objJob.strData);
+                // A missing or empty result list returns before the local job is updated, so the stored job
                 // keeps its earlier status.
-                if (!objSaveResults.Any())
+                if (objSaveResults == null || !objSaveResults.Any())
                     return;
 
                 // Only records with status Success are counted. For example, 3 results of which 2
@@ -180,10 +180,10 @@ namespace CyteFen.Concrete
             //get results
             else
             {
-                var objSaveResults = Newtonsoft.Json.JsonConvert.DeserializeObject<List<SaveResultDto>>(objJob.strData);
-                // An empty result list returns before the local job is updated, so the stored job
+                var objSaveResults = objJob.strData == null ? null : Newtonsoft.Json.JsonConvert.DeserializeObject<List<SaveResultDto>>(objJob.strData);
+                // A missing or empty result list returns before the local job is updated, so the stored job
                 // keeps its earlier status.
-                if (!objSaveResults.Any())
+                if (objSaveResults == null || !objSaveResults.Any())
                     return;
 
                 var intSuccessfulResults = objSaveResults.Where(x => x.enmStatus == GalneRen.Portal.Enums.RecordStatus.Success).Count();
@@ -206,6 +206,7 @@ namespace CyteFen.Concrete
             //get results
             else
             {
+                if (objJob.strData == null) return;
                 CustomerProcessStateDto objPreUploadData = (CustomerProcessStateDto)Newtonsoft.Json.JsonConvert.DeserializeObject<CustomerProcessStateDto>(objJob.strData);
 
                 // If the data does not deserialize to a pre-upload state with company process
