@@ -34,10 +34,10 @@ namespace CyteFen
                 // A null list skips the upload entirely and the method still returns true.
                 if (lsReport != null)
                 {
-                    // Only the first report's file extension is checked; every report in the list
-                    // is submitted on the strength of that one check. An empty list makes this
-                    // index throw.
-                    bool isValidExtension = GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(System.IO.Path.GetExtension(lsReport[0].strFileName));
+                    // Every report's file extension is checked before the list is submitted. An
+                    // empty list makes the first index throw.
+                    bool isValidExtension = GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(System.IO.Path.GetExtension(lsReport[0].strFileName))
+                        && lsReport.All(r => GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(System.IO.Path.GetExtension(r.strFileName)));
                     if (isValidExtension)
                     {
                         if (clsWebApi.SubmitObjectToPortal(lsReport, intFKUser, strURI, Action.POST, ref strJsonResult, ref strResult, ref rlsMessage))
@@ -59,7 +59,7 @@ namespace CyteFen
                     }
                     else
                     {
-                        rlsMessage.Add(new clsBLLMessage("Report Upload Error", "", "Invalid file extension for file " + lsReport[0].strFileName, clsEnum.enmMessageType.Error_Rollback));
+                        rlsMessage.Add(new clsBLLMessage("Report Upload Error", "", "Invalid file extension for file " + lsReport.First(r => !GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(System.IO.Path.GetExtension(r.strFileName))).strFileName, clsEnum.enmMessageType.Error_Rollback));
                         blnReturn = false;
                     }
                 }
