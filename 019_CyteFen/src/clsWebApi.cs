@@ -617,6 +617,10 @@ namespace CyteFen
                     {
                         strURI = cstrURI_Staging + cstrURIClient_Staging;
                     }
+                    else
+                    {
+                        strURI = cstrURI + cstrURIClient1;
+                    }
 
                 }
                 else
@@ -683,6 +687,10 @@ namespace CyteFen
                     else if (strAppURIServer.ToUpper() == "Staging".ToUpper())
                     {
                         strURI = cstrURI_Staging + cstrURIClient_Staging;
+                    }
+                    else
+                    {
+                        strURI = cstrURI + cstrURIClient1;
                     }
 
                 }
@@ -751,6 +759,10 @@ namespace CyteFen
                     {
                         strURI = cstrURI_Staging + cstrURIClient_Staging;
                     }
+                    else
+                    {
+                        strURI = cstrURI + cstrURIClient1;
+                    }
 
                 }
                 else
@@ -815,6 +827,10 @@ namespace CyteFen
                     else if (strAppURIServer.ToUpper() == "Staging".ToUpper())
                     {
                         strURI = strURI_Staging;
+                    }
+                    else
+                    {
+                        strURI = strURI_Live;
                     }
 
                 }

@@ -21,7 +21,7 @@ namespace CSharpTests.CyteFen
         private List<clsBLLMessage> mlsMessages = new List<clsBLLMessage>();
 
         [Fact]
-        public void PortalEndpointChoosesTheHostsAndAnUnknownOneNone()
+        public void PortalEndpointChoosesTheHostsAndAnUnknownOneTheLiveOnes()
         {
             PortalFixture.WriteIni("PortalEndpoint=development\r\n");
             Assert.Equal("http://localhost:55038/api/v0.2/", clsWebApi.GetAPIURI());
@@ -32,7 +32,8 @@ namespace CSharpTests.CyteFen
             Assert.Equal("https://api.services.example/api/v0.2/", clsWebApi.GetAPIURI());
 
             PortalFixture.WriteIni("PortalEndpoint=Elsewhere\r\n");
-            Assert.Equal("", clsWebApi.GetAPI2URI());
+            Assert.Equal("https://api.services.example/api/v0.2/", clsWebApi.GetAPIURI());
+            Assert.Equal("https://api2.cloud.example/api/v2/", clsWebApi.GetAPI2URI());
         }
 
         [Fact]
