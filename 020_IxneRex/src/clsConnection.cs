@@ -35,7 +35,7 @@ namespace IxneRex
                 // name "Payroll".
                 if (strDatabase.ToUpper().Contains(".MDF"))
                 {
-                    strDatabase = strDatabase.Replace(".MDF", "");
+                    strDatabase = strDatabase.Remove(strDatabase.ToUpper().IndexOf(".MDF", StringComparison.Ordinal), 4);
                 }
                 strUserId = objINIFile.GetSetting("Database", "UserID");
                 // A null UserID falls back to sa.
@@ -90,7 +90,7 @@ namespace IxneRex
                 strDatabase = objINIFile.GetSetting("Database", "DatabaseName");
                 if (strDatabase.ToUpper().Contains(".MDF"))
                 {
-                    strDatabase = strDatabase.Replace(".MDF", "");
+                    strDatabase = strDatabase.Remove(strDatabase.ToUpper().IndexOf(".MDF", StringComparison.Ordinal), 4);
                 }
 
                 rstrDatabaseName = strDatabase;

@@ -49,6 +49,11 @@ namespace CSharpTests.IxneRex
             Assert.True(new clsConnection().GetConnectionString(ref strConnection));
             Assert.StartsWith("Server=localhost;Database=Portal;Uid=portal;Pwd=", strConnection);
             Assert.EndsWith(";Connection Timeout=1", strConnection);
+
+            // The data file extension goes in any letter case.
+            WriteIni("DataSource=localhost\r\nDatabaseName=Payroll1819.mdf\r\n");
+            Assert.True(new clsConnection().GetConnectionString(ref strConnection));
+            Assert.StartsWith("Server=localhost;Database=Payroll1819;", strConnection);
         }
 
         [Fact]
