@@ -21,6 +21,8 @@ namespace IxneRex
 
             string strConnection = "";
 
+            SqlConnection objConnection = null;
+
             try
             {
                 clsConnection oclsConnection = new clsConnection();
@@ -28,7 +30,6 @@ namespace IxneRex
                 // failure to get the connection string only shows up when Open fails.
                 blnNoError = oclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection objConnection;
                 objConnection = new SqlConnection(strConnection);
 
                 SqlCommand objSelectCommand = new SqlCommand();
@@ -44,8 +45,8 @@ namespace IxneRex
                 {
                     blnNoError = false;    //  End Of File
                 }
-                // Close runs only on success; if an exception is thrown, the connection stays
-                // open.
+                // Close runs only on success; if an exception is thrown, the finally block
+                // disposes the connection.
                 objConnection.Close();
             }
             catch (SqlException)
@@ -61,6 +62,13 @@ namespace IxneRex
 
                 //  Throw error to BLL module
                 throw;
+            }
+            finally
+            {
+                if (objConnection != null)
+                {
+                    objConnection.Dispose();
+                }
             }
             return (blnNoError);
         }
