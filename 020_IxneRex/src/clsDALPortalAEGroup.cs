@@ -26,7 +26,8 @@ namespace IxneRex
                 // A false result from GetConnectionString survives to the return value, because
                 // every later step can only set false.
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
 
@@ -49,6 +50,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -76,7 +78,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -90,6 +93,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -114,7 +118,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -135,6 +140,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -163,7 +169,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -178,6 +185,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -209,7 +217,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 
                 
@@ -224,6 +233,7 @@ namespace IxneRex
                 // type fails the unboxing cast, and an empty result throws on the null.
                 rlngWPKRowJustInserted = (long)cmdDB.ExecuteScalar();
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -293,7 +303,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;           
@@ -310,6 +321,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -377,7 +389,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
 
@@ -399,6 +412,7 @@ namespace IxneRex
                     blnSuccess= false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -428,7 +442,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -450,6 +465,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
