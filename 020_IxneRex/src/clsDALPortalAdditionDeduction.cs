@@ -44,20 +44,23 @@ namespace IxneRex
                 // returns.
                 cmd1.Parameters.Add("@lngWPK", System.Data.SqlDbType.BigInt).Value = vlngWPK;
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                // DataTable.Load adds to whatever the caller's table already holds and merges rows
-                // that share a primary key. Pass an empty table if the count below must reflect
-                // only this query.
-                rdtPortalAdditionDeduction.Load(cmd1.ExecuteReader());
-
-                // False here means no row, not an error. For example, an unknown vlngWPK returns
-                // false and leaves an empty table empty.
-                if (rdtPortalAdditionDeduction.Rows.Count == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    // DataTable.Load adds to whatever the caller's table already holds and merges rows
+                    // that share a primary key. Pass an empty table if the count below must reflect
+                    // only this query.
+                    rdtPortalAdditionDeduction.Load(cmd1.ExecuteReader());
 
-                cnn1.Close();
+                    // False here means no row, not an error. For example, an unknown vlngWPK returns
+                    // false and leaves an empty table empty.
+                    if (rdtPortalAdditionDeduction.Rows.Count == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -100,17 +103,20 @@ namespace IxneRex
                 strSQL = "spSelectAllPortalAdditionDeduction";
                 cmd1.CommandText = strSQL;
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                rdtPortalAdditionDeduction.Load(cmd1.ExecuteReader());
-
-                // An empty database table returns false, the same way a missing row does in
-                // SelectRow.
-                if (rdtPortalAdditionDeduction.Rows.Count == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    rdtPortalAdditionDeduction.Load(cmd1.ExecuteReader());
 
-                cnn1.Close();
+                    // An empty database table returns false, the same way a missing row does in
+                    // SelectRow.
+                    if (rdtPortalAdditionDeduction.Rows.Count == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -155,18 +161,21 @@ namespace IxneRex
                 cmd1.CommandText = strSQL;
                 cmd1.Parameters.Add("@lngWPK", System.Data.SqlDbType.BigInt).Value = vlngWPK;
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                // ExecuteNonQuery returns the row count the procedure reports. Only 0 is treated
-                // as failure, so -1, as returned when row counts are switched off, still gives
-                // true.
-                intRowsAffected = cmd1.ExecuteNonQuery();
-
-                if (intRowsAffected == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    // ExecuteNonQuery returns the row count the procedure reports. Only 0 is treated
+                    // as failure, so -1, as returned when row counts are switched off, still gives
+                    // true.
+                    intRowsAffected = cmd1.ExecuteNonQuery();
 
-                cnn1.Close();
+                    if (intRowsAffected == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -210,16 +219,19 @@ namespace IxneRex
                 strSQL = "spDeleteAllPortalAdditionDeduction";
                 cmd1.CommandText = strSQL;
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                intRowsAffected = cmd1.ExecuteNonQuery();
-
-                // Deleting from a table that is already empty affects 0 rows and returns false.
-                if (intRowsAffected == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    intRowsAffected = cmd1.ExecuteNonQuery();
 
-                cnn1.Close();
+                    // Deleting from a table that is already empty affects 0 rows and returns false.
+                    if (intRowsAffected == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -269,14 +281,17 @@ namespace IxneRex
                 cmd1.CommandText = strSQL;
                 cls1.SetParameter(ref cmd1, vdrPortalAdditionDeduction, IxneRex.clsEnum.enmSQLOperation.Insert);
                 cmd1.Connection = cnn1;
-                cnn1.Open();
+                using (cnn1)
+                {
+                    cnn1.Open();
 
-                // The unboxing cast needs the first column of the first row to be a bigint. An int
-                // or decimal value throws InvalidCastException, and no result row gives null and a
-                // NullReferenceException.
-                rlngWPKRowJustInserted = (long)cmd1.ExecuteScalar();
+                    // The unboxing cast needs the first column of the first row to be a bigint. An int
+                    // or decimal value throws InvalidCastException, and no result row gives null and a
+                    // NullReferenceException.
+                    rlngWPKRowJustInserted = (long)cmd1.ExecuteScalar();
 
-                cnn1.Close();
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -374,17 +389,20 @@ namespace IxneRex
                 cmd1.CommandText = strSQL;
                 cls1.SetParameter(ref cmd1, vdrPortalAdditionDeduction, IxneRex.clsEnum.enmSQLOperation.Update);
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                intRowsAffected = cmd1.ExecuteNonQuery();
-
-                // 0 rows means no row matched the key that was sent, and this returns false rather
-                // than throwing.
-                if (intRowsAffected == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    intRowsAffected = cmd1.ExecuteNonQuery();
 
-                cnn1.Close();
+                    // 0 rows means no row matched the key that was sent, and this returns false rather
+                    // than throwing.
+                    if (intRowsAffected == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -484,18 +502,21 @@ namespace IxneRex
                 // The company key is Int, unlike the BigInt row key, and is sent as @lngFK.
                 cmd1.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                rdtPortalAdditionDeduction.Load(cmd1.ExecuteReader());
-
-                // Many rows may come back for one company. False only when the table holds no rows
-                // after loading; with a non-empty table passed in, the result is true even if
-                // nothing was loaded.
-                if (rdtPortalAdditionDeduction.Rows.Count == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    rdtPortalAdditionDeduction.Load(cmd1.ExecuteReader());
 
-                cnn1.Close();
+                    // Many rows may come back for one company. False only when the table holds no rows
+                    // after loading; with a non-empty table passed in, the result is true even if
+                    // nothing was loaded.
+                    if (rdtPortalAdditionDeduction.Rows.Count == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
@@ -544,17 +565,20 @@ namespace IxneRex
                 cmd1.CommandText = strSQL;
                 cmd1.Parameters.Add("@lngFK", System.Data.SqlDbType.Int).Value = vintFK;
                 cmd1.Connection = cnn1;
-                cnn1.Open();
-                intRowsAffected = cmd1.ExecuteNonQuery();
-
-                // A company with no rows gives 0 affected and false, so false does not mean the
-                // delete failed.
-                if (intRowsAffected == 0)
+                using (cnn1)
                 {
-                    blnResult = false;
-                }
+                    cnn1.Open();
+                    intRowsAffected = cmd1.ExecuteNonQuery();
 
-                cnn1.Close();
+                    // A company with no rows gives 0 affected and false, so false does not mean the
+                    // delete failed.
+                    if (intRowsAffected == 0)
+                    {
+                        blnResult = false;
+                    }
+
+                    cnn1.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException snlStandard)
             {
