@@ -256,6 +256,7 @@ namespace VALRAVAN
 
             string strConnection = "";
             SqlTransaction sqlTran = null;
+            SqlConnection connection = null;
 
             int intErrorLine = 0;
             int intCompanyKey = 0;
@@ -267,7 +268,7 @@ namespace VALRAVAN
                 // The connection string is read fresh on each call. A new connection and
                 // transaction are opened for every staging row saved.
                 objBLLConnection.GetConnectionString(ref strConnection);
-                SqlConnection connection = new SqlConnection(strConnection);
+                connection = new SqlConnection(strConnection);
                 SqlCommand command = connection.CreateCommand();
                 connection.Open();
 
@@ -353,7 +354,10 @@ namespace VALRAVAN
                 throw exp;
             }
             finally
-            { }
+            {
+                if (connection != null)
+                    connection.Dispose();
+            }
 
             return blnRtn;
         }

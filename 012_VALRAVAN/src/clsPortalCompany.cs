@@ -899,6 +899,7 @@ namespace VALRAVAN
 
             //create a new transaction 
             System.Data.SqlClient.SqlTransaction tSQL = null;
+            System.Data.SqlClient.SqlConnection cnnSQL = null;
 
             int intPKCompany = 0;
             // intLocalPKCompany is the key of the existing row, and intPKCompany is the key that
@@ -910,7 +911,7 @@ namespace VALRAVAN
             {
                 //open a new connection and create a new transaction
                 objConnection.GetConnectionString(ref strConnect);
-                System.Data.SqlClient.SqlConnection cnnSQL = new System.Data.SqlClient.SqlConnection(strConnect);
+                cnnSQL = new System.Data.SqlClient.SqlConnection(strConnect);
                 System.Data.SqlClient.SqlCommand cmdSQL = cnnSQL.CreateCommand();
 
                 cnnSQL.Open();
@@ -1020,6 +1021,8 @@ namespace VALRAVAN
             }
             finally
             {
+                if (cnnSQL != null)
+                    cnnSQL.Dispose();
             }
 
             return blnreturn;

@@ -349,13 +349,14 @@ namespace VALRAVAN
             dstEOYTotal.tblEOYTotalRow drwEOYTotal;
             string strConnection = "";
             SqlTransaction objTransaction = null;
+            SqlConnection objConn = null;
             Int32 intRowsEffected = 0;
             Int32 intEOYTotalPK = 0;
 
             try
             {
                 objConnection.GetConnectionString(ref strConnection);
-                SqlConnection objConn = new SqlConnection(strConnection);
+                objConn = new SqlConnection(strConnection);
                 SqlCommand objCmd = objConn.CreateCommand();
 
                 objConn.Open();
@@ -433,6 +434,11 @@ namespace VALRAVAN
                 if (objTransaction != null) objTransaction.Rollback();
                 blnReturn = false;
                 throw ex;
+            }
+            finally
+            {
+                if (objConn != null)
+                    objConn.Dispose();
             }
             return blnReturn;
         }
