@@ -369,6 +369,8 @@ namespace IXVENOR
                 {
                     rcmd.Parameters.Add("@strName2", SqlDbType.NVarChar).Value = vobjNotifications.strName2;
                 }
+
+                rcmd.Parameters.Add("@XMLFile", SqlDbType.Xml).Value = vobjNotifications.XMLFile ?? "";
             
 
                 if (vobjNotifications.strAORef == null)
@@ -474,7 +476,6 @@ namespace IXVENOR
                     rcmd.Parameters.Add("@strIncentiveAmountCurrency", SqlDbType.NVarChar).Value = vobjNotifications.strIncentiveAmountCurrency;
                 }   
 
-                // Last parameter added; the list ends here without @XMLFile.
                 rcmd.Parameters.Add("@blnProcessed", SqlDbType.Bit).Value = vobjNotifications.blnProcessed;
 	        
 
