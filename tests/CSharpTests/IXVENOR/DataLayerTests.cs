@@ -1,4 +1,5 @@
 using System;
+using System.Collections.Generic;
 using System.Data;
 using System.Data.SqlClient;
 using System.IO;
@@ -141,6 +142,39 @@ namespace CSharpTests.IXVENOR
             dtTeam = new dstTeam.tblTeamDataTable();
             objTeam.SelectRow(intPK, ref dtTeam);
             Assert.Empty(dtTeam.Rows);
+        }
+
+        [Fact]
+        public void NoticesAreSavedFromRowsWithoutDatesAndFromObjectsWithTheirXml()
+        {
+            SqlServerHost.WritePayrollIni();
+            int intPK = 0;
+            clsDALNotificationUpdate objUpdates = new clsDALNotificationUpdate();
+            global::IXVENOR.Lists.Table.NotificationUpdate objUpdate = new global::IXVENOR.Lists.Table.NotificationUpdate();
+            objUpdate.strTaxCode = "1185L";
+            objUpdate.XMLFile = "<P6/>";
+            Assert.True(objUpdates.InsertRow(objUpdate, ref intPK));
+            List<global::IXVENOR.Lists.Table.NotificationUpdate> lsUpdates = new List<global::IXVENOR.Lists.Table.NotificationUpdate>();
+            Assert.True(objUpdates.SelectRow(intPK, ref lsUpdates));
+            lsUpdates[0].strTaxCode = "1250L";
+            Assert.True(objUpdates.UpdateRow(lsUpdates[0]));
+            lsUpdates.Clear();
+            objUpdates.SelectRow(intPK, ref lsUpdates);
+            Assert.Equal("1250L", lsUpdates[0].strTaxCode);
+            Assert.Equal("<P6/>", lsUpdates[0].XMLFile);
+
+            clsDALNotifications objNotifications = new clsDALNotifications();
+            dstNotifications.tblNotificationsDataTable dtNotifications = new dstNotifications.tblNotificationsDataTable();
+            dstNotifications.tblNotificationsRow drNotice = dtNotifications.NewtblNotificationsRow();
+            drNotice.strNotificationText = "Penalty";
+            Assert.True(objNotifications.InsertRow(drNotice, ref intPK));
+            Assert.True(objNotifications.SelectRow(intPK, ref dtNotifications));
+            Assert.Equal(new DateTime(1800, 1, 1), dtNotifications.FindBylngPKNotifications(intPK).datDateDue);
+
+            global::IXVENOR.Lists.Table.Notifications objNotice = new global::IXVENOR.Lists.Table.Notifications();
+            objNotice.XMLFile = "<Penalty/>";
+            Assert.True(objNotifications.InsertRow(objNotice, ref intPK));
+            Assert.Equal("<Penalty/>", SqlServerHost.Execute("SELECT XMLFile FROM tblNotifications WHERE lngPKNotifications = " + intPK));
         }
     }
 }
