@@ -194,5 +194,22 @@ namespace CSharpTests.VALDEVEL
                 frmEditor.Close();
             }
         }
+
+        [Fact]
+        public void ARateBoxLeftHoldingOnlyAPointIsTakenWithoutAnError()
+        {
+            using (frmAEUpliftPercentages frmWizard = new frmAEUpliftPercentages(7))
+            {
+                Field<TextBox>(frmWizard, "txtERPensionContributionTo").Text = ".";
+                Call(frmWizard, "txtERPensionContributionTo_Leave", null, EventArgs.Empty);
+                Assert.Equal("0.00", Field<TextBox>(frmWizard, "txtERPensionContributionTo").Text);
+            }
+            using (frmUpdateEmployeePensionFund frmEditor = new frmUpdateEmployeePensionFund(new List<int> { 4 }))
+            {
+                Field<TextBox>(frmEditor, "txtEmployeeRate").Text = ".";
+                Call(frmEditor, "txtEEPercentage_Leave", null, EventArgs.Empty);
+                Assert.Equal(".", Field<TextBox>(frmEditor, "txtEmployeeRate").Text);
+            }
+        }
     }
 }
