@@ -60,7 +60,7 @@ namespace VALRAVAN
         public bool GetLatestMonthlyEndDateByFKCompany(int vintFKCompany, ref DateTime rdtmLatestEndDate)
         {
             //variables
-            bool result = true;
+            bool result = false;
 
             IXVENOR.clsDALPay vobjPay = new IXVENOR.clsDALPay();
             int vintLatestPayMonthPeriod = 0;
@@ -83,9 +83,7 @@ namespace VALRAVAN
                         "Monthly", ref vdtmDefaultDate, ref rdtmLatestEndDate,
                         ref vdtmStartDate, ref vdtmEndDate))
                     {
-                        // result starts true, so this method returns true even when neither lookup
-                        // finds a record; only an exception changes it, and the exception is
-                        // rethrown.
+                        // result starts false and is set true only when both lookups succeed.
                         result = true;
                     }
 
@@ -526,16 +524,14 @@ namespace VALRAVAN
                     if (intRows > 0)
                     {
                         // Walks backwards from the last row looking for a row with lngPayStatus 3.
-                        // The loop ends when the row just assigned has status 3 or when the index
-                        // reaches 0, and index 0 is never assigned to rdrPay. With 4 rows whose
-                        // statuses are 1,3,1,1 the indexes tried are 3, 2, 1, and row 1 is
-                        // returned. If no row has status 3, rdrPay is left holding row 1, the
-                        // lowest row assigned.
+                        // The loop ends when the row just assigned has status 3 or when every row,
+                        // row 0 included, has been tried. If no row has status 3, rdrPay is left
+                        // holding row 0, the lowest row assigned.
                         do
                         {
                             intRows--;
                             //bug fix 23/1/2015 : lastest pay from accrue to limit will only find the first since the old code didn't fully iterate in the wrong order
-                            if (!(intRows > 0)) break;
+                            if (intRows < 0) break;
                             rdrPay = vdtPay[intRows];
                         } while (vdtPay[intRows].lngPayStatus != 3);
 
