@@ -875,8 +875,8 @@ namespace VALRAVAN
 
         /// <summary>
         /// Creates the "(None)" placeholder group for a company. The row goes straight to the DAL,
-        /// so it skips ValidateAEGroup and InsertAEGroupGuid. Only lngFKCompany and strAEGroup are
-        /// set; every other column keeps what NewRow() gives it. rlsBLLMessage is never written
+        /// so it skips ValidateAEGroup; InsertAEGroupGuid gives it its GUID. Only lngFKCompany,
+        /// strAEGroup and strID are set; every other column keeps what NewRow() gives it. rlsBLLMessage is never written
         /// here.
         /// </summary>
         public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
@@ -893,6 +893,7 @@ namespace VALRAVAN
                 // This literal is the group name that marks the placeholder. Anything that finds
                 // it by name depends on this exact text.
                 dbrAEGroup.strAEGroup = "(None)";
+                InsertAEGroupGuid(ref dbrAEGroup);
 
                 bolSuccess = dalAEGroup.InsertRow(dbrAEGroup, ref rintPKRowJustInserted);
             }
@@ -925,6 +926,7 @@ namespace VALRAVAN
 
                 dbrAEGroup.lngFKCompany = vintFKCompany;
                 dbrAEGroup.strAEGroup = "(None)";
+                InsertAEGroupGuid(ref dbrAEGroup);
 
                 bolSuccess = dalAEGroup.InsertRow(dbrAEGroup, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
             }

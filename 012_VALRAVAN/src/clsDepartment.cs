@@ -31,9 +31,8 @@ namespace VALRAVAN
         /// </exception>
         public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage)
         {
-            // The "(None)" row skips validation and GUID assignment and is handed straight to the
-            // data layer with only the company key and name set. rlsBLLMessage is never written
-            // here.
+            // The "(None)" row skips validation and is handed straight to the data layer with the
+            // company key, name and a GUID set. rlsBLLMessage is never written here.
             Boolean blnSuccess = true;
             IXVENOR.Datasets.Standard.dstDepartment.tblDepartmentDataTable rdtDepartment = new IXVENOR.Datasets.Standard.dstDepartment.tblDepartmentDataTable();
             IXVENOR.Datasets.Standard.dstDepartment.tblDepartmentRow rdrDepartment;
@@ -46,6 +45,7 @@ namespace VALRAVAN
                 rdrDepartment = (IXVENOR.Datasets.Standard.dstDepartment.tblDepartmentRow)rdtDepartment.NewRow();
                 rdrDepartment.lngFKCompany = vintFKCompany;
                 rdrDepartment.strDepartmentName = "(None)";
+                this.InsertDepartmentGuid(ref rdrDepartment);
 
                 blnSuccess = rclsDALDepartment.InsertRow(rdrDepartment, ref rintPKRowJustInserted);
             }
@@ -107,6 +107,7 @@ namespace VALRAVAN
                 rdrDepartment = (IXVENOR.Datasets.Standard.dstDepartment.tblDepartmentRow)rdtDepartment.NewRow();
                 rdrDepartment.lngFKCompany = vintFKCompany;
                 rdrDepartment.strDepartmentName = "(None)";
+                this.InsertDepartmentGuid(ref rdrDepartment);
 
                 blnSuccess = rclsDALDepartment.InsertRow(rdrDepartment, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
             }

@@ -993,9 +993,8 @@ namespace VALRAVAN
         }
 
         /// <summary>
-        /// Inserts a placeholder "(None)" division for a company. This skips validation and
-        /// InsertDivisionGuid, so the row gets no GUID unless the DAL assigns one. rlsBLLMessage is
-        /// accepted but never written.
+        /// Inserts a placeholder "(None)" division for a company. This skips validation but gives
+        /// the row a GUID through InsertDivisionGuid. rlsBLLMessage is accepted but never written.
         /// </summary>
         public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted,
             ref List<clsBLLMessage> rlsBLLMessage)
@@ -1019,6 +1018,7 @@ namespace VALRAVAN
                 drDivision = ((dstDivision.tblDivisionRow)(dtDivision.NewRow()));
                 drDivision.lngFKCompany = vintFKCompany;
                 drDivision.strDivisionName = "(None)";
+                InsertDivisionGuid(ref drDivision);
                 functionReturnValue = objDALDivision.InsertRow(drDivision, ref rintPKRowJustInserted);
 
             }
@@ -1038,8 +1038,8 @@ namespace VALRAVAN
         }
 
         /// <summary>
-        /// Transactional form of InsertNoneRow. The caller owns commit and rollback, and validation
-        /// and the GUID are again skipped.
+        /// Transactional form of InsertNoneRow. The caller owns commit and rollback; validation is
+        /// again skipped and the GUID again set.
         /// </summary>
         public bool InsertNoneRow(int vintFKCompany, ref int rintPKRowJustInserted, ref List<clsBLLMessage> rlsBLLMessage
             , ref SqlConnection rcnn, ref SqlTransaction rtrn)
@@ -1060,6 +1060,7 @@ namespace VALRAVAN
                 drDivision = ((dstDivision.tblDivisionRow)(dtDivision.NewRow()));
                 drDivision.lngFKCompany = vintFKCompany;
                 drDivision.strDivisionName = "(None)";
+                InsertDivisionGuid(ref drDivision);
                 functionReturnValue = objDALDivision.InsertRow(drDivision, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
             }
             catch (SqlException svlEx)

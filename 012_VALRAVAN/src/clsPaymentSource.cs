@@ -1297,8 +1297,9 @@ namespace VALRAVAN
                 //Add the new None row to the data table
                 dr.lngFKCompany = vintFKCompany;
                 // This goes straight to the data layer, so the "(None)" row skips business
-                // validation and gets no GUID from InsertPaymentSourceGuid.
+                // validation; it gets its GUID from InsertPaymentSourceGuid.
                 dr.strPaymentSource = "(None)";
+                InsertPaymentSourceGuid(ref dr);
 
                 //add the none payment source
                 blnRtn = objDALPaymentSource.InsertRow(dr, ref rintPKRowJustInserted);
@@ -1342,9 +1343,10 @@ namespace VALRAVAN
 
                 //Add the new None row to the data table
                 dr.lngFKCompany = vintFKCompany;
-                // As in the other overload, no validation runs and no GUID is added before the
+                // As in the other overload, no validation runs and a GUID is added before the
                 // insert.
                 dr.strPaymentSource = "(None)";
+                InsertPaymentSourceGuid(ref dr);
 
                 //add the none payment source
                 blnRtn = objDALPaymentSource.InsertRow(dr, ref rintPKRowJustInserted, ref rcnn, ref rtrn);

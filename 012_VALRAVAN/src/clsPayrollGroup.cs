@@ -22,10 +22,11 @@ namespace VALRAVAN {
             try {
                 //Assign first row with defaults
                 drPayrollGroup = (tblPayrollGroupRow)tblPayrollGroup.NewRow();
-                // Only the company and the name are set. Every other column keeps the value NewRow
-                // gives it.
+                // Only the company, the name and a GUID are set. Every other column keeps the value
+                // NewRow gives it.
                 drPayrollGroup.lngFKCompany = vintFKCompany;
                 drPayrollGroup.strPayrollGroupName = "(None)";
+                InsertPayrollGroupGuid(ref drPayrollGroup);
                 // rintPKRowJustInserted receives the new key from the DAL. The result of the
                 // insert becomes the result of this method.
                 hasPassed = alstPayrollGroup.InsertRow(drPayrollGroup, ref rintPKRowJustInserted);
@@ -53,6 +54,7 @@ namespace VALRAVAN {
                 drPayrollGroup = (tblPayrollGroupRow)tblPayrollGroup.NewRow();
                 drPayrollGroup.lngFKCompany = vintFKCompany;
                 drPayrollGroup.strPayrollGroupName = "(None)";
+                InsertPayrollGroupGuid(ref drPayrollGroup);
                 // The connection and transaction are passed through unchanged, so this insert
                 // joins the caller's transaction.
                 hasPassed = alstPayrollGroup.InsertRow(drPayrollGroup, ref rintPKRowJustInserted, ref rcnn, ref rtrn);
