@@ -421,9 +421,9 @@ namespace VALRAVAN
                 {
 
                     // Append is forced off whatever the caller passes. The base method's result is
-                    // not used, so this returns true unless it throws.
+                    // returned to the caller.
                     vblnAppend = false;
-                    base.CreateCSVFile(vstrColumnHeaders, vstrData, vstrPath, vstrFileName, vstrCompanyName, vblnAppend, ref rlsMessage);
+                    blnReturn = base.CreateCSVFile(vstrColumnHeaders, vstrData, vstrPath, vstrFileName, vstrCompanyName, vblnAppend, ref rlsMessage);
                 }
                 catch (Exception ex)
                 {
