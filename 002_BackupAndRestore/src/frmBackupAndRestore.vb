@@ -1124,7 +1124,7 @@ Public Class frmBackupAndRestore
                         ' "Payroll".
                         If strLine.Substring(0, 13) = "DatabaseName=" Then
                             strDataBaseName = strLine.Substring(13)
-                            strDataBaseName = strDataBaseName.Replace(".mdf", "")
+                            strDataBaseName = Replace(strDataBaseName, ".mdf", "", Compare:=CompareMethod.Text)
                             Exit While
                         End If
                     End If

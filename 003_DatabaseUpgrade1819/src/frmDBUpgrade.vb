@@ -475,7 +475,7 @@ Public Class frmDBUpgrade
                     If strLine.Length >= 13 Then
                         If strLine.Substring(0, 13) = "DatabaseName=" Then
                             strDatabaseName = strLine.Substring(13)
-                            strDatabaseName = strDatabaseName.Replace(".mdf", "")
+                            strDatabaseName = Replace(strDatabaseName, ".mdf", "", Compare:=CompareMethod.Text)
                             Exit Do
                         End If
                     End If

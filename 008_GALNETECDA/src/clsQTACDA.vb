@@ -118,8 +118,8 @@ Public Class clsQTACDA
 					QtacOpenConnection = True
 					
 					' A file name is accepted as the database name: "Sales.mdf" becomes "Sales".
-					' Every occurrence is removed, and the match is case-sensitive.
-					vstrDatabaseName = Replace(vstrDatabaseName, ".mdf", "")
+					' Every occurrence is removed, whatever its case.
+					vstrDatabaseName = Replace(vstrDatabaseName, ".mdf", "", Compare:=CompareMethod.Text)
 					' An empty user name falls back to the sa login.
 					If vstrUserName = "" Then
 						vstrConnectionString = "Provider=SQLNCLI;Server=" & vstrDataSource & ";Database=" & vstrDatabaseName & ";Uid=sa;Pwd=PASSWORD_PLACEHOLDER;Connection Timeout=" & vstrConnectionTimeout
@@ -233,7 +233,7 @@ ErrLabel:
 		
 		OpenSQLConnection = True
 		
-		vstrDatabaseName = Replace(vstrDatabaseName, ".mdf", "")
+		vstrDatabaseName = Replace(vstrDatabaseName, ".mdf", "", Compare:=CompareMethod.Text)
 		If vstrUserName = "" Then
 			vstrConnectionString = "Server=" & vstrDataSource & ";Database=" & vstrDatabaseName & ";Uid=sa;Pwd=PASSWORD_PLACEHOLDER;Connection Timeout=" & vstrConnectionTimeout
 		Else

@@ -157,7 +157,7 @@ mnuCompany_Click_Error:
 
             ' Removes the file extension so an attached file name works as a database name, e.g.
             ' Payroll.mdf becomes Payroll.
-            strSQLServerDatabase = strSQLServerDatabase.Replace(".mdf", "")
+            strSQLServerDatabase = Replace(strSQLServerDatabase, ".mdf", "", Compare:=CompareMethod.Text)
 
             ' An empty UserID falls back to sa.
             If strSQLServerUser = "" Then strSQLServerUser = "sa"

@@ -663,7 +663,7 @@ ErrorTrap:
         GetDatabaseName(lstrDatabase)
         ' ".mdf" is removed wherever it occurs, because DBCC SHRINKDATABASE takes the database
         ' name, not its file name.
-        lstrDatabase = Replace(lstrDatabase, ".mdf", "")
+        lstrDatabase = Replace(lstrDatabase, ".mdf", "", Compare:=CompareMethod.Text)
 
         ' sp_MSforeachtable replaces each ? with a table name, so DBREINDEX runs once per table.
         ' The blank index name rebuilds every index on that table, and 80 is the fill factor,

@@ -68,8 +68,7 @@ Partial Module modMain
 
         ' Get the database name.
         blnOK = GetDatabaseName(strDatabaseName)
-        ' Replace is case-sensitive here, so "Payroll.MDF" keeps its extension.
-        strDatabaseName = Replace(strDatabaseName, ".mdf", "")
+        strDatabaseName = Replace(strDatabaseName, ".mdf", "", Compare:=CompareMethod.Text)
 
         ' Get the database path.
         If blnOK = True Then
@@ -287,7 +286,7 @@ ConnectToDatabase_Error:
         End If
         ' Get the database name.
         blnOK = GetDatabaseName(strDatabaseName)
-        strDatabaseName = Replace(strDatabaseName, ".mdf", "")
+        strDatabaseName = Replace(strDatabaseName, ".mdf", "", Compare:=CompareMethod.Text)
 
         ' Get the database path.
         If blnOK = True Then
@@ -511,7 +510,7 @@ GetDatabaseFileSpec_Error:
                         If strBuffer.Substring(0, 13) = "DatabaseName=" Then
                             strDatabaseName = strBuffer.Substring(13)
                             ' Strips ".mdf" so callers receive the bare database name.
-                            strDatabaseName = strDatabaseName.Replace(".mdf", "")
+                            strDatabaseName = Replace(strDatabaseName, ".mdf", "", Compare:=CompareMethod.Text)
                             Exit Do
                         End If
                     End If

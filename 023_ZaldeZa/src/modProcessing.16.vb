@@ -415,7 +415,7 @@ ProcessUsers_Error:
 
                         ' The database name is the source file name with ".mdf" removed, so
                         ' "Payroll.mdf" becomes "Payroll".
-                        mstrDBName_2014 = gobjGlobalData.SourceDBFile.Replace(".mdf", "")
+                        mstrDBName_2014 = Replace(gobjGlobalData.SourceDBFile, ".mdf", "", Compare:=CompareMethod.Text)
                         ' A new connection is opened for each migrated employee. If the connect
                         ' fails, the flag is not set and the employee stays unmarked.
                         If Connect(mcnSourceSQLConnection, gobjGlobalData.UseSQLServerAuthentication, _

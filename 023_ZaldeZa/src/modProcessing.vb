@@ -104,7 +104,7 @@ Partial Module modProcessing
             ' Connect takes the database name, so the file extension is removed: "Payroll.mdf"
             ' becomes "Payroll". Replace removes every ".mdf" in the text, not only a trailing
             ' one.
-            strSQL = gobjGlobalData.SourceDBFile.Replace(".mdf", "")
+            strSQL = Replace(gobjGlobalData.SourceDBFile, ".mdf", "", Compare:=CompareMethod.Text)
             If Connect(cnnSQL, gobjGlobalData.UseSQLServerAuthentication, gobjGlobalData.SourceDataSource, strSQL, gobjGlobalData.SourceUserID) Then
                 cmdSQL = cnnSQL.CreateCommand
                 cmdSQL.CommandType = CommandType.Text
@@ -865,7 +865,7 @@ Partial Module modProcessing
                     ' text value, goes in as a parameter. It is added just before the last
                     ' statement, so the earlier statements run with an empty parameter list.
                     cnnSQL = New SqlConnection
-                    strSQL = gobjGlobalData.SourceDBFile.Replace(".mdf", "")
+                    strSQL = Replace(gobjGlobalData.SourceDBFile, ".mdf", "", Compare:=CompareMethod.Text)
                     If Connect(cnnSQL, gobjGlobalData.UseSQLServerAuthentication, gobjGlobalData.SourceDataSource, strSQL, gobjGlobalData.SourceUserID) Then
 
                         cmdSQL = cnnSQL.CreateCommand
