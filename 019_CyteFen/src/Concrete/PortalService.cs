@@ -34,9 +34,10 @@ namespace CyteFen.Concrete
                 if (lsReport != null)
                 { 
 
-                    // Only the first report's extension is checked before the whole list is sent.
-                    // An empty list throws at this index.
-                    if (GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(Path.GetExtension(lsReport[0].strFileName)))
+                    // Every report's extension is checked before the whole list is sent.
+                    // An empty list throws at the first index.
+                    if (GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(Path.GetExtension(lsReport[0].strFileName))
+                        && lsReport.TrueForAll(r => GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(Path.GetExtension(r.strFileName))))
                     {
                         if (clsWebApi.SubmitObjectToPortal(lsReport, intFKUser, strURI, GalneRen.WebResponse.Enums.Action.Post, ref strResponse, ref strSaved, ref rlsMessage))
                         {
@@ -61,7 +62,7 @@ namespace CyteFen.Concrete
                     }
                     else
                     {
-                        rlsMessage.Add(new clsBLLMessage("Report Upload Error", "", "Invalid file extension for file " + lsReport[0].strFileName, clsEnum.enmMessageType.Error));
+                        rlsMessage.Add(new clsBLLMessage("Report Upload Error", "", "Invalid file extension for file " + lsReport.Find(r => !GalneRen.Generic.clsIO.IsValidFileExtensionForPortalUpload(Path.GetExtension(r.strFileName))).strFileName, clsEnum.enmMessageType.Error));
                         blnResult = false;
                     }
                 }
