@@ -112,6 +112,48 @@ namespace CSharpTests.CyteFen
         }
 
         [Fact]
+        public void ACompanySyncHeldUpByDownloadedChangesIsRecordedAsFailed()
+        {
+            var dtCompany = new dstCompany.tblCompanyDataTable();
+            var drCompany = PortalFixture.AddRow<dstCompany.tblCompanyRow>(dtCompany, r =>
+            {
+                r.strCompanyName = "Held Ltd"; r.strID = Guid.NewGuid().ToString(); r.lngenmPortalSynchronisation = 1; r.lngWPKCompany = 950; r.lngenmPortalRowStatus = (int)global::GalneRen.Portal.Enums.PortalRowStatus.Sent;
+            });
+            int intPKCompany = 0;
+            Assert.True(new clsAccount().SavePortalLogin(PortalFixture.EMAIL, PortalFixture.PASSWORD, ref mlsMessages));
+            Assert.True(new clsCompany().InsertRow(drCompany, ref intPKCompany, ref mlsMessages), Messages());
+            // A change made on the portal, downloaded and not yet taken or refused.
+            SqlServerHost.Execute("INSERT INTO tblTempUpdate (strParentName, lngParentWebPrimaryKey) VALUES ('Company', 950)");
+
+            Assert.False(new CyteFenClasses.Complex.Sync().UploadAllRecordsRequiringSynchronisationByCompany(intPKCompany, false, 1, ref mlsMessages));
+            Assert.Equal((int)global::GalneRen.Portal.Enums.PortalSubmissionStatus.Failed,
+                Convert.ToInt32(SqlServerHost.Execute("SELECT lngenmPortalSubmissionStatus FROM tblPortalTransaction WHERE lngFKCompany = " + intPKCompany)));
+        }
+
+        [Fact]
+        public void AnAcceptedCompanyFromThePortalIsSavedWithItsEmployeesAndTheirPensionFunds()
+        {
+            // The company as the portal's Company/GetComplete gives it, staged as the download stages it.
+            var objCompany = JsonConvert.DeserializeObject<global::VALRAVAN.Classes.WebAPI.Complex.CompanyComplete>(
+                "{\"Company\":{\"lngWPKCompany\":900,\"strCompanyName\":\"Downloaded Ltd\",\"dtmDelayAssessmentDate\":\"2018-04-06\",\"dtmDutyStart\":\"2018-04-06\",\"dtmThreeYearAnniversary\":\"2021-04-06\"},\"CompanySetting\":{},\"AEGroups\":[],\"Divisions\":[],\"Departments\":[],"
+                + "\"Locations\":[],\"PayrollGroups\":[],\"EOYTotals\":[],\"AdditionDeductions\":[],\"PaymentSources\":[],\"PensionFunds\":[],\"Employees\":[{\"Employee\":"
+                + "{\"lngWPKEmployee\":901,\"lngWFKCompany\":900,\"strSurname\":\"Brown\",\"strForenames\":\"Amy\",\"strNINumber\":\"AB123456C\",\"strCurTaxCode\":\"1185L\",\"strForeignCountry\":\"\"},\"EmployeePensionFunds\":[{\"lngWPKEmployeePensionFund\":902,\"lngWFKEmployee\":901,\"dtmPensionEndDate\":\"2099-04-05\"}]}]}");
+            var dtTempNewRecord = new dstTempNewRecord.tblTempNewRecordDataTable();
+            var drTempNewRecord = PortalFixture.AddRow<dstTempNewRecord.tblTempNewRecordRow>(dtTempNewRecord, r =>
+            {
+                r.strEntityName = "Company"; r.lngWebPrimaryKey = 900; r.lngWPKCompany = 900; r.strXMLData = global::GalneRen.clsWeb.SerialiseObjectToXMLString(objCompany);
+            });
+            int intPKTempNewRecord = 0;
+            Assert.True(new clsTempNewRecord().SaveRow(drTempNewRecord, ref intPKTempNewRecord, ref mlsMessages), Messages());
+            drTempNewRecord.lngPKTempNewRecord = intPKTempNewRecord;
+
+            new CyteFenClasses.Complex.clsDownloadNewRecords().ProcessAcceptedTempNewRecord(1, dtTempNewRecord, ref mlsMessages);
+
+            Assert.Equal(1, Convert.ToInt32(SqlServerHost.Execute("SELECT COUNT(*) FROM tblEmployeePensionFund INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee"
+                + " WHERE lngWPKEmployee = 901 AND lngWPKEmployeePensionFund = 902")));
+        }
+
+        [Fact]
         public void PayslipsOfAPeriodGoUpAndTheRefusedOnesAreReportedBeforeTheKeysAreWritten()
         {
             var dtPay = new dstxPortalPay.vwPortalPayDataTable();

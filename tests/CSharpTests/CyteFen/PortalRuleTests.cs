@@ -81,6 +81,18 @@ namespace CSharpTests.CyteFen
         }
 
         [Fact]
+        public void AFinishedUploadJobWithoutDataEndsWithoutAnError()
+        {
+            var objJob = new Job { strJobId = "job-3", lngenmJobStatus = (int)JobStatus.COMPLETE };
+
+            PortalJobService.ProcessP45UploadJob(objJob, 5, global::GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly, ref mlsMessages);
+            PortalJobService.ProcessP60UploadJob(objJob, ref mlsMessages);
+            PortalJobService.ProcessCompanyUploadJob(objJob, null, ref mlsMessages);
+
+            Assert.Empty(mlsMessages);
+        }
+
+        [Fact]
         public void ANewJobRowCarriesTheJobTheTransactionAndThePayPeriod()
         {
             var objJob = new Job { strJobId = "job-2", lngenmJobStatus = (int)JobStatus.COMPLETE, lngPercentageCompletion = 100, strData = "3", lngenmJobStage = 1 };
