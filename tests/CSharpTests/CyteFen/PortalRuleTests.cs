@@ -21,7 +21,7 @@ namespace CSharpTests.CyteFen
         private List<clsBLLMessage> mlsMessages = new List<clsBLLMessage>();
 
         [Fact]
-        public void PortalEndpointChoosesTheHostsAndAnUnknownOneNone()
+        public void PortalEndpointChoosesTheHostsAndAnUnknownOneTheLiveOnes()
         {
             PortalFixture.WriteIni("PortalEndpoint=development\r\n");
             Assert.Equal("http://localhost:55038/api/v0.2/", clsWebApi.GetAPIURI());
@@ -32,7 +32,8 @@ namespace CSharpTests.CyteFen
             Assert.Equal("https://api.services.example/api/v0.2/", clsWebApi.GetAPIURI());
 
             PortalFixture.WriteIni("PortalEndpoint=Elsewhere\r\n");
-            Assert.Equal("", clsWebApi.GetAPI2URI());
+            Assert.Equal("https://api.services.example/api/v0.2/", clsWebApi.GetAPIURI());
+            Assert.Equal("https://api2.cloud.example/api/v2/", clsWebApi.GetAPI2URI());
         }
 
         [Fact]
@@ -77,6 +78,18 @@ namespace CSharpTests.CyteFen
             PortalJobService.ProcessPortalJobErrors(new Job { strJobId = "job-1", strData = "{}" }, ref mlsMessages);
 
             Assert.Equal("An unexpected error occurred processing job", Assert.Single(mlsMessages).MessageDescription);
+        }
+
+        [Fact]
+        public void AFinishedUploadJobWithoutDataEndsWithoutAnError()
+        {
+            var objJob = new Job { strJobId = "job-3", lngenmJobStatus = (int)JobStatus.COMPLETE };
+
+            PortalJobService.ProcessP45UploadJob(objJob, 5, global::GalneRen.Payroll.Enums.PayFrequency.PayFrequencyMonthly, ref mlsMessages);
+            PortalJobService.ProcessP60UploadJob(objJob, ref mlsMessages);
+            PortalJobService.ProcessCompanyUploadJob(objJob, null, ref mlsMessages);
+
+            Assert.Empty(mlsMessages);
         }
 
         [Fact]
