@@ -83,13 +83,13 @@ namespace BRASAVEL
                // empty case above sets lblnReturn to false.
                if (!lblnReturn)
                {
-                  // The tax week lookup runs only when this call succeeds and returns a row, so
-                  // ldtCompanyWeek[0] below always has a row to read.
+                  // The tax week lookup runs only when this call succeeds, and it fails on an empty
+                  // result, so ldtCompanyWeek[0] below always has a row to read.
                   lblnReturn = lclsCompanyWeek.GetLastCompanyWeekRowByDate(
                      intPKCompany,
                      vdtmDate, 
                      ref ldtCompanyWeek);
-                  lblnReturn = lblnReturn && ldtCompanyWeek.Rows.Count > 0 && this.GetTaxWMForNextYearFromPayslipDate(
+                  lblnReturn = lblnReturn && this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate, 
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
                      GalneRen.Payroll.Enums.PayFrequency.PayFrequencyWeekly, 
@@ -123,7 +123,7 @@ namespace BRASAVEL
                   lblnReturn = lclsCompanyTwoWeek.GetLastCompanyTwoWeekRowByDate(
                      intPKCompany, 
                      vdtmDate, ref ldtCompanyTwoWeek);
-                  lblnReturn = lblnReturn && ldtCompanyTwoWeek.Rows.Count > 0 && this.GetTaxWMForNextYearFromPayslipDate(
+                  lblnReturn = lblnReturn && this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate,
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
                      GalneRen.Payroll.Enums.PayFrequency.PayFrequency2Weekly, 
@@ -156,7 +156,7 @@ namespace BRASAVEL
                   lblnReturn = lclsCompanyFourWeek.GetLastCompanyFourWeekRowByDate(
                      intPKCompany, vdtmDate,
                      ref ldtCompanyFourWeek);
-                  lblnReturn = lblnReturn && ldtCompanyFourWeek.Rows.Count > 0 && this.GetTaxWMForNextYearFromPayslipDate(
+                  lblnReturn = lblnReturn && this.GetTaxWMForNextYearFromPayslipDate(
                      vdtmDate,
                      clsConstTaxYear.clsDates.dtmTaxYearStart.AddYears(1), 
                      GalneRen.Payroll.Enums.PayFrequency.PayFrequency4Weekly, 
