@@ -34,14 +34,20 @@ namespace IxneRex
                 command.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
                 command.Connection = connection2;
                 connection2.Open();
-                // Load adds to rows already in the table, and those rows also count in the check
-                // below.
-                rdtPortalBeneficiary.Load(command.ExecuteReader());
-                if (rdtPortalBeneficiary.Rows.Count == 0)
+                try
                 {
-                    flag = false;
+                    // Load adds to rows already in the table, and those rows also count in the check
+                    // below.
+                    rdtPortalBeneficiary.Load(command.ExecuteReader());
+                    if (rdtPortalBeneficiary.Rows.Count == 0)
+                    {
+                        flag = false;
+                    }
                 }
-                connection2.Close();
+                finally
+                {
+                    connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -77,12 +83,18 @@ namespace IxneRex
                 command.CommandText = text;
                 command.Connection = connection2;
                 connection2.Open();
-                rdtPortalBeneficiary.Load(command.ExecuteReader());
-                if (rdtPortalBeneficiary.Rows.Count == 0)
+                try
                 {
-                    flag = false;
+                    rdtPortalBeneficiary.Load(command.ExecuteReader());
+                    if (rdtPortalBeneficiary.Rows.Count == 0)
+                    {
+                        flag = false;
+                    }
                 }
-                connection2.Close();
+                finally
+                {
+                    connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -120,12 +132,18 @@ namespace IxneRex
                 command.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
                 command.Connection = connection2;
                 connection2.Open();
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                try
                 {
-                    flag = false;
+                    num = command.ExecuteNonQuery();
+                    if (num == 0)
+                    {
+                        flag = false;
+                    }
                 }
-                connection2.Close();
+                finally
+                {
+                    connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -162,12 +180,18 @@ namespace IxneRex
                 command.CommandText = text;
                 command.Connection = connection2;
                 connection2.Open();
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                try
                 {
-                    flag = false;
+                    num = command.ExecuteNonQuery();
+                    if (num == 0)
+                    {
+                        flag = false;
+                    }
                 }
-                connection2.Close();
+                finally
+                {
+                    connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -206,11 +230,17 @@ namespace IxneRex
                 parameter.SetParameter(ref command, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Insert);
                 command.Connection = connection2;
                 connection2.Open();
-                // The procedure must return the new key as a bigint. An int value throws
-                // InvalidCastException even though it would fit in a long, and a result with no
-                // rows throws NullReferenceException.
-                rlngWPKRowJustInserted = (long)command.ExecuteScalar();
-                connection2.Close();
+                try
+                {
+                    // The procedure must return the new key as a bigint. An int value throws
+                    // InvalidCastException even though it would fit in a long, and a result with no
+                    // rows throws NullReferenceException.
+                    rlngWPKRowJustInserted = (long)command.ExecuteScalar();
+                }
+                finally
+                {
+                    connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -287,12 +317,18 @@ namespace IxneRex
                 parameter.SetParameter(ref command, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Update);
                 command.Connection = connection2;
                 connection2.Open();
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                try
                 {
-                    flag = false;
+                    num = command.ExecuteNonQuery();
+                    if (num == 0)
+                    {
+                        flag = false;
+                    }
                 }
-                connection2.Close();
+                finally
+                {
+                    connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
