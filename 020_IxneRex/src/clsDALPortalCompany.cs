@@ -649,7 +649,7 @@ namespace IxneRex
         /// </returns>
         /// <exception type="System.Data.SqlClient.SqlException">
         /// If there was a problem getting a connection to the database 
-        /// or executing the 'spSelectByFKForPortalCompanyByAEPensionSchemeType' stored procedure
+        /// or executing the 'spSelectByFKForPortalCompanyByTaxDistrict' stored procedure
         /// </exception>
         public bool SelectByFKTaxDistrict(int vintFK, ref dstPortalCompany.tblPortalCompanyDataTable rdtPortalCompany)
         {
@@ -669,10 +669,10 @@ namespace IxneRex
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
-                // The procedure run here is spSelectByFKForPortalCompanyByAEPensionSchemeType, so
-                // vintFK is matched by that procedure. The TaxDistrict lookup procedure is the one
+                // The procedure run here is spSelectByFKForPortalCompanyByTaxDistrict, so
+                // vintFK is matched by that procedure. It is the same TaxDistrict lookup procedure
                 // SelectByFK calls.
-                strProcName = "spSelectByFKForPortalCompanyByAEPensionSchemeType";
+                strProcName = "spSelectByFKForPortalCompanyByTaxDistrict";
                 cmd.CommandText = strProcName;
                 // Parameters
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value=vintFK;
