@@ -30,7 +30,8 @@ namespace IxneRex
                 // to false and never raise it back to true.
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -51,6 +52,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -82,7 +84,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -100,6 +103,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -132,7 +136,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -155,6 +160,7 @@ namespace IxneRex
 
 
                 lSQLConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -186,7 +192,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -206,6 +213,7 @@ namespace IxneRex
 
 
                 lSQLConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -238,7 +246,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -256,6 +265,7 @@ namespace IxneRex
                 // first row. A null result or any other type makes this unboxing cast throw.
                 rlngWPKRowJustInserted = (long)lSQLCommand.ExecuteScalar();
                 lSQLConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -332,7 +342,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -353,6 +364,7 @@ namespace IxneRex
 
 
                 lSQLConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -428,7 +440,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -449,6 +462,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -480,7 +494,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -501,6 +516,7 @@ namespace IxneRex
 
 
                 lSQLConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
