@@ -52,6 +52,8 @@ namespace IxneRex
                 // Associate the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Fill the datatable
                 rdtPortalPayHoliday.Load(cmd.ExecuteReader());
@@ -63,8 +65,12 @@ namespace IxneRex
                 {
                     bln = false; // No records found! 
                 }
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -119,6 +125,8 @@ namespace IxneRex
                 // Associate the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Fill the datatable
                 rdtPortalPayHoliday.Load(cmd.ExecuteReader());
@@ -128,8 +136,12 @@ namespace IxneRex
                 {
                     bln = false; // No records found
                 }
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException SQLex)
@@ -182,6 +194,8 @@ namespace IxneRex
                 // Assocaite the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Execute the command
                 intRow = cmd.ExecuteNonQuery();
@@ -193,8 +207,12 @@ namespace IxneRex
                 {
                     bln = false; // No records has been deleted
                 }
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -244,6 +262,8 @@ namespace IxneRex
                 // Assocaite the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Execute the command
                 intRow = cmd.ExecuteNonQuery();
@@ -251,8 +271,12 @@ namespace IxneRex
                 {
                     bln = false; // No records have been deleted
                 }
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -319,11 +343,17 @@ namespace IxneRex
                 // and rintPKRowJustInserted then keeps its previous value.
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Execute the command and read the new primary key
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -448,6 +478,8 @@ namespace IxneRex
                 myParameter.SetParameter(ref cmd, vdrPortalPayHoliday, clsEnum.enmSQLOperation.Update);
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Execute the command
                 intRow = cmd.ExecuteNonQuery();
@@ -458,8 +490,12 @@ namespace IxneRex
                     // problem with update
                     bln = false; // nothing has been updated
                 }
-                // Clean Up
-                cnn.Close();	
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -582,6 +618,8 @@ namespace IxneRex
                 // Associate the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Fill the datatable
                 rdtPortalPayHoliday.Load(cmd.ExecuteReader());
@@ -589,8 +627,12 @@ namespace IxneRex
                 {
                     bln = false; // No records found
                 }
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -652,6 +694,8 @@ namespace IxneRex
                 // Associate the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Fill the datatable
                 rdtPortalPayHoliday.Load(cmd.ExecuteReader());
@@ -660,8 +704,12 @@ namespace IxneRex
                 {
                     bln = false; // No records found
                 }
-                // Clean Up
-                cnn.Close();
+                }
+                finally
+                {
+                    // Clean Up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -716,6 +764,8 @@ namespace IxneRex
                 // Associate the connection with this command
                 cmd.Connection = cnn;
                 // Open the connection
+                try
+                {
                 cnn.Open();
                 // Execute the command
                 intRow = cmd.ExecuteNonQuery();
@@ -723,8 +773,12 @@ namespace IxneRex
                 {
                     bln = false;
                 }
-                // clean up
-                cnn.Close();
+                }
+                finally
+                {
+                    // clean up
+                    cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
