@@ -33,7 +33,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spSelect1PortalPayNI";
@@ -52,6 +53,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -82,7 +84,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spSelectAllPortalPayNI";
@@ -95,6 +98,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -128,7 +132,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spDelete1PortalPayNI";
@@ -143,6 +148,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -174,7 +180,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spDeleteAllPortalPayNI";
@@ -187,6 +194,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -223,7 +231,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spInsertPortalPayNI";
@@ -243,6 +252,7 @@ namespace IxneRex
                 // rintPKRowJustInserted keeps its old value.
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -336,7 +346,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spUpdatePortalPayNI";
@@ -354,6 +365,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -450,7 +462,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spSelectByFKForPortalPayNIByPay";
@@ -464,6 +477,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -498,7 +512,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spSelectByWFKForPortalPayNIByPortalPay";
@@ -512,6 +527,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -546,7 +562,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spSelectByFKForPortalPayNIByLUNICode";
@@ -560,6 +577,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -593,7 +611,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spDeleteByFKForPortalPayNIByPay";
@@ -609,6 +628,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
@@ -641,7 +661,8 @@ namespace IxneRex
             {
                 clsConnection objCon = new clsConnection();
                 blnSuccess = objCon.GetConnectionString(ref strConnection);
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strErrorMessage = "spDeleteByFKForPortalPayNIByLUNICode";
@@ -655,6 +676,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException ex)
             {
