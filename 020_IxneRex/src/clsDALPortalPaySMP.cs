@@ -49,7 +49,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -72,6 +73,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -107,7 +109,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -125,6 +128,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -161,7 +165,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -184,6 +189,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -219,9 +225,10 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new
+                using (SqlConnection cnn = new
                     SqlConnection(
-                    strConnection);
+                    strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -238,6 +245,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -278,7 +286,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -300,6 +309,7 @@ namespace IxneRex
                 // throw.
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -398,7 +408,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
 
                 SqlCommand cmd = new SqlCommand();
 
@@ -425,6 +436,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -521,7 +533,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
 
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -540,6 +553,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -576,7 +590,8 @@ namespace IxneRex
                     ref
                         strConnection);
 
-                SqlConnection cnn = new SqlConnection(strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -596,6 +611,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnn.Close();
+                }
             }
             catch (SqlException e)
             {
