@@ -32,7 +32,7 @@ namespace IxneRex {
                 // The result starts from what GetConnectionString reports. The row check below can
                 // only turn it to false, never back to true.
                 fblnblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spSelect1PortalPaySPP";
@@ -52,6 +52,7 @@ namespace IxneRex {
                     fblnblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnblnResult = false;
@@ -80,7 +81,7 @@ namespace IxneRex {
            try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spSelectAllPortalPaySPP";
@@ -93,6 +94,7 @@ namespace IxneRex {
                     fblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnResult = false;
@@ -122,7 +124,7 @@ namespace IxneRex {
             try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spDelete1PortalPaySPP";
@@ -138,6 +140,7 @@ namespace IxneRex {
                     fblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnResult = false;
@@ -165,7 +168,7 @@ namespace IxneRex {
             try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spDeleteAllPortalPaySPP";
@@ -179,6 +182,7 @@ namespace IxneRex {
                     fblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnResult = false;
@@ -213,7 +217,7 @@ namespace IxneRex {
             try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spInsertPortalPaySPP";
@@ -228,6 +232,7 @@ namespace IxneRex {
                 // when GetConnectionString reports false.
                 rintPKRowJustInserted = (Int32)fcmdCommand.ExecuteScalar();
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnResult = false;
@@ -306,7 +311,7 @@ namespace IxneRex {
             try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spUpdatePortalPaySPP";
@@ -322,6 +327,7 @@ namespace IxneRex {
                     fblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnResult = false;
@@ -399,7 +405,7 @@ namespace IxneRex {
            try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 // The parameter key selects rows of a parent record. A parent with no rows gives
@@ -416,6 +422,7 @@ namespace IxneRex {
                     fblnblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnblnResult = false;
@@ -447,7 +454,7 @@ namespace IxneRex {
            try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 fstrSQLStatement = "spSelectByWFKForPortalPaySPPByPortalPay";
@@ -464,6 +471,7 @@ namespace IxneRex {
                     fblnblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnblnResult = false;
@@ -493,7 +501,7 @@ namespace IxneRex {
             try {
                 clsConnection fobjclsConnection = new clsConnection();
                 fblnResult = fobjclsConnection.GetConnectionString(ref fstrConnectionString);
-                SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString);
+                using (SqlConnection fcnnSqlConnection = new SqlConnection(fstrConnectionString)) {
                 SqlCommand fcmdCommand = new SqlCommand();
                 fcmdCommand.CommandType = CommandType.StoredProcedure;
                 // Every row linked to the given parent is removed in one call, and the returned
@@ -511,6 +519,7 @@ namespace IxneRex {
                     fblnResult = false;
                 }
                 fcnnSqlConnection.Close();
+                }
 
             } catch (SqlException ex) {
                 fblnResult = false;
