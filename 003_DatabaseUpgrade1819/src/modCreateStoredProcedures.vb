@@ -11059,7 +11059,7 @@ DELETE FROM [tblPortalPaySPP]",
     @stmSPPEndDate datetime,
     @dblSPPAmount float,
     @blnSPPNotDue bit,
-    @strSPPNotDueReason varbinary(max)
+    @strSPPNotDueReason nvarchar(max)
 AS
 SET NOCOUNT ON
 INSERT INTO [tblPortalPaySPP] ([lngWFKPay], [lngFKPay], [dtmSPPStartDate], [stmSPPEndDate], [dblSPPAmount], [blnSPPNotDue], [strSPPNotDueReason])
@@ -11073,7 +11073,7 @@ SELECT CAST(SCOPE_IDENTITY() AS int)",
     @stmSPPEndDate datetime,
     @dblSPPAmount float,
     @blnSPPNotDue bit,
-    @strSPPNotDueReason varbinary(max)
+    @strSPPNotDueReason nvarchar(max)
 AS
 UPDATE [tblPortalPaySPP] SET
     [lngWFKPay] = @lngWFKPay,

@@ -57,10 +57,10 @@ namespace IxneRex
 					rcmd.Parameters.Add("@blnSPPNotDue",System.Data.SqlDbType.Bit).Value = vdrPortalPaySPP.blnSPPNotDue;
 				}
 				if(vdrPortalPaySPP.IsNull("strSPPNotDueReason")) {
-					rcmd.Parameters.Add("@strSPPNotDueReason",System.Data.SqlDbType.VarBinary).Value = "";
+					rcmd.Parameters.Add("@strSPPNotDueReason",System.Data.SqlDbType.NVarChar).Value = "";
 				}
 				else {
-					rcmd.Parameters.Add("@strSPPNotDueReason",System.Data.SqlDbType.VarBinary).Value = vdrPortalPaySPP.strSPPNotDueReason;
+					rcmd.Parameters.Add("@strSPPNotDueReason",System.Data.SqlDbType.NVarChar).Value = vdrPortalPaySPP.strSPPNotDueReason;
 				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {

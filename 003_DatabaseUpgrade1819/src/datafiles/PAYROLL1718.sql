@@ -3490,7 +3490,7 @@ CREATE TABLE [dbo].[tblPortalPaySPP] (
     [stmSPPEndDate] datetime NOT NULL DEFAULT '18000101',
     [dblSPPAmount] float NOT NULL DEFAULT 0,
     [blnSPPNotDue] bit NOT NULL DEFAULT 0,
-    [strSPPNotDueReason] varbinary(max) NULL
+    [strSPPNotDueReason] nvarchar(max) NOT NULL DEFAULT ''
 )
 GO
 CREATE TABLE [dbo].[tblPortalPaySharedPL] (
