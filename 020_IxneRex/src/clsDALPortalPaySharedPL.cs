@@ -28,27 +28,29 @@ namespace IxneRex
                 // The result of GetConnectionString becomes the return value unless a later check
                 // sets it to false. The method tries to connect either way.
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelect1PortalPaySharedPL";
-                cmd.CommandText = strProcedureName;
-                // The key goes as Int although the parameter name starts with lng, so only keys
-                // within int range can be passed.
-                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
-
-                // This counts the whole table, not just the rows just read. Pass an empty table,
-                // or rows already in it will hide a miss.
-                if (rdtPortalPaySharedPL.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelect1PortalPaySharedPL";
+                    cmd.CommandText = strProcedureName;
+                    // The key goes as Int although the parameter name starts with lng, so only keys
+                    // within int range can be passed.
+                    cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
 
-                cnn.Close();
+                    rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
+
+                    // This counts the whole table, not just the rows just read. Pass an empty table,
+                    // or rows already in it will hide a miss.
+                    if (rdtPortalPaySharedPL.Rows.Count == 0)
+                    {
+                        blnRetVal = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -80,23 +82,25 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectAllPortalPaySharedPL";
-                cmd.CommandText = strProcedureName;
-
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
-
-                if (rdtPortalPaySharedPL.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectAllPortalPaySharedPL";
+                    cmd.CommandText = strProcedureName;
 
-                cnn.Close();
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
+
+                    if (rdtPortalPaySharedPL.Rows.Count == 0)
+                    {
+                        blnRetVal = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -129,20 +133,22 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDelete1PortalPaySharedPL";
-                cmd.CommandText = strProcedureName;
-                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                vintRowsAffected = cmd.ExecuteNonQuery();
-                if (vintRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDelete1PortalPaySharedPL";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    vintRowsAffected = cmd.ExecuteNonQuery();
+                    if (vintRowsAffected == 0)
+                    {
+                        blnRetVal = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException se)
             {
@@ -172,19 +178,21 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteAllPortalPaySharedPL";
-                cmd.CommandText = strProcedureName;
-                cmd.Connection = cnn;
-                cnn.Open();
-                vintRowsAffected = cmd.ExecuteNonQuery();
-                if (vintRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteAllPortalPaySharedPL";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    vintRowsAffected = cmd.ExecuteNonQuery();
+                    if (vintRowsAffected == 0)
+                    {
+                        blnRetVal = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException se)
             {
@@ -216,21 +224,23 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spInsertPortalPaySharedPL";
-                cmd.CommandText = strProcedureName;
-                // Insert mode leaves out @lngWPK, so the procedure assigns the key.
-                objclsDALPortalPaySharedPLParameter.SetParameter(ref cmd, vdrPortalPaySharedPL, clsEnum.enmSQLOperation.Insert);
-                cmd.Connection = cnn;
-                cnn.Open();
+                using (SqlConnection cnn = new SqlConnection(strConnString))
+                {
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spInsertPortalPaySharedPL";
+                    cmd.CommandText = strProcedureName;
+                    // Insert mode leaves out @lngWPK, so the procedure assigns the key.
+                    objclsDALPortalPaySharedPLParameter.SetParameter(ref cmd, vdrPortalPaySharedPL, clsEnum.enmSQLOperation.Insert);
+                    cmd.Connection = cnn;
+                    cnn.Open();
 
-                // The procedure must select the new key as an int in the first column of its first
-                // row. Unboxing a bigint or decimal throws InvalidCastException, and an empty
-                // result throws NullReferenceException.
-                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
-                cnn.Close();
+                    // The procedure must select the new key as an int in the first column of its first
+                    // row. Unboxing a bigint or decimal throws InvalidCastException, and an empty
+                    // result throws NullReferenceException.
+                    rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -302,21 +312,23 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spUpdatePortalPaySharedPL";
-                cmd.CommandText = strProcedureName;
-                objclsDALPortalPaySharedPLParameter.SetParameter(ref cmd, vdrPortalPaySharedPL, clsEnum.enmSQLOperation.Update);
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                vintRowsAffected = cmd.ExecuteNonQuery();
-                if (vintRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spUpdatePortalPaySharedPL";
+                    cmd.CommandText = strProcedureName;
+                    objclsDALPortalPaySharedPLParameter.SetParameter(ref cmd, vdrPortalPaySharedPL, clsEnum.enmSQLOperation.Update);
+                    cmd.Connection = cnn;
+                    cnn.Open();
+
+                    vintRowsAffected = cmd.ExecuteNonQuery();
+                    if (vintRowsAffected == 0)
+                    {
+                        blnRetVal = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException se)
             {
@@ -391,23 +403,25 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectByFKForPortalPaySharedPLByPay";
-                cmd.CommandText = strProcedureName;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
-
-                if (rdtPortalPaySharedPL.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectByFKForPortalPaySharedPLByPay";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
 
-                cnn.Close();
+                    rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
+
+                    if (rdtPortalPaySharedPL.Rows.Count == 0)
+                    {
+                        blnRetVal = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -436,23 +450,25 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectByWFKForPortalPaySharedPLByPortalPay";
-                cmd.CommandText = strProcedureName;
-                cmd.Parameters.Add("@lngWFK", SqlDbType.Int).Value = vintWFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
-
-                if (rdtPortalPaySharedPL.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectByWFKForPortalPaySharedPLByPortalPay";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Parameters.Add("@lngWFK", SqlDbType.Int).Value = vintWFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
 
-                cnn.Close();
+                    rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
+
+                    if (rdtPortalPaySharedPL.Rows.Count == 0)
+                    {
+                        blnRetVal = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -483,23 +499,25 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spSelectByFKForPortalPaySharedPLByPartnerDetails";
-                cmd.CommandText = strProcedureName;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-
-                rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
-
-                if (rdtPortalPaySharedPL.Rows.Count == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
-                }
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spSelectByFKForPortalPaySharedPLByPartnerDetails";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
 
-                cnn.Close();
+                    rdtPortalPaySharedPL.Load(cmd.ExecuteReader());
+
+                    if (rdtPortalPaySharedPL.Rows.Count == 0)
+                    {
+                        blnRetVal = false;
+                    }
+
+                    cnn.Close();
+                }
             }
             catch (SqlException se)
             {
@@ -530,20 +548,22 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteByFKForPortalPaySharedPLByPay";
-                cmd.CommandText = strProcedureName;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                vintRowsAffected = cmd.ExecuteNonQuery();
-                if (vintRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteByFKForPortalPaySharedPLByPay";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    vintRowsAffected = cmd.ExecuteNonQuery();
+                    if (vintRowsAffected == 0)
+                    {
+                        blnRetVal = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException se)
             {
@@ -573,20 +593,22 @@ namespace IxneRex
             {
                 clsConnection objclsConnection = new clsConnection();
                 blnRetVal = objclsConnection.GetConnectionString(ref strConnString);
-                SqlConnection cnn = new SqlConnection(strConnString);
-                SqlCommand cmd = new SqlCommand();
-                cmd.CommandType = CommandType.StoredProcedure;
-                strProcedureName = "spDeleteByFKForPortalPaySharedPLByPartnerDetails";
-                cmd.CommandText = strProcedureName;
-                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                cmd.Connection = cnn;
-                cnn.Open();
-                vintRowsAffected = cmd.ExecuteNonQuery();
-                if (vintRowsAffected == 0)
+                using (SqlConnection cnn = new SqlConnection(strConnString))
                 {
-                    blnRetVal = false;
+                    SqlCommand cmd = new SqlCommand();
+                    cmd.CommandType = CommandType.StoredProcedure;
+                    strProcedureName = "spDeleteByFKForPortalPaySharedPLByPartnerDetails";
+                    cmd.CommandText = strProcedureName;
+                    cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    cmd.Connection = cnn;
+                    cnn.Open();
+                    vintRowsAffected = cmd.ExecuteNonQuery();
+                    if (vintRowsAffected == 0)
+                    {
+                        blnRetVal = false;
+                    }
+                    cnn.Close();
                 }
-                cnn.Close();
             }
             catch (SqlException se)
             {
