@@ -49,7 +49,8 @@ namespace IxneRex
                 blnFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -87,6 +88,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
             }
 
@@ -138,7 +140,8 @@ namespace IxneRex
                 blnFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -167,6 +170,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
 
             }
@@ -221,7 +225,8 @@ namespace IxneRex
                 blnRowFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQL = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQL = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -254,6 +259,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQL.Close();
+                }
 
             }
 
@@ -302,7 +308,8 @@ namespace IxneRex
                 blnRowFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQL = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQL = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -329,6 +336,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQL.Close();
+                }
 
 
             }
@@ -387,7 +395,8 @@ namespace IxneRex
                 blnRowFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -416,6 +425,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
             }
 
@@ -533,7 +543,8 @@ namespace IxneRex
                 blnRowFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -567,6 +578,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
             }
 
@@ -686,7 +698,8 @@ namespace IxneRex
                 blnFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -719,6 +732,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
             }
 
@@ -763,7 +777,8 @@ namespace IxneRex
                 blnFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -795,6 +810,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
             }
 
@@ -846,7 +862,8 @@ namespace IxneRex
                 blnRowFound = clsConnection.GetConnectionString(ref strConnectionString);
 
                 //Create Connection -----------------
-                SqlConnection cnnSQl = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnSQl = new SqlConnection(strConnectionString))
+                {
 
                 //Create Command Object--------------
                 SqlCommand cmdSql = new SqlCommand();
@@ -875,6 +892,7 @@ namespace IxneRex
 
                 //Finished reading data, clean up ---
                 cnnSQl.Close();
+                }
 
             }
 
