@@ -29,22 +29,24 @@ namespace IxneRex
                 // This result stays as the method's return value unless a later check sets it to
                 // false.
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spSelect1PortalPensionFund";
-                pCommand.CommandText = strProcedure;
-                pCommand.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                // Load adds to whatever the caller's table already holds, so the empty check below
-                // also counts rows that were there before the call.
-                rdtPortalPensionFund.Load(pCommand.ExecuteReader());
-                if ((rdtPortalPensionFund.Rows.Count == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spSelect1PortalPensionFund";
+                    pCommand.CommandText = strProcedure;
+                    pCommand.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    // Load adds to whatever the caller's table already holds, so the empty check below
+                    // also counts rows that were there before the call.
+                    rdtPortalPensionFund.Load(pCommand.ExecuteReader());
+                    if ((rdtPortalPensionFund.Rows.Count == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
@@ -72,19 +74,21 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spSelectAllPortalPensionFund";
-                pCommand.CommandText = strProcedure;
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                rdtPortalPensionFund.Load(pCommand.ExecuteReader());
-                if ((rdtPortalPensionFund.Rows.Count == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spSelectAllPortalPensionFund";
+                    pCommand.CommandText = strProcedure;
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    rdtPortalPensionFund.Load(pCommand.ExecuteReader());
+                    if ((rdtPortalPensionFund.Rows.Count == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
@@ -112,20 +116,22 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spDelete1PortalPensionFund";
-                pCommand.CommandText = strProcedure;
-                pCommand.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                intResult = pCommand.ExecuteNonQuery();
-                if ((intResult == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spDelete1PortalPensionFund";
+                    pCommand.CommandText = strProcedure;
+                    pCommand.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    intResult = pCommand.ExecuteNonQuery();
+                    if ((intResult == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
@@ -153,19 +159,21 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spDeleteAllPortalPensionFund";
-                pCommand.CommandText = strProcedure;
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                intResult = pCommand.ExecuteNonQuery();
-                if ((intResult == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spDeleteAllPortalPensionFund";
+                    pCommand.CommandText = strProcedure;
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    intResult = pCommand.ExecuteNonQuery();
+                    if ((intResult == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
@@ -195,19 +203,21 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spInsertPortalPensionFund";
-                pCommand.CommandText = strProcedure;
-                pobjPortalPensionFundParameter.SetParameter(ref pCommand, vdrPortalPensionFund, IxneRex.clsEnum.enmSQLOperation.Insert);
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                // The procedure must return the new key as a bigint in the first column of the
-                // first row. A decimal or DBNull value, or no row at all, makes this unboxing cast
-                // throw.
-                rlngWPKRowJustInserted = (long)pCommand.ExecuteScalar();
-                pConnection.Close();
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
+                {
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spInsertPortalPensionFund";
+                    pCommand.CommandText = strProcedure;
+                    pobjPortalPensionFundParameter.SetParameter(ref pCommand, vdrPortalPensionFund, IxneRex.clsEnum.enmSQLOperation.Insert);
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    // The procedure must return the new key as a bigint in the first column of the
+                    // first row. A decimal or DBNull value, or no row at all, makes this unboxing cast
+                    // throw.
+                    rlngWPKRowJustInserted = (long)pCommand.ExecuteScalar();
+                    pConnection.Close();
+                }
             }
             catch (SqlException e)
             {
@@ -274,22 +284,24 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spUpdatePortalPensionFund";
-                pCommand.CommandText = strProcedure;
-                pobjPortalPensionFundParameter.SetParameter(ref pCommand, vdrPortalPensionFund, IxneRex.clsEnum.enmSQLOperation.Update);
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                intResult = pCommand.ExecuteNonQuery();
-                // Only a count of exactly zero gives false. ExecuteNonQuery returns -1 when the
-                // procedure reports no row counts, and that still gives true.
-                if ((intResult == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spUpdatePortalPensionFund";
+                    pCommand.CommandText = strProcedure;
+                    pobjPortalPensionFundParameter.SetParameter(ref pCommand, vdrPortalPensionFund, IxneRex.clsEnum.enmSQLOperation.Update);
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    intResult = pCommand.ExecuteNonQuery();
+                    // Only a count of exactly zero gives false. ExecuteNonQuery returns -1 when the
+                    // procedure reports no row counts, and that still gives true.
+                    if ((intResult == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
@@ -355,21 +367,23 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spSelectByFKForPortalPensionFundByCompany";
-                pCommand.CommandText = strProcedure;
-                // The key is sent as a 32-bit int to match vintFK.
-                pCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                rdtPortalPensionFund.Load(pCommand.ExecuteReader());
-                if ((rdtPortalPensionFund.Rows.Count == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spSelectByFKForPortalPensionFundByCompany";
+                    pCommand.CommandText = strProcedure;
+                    // The key is sent as a 32-bit int to match vintFK.
+                    pCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    rdtPortalPensionFund.Load(pCommand.ExecuteReader());
+                    if ((rdtPortalPensionFund.Rows.Count == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
@@ -397,20 +411,22 @@ namespace IxneRex
             {
                 IxneRex.clsConnection pobjConnection = new IxneRex.clsConnection();
                 blnValue = pobjConnection.GetConnectionString(ref strConnection);
-                SqlConnection pConnection = new SqlConnection(strConnection);
-                SqlCommand pCommand = new SqlCommand();
-                pCommand.CommandType = CommandType.StoredProcedure;
-                strProcedure = "spDeleteByFKForPortalPensionFundByCompany";
-                pCommand.CommandText = strProcedure;
-                pCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                pCommand.Connection = pConnection;
-                pConnection.Open();
-                intResult = pCommand.ExecuteNonQuery();
-                if ((intResult == 0))
+                using (SqlConnection pConnection = new SqlConnection(strConnection))
                 {
-                    blnValue = false;
+                    SqlCommand pCommand = new SqlCommand();
+                    pCommand.CommandType = CommandType.StoredProcedure;
+                    strProcedure = "spDeleteByFKForPortalPensionFundByCompany";
+                    pCommand.CommandText = strProcedure;
+                    pCommand.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                    pCommand.Connection = pConnection;
+                    pConnection.Open();
+                    intResult = pCommand.ExecuteNonQuery();
+                    if ((intResult == 0))
+                    {
+                        blnValue = false;
+                    }
+                    pConnection.Close();
                 }
-                pConnection.Close();
             }
             catch (SqlException e)
             {
