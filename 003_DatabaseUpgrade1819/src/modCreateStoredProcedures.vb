@@ -11472,6 +11472,10 @@ WHERE [lngWPKPortalReport] = @lngWPK",
     @lngFK int
 AS
 SELECT * FROM [tblPortalReport] WHERE [lngWFKEmployee] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPortalReportByCompany]
+    @lngFK int
+AS
+SELECT * FROM [tblPortalReport] WHERE [lngWFKCompany] = @lngFK",
 "CREATE PROCEDURE [dbo].[spDeleteByFKForPortalReportByCompany]
     @lngFK int
 AS

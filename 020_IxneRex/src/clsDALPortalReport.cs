@@ -433,7 +433,7 @@ namespace IxneRex
                 SqlConnection cnnSelectByFKForPortalReportByEmployee = new SqlConnection(stDBConnectionString);
                 SqlCommand cmdSelectByFKForPortalReportByEmployee = new SqlCommand();
                 cmdSelectByFKForPortalReportByEmployee.CommandType = CommandType.StoredProcedure;
-                stSQLString = "spSelectByFKForPortalReportByEmployee";
+                stSQLString = "spSelectByFKForPortalReportByCompany";
                 cmdSelectByFKForPortalReportByEmployee.CommandText = stSQLString;
                 cmdSelectByFKForPortalReportByEmployee.Parameters.Add
                     ("@lngFK", SqlDbType.Int).Value = vintFK;
