@@ -102,7 +102,7 @@ namespace IxneRex
 
                 if (vdrPortalReport.IsNull("bytReport"))
                 {
-                    rcmd.Parameters.Add("@bytReport", SqlDbType.VarBinary).Value = 0;
+                    rcmd.Parameters.Add("@bytReport", SqlDbType.VarBinary).Value = new byte[0];
                 }
                 else
                 {
