@@ -20,13 +20,14 @@ namespace IxneRex
             bool booResult = true;
             string strSQL = "";
             string strCnn = "";
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 // The result of the lookup is kept, and later checks can only clear it. So a false
                 // here stays false even when rows come back.
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -60,6 +61,13 @@ namespace IxneRex
                 booResult = false;
                 throw exc;
             }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
+            }
             return booResult;
         }
 
@@ -72,11 +80,12 @@ namespace IxneRex
             bool booResult = true;
             string strSQL = "";
             string strCnn = "";
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -105,6 +114,13 @@ namespace IxneRex
                 booResult = false;
                 throw exc;
             }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
+            }
             return booResult;
         }
 //-------------------------------------------
@@ -116,11 +132,12 @@ namespace IxneRex
             string strSQL = "";
             string strCnn = "";
             int intResult = 0;
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -152,6 +169,13 @@ namespace IxneRex
                 booResult = false;
                 throw exc;
             }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
+            }
 
             return booResult;
         }
@@ -165,11 +189,12 @@ namespace IxneRex
             string strSQL = "";
             string strCnn = "";
             int intResult = 0;
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -198,6 +223,13 @@ namespace IxneRex
                 booResult = false;
                 throw exc;
             }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
+            }
 
             return booResult;
         }
@@ -212,11 +244,12 @@ namespace IxneRex
             // Fills the command's parameters from the row. The Insert operation decides which
             // columns are sent.
             clsDALPortalTempUpdatesParameter clsDALPortalTempUpdatesParameter = new clsDALPortalTempUpdatesParameter();
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -244,6 +277,13 @@ namespace IxneRex
             {
                 booResult = false;
                 throw exc;
+            }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
             }
 
             return booResult;
@@ -303,11 +343,12 @@ namespace IxneRex
             string strCnn = "";
             int intResult = 0;
             clsDALPortalTempUpdatesParameter clsDALPortalTempUpdatesParameter = new clsDALPortalTempUpdatesParameter();
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -339,6 +380,13 @@ namespace IxneRex
             {
                 booResult = false;
                 throw exc;
+            }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
             }
             return booResult;
         }
@@ -393,11 +441,12 @@ namespace IxneRex
             bool booResult = true;
             string strSQL = "";
             string strCnn = "";
+            SqlConnection sqlCnn = null;
             try
             {
                 clsConnection cls = new clsConnection();
                 booResult = cls.GetConnectionString(ref strCnn);
-                SqlConnection sqlCnn = new SqlConnection(strCnn);
+                sqlCnn = new SqlConnection(strCnn);
 
                 SqlCommand sqlCmd = new SqlCommand();
 
@@ -430,6 +479,13 @@ namespace IxneRex
             {
                 booResult = false;
                 throw exc;
+            }
+            finally
+            {
+                if (sqlCnn != null)
+                {
+                    sqlCnn.Dispose();
+                }
             }
             return booResult;
         }
