@@ -43,17 +43,20 @@ namespace IxneRex
                 lSQLCommand.Parameters.Add("@strPassword", SqlDbType.NVarChar).Value = vstrPassword;
 
                 lSQLCommand.Connection = lSQLConnection;
-                lSQLConnection.Open();
-
-                // Rows already in the caller's table are kept and counted below. An empty table is
-                // needed for false to mean no match.
-                rdtPortalUser.Load(lSQLCommand.ExecuteReader());
-                if (rdtPortalUser.Rows.Count == 0)
+                using (lSQLConnection)
                 {
-                    lblnResult = false;
-                }
+                    lSQLConnection.Open();
 
-                lSQLConnection.Close();
+                    // Rows already in the caller's table are kept and counted below. An empty table is
+                    // needed for false to mean no match.
+                    rdtPortalUser.Load(lSQLCommand.ExecuteReader());
+                    if (rdtPortalUser.Rows.Count == 0)
+                    {
+                        lblnResult = false;
+                    }
+
+                    lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -85,7 +88,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -105,6 +109,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -136,7 +141,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -156,6 +162,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -187,7 +194,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -207,6 +215,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -237,7 +246,8 @@ namespace IxneRex
                 clsConnection lclsConnection = new clsConnection();
                 lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 
-                SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+                using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+                {
                 SqlCommand lSQLCommand = new SqlCommand();
 
                 lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -258,6 +268,7 @@ namespace IxneRex
                 }
 
                 lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -298,15 +309,18 @@ namespace IxneRex
                 lSQLCommand.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
 
                 lSQLCommand.Connection = lSQLConnection;
-                lSQLConnection.Open();
-
-                rdtPortalUser.Load(lSQLCommand.ExecuteReader());
-                if (rdtPortalUser.Rows.Count == 0)
+                using (lSQLConnection)
                 {
-                    lblnResult = false;
-                }
+                    lSQLConnection.Open();
 
-                lSQLConnection.Close();
+                    rdtPortalUser.Load(lSQLCommand.ExecuteReader());
+                    if (rdtPortalUser.Rows.Count == 0)
+                    {
+                        lblnResult = false;
+                    }
+
+                    lSQLConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException ex)
@@ -337,7 +351,8 @@ namespace IxneRex
 				clsConnection lclsConnection = new clsConnection();
 				lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 				
-				SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+				using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+				{
 				SqlCommand lSQLCommand = new SqlCommand();
 				
 				lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -353,6 +368,7 @@ namespace IxneRex
 				{lblnResult = false;}
 				
 				lSQLConnection.Close();
+				}
 				
 			}
 			catch (System.Data.SqlClient.SqlException ex)
@@ -397,16 +413,19 @@ namespace IxneRex
 				
 				lSQLCommand.Connection = lSQLConnection;
 
-				lSQLConnection.Open();
-				
-				lintNoOfRowsAffected = lSQLCommand.ExecuteNonQuery();
-				if (lintNoOfRowsAffected == 0)
+				using (lSQLConnection)
 				{
-					lblnResult = false;
+					lSQLConnection.Open();
+
+					lintNoOfRowsAffected = lSQLCommand.ExecuteNonQuery();
+					if (lintNoOfRowsAffected == 0)
+					{
+						lblnResult = false;
+					}
+
+
+					lSQLConnection.Close();
 				}
-
-
-				lSQLConnection.Close();
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -437,7 +456,8 @@ namespace IxneRex
 				clsConnection lclsConnection = new clsConnection();
 				lblnResult = lclsConnection.GetConnectionString(ref lstrConnectionString);
 				
-				SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString);
+				using (SqlConnection lSQLConnection = new SqlConnection(lstrConnectionString))
+				{
 				SqlCommand lSQLCommand = new SqlCommand();
 				
 				lSQLCommand.CommandType = CommandType.StoredProcedure;
@@ -457,6 +477,7 @@ namespace IxneRex
 				
 				
 				lSQLConnection.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -505,8 +526,11 @@ namespace IxneRex
 				
 				// This is an unboxing cast. The procedure's first column of the first row must be
 				// a bigint; a null result or any other type throws here.
-				rlngWPKRowJustInserted = (long)lSQLCommand.ExecuteScalar();  
-                lSQLConnection.Close();
+				using (lSQLConnection)
+				{
+					rlngWPKRowJustInserted = (long)lSQLCommand.ExecuteScalar();  
+					lSQLConnection.Close();
+				}
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
@@ -593,16 +617,19 @@ namespace IxneRex
 				
 				lSQLCommand.Connection = lSQLConnection;
 
-				lSQLConnection.Open();
-				
-				lintNoOfRowsAffected = lSQLCommand.ExecuteNonQuery();
-				if (lintNoOfRowsAffected == 0)
+				using (lSQLConnection)
 				{
-					lblnResult = false;
+					lSQLConnection.Open();
+
+					lintNoOfRowsAffected = lSQLCommand.ExecuteNonQuery();
+					if (lintNoOfRowsAffected == 0)
+					{
+						lblnResult = false;
+					}
+
+
+					lSQLConnection.Close();
 				}
-
-
-				lSQLConnection.Close();
 			}
 			catch (System.Data.SqlClient.SqlException ex)
 			{
