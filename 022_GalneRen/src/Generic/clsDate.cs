@@ -931,7 +931,7 @@ namespace GalneRen.Generic
             // because the birthday has not yet been reached.
             intReturn = dtmComparisonDate.Year - dtmDOB.Year;
 
-            if (dtmComparisonDate < new DateTime(dtmComparisonDate.Year, dtmDOB.Month, dtmDOB.Day))
+            if (dtmComparisonDate.Month < dtmDOB.Month || (dtmComparisonDate.Month == dtmDOB.Month && dtmComparisonDate.Day < dtmDOB.Day))
             {
                 blnAfter = false;
                 intReturn--;
@@ -941,7 +941,7 @@ namespace GalneRen.Generic
                 blnAfter = true;
             }
 
-            if (IsDateTime(new DateTime(dtmComparisonDate.Year, dtmDOB.Month, dtmDOB.Day).ToString()))
+            if (DateTime.DaysInMonth(dtmComparisonDate.Year, dtmDOB.Month) >= dtmDOB.Day)
             {
                 dtmTemp = new DateTime(dtmComparisonDate.Year, dtmDOB.Month, dtmDOB.Day);
             }
@@ -982,7 +982,7 @@ namespace GalneRen.Generic
 
             strSep = objDateFormat.DateSeparator;
 
-            if (!IsDateTime(vdtmComparisonDate.ToString()))
+            if (vdtmComparisonDate == default(DateTime) || !IsDateTime(vdtmComparisonDate.ToString()))
             {
                 vdtmComparisonDate = DateTime.Today;
             }
@@ -991,7 +991,7 @@ namespace GalneRen.Generic
             // the comparison date.
             intReturn = vdtmComparisonDate.Year - vdtmDOB.Year;
 
-            if (vdtmComparisonDate < new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day))
+            if (vdtmComparisonDate.Month < vdtmDOB.Month || (vdtmComparisonDate.Month == vdtmDOB.Month && vdtmComparisonDate.Day < vdtmDOB.Day))
             {
                 blnAfter = false;
                 intReturn--;
@@ -1001,7 +1001,7 @@ namespace GalneRen.Generic
                 blnAfter = true;
             }
 
-            if (IsDateTime(new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day).ToString()))
+            if (DateTime.DaysInMonth(vdtmComparisonDate.Year, vdtmDOB.Month) >= vdtmDOB.Day)
             {
   
                 dtmTemp = new DateTime(vdtmComparisonDate.Year, vdtmDOB.Month, vdtmDOB.Day);
@@ -1143,10 +1143,9 @@ namespace GalneRen.Generic
             // 2023 + 364 = Fri 5 Apr 2024.
             int intDaysOffset = 364; // 365 - 1 
             DateTime dtmNextYearsFirstWeeklyPayDate, dtmNextYearsFirstWeeklyPayDateLastYear, dtmNextYearsFirstWeekly7DaysPayDate;
-            // The "06/04/" text is parsed with the current culture, so it reads as 6 April only
-            // under a day-first format such as en-GB. The same date starts as the limit for every
-            // frequency not listed in the switch below.
-            dtmNextYearsFirstWeeklyPayDateLastYear = dtmNextYearsFirstWeekly7DaysPayDate = Convert.ToDateTime("06/04/" + (dtmLastYearsDate.Year + 1));
+            // The limit is built as 6 April of the next year. The same date starts as the limit
+            // for every frequency not listed in the switch below.
+            dtmNextYearsFirstWeeklyPayDateLastYear = dtmNextYearsFirstWeekly7DaysPayDate = new DateTime(dtmLastYearsDate.Year + 1, 4, 6);
 
             try {
                 // ***** Ideally you should be able to just skip 364 days then go find the first
