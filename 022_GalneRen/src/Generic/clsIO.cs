@@ -64,9 +64,9 @@ namespace GalneRen.Generic
                 CheckSlashPositioning(vstrDirectory, ref vstrDirectory);
                 if (CheckAndCreateDirectory(vstrDirectory, ref rlsMessage))
                 {
-                    // The existence check uses the name without the extension, while the write
-                    // below adds one. Keep the two in step when changing either.
-                    if (FileExists(vstrDirectory + vstrFileName) && vblnOverwrite == false)
+                    // The existence check and the write below both use the name with the
+                    // extension. Keep the two in step when changing either.
+                    if (subEnum.GetFileExtensionFromEnum(venmFileExtension, ref strExt) == true && FileExists(vstrDirectory + vstrFileName + "." + strExt) && vblnOverwrite == false)
                     {
                         {
                             rlsMessage.Add(new clsMessage("File already exists and overwrite mode is off.", Enums.MessageType.Critical));
@@ -150,15 +150,15 @@ namespace GalneRen.Generic
                         {
                             using (StreamWriter writer = File.AppendText(vstrDirectory + vstrFileName))
                             {
-                                // WriteLine adds a line break after appended data, but the
-                                // overwrite path below writes the data without one.
+                                // WriteLine adds a line break after appended data. The path
+                                // below adds one too when append mode is on.
                                 writer.WriteLine(vstrData);
                             }
                         }
                     }
                     else
                     {
-                        File.WriteAllText(vstrDirectory + vstrFileName, vstrData);
+                        File.WriteAllText(vstrDirectory + vstrFileName, vblnAppend ? vstrData + Environment.NewLine : vstrData);
                     }
                 }
                 else{blnResult = false;}
