@@ -1028,7 +1028,7 @@ namespace VALRAVAN
 
 
             }
-            catch (SqlException err)
+            catch (Exception err) when (err is SqlException || err is ArgumentException)
             {
                 blnSubReturn = false;
                 rlsBLLMessage.Add(new clsBLLMessage(err.Message + " Unable to update " + drTempUpdate.strTableName + "." + strLocalDBFieldName + " with value " + strLocalDBValue, clsEnum.enmMessageType.Critical));

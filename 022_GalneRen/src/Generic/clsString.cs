@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.Linq.Expressions;
 using System.Text.RegularExpressions;
 
@@ -339,6 +340,11 @@ namespace GalneRen.Generic
 
                 GetApostrophesForDataString(ref strApostrophwPrefix, ref strApostrophwSuffix, strDataType);
 
+                if (strApostrophwPrefix == "" && !decimal.TryParse(strNewValue, NumberStyles.Float, CultureInfo.InvariantCulture, out _) && !bool.TryParse(strNewValue, out _))
+                {
+                    throw new ArgumentException("Value is not valid for a non-text field.", "strNewValue");
+                }
+
                 if (strTableName == "CompanySetting")
                 {
                     strReturn = "Update tblCompany Set "
@@ -346,7 +352,7 @@ namespace GalneRen.Generic
                                 + " = " + strApostrophwPrefix
                                 + strNewValue
                                 + strApostrophwSuffix
-                                + " Where " + strKeyPrefix + strTableName.Substring(3) + " = " + lngPKPrimaryKey;
+                                + " Where " + strKeyPrefix + "tblCompany".Substring(3) + " = " + lngPKPrimaryKey;
                 }
                 else
                 {
