@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 
 namespace GalneRen.Payroll
 {
@@ -32,12 +33,11 @@ namespace GalneRen.Payroll
             public const string strTaxYearStart = "06/04/2018";
             public const string strTaxYearEnd = "05/04/2019";
             /// <summary>
-            /// Convert.ToDateTime parses with the current thread culture when the class is first
-            /// initialised. These strings therefore read as 6 April and 5 April only under a
-            /// day-first culture such as en-GB; under en-US the start becomes 4 June.
+            /// These strings are parsed as day/month/year with the invariant culture when the class
+            /// is first initialised, so they read as 6 April and 5 April whatever the thread culture.
             /// </summary>
-            public static readonly DateTime dtmTaxYearStart = Convert.ToDateTime(strTaxYearStart);
-            public static readonly DateTime dtmTaxYearEnd = Convert.ToDateTime(strTaxYearEnd);
+            public static readonly DateTime dtmTaxYearStart = DateTime.ParseExact(strTaxYearStart, "dd/MM/yyyy", CultureInfo.InvariantCulture);
+            public static readonly DateTime dtmTaxYearEnd = DateTime.ParseExact(strTaxYearEnd, "dd/MM/yyyy", CultureInfo.InvariantCulture);
         }
 
         public class clsTaxCodeUplift
