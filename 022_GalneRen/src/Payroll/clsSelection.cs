@@ -108,7 +108,7 @@ namespace GalneRen.Payroll
 
         public string strCallingForm { get { return _strCallingForm; } set { _strCallingForm = value; } }
 
-        public Enums.PayFrequency enmPayFrequency { get { return _enmPayFrequency; } set { _enmPayFrequency = value; } }
+        public new Enums.PayFrequency enmPayFrequency { get { return base.enmPayFrequency; } set { base.enmPayFrequency = value; } }
 
         #endregion
     }
