@@ -45,7 +45,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -72,6 +73,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -119,7 +121,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -139,6 +142,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException SQLex)
@@ -184,7 +188,8 @@ namespace IxneRex
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
                 // get connection string, execute delete
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -206,6 +211,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -249,7 +255,8 @@ namespace IxneRex
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
                 // get connection string, execute delete
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -267,6 +274,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -316,7 +324,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -339,6 +348,7 @@ namespace IxneRex
                 rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -453,7 +463,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -477,6 +488,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();	
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -594,7 +606,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -616,6 +629,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -665,7 +679,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -689,6 +704,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -740,7 +756,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -763,6 +780,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -807,7 +825,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -829,6 +848,7 @@ namespace IxneRex
                 }
                 // clean up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -872,7 +892,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -893,6 +914,7 @@ namespace IxneRex
                 }
                 // clean up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -936,7 +958,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -957,6 +980,7 @@ namespace IxneRex
                 }
                 // clean up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -1007,7 +1031,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -1034,6 +1059,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException SQLex)

@@ -24,8 +24,8 @@ namespace IxneRex
                 // kept even when rows load, because the code below only ever lowers the flag.
                 blnFoundRow = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -43,6 +43,7 @@ namespace IxneRex
                     blnFoundRow = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -73,8 +74,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnFoundRows = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -89,6 +90,7 @@ namespace IxneRex
                     blnFoundRows = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -117,8 +119,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnRowDeleted = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -136,6 +138,7 @@ namespace IxneRex
                     blnRowDeleted = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -164,8 +167,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnRowsDeleted = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -181,6 +184,7 @@ namespace IxneRex
                     blnRowsDeleted = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -209,8 +213,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnRowInserted = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -228,6 +232,7 @@ namespace IxneRex
                 // false.
                 rlngWPKRowJustInserted =(long)cmm.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -293,8 +298,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnRowUpdated = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -312,6 +317,7 @@ namespace IxneRex
                     blnRowUpdated = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -379,8 +385,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnFoundRows = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -398,6 +404,7 @@ namespace IxneRex
                     blnFoundRows = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {
@@ -425,8 +432,8 @@ namespace IxneRex
                 IxneRex.clsConnection objclsConnection = new clsConnection();
                 blnRowDeleted = objclsConnection.GetConnectionString(ref strConnectionString);
 
-                System.Data.SqlClient.SqlConnection cnn;
-                cnn = new System.Data.SqlClient.SqlConnection(strConnectionString);
+                using (System.Data.SqlClient.SqlConnection cnn = new System.Data.SqlClient.SqlConnection(strConnectionString))
+                {
 
                 System.Data.SqlClient.SqlCommand cmm;
                 cmm = new System.Data.SqlClient.SqlCommand();
@@ -442,6 +449,7 @@ namespace IxneRex
                     blnRowDeleted = false;
                 }
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException sqlExp)
             {

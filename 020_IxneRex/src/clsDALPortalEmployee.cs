@@ -42,7 +42,8 @@ namespace IxneRex
                 // GetConnectionString's result becomes the starting return value. A false from it
                 // does not stop the open below. That false is still returned even when rows load,
                 // because afterwards only an empty table changes the result.
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -77,6 +78,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -119,7 +121,8 @@ namespace IxneRex
                 rtnValue = objConn.GetConnectionString(ref stpConn);
                 // As in SelectRow, a false from GetConnectionString is carried into the result but
                 // does not prevent the open.
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -146,6 +149,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -189,7 +193,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -217,6 +222,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -257,7 +263,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -282,6 +289,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -328,7 +336,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -357,6 +366,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -469,7 +479,8 @@ namespace IxneRex
                 rtnValue = objConn.GetConnectionString(ref stpConn);
                 // A false from GetConnectionString is carried into the result and is overwritten
                 // only by a zero count below.
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -499,6 +510,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -604,7 +616,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -633,6 +646,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -672,7 +686,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -701,6 +716,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -740,7 +756,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -767,6 +784,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -806,7 +824,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -833,6 +852,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -872,7 +892,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -899,6 +920,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -938,7 +960,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -965,6 +988,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1004,7 +1028,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1031,6 +1056,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1070,7 +1096,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1097,6 +1124,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1136,7 +1164,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1163,6 +1192,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1202,7 +1232,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1229,6 +1260,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1268,7 +1300,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1295,6 +1328,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1333,7 +1367,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1360,6 +1395,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1399,7 +1435,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1426,6 +1463,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1464,7 +1502,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1491,6 +1530,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1530,7 +1570,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1559,6 +1600,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1598,7 +1640,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1626,6 +1669,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1662,7 +1706,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1690,6 +1735,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1726,7 +1772,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1754,6 +1801,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1790,7 +1838,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1818,6 +1867,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1854,7 +1904,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1882,6 +1933,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1918,7 +1970,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -1946,6 +1999,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -1981,7 +2035,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2009,6 +2064,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2044,7 +2100,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2072,6 +2129,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2107,7 +2165,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2135,6 +2194,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2170,7 +2230,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2198,6 +2259,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2233,7 +2295,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2261,6 +2324,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2297,7 +2361,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2325,6 +2390,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2361,7 +2427,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2389,6 +2456,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2424,7 +2492,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2452,6 +2521,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)
@@ -2490,7 +2560,8 @@ namespace IxneRex
             {
                 // get the connection string
                 rtnValue = objConn.GetConnectionString(ref stpConn);
-                SqlConnection cnn = new SqlConnection(stpConn);
+                using (SqlConnection cnn = new SqlConnection(stpConn))
+                {
 
                 // instantiate the command object
                 SqlCommand cmd = new SqlCommand();
@@ -2518,6 +2589,7 @@ namespace IxneRex
 
                 // close the connection
                 cnn.Close();
+                }
 
             }
             catch (SqlException sex)

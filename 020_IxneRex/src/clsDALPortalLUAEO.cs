@@ -27,7 +27,8 @@ namespace IxneRex
                 // ever set false, so a false here carries through to the caller even when rows
                 // load.
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
 
@@ -50,6 +51,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -77,7 +79,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -91,6 +94,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -115,7 +119,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -138,6 +143,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -166,7 +172,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;
@@ -181,6 +188,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -212,7 +220,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 
                 
@@ -228,6 +237,7 @@ namespace IxneRex
                 // row gives null, which throws NullReferenceException.
                 rlngWPKRowJustInserted = (long)cmdDB.ExecuteScalar();
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
@@ -298,7 +308,8 @@ namespace IxneRex
             {
                 clsConnection cnnLocal = new clsConnection();
                 blnSuccess = cnnLocal.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
 
                 cmdDB.CommandType = CommandType.StoredProcedure;           
@@ -315,6 +326,7 @@ namespace IxneRex
                 }
                 
                 cnnDB.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException ex)
             {
