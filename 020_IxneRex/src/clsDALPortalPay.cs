@@ -36,7 +36,8 @@ namespace IxneRex
                 // the caller even when rows are found, and the connection is still attempted with
                 // whatever string came back.
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -63,6 +64,7 @@ namespace IxneRex
                 // Close hands the connection back to the SqlClient pool rather than ending the
                 // session.
                 cnnDB.Close();
+                }
             }
             catch (SqlException)
             {
@@ -99,7 +101,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -120,6 +123,7 @@ namespace IxneRex
                     bolrReturnCode = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -149,7 +153,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -168,6 +173,7 @@ namespace IxneRex
                     bolrReturnCode = false;
                 }
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -200,7 +206,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -220,6 +227,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -251,7 +259,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -267,6 +276,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -303,7 +313,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -324,6 +335,7 @@ namespace IxneRex
                 rintPKRowJustInserted = (int)cmdDB.ExecuteScalar();
 
                 cnnDB.Close();
+                }
 
             }
             catch (SqlException err)
@@ -410,7 +422,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -429,6 +442,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -509,7 +523,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -531,6 +546,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -560,7 +576,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -580,6 +597,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -609,7 +627,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -629,6 +648,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -658,7 +678,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -678,6 +699,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -707,7 +729,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -727,6 +750,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -756,7 +780,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -776,6 +801,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -805,7 +831,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -825,6 +852,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -854,7 +882,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -874,6 +903,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -904,7 +934,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -924,6 +955,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -954,7 +986,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -974,6 +1007,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1004,7 +1038,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1024,6 +1059,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1053,7 +1089,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1073,6 +1110,7 @@ namespace IxneRex
                 }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1107,7 +1145,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1128,6 +1167,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1158,7 +1198,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1175,6 +1216,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1206,7 +1248,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1223,6 +1266,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1253,7 +1297,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1270,6 +1315,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1300,7 +1346,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1317,6 +1364,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1348,7 +1396,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1365,6 +1414,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1395,7 +1445,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1412,6 +1463,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1443,7 +1495,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1460,6 +1513,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1491,7 +1545,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1508,6 +1563,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1539,7 +1595,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1556,6 +1613,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1587,7 +1645,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1604,6 +1663,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -1634,7 +1694,8 @@ namespace IxneRex
                 clsConnection objConnectionInfo = new clsConnection();
 
                 bolrReturnCode = objConnectionInfo.GetConnectionString(ref strConnectionString);
-                SqlConnection cnnDB = new SqlConnection(strConnectionString);
+                using (SqlConnection cnnDB = new SqlConnection(strConnectionString))
+                {
                 SqlCommand cmdDB = new SqlCommand();
                 cmdDB.CommandType = CommandType.StoredProcedure;
 
@@ -1653,6 +1714,7 @@ namespace IxneRex
                 if (intNumberOfTimesRun == 0) { bolrReturnCode = false; }
 
                 cnnDB.Close();
+                }
             }
             catch (SqlException err)
             {

@@ -23,7 +23,7 @@ namespace IxneRex
 				// A false result here stays in the return value, since nothing later sets it back
 				// to true.
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spSelect1PortalPayAEO";
@@ -39,6 +39,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -60,7 +61,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spSelectAllPortalPayAEO";
@@ -72,6 +73,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -95,7 +97,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spDelete1PortalPayAEO";
@@ -108,6 +110,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -130,7 +133,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spDeleteAllPortalPayAEO";
@@ -142,6 +145,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -161,7 +165,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spInsertPortalPayAEO";
@@ -174,6 +178,7 @@ namespace IxneRex
 				// throw.
 				rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -227,7 +232,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spUpdatePortalPayAEO";
@@ -241,6 +246,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -295,7 +301,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spSelectByFKForPortalPayAEOByPay";
@@ -308,6 +314,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -329,7 +336,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spSelectByWFKForPortalPayAEOByPortalPay";
@@ -342,6 +349,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -363,7 +371,7 @@ namespace IxneRex
 			try {
 				clsConnection cls = new clsConnection();
 				blnSuccess = cls.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spSelectByFKForPortalPayAEOByLUAEO";
@@ -376,6 +384,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -399,7 +408,7 @@ namespace IxneRex
 			try {
 				clsConnection clsConn = new clsConnection();
 				blnSuccess = clsConn.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd= new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spDeleteByFKForPortalPayAEOByPay";
@@ -412,6 +421,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;
@@ -434,7 +444,7 @@ namespace IxneRex
 			try {
 				clsConnection clsConn = new clsConnection();
 				blnSuccess = clsConn.GetConnectionString(ref strConnString);
-				SqlConnection cnn = new SqlConnection(strConnString);
+				using (SqlConnection cnn = new SqlConnection(strConnString)) {
 				SqlCommand cmd = new SqlCommand();
 				cmd.CommandType = CommandType.StoredProcedure;
 				strStoredProcName = "spDeleteByFKForPortalPayAEOByLUAEO";
@@ -447,6 +457,7 @@ namespace IxneRex
 					blnSuccess = false;
 				}
 				cnn.Close();
+				}
 			}
             catch (System.Data.SqlClient.SqlException sqlDbException) {
                 blnSuccess = false;

@@ -40,7 +40,8 @@ namespace IxneRex
                 blnFound = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 // With CommandType.StoredProcedure the CommandText is taken as a procedure name,
                 // not SQL text.
@@ -69,6 +70,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -105,7 +107,8 @@ namespace IxneRex
                 blnFound = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectAllPortalPayAdditionDeduction";
@@ -125,6 +128,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -162,7 +166,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spDelete1PortalPayAdditionDeduction";
@@ -187,6 +192,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -219,7 +225,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spDeleteAllPortalPayAdditionDeduction";
@@ -240,6 +247,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -278,7 +286,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spInsertPortalPayAdditionDeduction";
@@ -298,6 +307,7 @@ namespace IxneRex
 
                 //Close the connections
                 objConnection.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException exSQL)
@@ -380,7 +390,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spUpdatePortalPayAdditionDeduction";
@@ -405,6 +416,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -489,7 +501,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByFKForPortalPayAdditionDeductionByPay";
@@ -511,6 +524,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -539,7 +553,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByWFKForPortalPayAdditionDeductionByPortalPay";
@@ -561,6 +576,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -593,7 +609,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByFKForPortalPayAdditionDeductionByAdditionDeduction";
@@ -615,6 +632,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -647,7 +665,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spSelectByFKForPortalPayAdditionDeductionByDepartment";
@@ -669,6 +688,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -710,7 +730,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spDeleteByFKForPortalPayAdditionDeductionByPay";
@@ -733,6 +754,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -765,7 +787,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spDeleteByFKForPortalPayAdditionDeductionByAdditionDeduction";
@@ -788,6 +811,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {
@@ -820,7 +844,8 @@ namespace IxneRex
                 blnSuccess = objcnn.GetConnectionString(ref strConnectionString);
 
                 //Set up the connection and command objects
-                SqlConnection objConnection = new SqlConnection(strConnectionString);
+                using (SqlConnection objConnection = new SqlConnection(strConnectionString))
+                {
                 SqlCommand objCommand = new SqlCommand();
                 objCommand.CommandType = CommandType.StoredProcedure;
                 strProcName = "spDeleteByFKForPortalPayAdditionDeductionByDepartment";
@@ -843,6 +868,7 @@ namespace IxneRex
 
                 //Close the connection.
                 objConnection.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException exSQL)
             {

@@ -28,7 +28,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelect1PortalPayPensionFund";
@@ -48,6 +49,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -76,7 +78,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelectAllPortalPayPensionFund";
@@ -92,6 +95,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -121,7 +125,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spDelete1PortalPayPensionFund";
@@ -139,6 +144,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -167,7 +173,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spDeleteAllPortalPayPensionFund";
@@ -181,6 +188,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -213,7 +221,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spInsertPortalPayPensionFund";
@@ -227,6 +236,7 @@ namespace IxneRex
 				// one makes this unboxing cast throw.
 				rintPKRowJustInserted = (int)myCommand.ExecuteScalar();
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -305,7 +315,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spUpdatePortalPayPensionFund";
@@ -322,6 +333,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -395,7 +407,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelectByFKForPortalPayPensionFundByPay";
@@ -410,6 +423,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -436,7 +450,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelectByWFKForPortalPayPensionFundByPortalPay";
@@ -451,6 +466,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -482,7 +498,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelectByFKForPortalPayPensionFundByPensionFund";
@@ -497,6 +514,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -526,7 +544,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelectByFKForPortalPayPensionFundByPaymentSource";
@@ -541,6 +560,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -570,7 +590,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spSelectByFKForPortalPayPensionFundByAEGroup";
@@ -585,6 +606,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close();
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -616,7 +638,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spDeleteByFKForPortalPayPensionFundByPay";
@@ -631,6 +654,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -659,7 +683,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spDeleteByFKForPortalPayPensionFundByPensionFund";
@@ -674,6 +699,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -701,7 +727,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spDeleteByFKForPortalPayPensionFundByPaymentSource";
@@ -716,6 +743,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{
@@ -743,7 +771,8 @@ namespace IxneRex
 			{	
 				clsConnection clsConn = new clsConnection();
 				blnSucess = clsConn.GetConnectionString(ref strConn);
-				SqlConnection myConnection = new SqlConnection(strConn);
+				using (SqlConnection myConnection = new SqlConnection(strConn))
+				{
 				SqlCommand myCommand = new SqlCommand();
 				myCommand.CommandType = CommandType.StoredProcedure;
 				strStoredProcName ="spDeleteByFKForPortalPayPensionFundByAEGroup";
@@ -758,6 +787,7 @@ namespace IxneRex
 					blnSucess = false;
 				}
 				myConnection.Close(); 
+				}
 			}
 			catch (SqlException SQLex)
 			{

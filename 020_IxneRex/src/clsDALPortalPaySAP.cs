@@ -27,7 +27,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -48,6 +49,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -75,7 +77,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -90,6 +93,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -118,7 +122,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -136,6 +141,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -164,7 +170,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -179,6 +186,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -207,7 +215,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -225,6 +234,7 @@ namespace IxneRex
                 // InvalidCastException.
                 rintPKRowJustInserted = (int)command.ExecuteScalar();
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -294,7 +304,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -310,6 +321,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -374,7 +386,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -390,6 +403,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -413,7 +427,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -429,6 +444,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {
@@ -457,7 +473,8 @@ namespace IxneRex
             {
                 clsConnection connection = new clsConnection();
                 flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
+                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                {
                 SqlCommand command = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
@@ -473,6 +490,7 @@ namespace IxneRex
                     flag = false;
                 }
                 connection2.Close();
+                }
             }
             catch (SqlException exception)
             {

@@ -29,8 +29,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnnSelect = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnnSelect = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
@@ -51,6 +52,7 @@ namespace IxneRex
                 if (rdtPortalPaymentSource.Rows.Count == 0) blnSuccess =
                 false;
                 cnnSelect.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -77,8 +79,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnnSelect = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnnSelect = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
@@ -94,6 +97,7 @@ namespace IxneRex
                 if (rdtPortalPaymentSource.Rows.Count == 0) blnSuccess =
                 false;
                 cnnSelect.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -120,8 +124,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnnDelete = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnnDelete = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmdDelete = new SqlCommand();
                 cmdDelete.CommandType = CommandType.StoredProcedure;
@@ -137,6 +142,7 @@ namespace IxneRex
                 // returns -1 and the method reports success whether or not a row was removed.
                 if (intRowsAffected == 0) blnSuccess = false;
                 cnnDelete.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -163,8 +169,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnnDelete = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnnDelete = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2.1 create command object
                 SqlCommand cmdDelete = new SqlCommand();
                 cmdDelete.CommandType = CommandType.StoredProcedure;
@@ -178,6 +185,7 @@ namespace IxneRex
                 // nothing. The same -1 rule as DeleteRow applies.
                 if (intRowsAffected == 0) blnSuccess = false;
                 cnnDelete.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -208,8 +216,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnn = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnn = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -227,6 +236,7 @@ namespace IxneRex
                 // caller.
                 rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
                 cnn.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -302,8 +312,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnn = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnn = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -319,6 +330,7 @@ namespace IxneRex
                 // applies.
                 if (intRowsAffected == 0) blnSuccess = false;
                 cnn.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -389,8 +401,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnnSelect = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnnSelect = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmdSelect = new SqlCommand();
                 cmdSelect.CommandType = CommandType.StoredProcedure;
@@ -408,6 +421,7 @@ namespace IxneRex
                 if (rdtPortalPaymentSource.Rows.Count == 0) blnSuccess =
                 false;
                 cnnSelect.Close();
+                }
             }
             catch (SqlException sqlErr)
             {
@@ -435,8 +449,9 @@ namespace IxneRex
                 // 1. create connection
                 clsConnection objDECConnection = new clsConnection();
                 blnSuccess = objDECConnection.GetConnectionString(ref strSQLConnectionString);
-                SqlConnection cnnDelete = new
-                SqlConnection(strSQLConnectionString);
+                using (SqlConnection cnnDelete = new
+                SqlConnection(strSQLConnectionString))
+                {
                 // 2. create command object
                 SqlCommand cmdDelete = new SqlCommand();
                 cmdDelete.CommandType = CommandType.StoredProcedure;
@@ -452,6 +467,7 @@ namespace IxneRex
                 // zero affected rows.
                 if (intRowsAffected == 0) blnSuccess = false;
                 cnnDelete.Close();
+                }
             }
             catch (SqlException sqlErr)
             {

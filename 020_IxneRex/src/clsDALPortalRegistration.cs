@@ -25,7 +25,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -44,6 +45,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -72,7 +74,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -90,6 +93,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -128,7 +132,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -151,6 +156,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -178,7 +184,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -195,6 +202,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -223,7 +231,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -241,6 +250,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -268,7 +278,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -287,6 +298,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -313,7 +325,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);;
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -329,6 +342,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -360,7 +374,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);;
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -379,6 +394,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch(SqlException err)
             {
@@ -406,7 +422,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -423,6 +440,7 @@ namespace IxneRex
                 }
 
                 conn.Close();
+                }
             }
             catch(SqlException err)
             {
@@ -454,7 +472,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -468,6 +487,7 @@ namespace IxneRex
                 conn.Open();
                 rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {
@@ -537,7 +557,8 @@ namespace IxneRex
                 clsConnection objclsConnection = new clsConnection();
                 blnSuccessfullyPassed = objclsConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection conn = new SqlConnection(strConnection);
+                using (SqlConnection conn = new SqlConnection(strConnection))
+                {
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
 
@@ -555,6 +576,7 @@ namespace IxneRex
                     blnSuccessfullyPassed = false;
                 }
                 conn.Close();
+                }
             }
             catch (SqlException err)
             {

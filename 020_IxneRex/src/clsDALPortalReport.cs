@@ -28,7 +28,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelect1PortalReport = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelect1PortalReport = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelect1PortalReport = new SqlCommand();
                 cmdSelect1PortalReport.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelect1PortalReport";
@@ -49,6 +50,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelect1PortalReport.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -76,7 +78,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelectAllPortalReport = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelectAllPortalReport = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelectAllPortalReport = new SqlCommand();
                 cmdSelectAllPortalReport.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelectAllPortalReport";
@@ -90,6 +93,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelectAllPortalReport.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -117,7 +121,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDelete1PortalReport = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDelete1PortalReport = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDelete1PortalReport = new SqlCommand();
                 cmdDelete1PortalReport.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDelete1PortalReport";
@@ -134,6 +139,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDelete1PortalReport.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -161,7 +167,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDeleteAllPortalReport = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDeleteAllPortalReport = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDeleteAllPortalReport = new SqlCommand();
                 cmdDeleteAllPortalReport.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDeleteAllPortalReport";
@@ -174,6 +181,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDeleteAllPortalReport.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -204,7 +212,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnInsertPortalReport = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnInsertPortalReport = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdInsertPortalReport = new SqlCommand();
                 cmdInsertPortalReport.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spInsertPortalReport";
@@ -225,6 +234,7 @@ namespace IxneRex
                 rlngWPKRowJustInserted =
                 (Int64)cmdInsertPortalReport.ExecuteScalar();
                 cnnInsertPortalReport.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -296,7 +306,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnUpdatePortalReport = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnUpdatePortalReport = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdUpdatePortalReport = new SqlCommand();
                 cmdUpdatePortalReport.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spUpdatePortalReport";
@@ -313,6 +324,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnUpdatePortalReport.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -385,7 +397,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelectByFKEmployeeForPortalReportByCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelectByFKEmployeeForPortalReportByCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelectByFKEmployeeForPortalReportByCompany = new SqlCommand();
                 cmdSelectByFKEmployeeForPortalReportByCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelectByFKEmployeeForPortalReportByCompany";
@@ -402,6 +415,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelectByFKEmployeeForPortalReportByCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -430,7 +444,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelectByFKForPortalReportByEmployee = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelectByFKForPortalReportByEmployee = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelectByFKForPortalReportByEmployee = new SqlCommand();
                 cmdSelectByFKForPortalReportByEmployee.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelectByFKForPortalReportByCompany";
@@ -446,6 +461,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelectByFKForPortalReportByEmployee.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -473,7 +489,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDeleteByFKForPortalReportByCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDeleteByFKForPortalReportByCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDeleteByFKForPortalReportByCompany = new SqlCommand();
                 cmdDeleteByFKForPortalReportByCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDeleteByFKForPortalReportByCompany";
@@ -488,6 +505,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDeleteByFKForPortalReportByCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -515,7 +533,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDeleteByFKForPortalReportByEmployee = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDeleteByFKForPortalReportByEmployee = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDeleteByFKForPortalReportByEmployee = new SqlCommand();
                 cmdDeleteByFKForPortalReportByEmployee.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDeleteByFKForPortalReportByEmployee";
@@ -530,6 +549,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDeleteByFKForPortalReportByEmployee.Close();
+                }
             }
             catch (SqlException SQLException)
             {

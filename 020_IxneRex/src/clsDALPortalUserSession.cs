@@ -29,7 +29,8 @@ namespace IxneRex
                 // _Result, but execution carries on either way.
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -55,6 +56,7 @@ namespace IxneRex
                 if (rdtPortalUserSession.Rows.Count == 0)
                 {
                     _Result = false;
+                }
                 }
             }
             catch (SqlException Ex)
@@ -86,7 +88,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -105,6 +108,7 @@ namespace IxneRex
                 if (rdtPortalUserSession.Rows.Count == 0)
                 {
                     _Result = false;
+                }
                 }
             }
             catch (SqlException Ex)
@@ -136,7 +140,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -153,6 +158,7 @@ namespace IxneRex
                 if (rdtPortalUserSession.Rows.Count == 0)
                 {
                     _Result = false;
+                }
                 }
             }
             catch (SqlException Ex)
@@ -183,7 +189,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -198,6 +205,7 @@ namespace IxneRex
                 if (rdtPortalUserSession.Rows.Count == 0)
                 {
                     _Result = false;
+                }
                 }
             }
             catch (SqlException Ex)
@@ -230,7 +238,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -250,8 +259,8 @@ namespace IxneRex
                 {
                     _Result = false;
                 }
-                // The connection is closed only on the success path.
                 _cnn.Close();
+                }
             }
             catch (SqlException Ex)
             {
@@ -282,7 +291,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -300,6 +310,7 @@ namespace IxneRex
                     _Result = false;
                 }
                 _cnn.Close();
+                }
             }
             catch (SqlException Ex)
             {
@@ -327,7 +338,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -342,6 +354,7 @@ namespace IxneRex
                 // first row. A null or an int result makes the unboxing cast throw.
                 rlngWPKRowJustInserted = (Int64)_cmd.ExecuteScalar();
                 _cnn.Close();
+                }
             }
             catch (SqlException Ex)
             {
@@ -414,7 +427,8 @@ namespace IxneRex
                 clsConnection _clsConnection = new clsConnection();
                 _Result = _clsConnection.GetConnectionString(ref _strConnect);
 
-                SqlConnection _cnn = new SqlConnection(_strConnect);
+                using (SqlConnection _cnn = new SqlConnection(_strConnect))
+                {
                 SqlCommand _cmd = new SqlCommand();
 
                 _cmd.CommandType = System.Data.CommandType.StoredProcedure;
@@ -432,6 +446,7 @@ namespace IxneRex
                     _Result = false;
                 }
                 _cnn.Close();
+                }
             }
             catch (SqlException Ex)
             {

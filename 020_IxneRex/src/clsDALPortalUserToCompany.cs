@@ -32,7 +32,8 @@ namespace IxneRex
                 // The lookup result becomes the default return value. The steps below can only
                 // change it to false, never back to true.
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelect1PortalUserToCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelect1PortalUserToCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelect1PortalUserToCompany = new SqlCommand();
                 cmdSelect1PortalUserToCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelect1PortalUserToCompany";
@@ -54,6 +55,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelect1PortalUserToCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -81,7 +83,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelectAllPortalUserToCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelectAllPortalUserToCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelectAllPortalUserToCompany = new SqlCommand();
                 cmdSelectAllPortalUserToCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelectAllPortalUserToCompany";
@@ -95,6 +98,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelectAllPortalUserToCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -122,7 +126,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDelete1PortalUserToCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDelete1PortalUserToCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDelete1PortalUserToCompany = new SqlCommand();
                 cmdDelete1PortalUserToCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDelete1PortalUserToCompany";
@@ -141,6 +146,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDelete1PortalUserToCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -168,7 +174,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDeleteAllPortalUserToCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDeleteAllPortalUserToCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDeleteAllPortalUserToCompany = new SqlCommand();
                 cmdDeleteAllPortalUserToCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDeleteAllPortalUserToCompany";
@@ -182,6 +189,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDeleteAllPortalUserToCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -212,7 +220,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnInsertPortalUserToCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnInsertPortalUserToCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdInsertPortalUserToCompany = new SqlCommand();
                 cmdInsertPortalUserToCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spInsertPortalUserToCompany";
@@ -233,6 +242,7 @@ namespace IxneRex
                 rlngWPKRowJustInserted =
                 (Int64)cmdInsertPortalUserToCompany.ExecuteScalar();
                 cnnInsertPortalUserToCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -307,7 +317,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnUpdatePortalUserToCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnUpdatePortalUserToCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdUpdatePortalUserToCompany = new SqlCommand();
                 cmdUpdatePortalUserToCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spUpdatePortalUserToCompany";
@@ -325,6 +336,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnUpdatePortalUserToCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -398,7 +410,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelectByWFKForPortalUserToCompanyByPortalCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelectByWFKForPortalUserToCompanyByPortalCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelectByWFKForPortalUserToCompanyByPortalCompany = new SqlCommand();
                 cmdSelectByWFKForPortalUserToCompanyByPortalCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelectByWFKForPortalUserToCompanyByPortalCompany";
@@ -414,6 +427,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelectByWFKForPortalUserToCompanyByPortalCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -441,7 +455,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnSelectByWFKForPortalUserToCompanyByPortalUser = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnSelectByWFKForPortalUserToCompanyByPortalUser = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdSelectByWFKForPortalUserToCompanyByPortalUser = new SqlCommand();
                 cmdSelectByWFKForPortalUserToCompanyByPortalUser.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spSelectByWFKForPortalUserToCompanyByPortalUser";
@@ -457,6 +472,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnSelectByWFKForPortalUserToCompanyByPortalUser.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -484,7 +500,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDeleteByWFKForPortalUserToCompanyByPortalCompany = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDeleteByWFKForPortalUserToCompanyByPortalCompany = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDeleteByWFKForPortalUserToCompanyByPortalCompany = new SqlCommand();
                 cmdDeleteByWFKForPortalUserToCompanyByPortalCompany.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDeleteByWFKForPortalUserToCompanyByPortalCompany";
@@ -499,6 +516,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDeleteByWFKForPortalUserToCompanyByPortalCompany.Close();
+                }
             }
             catch (SqlException SQLException)
             {
@@ -526,7 +544,8 @@ namespace IxneRex
             {
                 clsConnection DBConnectionString = new clsConnection();
                 blnSuccess = DBConnectionString.GetConnectionString(ref stDBConnectionString);
-                SqlConnection cnnDeleteByWFKForPortalUserToCompanyByPortalUser = new SqlConnection(stDBConnectionString);
+                using (SqlConnection cnnDeleteByWFKForPortalUserToCompanyByPortalUser = new SqlConnection(stDBConnectionString))
+                {
                 SqlCommand cmdDeleteByWFKForPortalUserToCompanyByPortalUser = new SqlCommand();
                 cmdDeleteByWFKForPortalUserToCompanyByPortalUser.CommandType = CommandType.StoredProcedure;
                 stSQLString = "spDeleteByWFKForPortalUserToCompanyByPortalUser";
@@ -541,6 +560,7 @@ namespace IxneRex
                     blnSuccess = false;
                 }
                 cnnDeleteByWFKForPortalUserToCompanyByPortalUser.Close();
+                }
             }
             catch (SqlException SQLException)
             {
