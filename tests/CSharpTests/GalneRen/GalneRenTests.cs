@@ -40,6 +40,31 @@ namespace CSharpTests.GalneRen
         }
 
         [Fact]
+        public void TaxYearStartsOnTheSixthOfAprilUnderAMonthFirstCulture()
+        {
+            // The constants are read once per domain, so a fresh one reads them under en-US.
+            AppDomain objDomain = AppDomain.CreateDomain("en-US", null, AppDomain.CurrentDomain.SetupInformation);
+            objDomain.DoCallBack(CheckTaxYearStartUnderEnUS);
+            Assert.True((bool)objDomain.GetData("blnWithin"));
+            AppDomain.Unload(objDomain);
+        }
+
+        private static void CheckTaxYearStartUnderEnUS()
+        {
+            CultureInfo.CurrentCulture = new CultureInfo("en-US");
+            AppDomain.CurrentDomain.SetData("blnWithin", clsDate.IsDateWithinCurrentTaxYear(new DateTime(2018, 4, 6)));
+        }
+
+        [Fact]
+        public void ALeapDayBirthdayIsReachedOnTheFirstOfMarch()
+        {
+            clsDate objDate = new clsDate();
+
+            Assert.Equal(22, objDate.Age(new DateTime(2000, 2, 29), new DateTime(2023, 2, 28)));
+            Assert.Equal(23, objDate.Age(new DateTime(2000, 2, 29), new DateTime(2023, 3, 1)));
+        }
+
+        [Fact]
         public void PayPeriodStartAndNextPayslipDateFollowThePayFrequency()
         {
             Assert.Equal(new DateTime(2018, 4, 6), clsDate.GetPayPeriodStartDate(new DateTime(2018, 4, 12), PayEnum.PayFrequency.PayFrequencyWeekly));
