@@ -536,7 +536,7 @@ PROC_ERR:
 
             'Following dates should be first weekday of the day of the week corresponding to the old date, in current year
             ' get current year First sunday or Saturday ( alway here)
-            ldteSunday = CDate("06/04/" & CStr(2018))
+            ldteSunday = DateSerial(2018, 4, 6)
             'day of the week for year-1
             lintLastYear = Weekday(vobjSourceDefaultCompany.FirstWeeklyPayslipDate)
             ' Days from the source pay-period end to the source payslip date. For example, a
@@ -561,7 +561,7 @@ PROC_ERR:
                 Loop
             End If
             ' add a week if
-            If ldteSunday < CDate("06/04/" & CStr(2018)) Then
+            If ldteSunday < DateSerial(2018, 4, 6) Then
                 ' Keeps the payslip date from falling before the new year's start date built
                 ' above, by moving it on one whole week.
                 ldteSunday = DateAdd(DateInterval.WeekOfYear, 1, ldteSunday)
@@ -577,10 +577,10 @@ PROC_ERR:
             'BR16006
             'Following dates should be first weekday of the day of the week corresponding to the old date, in current year
             ' get current year First sunday or Saturday ( alway here)
-            If vobjSourceDefaultCompany.FirstTwoWeeklyPayslipDate < DateAdd(DateInterval.Day, 7, CDate("06/04/" & CStr(2017))) Then
+            If vobjSourceDefaultCompany.FirstTwoWeeklyPayslipDate < DateAdd(DateInterval.Day, 7, DateSerial(2017, 4, 6)) Then
                 ' When the source two-weekly cycle began in the first seven days of the closing
                 ' year, the search starts again at the new year's start date.
-                ldteSunday = CDate("06/04/" & CStr(2018))
+                ldteSunday = DateSerial(2018, 4, 6)
             Else
                 ' Otherwise the search starts one week after the new first weekly payslip date.
                 ' The loop then moves forward to the two-weekly payslip weekday, which keeps the
@@ -607,7 +607,7 @@ PROC_ERR:
                 Loop
             End If
             ' add a week if
-            If ldteSunday < CDate("06/04/" & CStr(2018)) Then
+            If ldteSunday < DateSerial(2018, 4, 6) Then
                 ldteSunday = DateAdd(DateInterval.WeekOfYear, 1, ldteSunday)
             End If
 
@@ -619,10 +619,10 @@ PROC_ERR:
             'BR16006
             'Following dates should be first weekday of the day of the week corresponding to the old date, in current year
             ' get current year First sunday or Saturday ( alway here)
-            If vobjSourceDefaultCompany.FirstFourWeeklyPayslipDate < DateAdd(DateInterval.Day, 7, CDate("06/04/" & CStr(2017))) Then
+            If vobjSourceDefaultCompany.FirstFourWeeklyPayslipDate < DateAdd(DateInterval.Day, 7, DateSerial(2017, 4, 6)) Then
                 ' When the source four-weekly cycle began in the first seven days of the closing
                 ' year, the search starts again at the new year's start date.
-                ldteSunday = CDate("06/04/" & CStr(2018))
+                ldteSunday = DateSerial(2018, 4, 6)
             Else
                 ' Otherwise the search starts three weeks (21 days) after the new first weekly
                 ' payslip date, before moving forward to the four-weekly payslip weekday.
@@ -647,7 +647,7 @@ PROC_ERR:
                 Loop
             End If
             ' add a week if
-            If ldteSunday < CDate("06/04/" & CStr(2018)) Then
+            If ldteSunday < DateSerial(2018, 4, 6) Then
                 ldteSunday = DateAdd(DateInterval.WeekOfYear, 1, ldteSunday)
             End If
             .FirstFourWeeklyPayslipDate = ldteSunday

@@ -481,7 +481,7 @@ ProcError:
         'Migrate current & recent ended Pensions into target database:
         '   If Pension has no End Date OR Pension End Date >= 06/04/2018 Then process record
         '   AE Pensions are always processed
-        If ((objSourceEmployeePensionFund.PensionEndDate <= GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING) Or (CDate2Julian(objSourceEmployeePensionFund.PensionEndDate) >= CDate2Julian(CDate("06/04/" & 2018)))) And Not objSourceEmployeePensionFund.AEPension Or objSourceEmployeePensionFund.AEPension Then
+        If ((objSourceEmployeePensionFund.PensionEndDate <= GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING) Or (CDate2Julian(objSourceEmployeePensionFund.PensionEndDate) >= CDate2Julian(DateSerial(2018, 4, 6)))) And Not objSourceEmployeePensionFund.AEPension Or objSourceEmployeePensionFund.AEPension Then
 
           ' Map the Values and create a target record
           CopySourceToTargetEmployeePensionFund(objSourceEmployeePensionFund, objTargetEmployeePensionFund)

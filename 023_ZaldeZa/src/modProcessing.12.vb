@@ -324,7 +324,7 @@ ProcessPayHistory_ERROR:
                 ' never makes the employee a pension user by this route.
                 If objSourceAutoEnrolHistory.AutoEnrolType = 0 Or objSourceAutoEnrolHistory.AutoEnrolType = 1 Or objSourceAutoEnrolHistory.AutoEnrolType = 10 Then
                     'If Employee is already in pension, imported contributions to be shown on Last year box
-                    If CDate2Julian(DateAdd(DateInterval.Month, 3, objSourceAutoEnrolHistory.TypeDate)) >= CDate2Julian("06/04/" & 2018) Then
+                    If CDate2Julian(DateAdd(DateInterval.Month, 3, objSourceAutoEnrolHistory.TypeDate)) >= CDate2Julian(DateSerial(2018, 4, 6)) Then
                         blnPensionUser = True
                         ' One qualifying history row is enough, so the remaining rows are not
                         ' examined.

@@ -307,7 +307,7 @@ Partial Module modProcessing
 
 
             'Remove student loan start date if stop date  is prior to new year 
-            If (.SLoanStopDate < "06/04/" & 2018) And .SLoanStopDate > clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
+            If (.SLoanStopDate < DateSerial(2018, 4, 6)) And .SLoanStopDate > clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
                 ' The loan is cleared only when the stop date is set (later than the checking
                 ' default) and falls before the 06/04/2018 value built above. An unset stop date
                 ' leaves the student loan as copied.

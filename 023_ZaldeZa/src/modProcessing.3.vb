@@ -192,7 +192,7 @@ ProcessCompanyMonths_Error:
 
                     ' From sliccing the RHS of the source data a week earlier than normal causes the 4 week
                     ' jump this fixes that
-                    If datTargetDate < CDate("06/04/" & 2018) Then
+                    If datTargetDate < DateSerial(2018, 4, 6) Then
                         If blnFirstTime Then
                             datTargetDate = DateTime.FromOADate(datTargetDate.ToOADate + 7)
                             blnFirstTime = False
@@ -210,7 +210,7 @@ ProcessCompanyMonths_Error:
                     If vlngWeekNumber = 52 Then
                         ' The last four characters of the dd/MM/yyyy text are the year.
                         vstrDate = Microsoft.VisualBasic.Right(VB6.Format(.PayDate, "dd/MM/yyyy", vbSunday, vbFirstJan1), 4)
-                        vtrgPayDate = "05" & DateSeparator() & "04" & DateSeparator() & vstrDate
+                        vtrgPayDate = vstrDate & "-04-05"
                         If .PayDate > CDate(vtrgPayDate) Then
                             .PayDate = CDate(vtrgPayDate)
                         End If

@@ -887,9 +887,8 @@ ErrLabel:
 		' A pay date before 6 April still belongs to the old tax year, so one more fortnight is
 		' added. A source pay date of 22 March 2018 gives 5 April, which becomes 19 April. Only
 		' one extra step is taken, so a source pay date before 9 March 2018 still leaves week 2
-		' before 6 April. CDate reads the string with the current culture, so it means 6 April
-		' only where dates are written day first.
-		If ldtmDate < CDate("06/04/" & CStr(2018)) Then
+		' before 6 April.
+		If ldtmDate < DateSerial(2018, 4, 6) Then
 			ldtmDate = Date.FromOADate(ldtmDate.ToOADate + 14)
 		End If
 		
@@ -930,11 +929,11 @@ ErrLabel:
 			.WeekNumber = 54
 			ldtmDate = Date.FromOADate(ldtmDate.ToOADate + 14)
 			.PayDate = ldtmDate
-			' The year comes from the computed pay date itself. DateSeparator supplies the
-			' separator so that CDate can read the built string. A pay date later than 5 April of
-			' that year is pulled back to 5 April, which keeps week 54 inside the tax year.
+			' The year comes from the computed pay date itself. The string is built year first, so
+			' CDate reads it as 5 April in any culture. A pay date later than 5 April of that year
+			' is pulled back to 5 April, which keeps week 54 inside the tax year.
 			Dim lstrDateString As String = Right(VB6.Format(.PayDate, "dd/MM/yyyy"), 4)
-			Dim lstrFiveApril As String = "05" & DateSeparator() & "04" & DateSeparator() & lstrDateString
+			Dim lstrFiveApril As String = lstrDateString & "-04-05"
 			If .PayDate > CDate(lstrFiveApril) Then .PayDate = CDate(lstrFiveApril)
 			' Period end and start still come from the uncapped date, so the 14-day cycle is
 			' unbroken even when the pay date is pulled back. In the example week 54 pays on 5
@@ -996,9 +995,8 @@ ErrLabel:
 		
 		' A pay date before 6 April gets one more 28-day step, so a source pay date of 2 March
 		' gives 30 March, which becomes 27 April. Only one step is taken, so a source pay date
-		' before 9 February 2018 still leaves week 4 before 6 April. The string is read with the
-		' current culture.
-		If ldtmDate < CDate("06/04/" & CStr(2018)) Then
+		' before 9 February 2018 still leaves week 4 before 6 April.
+		If ldtmDate < DateSerial(2018, 4, 6) Then
 			ldtmDate = Date.FromOADate(ldtmDate.ToOADate + 28)
 		End If
 		
@@ -1037,7 +1035,7 @@ ErrLabel:
 			ldtmDate = Date.FromOADate(ldtmDate.ToOADate + 28)
 			.PayDate = ldtmDate
 			Dim lstrDateString As String = Right(VB6.Format(.PayDate, "dd/MM/yyyy"), 4)
-			Dim lstrFiveApril As String = "05" & DateSeparator() & "04" & DateSeparator() & lstrDateString
+			Dim lstrFiveApril As String = lstrDateString & "-04-05"
 			If .PayDate > CDate(lstrFiveApril) Then .PayDate = CDate(lstrFiveApril)
 			' End and start come from the uncapped date, so in the example week 56 ends on 19
 			' April 2019 and starts on 23 March 2019 even though it pays on 5 April.
@@ -2297,7 +2295,7 @@ ErrLabel:
 		' NextCISDue holds an OLE Automation date number. A due date before 6 April 2018 belongs
 		' to the old year and is cleared to 0. A value already 0 converts to 30 December 1899 and
 		' so stays 0.
-		If CDate2Julian(Date.FromOADate(lobjCompanyExtension.NextCISDue)) < CDate2Julian(CDate("06/04/" & CStr(2018))) Then lobjCompanyExtension.NextCISDue = 0
+		If CDate2Julian(Date.FromOADate(lobjCompanyExtension.NextCISDue)) < CDate2Julian(DateSerial(2018, 4, 6)) Then lobjCompanyExtension.NextCISDue = 0
 		' Every migrated company gets AutoRepPayPeriod 1, whatever the source held.
 		lobjCompanyExtension.AutoRepPayPeriod = 1
 		
