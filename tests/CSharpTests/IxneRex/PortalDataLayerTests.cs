@@ -123,6 +123,28 @@ namespace CSharpTests.IxneRex
         }
 
         [Fact]
+        public void AReportWithoutItsFileAndAnSPPReasonAreSavedAndReportsAreFoundByTheirCompany()
+        {
+            SqlServerHost.WritePayrollIni();
+            dstPortalReport.tblPortalReportRow drReport = new dstPortalReport().tblPortalReport.NewtblPortalReportRow();
+            drReport.lngWFKCompany = 8100;
+            drReport.lngWFKEmployee = 8200;
+            long lngWPK = 0;
+            Assert.True(new clsDALPortalReport().InsertRow(drReport, ref lngWPK));
+            dstPortalReport.tblPortalReportDataTable dtFound = new dstPortalReport().tblPortalReport;
+            Assert.True(new clsDALPortalReport().SelectByFKCompany(8100, ref dtFound));
+            Assert.Equal(lngWPK, dtFound[0].lngWPKPortalReport);
+
+            dstPortalPaySPP.tblPortalPaySPPRow drSPP = new dstPortalPaySPP().tblPortalPaySPP.NewtblPortalPaySPPRow();
+            drSPP.strSPPNotDueReason = "Not employed for 26 weeks";
+            int intPK = 0;
+            Assert.True(new clsDALPortalPaySPP().InsertRow(drSPP, ref intPK));
+            DataTable dtResult = new DataTable();
+            Assert.True(new clsDALDynamicSQL().SelectRows(ref dtResult, "SELECT strSPPNotDueReason FROM tblPortalPaySPP WHERE lngWPKPaySPP = " + intPK));
+            Assert.Equal("Not employed for 26 weeks", dtResult.Rows[0][0]);
+        }
+
+        [Fact]
         public void UpdateAddsTheKeyOfTheRow()
         {
             dstPortalEmployee.tblPortalEmployeeDataTable dtEmployee = new dstPortalEmployee().tblPortalEmployee;
