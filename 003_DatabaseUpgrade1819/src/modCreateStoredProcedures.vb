@@ -11059,7 +11059,7 @@ DELETE FROM [tblPortalPaySPP]",
     @stmSPPEndDate datetime,
     @dblSPPAmount float,
     @blnSPPNotDue bit,
-    @strSPPNotDueReason varbinary(max)
+    @strSPPNotDueReason nvarchar(max)
 AS
 SET NOCOUNT ON
 INSERT INTO [tblPortalPaySPP] ([lngWFKPay], [lngFKPay], [dtmSPPStartDate], [stmSPPEndDate], [dblSPPAmount], [blnSPPNotDue], [strSPPNotDueReason])
@@ -11073,7 +11073,7 @@ SELECT CAST(SCOPE_IDENTITY() AS int)",
     @stmSPPEndDate datetime,
     @dblSPPAmount float,
     @blnSPPNotDue bit,
-    @strSPPNotDueReason varbinary(max)
+    @strSPPNotDueReason nvarchar(max)
 AS
 UPDATE [tblPortalPaySPP] SET
     [lngWFKPay] = @lngWFKPay,
@@ -11472,6 +11472,10 @@ WHERE [lngWPKPortalReport] = @lngWPK",
     @lngFK int
 AS
 SELECT * FROM [tblPortalReport] WHERE [lngWFKEmployee] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPortalReportByCompany]
+    @lngFK int
+AS
+SELECT * FROM [tblPortalReport] WHERE [lngWFKCompany] = @lngFK",
 "CREATE PROCEDURE [dbo].[spDeleteByFKForPortalReportByCompany]
     @lngFK int
 AS

@@ -45,7 +45,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -72,6 +73,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -119,7 +121,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -139,6 +142,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException SQLex)
@@ -184,7 +188,8 @@ namespace IxneRex
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
                 // get connection string, execute delete
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -206,6 +211,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -249,7 +255,8 @@ namespace IxneRex
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
                 // get connection string, execute delete
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -267,6 +274,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -316,7 +324,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -339,6 +348,7 @@ namespace IxneRex
                 rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -453,7 +463,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -477,6 +488,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();	
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -594,7 +606,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -616,6 +629,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -649,7 +663,7 @@ namespace IxneRex
         /// </returns>
         /// <exception type="System.Data.SqlClient.SqlException">
         /// If there was a problem getting a connection to the database 
-        /// or executing the 'spSelectByFKForPortalCompanyByAEPensionSchemeType' stored procedure
+        /// or executing the 'spSelectByFKForPortalCompanyByTaxDistrict' stored procedure
         /// </exception>
         public bool SelectByFKTaxDistrict(int vintFK, ref dstPortalCompany.tblPortalCompanyDataTable rdtPortalCompany)
         {
@@ -665,14 +679,15 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
-                // The procedure run here is spSelectByFKForPortalCompanyByAEPensionSchemeType, so
-                // vintFK is matched by that procedure. The TaxDistrict lookup procedure is the one
+                // The procedure run here is spSelectByFKForPortalCompanyByTaxDistrict, so
+                // vintFK is matched by that procedure. It is the same TaxDistrict lookup procedure
                 // SelectByFK calls.
-                strProcName = "spSelectByFKForPortalCompanyByAEPensionSchemeType";
+                strProcName = "spSelectByFKForPortalCompanyByTaxDistrict";
                 cmd.CommandText = strProcName;
                 // Parameters
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value=vintFK;
@@ -689,6 +704,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -740,7 +756,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -763,6 +780,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -807,7 +825,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -829,6 +848,7 @@ namespace IxneRex
                 }
                 // clean up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -872,7 +892,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -893,6 +914,7 @@ namespace IxneRex
                 }
                 // clean up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -936,7 +958,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -957,6 +980,7 @@ namespace IxneRex
                 }
                 // clean up
                 cnn.Close();
+                }
             }
             catch (System.Data.SqlClient.SqlException SQLex)
             {
@@ -1007,7 +1031,8 @@ namespace IxneRex
             {
                 clsConnection myConnection = new clsConnection();
                 bln = myConnection.GetConnectionString(ref strConn);
-                SqlConnection cnn = new SqlConnection(strConn);
+                using (SqlConnection cnn = new SqlConnection(strConn))
+                {
                 SqlCommand cmd = new SqlCommand();
 
                 cmd.CommandType = CommandType.StoredProcedure;
@@ -1034,6 +1059,7 @@ namespace IxneRex
                 }
                 // Clean Up
                 cnn.Close();
+                }
 
             }
             catch (System.Data.SqlClient.SqlException SQLex)
