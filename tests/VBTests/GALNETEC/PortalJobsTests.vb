@@ -107,7 +107,7 @@ Namespace GALNETEC
 
     End Class
 
-    ' Issue 30's portal job from the payroll's menus: the company and a period's payslips synchronised to
+    ' The portal job from the payroll's menus: the company and a period's payslips synchronised to
     ' the portal, the portal's change processed back into the payroll database, and a document uploaded.
     Public Class PortalJobsTests
         Implements IDisposable

@@ -3,7 +3,7 @@ Imports GALNETEC
 
 Namespace GALNETEC
 
-    ' The portal menus' remaining screens (issue 33), each class on a database of its own: the P45s of one
+    ' The portal menus' remaining screens, each class on a database of its own: the P45s of one
     ' employee and of all companies, the P60s, and the download of records made on the portal.
     Friend Module PortalSignIn
 
