@@ -69,7 +69,7 @@ Namespace GALNETEC
         Public Sub AEReEnrolmentMenu_ShowsTheReEnrolmentDialog_AndTakesTheDateItLeaves()
             Dim objMDI As New frmMDI
 
-            ' The item shows for a company with a three-year anniversary (frmMDI.4.vb), read from the database.
+            ' The item shows for a company with a three-year anniversary (frmMDI.MenuEnabling.vb), read from the database.
             objMDI.mnuReportsAESelectReEnrolment.Available = True
             gobjGlobalData.CurrentCompany.ReEnrolmentDate = #5/1/2019#
             OpensScreen(Sub() objMDI.mnuReportsAESelectReEnrolment.PerformClick(), GetType(Global.GarveRio.frmAEReEnrolment))
