@@ -20,48 +20,48 @@ namespace IxneRex
         /// </summary>
         public bool SelectRow(int vintPK, ref dstPortalPaySAP.tblPortalPaySAPDataTable rdtPortalPaySAP)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spSelect1PortalPaySAP";
-                command.CommandText = text;
+                strCommand = "spSelect1PortalPaySAP";
+                cmd.CommandText = strCommand;
                 // The key goes out as SqlDbType.Int, matching the int argument. The beneficiary
                 // class uses BigInt keys instead.
-                command.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                command.Connection = connection2;
-                connection2.Open();
+                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                cmd.Connection = cnn;
+                cnn.Open();
                 // Load adds to whatever the table already holds. The count below therefore
                 // includes rows the caller loaded earlier, so pass an empty table if false should
                 // mean "not found".
-                rdtPortalPaySAP.Load(command.ExecuteReader());
+                rdtPortalPaySAP.Load(cmd.ExecuteReader());
                 if (rdtPortalPaySAP.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -70,42 +70,42 @@ namespace IxneRex
         /// </summary>
         public bool SelectRows(ref dstPortalPaySAP.tblPortalPaySAPDataTable rdtPortalPaySAP)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spSelectAllPortalPaySAP";
-                command.CommandText = text;
-                command.Connection = connection2;
-                connection2.Open();
-                rdtPortalPaySAP.Load(command.ExecuteReader());
+                strCommand = "spSelectAllPortalPaySAP";
+                cmd.CommandText = strCommand;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtPortalPaySAP.Load(cmd.ExecuteReader());
                 if (rdtPortalPaySAP.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -114,46 +114,46 @@ namespace IxneRex
         /// </summary>
         public bool DeleteRow(int vintPK)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intDeletedRows = 0;
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spDelete1PortalPaySAP";
-                command.CommandText = text;
-                command.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spDelete1PortalPaySAP";
+                cmd.CommandText = strCommand;
+                cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
+                cmd.Connection = cnn;
+                cnn.Open();
                 // ExecuteNonQuery gives the affected row count. If the procedure suppresses row
                 // counts it gives -1, and the check below then reports success.
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                intDeletedRows = cmd.ExecuteNonQuery();
+                if (intDeletedRows == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -162,43 +162,43 @@ namespace IxneRex
         /// </summary>
         public bool DeleteRows()
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intDeletedRows = 0;
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spDeleteAllPortalPaySAP";
-                command.CommandText = text;
-                command.Connection = connection2;
-                connection2.Open();
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                strCommand = "spDeleteAllPortalPaySAP";
+                cmd.CommandText = strCommand;
+                cmd.Connection = cnn;
+                cnn.Open();
+                intDeletedRows = cmd.ExecuteNonQuery();
+                if (intDeletedRows == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -207,46 +207,46 @@ namespace IxneRex
         /// </summary>
         public bool InsertRow(dstPortalPaySAP.tblPortalPaySAPRow vdrPortalPaySAP, ref int rintPKRowJustInserted)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            clsDALPortalPaySAPParameter parameter = new clsDALPortalPaySAPParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            clsDALPortalPaySAPParameter clsParameter = new clsDALPortalPaySAPParameter();
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spInsertPortalPaySAP";
-                command.CommandText = text;
+                strCommand = "spInsertPortalPaySAP";
+                cmd.CommandText = strCommand;
                 // The operation value tells the shared parameter builder which procedure the
                 // parameters are for. The update methods pass Update with the same row type.
-                parameter.SetParameter(ref command, vdrPortalPaySAP, clsEnum.enmSQLOperation.Insert);
-                command.Connection = connection2;
-                connection2.Open();
+                clsParameter.SetParameter(ref cmd, vdrPortalPaySAP, clsEnum.enmSQLOperation.Insert);
+                cmd.Connection = cnn;
+                cnn.Open();
                 // The procedure must return the new key as an int in the first column of its first
                 // row. Unboxing needs the exact type. A result with no rows gives null and throws
                 // NullReferenceException. DBNull or a numeric or decimal value throws
                 // InvalidCastException.
-                rintPKRowJustInserted = (int)command.ExecuteScalar();
-                connection2.Close();
+                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -256,37 +256,37 @@ namespace IxneRex
         /// </summary>
         public bool InsertRow(dstPortalPaySAP.tblPortalPaySAPRow vdrPortalPaySAP, ref int rintPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string text = "";
-            clsDALPortalPaySAPParameter parameter = new clsDALPortalPaySAPParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            clsDALPortalPaySAPParameter clsParameter = new clsDALPortalPaySAPParameter();
             try
             {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spInsertPortalPaySAP";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalPaySAP, clsEnum.enmSQLOperation.Insert);
-                command.Connection = rcnn;
+                strCommand = "spInsertPortalPaySAP";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalPaySAP, clsEnum.enmSQLOperation.Insert);
+                cmd.Connection = rcnn;
                 // SqlClient rejects a command on a connection with a pending transaction unless
                 // the command carries that same transaction.
-                command.Transaction = rtrn;
+                cmd.Transaction = rtrn;
                 // Same result rule as the insert above: the first column of the first row must be
                 // an int.
-                rintPKRowJustInserted = (int)command.ExecuteScalar();
+                rintPKRowJustInserted = (int)cmd.ExecuteScalar();
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -295,45 +295,45 @@ namespace IxneRex
         /// </summary>
         public bool UpdateRow(dstPortalPaySAP.tblPortalPaySAPRow vdrPortalPaySAP)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
-            clsDALPortalPaySAPParameter parameter = new clsDALPortalPaySAPParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intAffectedRows = 0;
+            clsDALPortalPaySAPParameter clsParameter = new clsDALPortalPaySAPParameter();
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spUpdatePortalPaySAP";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalPaySAP, clsEnum.enmSQLOperation.Update);
-                command.Connection = connection2;
-                connection2.Open();
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                strCommand = "spUpdatePortalPaySAP";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalPaySAP, clsEnum.enmSQLOperation.Update);
+                cmd.Connection = cnn;
+                cnn.Open();
+                intAffectedRows = cmd.ExecuteNonQuery();
+                if (intAffectedRows == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -343,120 +343,120 @@ namespace IxneRex
         /// </summary>
         public bool UpdateRow(dstPortalPaySAP.tblPortalPaySAPRow vdrPortalPaySAP, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string text = "";
-            int num = 0;
-            clsDALPortalPaySAPParameter parameter = new clsDALPortalPaySAPParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            int intAffectedRows = 0;
+            clsDALPortalPaySAPParameter clsParameter = new clsDALPortalPaySAPParameter();
             try
             {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spUpdatePortalPaySAP";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalPaySAP, clsEnum.enmSQLOperation.Update);
-                command.Connection = rcnn;
-                command.Transaction = rtrn;
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                strCommand = "spUpdatePortalPaySAP";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalPaySAP, clsEnum.enmSQLOperation.Update);
+                cmd.Connection = rcnn;
+                cmd.Transaction = rtrn;
+                intAffectedRows = cmd.ExecuteNonQuery();
+                if (intAffectedRows == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool SelectByFKPay(int vintFK, ref dstPortalPaySAP.tblPortalPaySAPDataTable rdtPortalPaySAP)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spSelectByFKForPortalPaySAPByPay";
-                command.CommandText = text;
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                command.Connection = connection2;
-                connection2.Open();
-                rdtPortalPaySAP.Load(command.ExecuteReader());
+                strCommand = "spSelectByFKForPortalPaySAPByPay";
+                cmd.CommandText = strCommand;
+                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtPortalPaySAP.Load(cmd.ExecuteReader());
                 if (rdtPortalPaySAP.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         public bool SelectByWFKPay(int vintWFK, ref dstPortalPaySAP.tblPortalPaySAPDataTable rdtPortalPaySAP)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spSelectByWFKForPortalPaySAPByPortalPay";
-                command.CommandText = text;
-                command.Parameters.Add("@lngWFK", SqlDbType.Int).Value = vintWFK;
-                command.Connection = connection2;
-                connection2.Open();
-                rdtPortalPaySAP.Load(command.ExecuteReader());
+                strCommand = "spSelectByWFKForPortalPaySAPByPortalPay";
+                cmd.CommandText = strCommand;
+                cmd.Parameters.Add("@lngWFK", SqlDbType.Int).Value = vintWFK;
+                cmd.Connection = cnn;
+                cnn.Open();
+                rdtPortalPaySAP.Load(cmd.ExecuteReader());
                 if (rdtPortalPaySAP.Rows.Count == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -465,44 +465,44 @@ namespace IxneRex
         /// </summary>
         public bool DeleteByFKPay(int vintFK)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intDeletedRows = 0;
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                using (SqlConnection connection2 = new SqlConnection(connectionString))
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                using (SqlConnection cnn = new SqlConnection(strConnection))
                 {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spDeleteByFKForPortalPaySAPByPay";
-                command.CommandText = text;
-                command.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
-                command.Connection = connection2;
-                connection2.Open();
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                strCommand = "spDeleteByFKForPortalPaySAPByPay";
+                cmd.CommandText = strCommand;
+                cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
+                cmd.Connection = cnn;
+                cnn.Open();
+                intDeletedRows = cmd.ExecuteNonQuery();
+                if (intDeletedRows == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
-                connection2.Close();
+                cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
