@@ -17,49 +17,49 @@ namespace IxneRex
         /// </summary>
         public bool SelectRow(long vlngWPK, ref dstPortalBeneficiary.tblPortalBeneficiaryDataTable rdtPortalBeneficiary)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
-                SqlCommand command = new SqlCommand
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spSelect1PortalBeneficiary";
-                command.CommandText = text;
-                command.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spSelect1PortalBeneficiary";
+                cmd.CommandText = strCommand;
+                cmd.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
+                cmd.Connection = cnn;
+                cnn.Open();
                 try
                 {
                     // Load adds to rows already in the table, and those rows also count in the check
                     // below.
-                    rdtPortalBeneficiary.Load(command.ExecuteReader());
+                    rdtPortalBeneficiary.Load(cmd.ExecuteReader());
                     if (rdtPortalBeneficiary.Rows.Count == 0)
                     {
-                        flag = false;
+                        blnSuccess = false;
                     }
                 }
                 finally
                 {
-                    connection2.Close();
+                    cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -67,46 +67,46 @@ namespace IxneRex
         /// </summary>
         public bool SelectRows(ref dstPortalBeneficiary.tblPortalBeneficiaryDataTable rdtPortalBeneficiary)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
-                SqlCommand command = new SqlCommand
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spSelectAllPortalBeneficiary";
-                command.CommandText = text;
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spSelectAllPortalBeneficiary";
+                cmd.CommandText = strCommand;
+                cmd.Connection = cnn;
+                cnn.Open();
                 try
                 {
-                    rdtPortalBeneficiary.Load(command.ExecuteReader());
+                    rdtPortalBeneficiary.Load(cmd.ExecuteReader());
                     if (rdtPortalBeneficiary.Rows.Count == 0)
                     {
-                        flag = false;
+                        blnSuccess = false;
                     }
                 }
                 finally
                 {
-                    connection2.Close();
+                    cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -114,48 +114,48 @@ namespace IxneRex
         /// </summary>
         public bool DeleteRow(long vlngWPK)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intDeletedRows = 0;
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
-                SqlCommand command = new SqlCommand
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spDelete1PortalBeneficiary";
-                command.CommandText = text;
-                command.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spDelete1PortalBeneficiary";
+                cmd.CommandText = strCommand;
+                cmd.Parameters.Add("@lngWPK", SqlDbType.BigInt).Value = vlngWPK;
+                cmd.Connection = cnn;
+                cnn.Open();
                 try
                 {
-                    num = command.ExecuteNonQuery();
-                    if (num == 0)
+                    intDeletedRows = cmd.ExecuteNonQuery();
+                    if (intDeletedRows == 0)
                     {
-                        flag = false;
+                        blnSuccess = false;
                     }
                 }
                 finally
                 {
-                    connection2.Close();
+                    cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -163,47 +163,47 @@ namespace IxneRex
         /// </summary>
         public bool DeleteRows()
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intDeletedRows = 0;
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
-                SqlCommand command = new SqlCommand
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spDeleteAllPortalBeneficiary";
-                command.CommandText = text;
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spDeleteAllPortalBeneficiary";
+                cmd.CommandText = strCommand;
+                cmd.Connection = cnn;
+                cnn.Open();
                 try
                 {
-                    num = command.ExecuteNonQuery();
-                    if (num == 0)
+                    intDeletedRows = cmd.ExecuteNonQuery();
+                    if (intDeletedRows == 0)
                     {
-                        flag = false;
+                        blnSuccess = false;
                     }
                 }
                 finally
                 {
-                    connection2.Close();
+                    cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -212,47 +212,47 @@ namespace IxneRex
         /// </summary>
         public bool InsertRow(dstPortalBeneficiary.tblPortalBeneficiaryRow vdrPortalBeneficiary, ref long rlngWPKRowJustInserted)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            clsDALPortalBeneficiaryParameter parameter = new clsDALPortalBeneficiaryParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            clsDALPortalBeneficiaryParameter clsParameter = new clsDALPortalBeneficiaryParameter();
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
-                SqlCommand command = new SqlCommand
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spInsertPortalBeneficiary";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Insert);
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spInsertPortalBeneficiary";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Insert);
+                cmd.Connection = cnn;
+                cnn.Open();
                 try
                 {
                     // The procedure must return the new key as a bigint. An int value throws
                     // InvalidCastException even though it would fit in a long, and a result with no
                     // rows throws NullReferenceException.
-                    rlngWPKRowJustInserted = (long)command.ExecuteScalar();
+                    rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
                 }
                 finally
                 {
-                    connection2.Close();
+                    cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -261,35 +261,35 @@ namespace IxneRex
         /// </summary>
         public bool InsertRow(dstPortalBeneficiary.tblPortalBeneficiaryRow vdrPortalBeneficiary, ref long rlngWPKRowJustInserted, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string text = "";
-            clsDALPortalBeneficiaryParameter parameter = new clsDALPortalBeneficiaryParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            clsDALPortalBeneficiaryParameter clsParameter = new clsDALPortalBeneficiaryParameter();
             try
             {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spInsertPortalBeneficiary";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Insert);
-                command.Connection = rcnn;
+                strCommand = "spInsertPortalBeneficiary";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Insert);
+                cmd.Connection = rcnn;
                 // The command must carry the connection's pending transaction, or SqlClient
                 // refuses to run it.
-                command.Transaction = rtrn;
-                rlngWPKRowJustInserted = (long)command.ExecuteScalar();
+                cmd.Transaction = rtrn;
+                rlngWPKRowJustInserted = (long)cmd.ExecuteScalar();
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -298,49 +298,49 @@ namespace IxneRex
         /// </summary>
         public bool UpdateRow(dstPortalBeneficiary.tblPortalBeneficiaryRow vdrPortalBeneficiary)
         {
-            bool flag = true;
-            string text = "";
-            string connectionString = "";
-            int num = 0;
-            clsDALPortalBeneficiaryParameter parameter = new clsDALPortalBeneficiaryParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            string strConnection = "";
+            int intAffectedRows = 0;
+            clsDALPortalBeneficiaryParameter clsParameter = new clsDALPortalBeneficiaryParameter();
             try
             {
-                clsConnection connection = new clsConnection();
-                flag = connection.GetConnectionString(ref connectionString);
-                SqlConnection connection2 = new SqlConnection(connectionString);
-                SqlCommand command = new SqlCommand
+                clsConnection cls = new clsConnection();
+                blnSuccess = cls.GetConnectionString(ref strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spUpdatePortalBeneficiary";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Update);
-                command.Connection = connection2;
-                connection2.Open();
+                strCommand = "spUpdatePortalBeneficiary";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Update);
+                cmd.Connection = cnn;
+                cnn.Open();
                 try
                 {
-                    num = command.ExecuteNonQuery();
-                    if (num == 0)
+                    intAffectedRows = cmd.ExecuteNonQuery();
+                    if (intAffectedRows == 0)
                     {
-                        flag = false;
+                        blnSuccess = false;
                     }
                 }
                 finally
                 {
-                    connection2.Close();
+                    cnn.Close();
                 }
             }
-            catch (SqlException exception)
+            catch (SqlException e)
             {
-                flag = false;
-                throw exception;
+                blnSuccess = false;
+                throw e;
             }
-            catch (Exception exception2)
+            catch (Exception e)
             {
-                flag = false;
-                throw exception2;
+                blnSuccess = false;
+                throw e;
             }
-            return flag;
+            return blnSuccess;
         }
 
         /// <summary>
@@ -349,38 +349,38 @@ namespace IxneRex
         /// </summary>
         public bool UpdateRow(dstPortalBeneficiary.tblPortalBeneficiaryRow vdrPortalBeneficiary, ref SqlConnection rcnn, ref SqlTransaction rtrn)
         {
-            bool flag = true;
-            string text = "";
-            int num = 0;
-            clsDALPortalBeneficiaryParameter parameter = new clsDALPortalBeneficiaryParameter();
+            bool blnSuccess = true;
+            string strCommand = "";
+            int intAffectedRows = 0;
+            clsDALPortalBeneficiaryParameter clsParameter = new clsDALPortalBeneficiaryParameter();
             try
             {
-                SqlCommand command = new SqlCommand
+                SqlCommand cmd = new SqlCommand
                 {
                     CommandType = CommandType.StoredProcedure
                 };
-                text = "spUpdatePortalBeneficiary";
-                command.CommandText = text;
-                parameter.SetParameter(ref command, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Update);
-                command.Connection = rcnn;
-                command.Transaction = rtrn;
-                num = command.ExecuteNonQuery();
-                if (num == 0)
+                strCommand = "spUpdatePortalBeneficiary";
+                cmd.CommandText = strCommand;
+                clsParameter.SetParameter(ref cmd, vdrPortalBeneficiary, clsEnum.enmSQLOperation.Update);
+                cmd.Connection = rcnn;
+                cmd.Transaction = rtrn;
+                intAffectedRows = cmd.ExecuteNonQuery();
+                if (intAffectedRows == 0)
                 {
-                    flag = false;
+                    blnSuccess = false;
                 }
             }
             catch (SqlException)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
             catch (Exception)
             {
-                flag = false;
+                blnSuccess = false;
                 throw;
             }
-            return flag;
+            return blnSuccess;
         }
     }
 }
