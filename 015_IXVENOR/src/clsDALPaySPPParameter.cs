@@ -18,7 +18,7 @@ namespace IXVENOR
         /// </summary>
         public bool SetParameter(ref SqlCommand rcmd, tblPaySPPRow vdrPaySPP, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnReturn = true;
             try
             {
 
@@ -78,17 +78,17 @@ namespace IXVENOR
             {
                 // The rethrow stops the method here, so it never returns false. Callers see
                 // failure only as the exception.
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
 
 
             catch (Exception e)
             {
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
-            return flag;
+            return blnReturn;
         }
 
         /// <summary>
@@ -97,7 +97,7 @@ namespace IXVENOR
         /// </summary>
         public bool SetParameter(ref SqlCommand rcmd, PaySPP vobjPaySPP, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnReturn = true;
             try
             {
 
@@ -148,17 +148,17 @@ namespace IXVENOR
             {
                 // As in the row overload, failure reaches the caller only as the rethrown
                 // exception.
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
 
 
             catch (Exception e)
             {
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
-            return flag;
+            return blnReturn;
         }
     }
 }
