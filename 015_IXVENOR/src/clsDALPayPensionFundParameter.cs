@@ -17,7 +17,7 @@ namespace IXVENOR
         /// </summary>
         public bool SetParameter(ref SqlCommand rcmd, tblPayPensionFundRow vdrPayPensionFund, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnReturn = true;
             try
             {
 
@@ -186,24 +186,24 @@ namespace IXVENOR
             }
             catch (SqlException e)
             {
-                // The rethrow means this method never returns false. The flag only ever returns
+                // The rethrow means this method never returns false. blnReturn only ever returns
                 // true.
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
 
 
             catch (Exception e)
             {
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
-            return flag;
+            return blnReturn;
         }
 
         public bool SetParameter(ref SqlCommand rcmd, PayPensionFund vobjPayPensionFund, clsEnum.enmSQLOperation venmSQLOperation)
         {
-            bool flag = true;
+            bool blnReturn = true;
             try
             {
 
@@ -365,17 +365,17 @@ namespace IXVENOR
             catch (SqlException e)
             {
                 // As in the row overload, failure reaches callers only as the exception.
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
 
 
             catch (Exception e)
             {
-                flag = false;
+                blnReturn = false;
                 throw e;
             }
-            return flag;
+            return blnReturn;
         }
     }
 }
