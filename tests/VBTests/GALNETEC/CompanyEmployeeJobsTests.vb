@@ -248,7 +248,7 @@ Namespace GALNETEC
                     objMain.cmdNewEmployee.PerformClick()
                     colShown.AddRange(mcolMessages)
                 End Sub)
-            ' The trial (DemoMode) is let through by the check (frmMain.43.vb), which holds for a licence.
+            ' The trial (DemoMode) is let through by the check (frmMain.TaxFieldsAndDeductionAdjustment.vb), which holds for a licence.
             Assert.Equal(7, colShown.Count)
             Assert.Equal("(M00) Worker6, A. (S6)", colShown(5))
             Assert.Equal("The maximum number of employees has been reached for the current license.", colShown(6))
