@@ -94,8 +94,7 @@ namespace PortalService
             foreach (HttpListener objListener in mlsListeners)
             {
                 objListener.Start();
-                HttpListener objThis = objListener;
-                new Thread(() => Listen(objThis)) { IsBackground = true }.Start();
+                new Thread(() => Listen(objListener)) { IsBackground = true }.Start();
             }
         }
 
