@@ -322,8 +322,7 @@ namespace SqlServer
                 case 126: return d.ToString("yyyy-MM-ddTHH:mm:ss.fff", Types.Inv);
                 default:
                     if (dateOnly) return d.ToString("yyyy-MM-dd", Types.Inv);
-                    var s = d.ToString("MMM", Types.Inv) + " " + d.Day.ToString(Types.Inv).PadLeft(2) + " " + d.Year + " " + d.ToString("h:mm", Types.Inv).PadLeft(5) + d.ToString("tt", Types.Inv);
-                    return s;
+                    return d.ToString("MMM", Types.Inv) + " " + d.Day.ToString(Types.Inv).PadLeft(2) + " " + d.Year + " " + d.ToString("h:mm", Types.Inv).PadLeft(5) + d.ToString("tt", Types.Inv);
             }
         }
 

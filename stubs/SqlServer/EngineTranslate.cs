@@ -70,8 +70,7 @@ namespace SqlServer
         public Query Select(SelectStatement st)
         {
             if (st.WithCtesAndXmlNamespaces != null) AddCtes(st.WithCtesAndXmlNamespaces);
-            var q = QueryExpr(st.QueryExpression, true);
-            return q;
+            return QueryExpr(st.QueryExpression, true);
         }
 
         void AddCtes(WithCtesAndXmlNamespaces w)
