@@ -143,13 +143,13 @@ namespace VALRAVAN
             dstPensionFund.tblPensionFundRow drPensionFund = dtPensionFund[0];
             bool blnChanged = false;
 
-            if (Convert.ToDouble(drPensionFund.dblEePercentage) == vdblEEFrom)
+            if (drPensionFund.dblEePercentage == vdblEEFrom)
             {
                 drPensionFund.dblEePercentage = vdblEETo;
                 blnChanged = true;
             }
 
-            if (Convert.ToDouble(drPensionFund.dblErPercentage) == vdblERFrom)
+            if (drPensionFund.dblErPercentage == vdblERFrom)
             {
                 drPensionFund.dblErPercentage = vdblERTo;
                 blnChanged = true;
