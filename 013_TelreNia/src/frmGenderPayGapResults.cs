@@ -58,22 +58,22 @@ namespace TelreNia
             }
         }
 
-        private void ShowResults(clsGenderPayGapCalculationOutput o)
+        private void ShowResults(clsGenderPayGapCalculationOutput objResults)
         {
-            AddResult("Mean gender pay gap for hourly pay (%)", o.MeanGenderPayGapForHourlyPay);
-            AddResult("Mean hourly pay rate for men", o.MeanHourlyPayRateForMen);
-            AddResult("Mean hourly pay rate for women", o.MeanHourlyPayRateForWomen);
-            AddResult("Median gender pay gap for hourly pay (%)", o.MedianGenderPayGapForHourlyPay);
-            AddResult("Median hourly pay rate for men", o.MedianHourlyPayRateForMen);
-            AddResult("Median hourly pay rate for women", o.MedianHourlyPayRateForWomen);
-            AddResult("Men receiving bonus pay (%)", o.ProportionOfMenReceivingBonusPayments);
-            AddResult("Women receiving bonus pay (%)", o.ProportionOfWomenReceivingBonusPayments);
-            AddResult("Mean gender pay gap for bonus pay (%)", o.MeanBonusPayGenderPayGap);
-            AddResult("Median gender pay gap for bonus pay (%)", o.MedianBonusPayGenderPayGap);
-            AddResult("Lower quartile: men / women (%)", o.Quartile1MalePercentage, o.Quartile1FemalePercentage);
-            AddResult("Lower middle quartile: men / women (%)", o.Quartile2MalePercentage, o.Quartile2FemalePercentage);
-            AddResult("Upper middle quartile: men / women (%)", o.Quartile3MalePercentage, o.Quartile3FemalePercentage);
-            AddResult("Upper quartile: men / women (%)", o.Quartile4MalePercentage, o.Quartile4FemalePercentage);
+            AddResult("Mean gender pay gap for hourly pay (%)", objResults.MeanGenderPayGapForHourlyPay);
+            AddResult("Mean hourly pay rate for men", objResults.MeanHourlyPayRateForMen);
+            AddResult("Mean hourly pay rate for women", objResults.MeanHourlyPayRateForWomen);
+            AddResult("Median gender pay gap for hourly pay (%)", objResults.MedianGenderPayGapForHourlyPay);
+            AddResult("Median hourly pay rate for men", objResults.MedianHourlyPayRateForMen);
+            AddResult("Median hourly pay rate for women", objResults.MedianHourlyPayRateForWomen);
+            AddResult("Men receiving bonus pay (%)", objResults.ProportionOfMenReceivingBonusPayments);
+            AddResult("Women receiving bonus pay (%)", objResults.ProportionOfWomenReceivingBonusPayments);
+            AddResult("Mean gender pay gap for bonus pay (%)", objResults.MeanBonusPayGenderPayGap);
+            AddResult("Median gender pay gap for bonus pay (%)", objResults.MedianBonusPayGenderPayGap);
+            AddResult("Lower quartile: men / women (%)", objResults.Quartile1MalePercentage, objResults.Quartile1FemalePercentage);
+            AddResult("Lower middle quartile: men / women (%)", objResults.Quartile2MalePercentage, objResults.Quartile2FemalePercentage);
+            AddResult("Upper middle quartile: men / women (%)", objResults.Quartile3MalePercentage, objResults.Quartile3FemalePercentage);
+            AddResult("Upper quartile: men / women (%)", objResults.Quartile4MalePercentage, objResults.Quartile4FemalePercentage);
         }
 
         private void AddResult(string strFigure, params decimal[] adecValues)
