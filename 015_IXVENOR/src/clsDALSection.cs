@@ -86,14 +86,14 @@ namespace IXVENOR
                 cmd.Connection = en;
 
                 en.Open();
-                IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable dt = new IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable();
-                dt.Load(cmd.ExecuteReader());
-                if (dt.Rows.Count > 0)
+                IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable dtCompany = new IXVENOR.Datasets.Standard.dstCompany.tblCompanyDataTable();
+                dtCompany.Load(cmd.ExecuteReader());
+                if (dtCompany.Rows.Count > 0)
                 {
-                    rdrCompany = dt[0];
+                    rdrCompany = dtCompany[0];
                 }
 
-                if (dt.Rows.Count == 0)
+                if (dtCompany.Rows.Count == 0)
                 {
                     blnSuccessful = false;
                 }
