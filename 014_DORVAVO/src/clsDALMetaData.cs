@@ -16,11 +16,11 @@ namespace DORVAVO
         {
             string strConnection = "";
             new clsConnection().GetConnectionString(ref strConnection);
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand("SELECT COLUMN_NAME, DATA_TYPE, CHARACTER_MAXIMUM_LENGTH, IS_NULLABLE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @strTableName ORDER BY ORDINAL_POSITION", en);
+                SqlCommand cmd = new SqlCommand("SELECT COLUMN_NAME, DATA_TYPE, CHARACTER_MAXIMUM_LENGTH, IS_NULLABLE FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @strTableName ORDER BY ORDINAL_POSITION", cnn);
                 cmd.Parameters.Add("@strTableName", SqlDbType.NVarChar, 128).Value = vstrTableName;
-                en.Open();
+                cnn.Open();
                 rdtColumns.Load(cmd.ExecuteReader());
             }
             return rdtColumns.Rows.Count > 0;

@@ -199,11 +199,11 @@ namespace DORVAVO
         {
             string strConnection = "";
             new clsConnection().GetConnectionString(ref strConnection);
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand("spSelectAllPay", en);
+                SqlCommand cmd = new SqlCommand("spSelectAllPay", cnn);
                 cmd.CommandType = CommandType.StoredProcedure;
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsPay);
             }
             return rlsPay.Count > 0;
@@ -213,12 +213,12 @@ namespace DORVAVO
         {
             string strConnection = "";
             new clsConnection().GetConnectionString(ref strConnection);
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand("spInsertPay", en);
+                SqlCommand cmd = new SqlCommand("spInsertPay", cnn);
                 cmd.CommandType = CommandType.StoredProcedure;
                 new clsDALPayParameter().SetParameter(ref cmd, vobjPay, clsEnum.enmSQLOperation.Insert);
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
             }
             return true;
@@ -246,12 +246,12 @@ namespace DORVAVO
         {
             string strConnection = "";
             new clsConnection().GetConnectionString(ref strConnection);
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand("spUpdatePay", en);
+                SqlCommand cmd = new SqlCommand("spUpdatePay", cnn);
                 cmd.CommandType = CommandType.StoredProcedure;
                 new clsDALPayParameter().SetParameter(ref cmd, vobjPay, clsEnum.enmSQLOperation.Update);
-                en.Open();
+                cnn.Open();
                 return cmd.ExecuteNonQuery() > 0;
             }
         }

@@ -31,12 +31,12 @@ namespace DORVAVO
         {
             string strConnection = "";
             new clsConnection().GetConnectionString(ref strConnection);
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand(vstrProcedure, en);
+                SqlCommand cmd = new SqlCommand(vstrProcedure, cnn);
                 cmd.CommandType = CommandType.StoredProcedure;
                 cmd.Parameters.AddRange(vparParameters);
-                en.Open();
+                cnn.Open();
                 return vfncExecute(cmd);
             }
         }
