@@ -28,7 +28,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1AEGroup";
@@ -36,9 +36,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -46,7 +46,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -76,7 +76,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1AEGroup";
@@ -84,9 +84,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsAEGroup);
 
                 if (rlsAEGroup.Count == 0)
@@ -94,7 +94,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -124,16 +124,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAEGroup";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -141,7 +141,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -171,16 +171,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAEGroup";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsAEGroup);
 
                 if (rlsAEGroup.Count == 0)
@@ -188,7 +188,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -219,7 +219,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDelete1AEGroup";
@@ -227,9 +227,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -237,7 +237,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -268,19 +268,19 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteAllAEGroup";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -311,7 +311,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAEGroup";
@@ -319,12 +319,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAEGroupParameter.SetParameter(ref cmd, vdrAEGroup, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -355,7 +355,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAEGroup";
@@ -363,12 +363,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAEGroupParameter.SetParameter(ref cmd, vobjAEGroup, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -474,7 +474,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAEGroup";
@@ -482,9 +482,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAEGroupParameter.SetParameter(ref cmd, vdrAEGroup, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -492,7 +492,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -524,7 +524,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAEGroup";
@@ -532,9 +532,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAEGroupParameter.SetParameter(ref cmd, vobjAEGroup, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -542,7 +542,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -658,7 +658,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAEGroupByCompany";
@@ -666,9 +666,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -676,7 +676,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -706,7 +706,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAEGroupByAEGroupPreviousYear";
@@ -714,9 +714,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -724,7 +724,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -754,7 +754,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByEnumForAEGroupByPortalRowStatus";
@@ -762,9 +762,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = vintValue;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -772,7 +772,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -802,7 +802,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByEnumForAEGroupByPortalStatus";
@@ -810,9 +810,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = vintValue;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -820,7 +820,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -850,7 +850,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectByWPKAEGroup";
@@ -858,9 +858,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngWPK", SqlDbType.Int).Value = vintWPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -868,7 +868,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -899,7 +899,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAEGroupByCompany";
@@ -907,9 +907,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -917,7 +917,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -948,7 +948,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAEGroupByAEGroupPreviousYear";
@@ -956,9 +956,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -966,7 +966,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -996,7 +996,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAEGroupNoneRecordByFKCompany";
@@ -1004,9 +1004,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -1014,7 +1014,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1044,7 +1044,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAEGroupByEmployee";
@@ -1052,9 +1052,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFKEmployee", SqlDbType.Int).Value = vintFKEmployee;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -1062,7 +1062,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1092,7 +1092,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAEGroupByNameForCompany";
@@ -1101,9 +1101,9 @@ namespace IXVENOR
                 cmd.Parameters.Add("@lngFKCompany", SqlDbType.Int).Value = vintFKCompany;
                 cmd.Parameters.Add("@strAEGroup", SqlDbType.VarChar).Value = vstrAEGroup;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -1111,7 +1111,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1141,7 +1141,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAEGroupByGlobalId";
@@ -1149,9 +1149,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@strGlobalId", SqlDbType.VarChar).Value = vstrGlobalId;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAEGroup.Load(cmd.ExecuteReader());
 
                 if (rdtAEGroup.Rows.Count == 0)
@@ -1159,7 +1159,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

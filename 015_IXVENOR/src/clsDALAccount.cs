@@ -28,7 +28,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAccountLoginByAccountTypeForCompany";
@@ -37,9 +37,9 @@ namespace IXVENOR
                 cmd.Parameters.Add("@lngPKCompany", SqlDbType.Int).Value = vintPKCompany;
                 cmd.Parameters.Add("@lngenmValue", SqlDbType.Int).Value = (int)venmenmValue;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtSelectAccountLoginByAccountTypeForCompany.Load(cmd.ExecuteReader());
 
                 if (rdtSelectAccountLoginByAccountTypeForCompany.Rows.Count == 0)
@@ -47,7 +47,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -77,16 +77,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAccountLoginForPortal";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtSelectAccountLoginForPortal.Load(cmd.ExecuteReader());
 
                 if (rdtSelectAccountLoginForPortal.Rows.Count == 0)
@@ -94,7 +94,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -124,16 +124,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAccountCredentialForPortal";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtCredential.Load(cmd.ExecuteReader());
 
                 if (rdtCredential.Rows.Count == 0)
@@ -141,7 +141,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -171,7 +171,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAccountsByCompany";
@@ -179,9 +179,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFKCompany", SqlDbType.Int).Value = vintFKCompany;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtSelectAccountsByCompany.Load(cmd.ExecuteReader());
 
                 if (rdtSelectAccountsByCompany.Rows.Count == 0)
@@ -189,7 +189,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -219,7 +219,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAccountsByBureau";
@@ -227,9 +227,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFKBureau", SqlDbType.Int).Value = vintFKBureau;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtSelectAccountsByBureau.Load(cmd.ExecuteReader());
 
                 if (rdtSelectAccountsByBureau.Rows.Count == 0)
@@ -237,7 +237,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -267,16 +267,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectAccountsByDB";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtSelectAccountsByDB.Load(cmd.ExecuteReader());
 
                 if (rdtSelectAccountsByDB.Rows.Count == 0)
@@ -284,7 +284,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -314,16 +314,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectPensionSyncIntermediary";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtSelectPensionSyncIntermediary.Load(cmd.ExecuteReader());
 
                 if (rdtSelectPensionSyncIntermediary.Rows.Count == 0)
@@ -331,7 +331,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -361,7 +361,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1Account";
@@ -369,9 +369,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccount.Load(cmd.ExecuteReader());
 
                 if (rdtAccount.Rows.Count == 0)
@@ -379,7 +379,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -409,7 +409,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1Account";
@@ -417,9 +417,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsAccount);
 
                 if (rlsAccount.Count == 0)
@@ -427,7 +427,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -457,16 +457,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAccount";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccount.Load(cmd.ExecuteReader());
 
                 if (rdtAccount.Rows.Count == 0)
@@ -474,7 +474,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -504,16 +504,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAccount";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsAccount);
 
                 if (rlsAccount.Count == 0)
@@ -521,7 +521,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -552,7 +552,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDelete1Account";
@@ -560,9 +560,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -570,7 +570,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -601,19 +601,19 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteAllAccount";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -644,7 +644,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAccount";
@@ -652,12 +652,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountParameter.SetParameter(ref cmd, vdrAccount, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -688,7 +688,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAccount";
@@ -696,12 +696,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountParameter.SetParameter(ref cmd, vobjAccount, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -807,7 +807,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAccount";
@@ -815,9 +815,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountParameter.SetParameter(ref cmd, vdrAccount, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -825,7 +825,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -857,7 +857,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAccount";
@@ -865,9 +865,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountParameter.SetParameter(ref cmd, vobjAccount, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -875,7 +875,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -991,7 +991,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAccountByCredential";
@@ -999,9 +999,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccount.Load(cmd.ExecuteReader());
 
                 if (rdtAccount.Rows.Count == 0)
@@ -1009,7 +1009,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1039,7 +1039,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAccountByAccountPreviousYear";
@@ -1047,9 +1047,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccount.Load(cmd.ExecuteReader());
 
                 if (rdtAccount.Rows.Count == 0)
@@ -1057,7 +1057,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1087,7 +1087,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByEnumForAccountByAccountType";
@@ -1095,9 +1095,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = vintValue;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccount.Load(cmd.ExecuteReader());
 
                 if (rdtAccount.Rows.Count == 0)
@@ -1105,7 +1105,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1136,7 +1136,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAccountByCredential";
@@ -1144,9 +1144,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -1154,7 +1154,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1185,7 +1185,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAccountByAccountPreviousYear";
@@ -1193,9 +1193,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -1203,7 +1203,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

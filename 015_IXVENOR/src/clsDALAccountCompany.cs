@@ -28,7 +28,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1AccountCompany";
@@ -36,9 +36,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccountCompany.Load(cmd.ExecuteReader());
 
                 if (rdtAccountCompany.Rows.Count == 0)
@@ -46,7 +46,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -76,7 +76,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1AccountCompany";
@@ -84,9 +84,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsAccountCompany);
 
                 if (rlsAccountCompany.Count == 0)
@@ -94,7 +94,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -124,16 +124,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAccountCompany";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccountCompany.Load(cmd.ExecuteReader());
 
                 if (rdtAccountCompany.Rows.Count == 0)
@@ -141,7 +141,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -171,16 +171,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAccountCompany";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsAccountCompany);
 
                 if (rlsAccountCompany.Count == 0)
@@ -188,7 +188,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -219,7 +219,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDelete1AccountCompany";
@@ -227,9 +227,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -237,7 +237,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -268,19 +268,19 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteAllAccountCompany";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -311,7 +311,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAccountCompany";
@@ -319,12 +319,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -355,7 +355,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAccountCompany";
@@ -363,12 +363,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountCompanyParameter.SetParameter(ref cmd, vobjAccountCompany, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -474,7 +474,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAccountCompany";
@@ -482,9 +482,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountCompanyParameter.SetParameter(ref cmd, vdrAccountCompany, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -492,7 +492,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -524,7 +524,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAccountCompany";
@@ -532,9 +532,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountCompanyParameter.SetParameter(ref cmd, vobjAccountCompany, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -542,7 +542,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -658,7 +658,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAccountCompanyByAccount";
@@ -666,9 +666,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccountCompany.Load(cmd.ExecuteReader());
 
                 if (rdtAccountCompany.Rows.Count == 0)
@@ -676,7 +676,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -706,7 +706,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAccountCompanyByCompany";
@@ -714,9 +714,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccountCompany.Load(cmd.ExecuteReader());
 
                 if (rdtAccountCompany.Rows.Count == 0)
@@ -724,7 +724,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -754,7 +754,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForAccountCompanyByAccountCompanyPreviousYear";
@@ -762,9 +762,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccountCompany.Load(cmd.ExecuteReader());
 
                 if (rdtAccountCompany.Rows.Count == 0)
@@ -772,7 +772,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -803,7 +803,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAccountCompanyByAccount";
@@ -811,9 +811,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -821,7 +821,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -852,7 +852,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAccountCompanyByCompany";
@@ -860,9 +860,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -870,7 +870,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -901,7 +901,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForAccountCompanyByAccountCompanyPreviousYear";
@@ -909,9 +909,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -919,7 +919,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

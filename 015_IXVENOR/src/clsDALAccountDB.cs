@@ -29,7 +29,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertAccountDB";
@@ -37,12 +37,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountDBParameter.SetParameter(ref cmd, vdrAccountDB, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -111,7 +111,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateAccountDB";
@@ -119,9 +119,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALAccountDBParameter.SetParameter(ref cmd, vdrAccountDB, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -129,7 +129,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -202,16 +202,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllAccountDB";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtAccountDB.Load(cmd.ExecuteReader());
 
                 if (rdtAccountDB.Rows.Count == 0)
@@ -219,7 +219,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

@@ -27,16 +27,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.Text;
                 strSQLStatement = "SELECT * FROM vwActivities";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivities.Load(cmd.ExecuteReader());
 
                 if (rdtActivities.Rows.Count == 0)
@@ -44,7 +44,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

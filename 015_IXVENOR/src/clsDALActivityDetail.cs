@@ -28,7 +28,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1ActivityDetail";
@@ -36,9 +36,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -46,7 +46,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -76,7 +76,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelect1ActivityDetail";
@@ -84,9 +84,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsActivityDetail);
 
                 if (rlsActivityDetail.Count == 0)
@@ -94,7 +94,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -124,16 +124,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllActivityDetail";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -141,7 +141,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -171,16 +171,16 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectAllActivityDetail";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsActivityDetail);
 
                 if (rlsActivityDetail.Count == 0)
@@ -188,7 +188,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -219,7 +219,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDelete1ActivityDetail";
@@ -227,9 +227,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -237,7 +237,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -268,19 +268,19 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteAllActivityDetail";
 
                 cmd.CommandText = strSQLStatement;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -311,7 +311,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertActivityDetail";
@@ -319,12 +319,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALActivityDetailParameter.SetParameter(ref cmd, vdrActivityDetail, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -355,7 +355,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertActivityDetail";
@@ -363,12 +363,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALActivityDetailParameter.SetParameter(ref cmd, vobjActivityDetail, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -474,7 +474,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateActivityDetail";
@@ -482,9 +482,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALActivityDetailParameter.SetParameter(ref cmd, vdrActivityDetail, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -492,7 +492,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -524,7 +524,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spUpdateActivityDetail";
@@ -532,9 +532,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALActivityDetailParameter.SetParameter(ref cmd, vobjActivityDetail, clsEnum.enmSQLOperation.Update);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -542,7 +542,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -658,7 +658,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForActivityDetailByActivity";
@@ -666,9 +666,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -676,7 +676,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -706,7 +706,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForActivityDetailByAssignedTo";
@@ -714,9 +714,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -724,7 +724,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -754,7 +754,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForActivityDetailByActivityDetailPreviousYear";
@@ -762,9 +762,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -772,7 +772,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -802,7 +802,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForActivityDetailByCompany";
@@ -810,9 +810,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -820,7 +820,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -850,7 +850,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForActivityDetailBySection";
@@ -858,9 +858,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -868,7 +868,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -898,7 +898,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByEnumForActivityDetailByProgress";
@@ -906,9 +906,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngenm", SqlDbType.Int).Value = vintValue;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtActivityDetail.Load(cmd.ExecuteReader());
 
                 if (rdtActivityDetail.Rows.Count == 0)
@@ -916,7 +916,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -947,7 +947,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForActivityDetailByActivity";
@@ -955,9 +955,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -965,7 +965,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -996,7 +996,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForActivityDetailByAssignedTo";
@@ -1004,9 +1004,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -1014,7 +1014,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1045,7 +1045,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForActivityDetailByActivityDetailPreviousYear";
@@ -1053,9 +1053,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -1063,7 +1063,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1094,7 +1094,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForActivityDetailByCompany";
@@ -1102,9 +1102,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -1112,7 +1112,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -1143,7 +1143,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spDeleteByFKForActivityDetailBySection";
@@ -1151,9 +1151,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 intNumberOfRecordsAffected = cmd.ExecuteNonQuery();
 
                 if (intNumberOfRecordsAffected == 0)
@@ -1161,7 +1161,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

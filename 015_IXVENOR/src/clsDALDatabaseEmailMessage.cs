@@ -28,7 +28,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spSelectByFKForDatabaseEmailMessageByDatabaseEmailMessagePreviousYear";
@@ -36,9 +36,9 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 cmd.Parameters.Add("@lngFK", SqlDbType.Int).Value = vintFK;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rdtDatabaseEmailMessage.Load(cmd.ExecuteReader());
 
                 if (rdtDatabaseEmailMessage.Rows.Count == 0)
@@ -46,7 +46,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -77,7 +77,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spInsertDatabaseEmailMessage";
@@ -85,12 +85,12 @@ namespace IXVENOR
                 cmd.CommandText = strSQLStatement;
                 objclsDALDatabaseEmailMessageParameter.SetParameter(ref cmd, vdrDatabaseEmailMessage, clsEnum.enmSQLOperation.Insert);
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 rintPKRowJustInserted = (int)cmd.ExecuteScalar();
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
@@ -117,11 +117,11 @@ namespace IXVENOR
             clsConnection objConnection = new clsConnection();
             blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand("spSelectAllDatabaseEmailMessage", en);
+                SqlCommand cmd = new SqlCommand("spSelectAllDatabaseEmailMessage", cnn);
                 cmd.CommandType = CommandType.StoredProcedure;
-                en.Open();
+                cnn.Open();
                 rdtDatabaseEmailMessage.Load(cmd.ExecuteReader());
             }
             return blnSuccessful && rdtDatabaseEmailMessage.Rows.Count > 0;
@@ -136,12 +136,12 @@ namespace IXVENOR
             string strConnection = "";
 
             new clsConnection().GetConnectionString(ref strConnection);
-            using (SqlConnection en = new SqlConnection(strConnection))
+            using (SqlConnection cnn = new SqlConnection(strConnection))
             {
-                SqlCommand cmd = new SqlCommand("spDelete1DatabaseEmailMessage", en);
+                SqlCommand cmd = new SqlCommand("spDelete1DatabaseEmailMessage", cnn);
                 cmd.CommandType = CommandType.StoredProcedure;
                 cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
-                en.Open();
+                cnn.Open();
                 return cmd.ExecuteNonQuery() > 0;
             }
         } //DeleteRow()

@@ -28,7 +28,7 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.StoredProcedure;
                 strSQLStatement = "spxSelectRowsGenderPayGapEmployee";
@@ -37,9 +37,9 @@ namespace IXVENOR
                 cmd.Parameters.Add("@lngPKCompany", SqlDbType.Int).Value = vintPKCompany;
                 cmd.Parameters.Add("@dtmLastDayInTaxYear", SqlDbType.DateTime).Value = vdtmLastDayInTaxYear;
 
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 PopulateList(ref cmd, ref rlsGenderPayGapEmployee);
 
                 if (rlsGenderPayGapEmployee.Count == 0)
@@ -47,7 +47,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {

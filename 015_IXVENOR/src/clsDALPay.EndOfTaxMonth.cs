@@ -21,15 +21,15 @@ namespace IXVENOR
                 clsConnection objConnection = new clsConnection();
                 blnSuccessful = objConnection.GetConnectionString(ref strConnection);
 
-                SqlConnection en = new SqlConnection(strConnection);
+                SqlConnection cnn = new SqlConnection(strConnection);
                 SqlCommand cmd = new SqlCommand();
                 cmd.CommandType = CommandType.Text;
                 cmd.CommandText = "SELECT dbo.fnsPayGetEndOfTaxMonth(@intTaxWM, @blnNextTaxYear)";
                 cmd.Parameters.Add("@intTaxWM", SqlDbType.Int).Value = vintTaxWM;
                 cmd.Parameters.Add("@blnNextTaxYear", SqlDbType.Bit).Value = vblnNextTaxYear;
-                cmd.Connection = en;
+                cmd.Connection = cnn;
 
-                en.Open();
+                cnn.Open();
                 object objResult = cmd.ExecuteScalar();
                 if (objResult != null && objResult != DBNull.Value)
                 {
@@ -40,7 +40,7 @@ namespace IXVENOR
                     blnSuccessful = false;
                 }
 
-                en.Close();
+                cnn.Close();
             }
             catch (SqlException)
             {
