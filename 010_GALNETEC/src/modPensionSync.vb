@@ -91,7 +91,7 @@ Module modPensionSync
         lstResults.Items.Clear()
         If Not GetPensionSyncIntermediary(strIntermediaryId, lstResults) Then Exit Sub
         For Each drFund As DataRow In SelectPensionSyncFunds(intPKCompany).Rows
-            If blnResubmit Or Not CBool(FillPensionSyncScopeSubmitted(CInt(drFund("lngPKPensionFund")))) Then
+            If blnResubmit Or Not FillPensionSyncScopeSubmitted(CInt(drFund("lngPKPensionFund"))) Then
                 lstResults.Items.Add(New TelvaLia.PensionSync.clsPensionSync().SubmitScope(strIntermediaryId, DestinationOf(CStr(drFund("strBeneficiaryType"))), CStr(drFund("strCompanyName")), CStr(drFund("strSchemeRef"))))
                 cmdUpdate = New SqlClient.SqlCommand("UPDATE tblPensionFund SET blnPensionSyncScopeSubmitted = 1 WHERE lngPKPensionFund = @lngPKPensionFund")
                 cmdUpdate.Parameters.AddWithValue("@lngPKPensionFund", CInt(drFund("lngPKPensionFund")))

@@ -41,34 +41,34 @@ Module modSQL
         With gObjReportValues
             Select Case vstrCode
                 Case "01"
-                    strCondition = "tblEmployee.lngPKEmployee = " & CInt(.EmployeeId)
+                    strCondition = "tblEmployee.lngPKEmployee = " & .EmployeeId
                 Case "02"
-                    strCondition = "tblEmployee.lngFKCompany = " & CInt(.CompanyId)
+                    strCondition = "tblEmployee.lngFKCompany = " & .CompanyId
                 Case "03"
-                    strCondition = "tblPay.lngTaxWM >= " & CInt(.TaxPeriodStart)
-                    If .TaxPeriodEnd > 0 Then strCondition &= " AND tblPay.lngTaxWM <= " & CInt(.TaxPeriodEnd)
+                    strCondition = "tblPay.lngTaxWM >= " & .TaxPeriodStart
+                    If .TaxPeriodEnd > 0 Then strCondition &= " AND tblPay.lngTaxWM <= " & .TaxPeriodEnd
                 Case "04"
                     strCondition = "tblPay.dtmPayDate <= " & SQLDate(gobjGlobalData.TALMEVIKSystemDate)
                 Case "06"
                     If PayFrequencyPK(.PayFrequency) > 0 Then strCondition = "tblPay.lngFKLUPayFrequency = " & PayFrequencyPK(.PayFrequency)
                 Case "18"
-                    strCondition = "tblPay.lngFKLUTaxYear = " & CInt(gobjGlobalData.PKLUTaxYear)
+                    strCondition = "tblPay.lngFKLUTaxYear = " & gobjGlobalData.PKLUTaxYear
                 Case "44"
-                    strCondition = "tblPayAdditionDeduction.lngFKPay = " & CInt(.FKPay)
+                    strCondition = "tblPayAdditionDeduction.lngFKPay = " & .FKPay
                 Case "45"
-                    strCondition = "tblPayAEO.lngFKPay = " & CInt(.FKPay)
+                    strCondition = "tblPayAEO.lngFKPay = " & .FKPay
                 Case "61"
                     strCondition = "tblPayAdditionDeduction.blnAddition = 1"
                 Case "62"
                     strCondition = "tblPayAdditionDeduction.blnAddition = 0"
                 Case "63"
-                    strCondition = "tblPayPensionFund.lngFKPay = " & CInt(.FKPay)
+                    strCondition = "tblPayPensionFund.lngFKPay = " & .FKPay
                 Case "67"
                     strCondition = "tblPay.dtmPayDate <= " & SQLDate(Today)
                 Case "140"
-                    strCondition = "tblReportImportAnomaly.lngBatchCode = " & CInt(.BatchCode) & " AND tblReportImportAnomaly.lngFKUser = " & CInt(gobjGlobalData.CurrentUser.PKUser)
+                    strCondition = "tblReportImportAnomaly.lngBatchCode = " & .BatchCode & " AND tblReportImportAnomaly.lngFKUser = " & CInt(gobjGlobalData.CurrentUser.PKUser)
                 Case "143"
-                    strCondition = "tblPayHoliday.lngFKPay = " & CInt(.FKPay)
+                    strCondition = "tblPayHoliday.lngFKPay = " & .FKPay
             End Select
         End With
 
