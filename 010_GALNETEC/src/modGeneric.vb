@@ -30,10 +30,7 @@ Module modGeneric
     ''' Shows an error raised in the program: its number, where it came from and its description.
     ''' </summary>
     Public Sub DisplayErrorMessage(ByVal vobjError As ErrObject)
-        Dim strMessage As String
-
-        strMessage = "Error " & vobjError.Number & " in " & vobjError.Source & vbNewLine & vbNewLine & vobjError.Description
-        MsgBox(strMessage, MsgBoxStyle.Critical, MessageTitle())
+        MsgBox("Error " & vobjError.Number & " in " & vobjError.Source & vbNewLine & vbNewLine & vobjError.Description, MsgBoxStyle.Critical, MessageTitle())
     End Sub
 
     Public Sub DisplayWarningMessage(ByVal vstrMessage As String)

@@ -114,7 +114,6 @@ Module modReports
     ''' </summary>
     Public Function InitReport(ByVal vobjReportValues As clsReportValues, Optional ByVal vobjSelection As Object = Nothing) As Boolean
         Dim objReport As CYRITO.clsReport = Nothing
-        Dim dstReport As DataSet = Nothing
 
         On Error GoTo ErrHandler
 
@@ -130,8 +129,7 @@ Module modReports
         vobjReportValues.ReportName = objReport.ReportName
 
         If Not BuildRecordset(objReport.QueryName, True) Then Return False
-        dstReport = RecordsetToDataSet(mrstReportData, objReport.QueryName)
-        Return ShowReport(objReport, dstReport)
+        Return ShowReport(objReport, RecordsetToDataSet(mrstReportData, objReport.QueryName))
 
 ErrHandler:
         If UCase(Err.Source) = "GALNETEC" Then Err.Source = mstr_MODULE_NAME & ".InitReport"
