@@ -122,7 +122,7 @@ ErrHandler:
             .DisplayName = Trim(txtDisplayName.Text)
             If mobjUser Is Nothing Then .LastLoggedIn = dtm_DEFAULT_VALUE_SETTING
             If txtPassword.Text <> "" Then
-                .enmPasswordStatus = 1
+                .enmPasswordStatus = GalneRen.Payroll.Enums.PasswordEncryption.Encrypted
                 .Password = VALRAVAN.clsUser.GetPasswordByEncryptionStatus(txtPassword.Text, .enmPasswordStatus)
                 .PasswordLastChanged = Date.Now
             End If
