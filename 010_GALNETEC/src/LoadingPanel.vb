@@ -117,14 +117,14 @@ Public Class LoadingPanel
     End Sub
 
     Private Sub lnkViewErrors_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkViewErrors.LinkClicked
-        Dim strErrors As New System.Text.StringBuilder
+        Dim sbdErrors As New System.Text.StringBuilder
 
         If ErrorList IsNot Nothing Then
             For Each objMessage As clsBLLMessage In ErrorList
-                strErrors.AppendLine(objMessage.MessageDescription)
+                sbdErrors.AppendLine(objMessage.MessageDescription)
             Next
         End If
-        MsgBox(strErrors.ToString(), MsgBoxStyle.Exclamation, ErrorFormTitle)
+        MsgBox(sbdErrors.ToString(), MsgBoxStyle.Exclamation, ErrorFormTitle)
     End Sub
 
 End Class

@@ -57,13 +57,13 @@ Module modGeneric
     Public Function GenerateRandomString(ByVal vintLength As Integer, ByVal vblnIncludeDigits As Boolean) As String
         Dim strCharacters As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
         Dim objRandom As New Random()
-        Dim strResult As New System.Text.StringBuilder
+        Dim sbdResult As New System.Text.StringBuilder
 
         If vblnIncludeDigits Then strCharacters &= "0123456789"
         For intIndex As Integer = 1 To vintLength
-            strResult.Append(strCharacters(objRandom.Next(strCharacters.Length)))
+            sbdResult.Append(strCharacters(objRandom.Next(strCharacters.Length)))
         Next
-        Return strResult.ToString()
+        Return sbdResult.ToString()
     End Function
 
     ''' <summary>
