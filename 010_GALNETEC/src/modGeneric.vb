@@ -527,16 +527,16 @@ Module modGeneric
         If vfrmForm.Height > rctWorkingArea.Height Then vfrmForm.Height = rctWorkingArea.Height
     End Sub
 
-    Public Function TwipsToPixelsYNET(ByVal vlngTwips As Double) As Integer
-        Return CInt(vlngTwips / mlng_TWIPS_PER_PIXEL)
+    Public Function TwipsToPixelsYNET(ByVal vdblTwips As Double) As Integer
+        Return CInt(vdblTwips / mlng_TWIPS_PER_PIXEL)
     End Function
 
-    Public Function PixelsToTwipsYNET(ByVal vlngPixels As Double) As Integer
-        Return CInt(vlngPixels * mlng_TWIPS_PER_PIXEL)
+    Public Function PixelsToTwipsYNET(ByVal vdblPixels As Double) As Integer
+        Return CInt(vdblPixels * mlng_TWIPS_PER_PIXEL)
     End Function
 
-    Public Function TwipsPerPixelYNET(ByVal vlngTwips As Double) As Integer
-        Return TwipsToPixelsYNET(vlngTwips)
+    Public Function TwipsPerPixelYNET(ByVal vdblTwips As Double) As Integer
+        Return TwipsToPixelsYNET(vdblTwips)
     End Function
 
     ''' <summary>
@@ -931,8 +931,8 @@ Module modGeneric
 
 #Region "Files and arrays"
 
-    Public Function TwipsPerPixelXNET(ByVal vlngTwips As Double) As Integer
-        Return CInt(vlngTwips / mlng_TWIPS_PER_PIXEL)
+    Public Function TwipsPerPixelXNET(ByVal vdblTwips As Double) As Integer
+        Return CInt(vdblTwips / mlng_TWIPS_PER_PIXEL)
     End Function
 
     ''' <summary>
