@@ -30,10 +30,7 @@ Module modGeneric
     ''' Shows an error raised in the program: its number, where it came from and its description.
     ''' </summary>
     Public Sub DisplayErrorMessage(ByVal vobjError As ErrObject)
-        Dim strMessage As String
-
-        strMessage = "Error " & vobjError.Number & " in " & vobjError.Source & vbNewLine & vbNewLine & vobjError.Description
-        MsgBox(strMessage, MsgBoxStyle.Critical, MessageTitle())
+        MsgBox("Error " & vobjError.Number & " in " & vobjError.Source & vbNewLine & vbNewLine & vobjError.Description, MsgBoxStyle.Critical, MessageTitle())
     End Sub
 
     Public Sub DisplayWarningMessage(ByVal vstrMessage As String)
@@ -190,13 +187,13 @@ Module modGeneric
     Public Function GenerateRandomString(ByVal vintLength As Integer, ByVal vblnIncludeDigits As Boolean) As String
         Dim strCharacters As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
         Dim objRandom As New Random()
-        Dim strResult As New System.Text.StringBuilder
+        Dim sbdResult As New System.Text.StringBuilder
 
         If vblnIncludeDigits Then strCharacters &= "0123456789"
         For intIndex As Integer = 1 To vintLength
-            strResult.Append(strCharacters(objRandom.Next(strCharacters.Length)))
+            sbdResult.Append(strCharacters(objRandom.Next(strCharacters.Length)))
         Next
-        Return strResult.ToString()
+        Return sbdResult.ToString()
     End Function
 
     ''' <summary>
@@ -530,16 +527,16 @@ Module modGeneric
         If vfrmForm.Height > rctWorkingArea.Height Then vfrmForm.Height = rctWorkingArea.Height
     End Sub
 
-    Public Function TwipsToPixelsYNET(ByVal vlngTwips As Double) As Integer
-        Return CInt(vlngTwips / mlng_TWIPS_PER_PIXEL)
+    Public Function TwipsToPixelsYNET(ByVal vdblTwips As Double) As Integer
+        Return CInt(vdblTwips / mlng_TWIPS_PER_PIXEL)
     End Function
 
-    Public Function PixelsToTwipsYNET(ByVal vlngPixels As Double) As Integer
-        Return CInt(vlngPixels * mlng_TWIPS_PER_PIXEL)
+    Public Function PixelsToTwipsYNET(ByVal vdblPixels As Double) As Integer
+        Return CInt(vdblPixels * mlng_TWIPS_PER_PIXEL)
     End Function
 
-    Public Function TwipsPerPixelYNET(ByVal vlngTwips As Double) As Integer
-        Return TwipsToPixelsYNET(vlngTwips)
+    Public Function TwipsPerPixelYNET(ByVal vdblTwips As Double) As Integer
+        Return TwipsToPixelsYNET(vdblTwips)
     End Function
 
     ''' <summary>
@@ -934,8 +931,8 @@ Module modGeneric
 
 #Region "Files and arrays"
 
-    Public Function TwipsPerPixelXNET(ByVal vlngTwips As Double) As Integer
-        Return CInt(vlngTwips / mlng_TWIPS_PER_PIXEL)
+    Public Function TwipsPerPixelXNET(ByVal vdblTwips As Double) As Integer
+        Return CInt(vdblTwips / mlng_TWIPS_PER_PIXEL)
     End Function
 
     ''' <summary>
