@@ -341,7 +341,7 @@ namespace IXVENOR {
                 tblcnnDelete.Open();
                 try {
                     // execute query
-                    tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
+                    tblintRowsAffected = tblcmdDelete.ExecuteNonQuery();
                     if (tblintRowsAffected == 0) {
                         tblnReturn = false;
                     }
@@ -397,7 +397,7 @@ namespace IXVENOR {
                 tblcnnDelete.Open();
 
                 // execute query
-                tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
+                tblintRowsAffected = tblcmdDelete.ExecuteNonQuery();
                 // A table that is already empty gives false here, not an exception.
                 if (tblintRowsAffected == 0) {
                     tblnReturn = false;
@@ -688,7 +688,7 @@ namespace IXVENOR {
                 tblcnnUpdate.Open();
                 try {
                     // execute query
-                    tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
+                    tblintRowsAffected = tblcmdUpdate.ExecuteNonQuery();
                     // When nothing matches, zero rows are affected and the method returns false rather
                     // than throwing. Callers must check the result to see that nothing changed.
                     if (tblintRowsAffected == 0) {
@@ -751,7 +751,7 @@ namespace IXVENOR {
                 tblcnnUpdate.Open();
                 try {
                     // execute query
-                    tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
+                    tblintRowsAffected = tblcmdUpdate.ExecuteNonQuery();
                     if (tblintRowsAffected == 0) {
                         tblnReturn = false;
                     }
@@ -812,7 +812,7 @@ namespace IXVENOR {
                 tblcmdUpdate.Transaction = rtrn;
 
                 // execute query
-                tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
+                tblintRowsAffected = tblcmdUpdate.ExecuteNonQuery();
                 if (tblintRowsAffected == 0) {
                     tblnReturn = false;
                 }
@@ -864,7 +864,7 @@ namespace IXVENOR {
                 tblcmdUpdate.Transaction = rtrn;
 
                 // execute query
-                tblintRowsAffected = (int)tblcmdUpdate.ExecuteNonQuery();
+                tblintRowsAffected = tblcmdUpdate.ExecuteNonQuery();
                 if (tblintRowsAffected == 0) {
                     tblnReturn = false;
                 }
@@ -1162,7 +1162,7 @@ namespace IXVENOR {
                 tblcnnDelete.Open();
                 try {
                     // execute query
-                    tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
+                    tblintRowsAffected = tblcmdDelete.ExecuteNonQuery();
                     // A zero count is not treated as an error. Callers that need to know whether
                     // anything was removed must check the result.
                     if (tblintRowsAffected == 0) {
@@ -1225,7 +1225,7 @@ namespace IXVENOR {
                 tblcnnDelete.Open();
 
                 // execute query
-                tblintRowsAffected = (int)tblcmdDelete.ExecuteNonQuery();
+                tblintRowsAffected = tblcmdDelete.ExecuteNonQuery();
                 // A procedure that suppresses row counts gives -1 here, which counts as success.
                 if (tblintRowsAffected == 0) {
                     tblnReturn = false;

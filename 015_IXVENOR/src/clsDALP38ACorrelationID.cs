@@ -264,7 +264,7 @@ namespace IXVENOR
 				cmd.Parameters.Add("@lngPK", SqlDbType.Int).Value = vintPK;
 				cmd.Connection = cnn;
 				cnn.Open();
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				// ExecuteNonQuery returns -1 when the procedure runs with NOCOUNT on, and -1
 				// passes this check. So false means only that the procedure reported zero rows.
 				if (intNoOfRowsAffected == 0)
@@ -309,7 +309,7 @@ namespace IXVENOR
 				cmd.CommandText = strSQL;
 				cmd.Connection = cnn;
 				cnn.Open();
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				if (intNoOfRowsAffected == 0)
 				{
 					flgSuccess = false;
@@ -505,7 +505,7 @@ namespace IXVENOR
 				objclsDALP38ACorrelationIDParameter.SetParameter(ref cmd, vdrP38ACorrelationID, clsEnum.enmSQLOperation.Update);
 				cmd.Connection = cnn;
 				cnn.Open();
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				if (intNoOfRowsAffected == 0)
 				{
 					flgSuccess = false;
@@ -546,7 +546,7 @@ namespace IXVENOR
 				objclsDALP38ACorrelationIDParameter.SetParameter(ref cmd, vobjP38ACorrelationID, clsEnum.enmSQLOperation.Update);
 				cmd.Connection = cnn;
 				cnn.Open();
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				if (intNoOfRowsAffected == 0)
 				{
 					flgSuccess = false;
@@ -588,7 +588,7 @@ namespace IXVENOR
 				objclsDALP38ACorrelationIDParameter.SetParameter(ref cmd, vdrP38ACorrelationID, clsEnum.enmSQLOperation.Update);
 				cmd.Connection = rcnn;
 				cmd.Transaction = rtrn;
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				if (intNoOfRowsAffected == 0)
 				{
 					flgSuccess = false;
@@ -624,7 +624,7 @@ namespace IXVENOR
 				objclsDALP38ACorrelationIDParameter.SetParameter(ref cmd, vobjP38ACorrelationID, clsEnum.enmSQLOperation.Update);
 				cmd.Connection = rcnn;
 				cmd.Transaction = rtrn;
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				if (intNoOfRowsAffected == 0)
 				{
 					flgSuccess = false;
@@ -756,7 +756,7 @@ namespace IXVENOR
 
 
 
-				intNoOfRowsAffected = (int)cmd.ExecuteNonQuery();
+				intNoOfRowsAffected = cmd.ExecuteNonQuery();
 				if (intNoOfRowsAffected == 0)
 				{
 					flgSuccess = false;

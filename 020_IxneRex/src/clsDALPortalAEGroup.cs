@@ -357,7 +357,7 @@ namespace IxneRex
                 clsParameter.SetParameter(ref cmdDB, vdrPortalAEGroup, clsEnum.enmSQLOperation.Update);
                 cmdDB.Connection = rcnn;
                 cmdDB.Transaction = rtrn;
-                intNumRowAffected=(int)cmdDB.ExecuteNonQuery();
+                intNumRowAffected=cmdDB.ExecuteNonQuery();
                 if (intNumRowAffected == 0)
                 {
                     blnSuccess = false;

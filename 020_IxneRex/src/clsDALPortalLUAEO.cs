@@ -362,7 +362,7 @@ namespace IxneRex
                 clsParameter.SetParameter(ref cmdDB, vdrPortalLUAEO, clsEnum.enmSQLOperation.Update);
                 cmdDB.Connection = rcnn;
                 cmdDB.Transaction = rtrn;
-                intNumRowAffected=(int)cmdDB.ExecuteNonQuery();
+                intNumRowAffected=cmdDB.ExecuteNonQuery();
                 if (intNumRowAffected == 0)
                 {
                     blnSuccess = false;
