@@ -49,7 +49,7 @@ Public Class frmBackupAndRestore
             End If
 
             ' A retry reruns BackupDatabase from the start, so the save dialog is shown again.
-            ' BackupDatabase returns False only after both of its own attempts have failed.
+            ' BackupDatabase returns False unless a backup completed.
             If BackupDatabase() = False Then
 
                 If dirDebugMessages.Exists Then
@@ -66,7 +66,7 @@ Public Class frmBackupAndRestore
                 UpdateLastArchiveddate()
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -166,7 +166,7 @@ Public Class frmBackupAndRestore
         Dim strSetFolderAttributes As String = ""
         Dim blnBackupToPayrollBackupDirFailed As Boolean = False
         Dim proc As New System.Diagnostics.Process
-        Dim blnSuccess As Boolean = True
+        Dim blnSuccess As Boolean = False
         strSharedBackupPath = ""
         strSharedBackupFile = ""
         BackupDatabase = False
@@ -548,6 +548,8 @@ Public Class frmBackupAndRestore
                                 '2) Alternatively ask the user to select a backup folder from a drive that has a shared root folder (this generally is not set up as default).
                                 blnSuccess = False
                             Else
+                                ' The backup is made in the server's folder, even if the copy below fails.
+                                blnSuccess = True
 
                                 If dirDebugMessages.Exists Then
                                     MsgBox("Second backup attempt succeeded. It has backed up the database into the default sql server backup folder." & vbCrLf & "Now try copying the database from there to the user specified backup folder.")
@@ -584,9 +586,7 @@ Public Class frmBackupAndRestore
                                 End If
 
                                 TimeDelay(1)
-                                ' CopyFiles returns True without copying when the target already
-                                ' exists, so an older file of the same name is kept and "Backup
-                                ' complete." is still shown.
+                                ' CopyFiles overwrites a file of the same name at the target.
                                 If CopyFiles(strSource, strTarget) = True Then
 
                                     prgBar.Value = 90
@@ -612,6 +612,7 @@ Public Class frmBackupAndRestore
 
                         Else
                             MsgBox("Backup complete.")
+                            blnSuccess = True
                             prgBar.Value = 0
                         End If
                     End If
@@ -633,18 +634,18 @@ Public Class frmBackupAndRestore
         Finally
             fiInstance = Nothing
             svrPayroll = Nothing
-            ' Runs on every path, including cancel and exceptions. If nothing was chosen yet,
-            ' strBackupPath is still "" and "BackupPath=" is written empty. Because the marker
-            ' line is written with it, the next GetBackupPath then returns the bare application
-            ' folder without "Backups".
-            WriteToINIFile(strIniFile, "BackupPath", strBackupPath)
+            ' Runs on every path, including cancel and exceptions. If nothing was read yet,
+            ' strBackupPath is still "" and the stored value is left as it is.
+            If strBackupPath <> "" Then
+                WriteToINIFile(strIniFile, "BackupPath", strBackupPath)
+            End If
             Me.Cursor = currentCursor
             lblProgress.Text = ""
             prgBar.Value = 0
             Me.Refresh()
-            ' blnSuccess is cleared only when both backup attempts fail. A cancelled dialog, a
-            ' missing INI file, a failed connection or a caught exception still return True, so
-            ' BackupStart neither retries those cases nor skips UpdateLastArchiveddate for them.
+            ' blnSuccess is set only when a backup is made (also when only its copy out of the
+            ' server's folder fails). A cancelled dialog, a missing INI file, a failed connection or
+            ' a caught exception return False, so BackupStart skips UpdateLastArchiveddate for them.
             BackupDatabase = blnSuccess
         End Try
     End Function
@@ -693,15 +694,17 @@ Public Class frmBackupAndRestore
     End Function
 
     ''' <summary>
-    ''' Returns True when the target already exists, or when the copy is done.
-    ''' UICancelOption.DoNothing means a cancel in the Windows copy dialog raises no exception, so a
-    ''' cancelled copy also returns True.
+    ''' Returns True when the copy is done. An existing target is overwritten.
+    ''' UICancelOption.ThrowException means a cancel in the Windows copy dialog raises an exception,
+    ''' so a cancelled copy returns False.
     ''' </summary>
     Function CopyFiles(ByVal vstrSource As String, ByVal vstrTarget As String) As Boolean
         CopyFiles = False
         Try
             If Not My.Computer.FileSystem.FileExists(vstrTarget) Then
-                My.Computer.FileSystem.CopyFile(vstrSource, vstrTarget, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.DoNothing)
+                My.Computer.FileSystem.CopyFile(vstrSource, vstrTarget, FileIO.UIOption.AllDialogs, FileIO.UICancelOption.ThrowException)
+            Else
+                My.Computer.FileSystem.CopyFile(vstrSource, vstrTarget, True)
             End If
             Return True
         Catch ex As Exception
@@ -1079,7 +1082,7 @@ Public Class frmBackupAndRestore
             MsgBox("Restore complete")
         Catch ex As Microsoft.SqlServer.Management.Smo.SmoException
 
-            MsgBox(ex.Message.ToString & vbCrLf & vbCrLf & ex.InnerException.ToString)
+            MsgBox(ex.Message.ToString & vbCrLf & vbCrLf & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString))
             If dirDebugMessages.Exists Then
                 MsgBox("*** Microsoft.SqlServer.Management.Smo.SmoException ***")
                 MsgBox("*** SmoExceptionType = " & ex.SmoExceptionType.ToString & " ***")
@@ -1276,7 +1279,7 @@ Public Class frmBackupAndRestore
 
     Function GetDriveLetter(ByVal filespec) As String
         Dim app = CreateObject("Scripting.FileSystemObject")
-        Return app.Getd(filespec)
+        Return app.GetDriveName(filespec)
     End Function
 
     Function GetDatabasePathFromINIFile(ByVal vstrINIFile As String) As String
@@ -1368,7 +1371,7 @@ Public Class frmBackupAndRestore
         Dim strDateTime As String = ""
 
         Try
-            strDateTime = Format(Now, "yyyy-MM-dd@hhmmss")
+            strDateTime = Format(Now, "yyyy-MM-dd@HHmmss")
         Catch ex As Exception
             Throw
         Finally
@@ -1709,17 +1712,18 @@ Public Class frmBackupAndRestore
         Dim strCommandLine As String
         Dim proc As New System.Diagnostics.Process
         Try
-            strCommandLine = "cmd /c net share " & vstrShareName & "=""" & vstrShareFolder & """ /unlimited"
+            strCommandLine = "/c net share " & vstrShareName & "=""" & vstrShareFolder & """ /unlimited"
 
-            proc = System.Diagnostics.Process.Start(strCommandLine)
+            proc = System.Diagnostics.Process.Start("cmd", strCommandLine)
             If proc.Responding = False Then
                 strMessage = "The " & vstrShareFolder & " could not be shared. Please share the folder manually."
                 MsgBox(strMessage)
             End If
-        Catch ex As Exception
-
-        Finally
             ShareFolder = True
+        Catch ex As Exception
+            ShareFolder = False
+        Finally
+            ShareFolder = ShareFolder
         End Try
 
 
