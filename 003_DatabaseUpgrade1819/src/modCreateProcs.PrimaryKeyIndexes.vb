@@ -743,10 +743,10 @@ Public Function CreatePKIndexes(vcnn As SqlClient.SqlConnection) As Boolean
 
     vStr = "BEGIN" & vbNewLine & _
      "execute dbo.sp_executesql @statement = N'" & vbNewLine & _
-     "create PROCEDURE [dbo].[qrySelectBeneficiaryType]" & vbNewLine & _
+     "create PROCEDURE [dbo].[qryDeleteBeneficiaryType]" & vbNewLine & _
      "@lngPK integer" & vbNewLine & vbNewLine & _
      "AS" & vbNewLine & _
-     " SELECT * FROM tblBeneficiaryType" & vbNewLine & _
+     " DELETE FROM tblBeneficiaryType" & vbNewLine & _
      "WHERE lngPKBeneficiaryType = @lngPK'"
 
     vStr = vStr & " END"
