@@ -511,6 +511,7 @@ Partial Module modCreateProcs
         cmd.ExecuteNonQuery()
         strSQL = "ALTER TABLE tblPayHoliday DROP CONSTRAINT tblPayHoliday_PK "
         cmd.CommandText = strSQL
+        cmd.ExecuteNonQuery()
         strSQL = "ALTER TABLE tblPayHoliday DROP CONSTRAINT tblPayHoliday_FKPay "
         cmd.CommandText = strSQL
         cmd.ExecuteNonQuery()
@@ -519,6 +520,7 @@ Partial Module modCreateProcs
         cmd.ExecuteNonQuery()
         strSQL = "ALTER TABLE tblPayNI DROP CONSTRAINT tblPayNI_PK "
         cmd.CommandText = strSQL
+        cmd.ExecuteNonQuery()
         strSQL = "ALTER TABLE tblPayNI DROP CONSTRAINT tblPayNI_FKPay "
         cmd.CommandText = strSQL
         cmd.ExecuteNonQuery()
@@ -634,6 +636,8 @@ Partial Module modCreateProcs
         cmd.CommandText = strSQL
         cmd.ExecuteNonQuery()
         strSQL = "ALTER TABLE tblLUBank DROP CONSTRAINT tblLUBank_PK "
+        cmd.CommandText = strSQL
+        cmd.ExecuteNonQuery()
         strSQL = "ALTER TABLE tblGeneralLedger DROP CONSTRAINT tblGeneralLedger_PK "
         cmd.CommandText = strSQL
         cmd.ExecuteNonQuery()
