@@ -230,7 +230,7 @@ Partial Module modCreateProcsNewStandard
       strsql = strsql & "		END" & vbNewLine
       strsql = strsql & "" & vbNewLine
       strsql = strsql & "	SET @dtmStartOfTaxYear = DATEADD(MONTH,@intTaxWM,@dtmStartOfTaxYear)" & vbNewLine
-      strsql = strsql & "	SET @dtmEndOfTaxMonth = DATEADD(DAY,@intTaxWM -1,@dtmStartOfTaxYear)" & vbNewLine
+      strsql = strsql & "	SET @dtmEndOfTaxMonth = DATEADD(DAY,-1,@dtmStartOfTaxYear)" & vbNewLine
       strsql = strsql & "" & vbNewLine
       strsql = strsql & "	RETURN @dtmEndOfTaxMonth" & vbNewLine
       strsql = strsql & "" & vbNewLine
@@ -529,7 +529,7 @@ Partial Module modCreateProcsNewStandard
       ' because the caption CASE below has no ELSE.
       strsql = strsql & "CASE when tblCompanyWeek.lngWeekNumber between 1 and 4   THEN 1" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 5 and 8 THEN 2" & vbNewLine
-      strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 9 and 12 THEN 3" & vbNewLine
+      strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 9 and 13 THEN 3" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 14 and 17 THEN 4" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 18 and 21 THEN 5" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 22 and 26 THEN 6" & vbNewLine
@@ -543,7 +543,7 @@ Partial Module modCreateProcsNewStandard
       strsql = strsql & "end AS lngMonthlyPeriod," & vbNewLine
       strsql = strsql & "CASE when tblCompanyWeek.lngWeekNumber between 1 and 4   THEN '6 Apr to 5 May'" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 5 and 8 THEN '6 May to 5 June'" & vbNewLine
-      strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 9 and 12 THEN '6 Jun to 5 Jul'" & vbNewLine
+      strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 9 and 13 THEN '6 Jun to 5 Jul'" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 14 and 17 THEN '6 Jul to 5 Aug'" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 18 and 21 THEN '6 Aug to 5 Sep'" & vbNewLine
       strsql = strsql & "when tblCompanyWeek.lngWeekNumber between 22 and 26 THEN '6 Sept to 5 Oct'" & vbNewLine
