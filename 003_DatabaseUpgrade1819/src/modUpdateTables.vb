@@ -832,15 +832,14 @@ Module modUpdateTables
              " [lngFKProcessingUser] [INT] NOT NULL DEFAULT 0," &
              " [lngenmBatchStatus] [INT] NOT NULL DEFAULT 0," &
              " [lngBatchNumber] [INT] NOT NULL DEFAULT 0," &
-             " [dtmImported] [DATETIME] NOT NULL DEFAULT 01/01/1800," &
-             " [dtmProcessingStartDate] [DATETIME] NOT NULL DEFAULT 01/01/1800," &
-             " [dtmProcessingEndDate] [DATETIME] NOT NULL DEFAULT 01/01/1800," &
+             " [dtmImported] [DATETIME] NOT NULL DEFAULT '01/01/1800'," &
+             " [dtmProcessingStartDate] [DATETIME] NOT NULL DEFAULT '01/01/1800'," &
+             " [dtmProcessingEndDate] [DATETIME] NOT NULL DEFAULT '01/01/1800'," &
              ") " &
              "ON [PRIMARY]"
 
-      ' Inside CREATE TABLE, the unquoted DEFAULT 01/01/1800 is integer arithmetic: 1/1 is 1, and
-      ' 1/1800 is 0 under integer division. The default is therefore 0, which datetime reads as
-      ' its zero day, not the year 1800.
+      ' The date defaults are quoted strings, so they are parsed as dates rather than as
+      ' arithmetic. Day and month are both 01, so the session date format cannot swap them.
       sqlCmd.CommandText = strSQL
       sqlCmd.ExecuteNonQuery()
 
@@ -1018,8 +1017,8 @@ Module modUpdateTables
              ") " &
              "ON [PRIMARY]"
 
-      ' The dtmCreated DEFAULT 01/01/1900 is also integer division: 1/1 is 1 and 1/1900 is 0. It
-      ' gives the same zero-day value as the batch-processing defaults at 781.
+      ' The dtmCreated DEFAULT 01/01/1900 is integer division: 1/1 is 1 and 1/1900 is 0. It
+      ' gives datetime's zero day, which is 1900-01-01.
       sqlCmd.CommandText = strSQL
       sqlCmd.ExecuteNonQuery()
 
@@ -1539,33 +1538,33 @@ Module modUpdateTables
 
       'Update tblPayNI and tblEmployeeBFNI to remove duplicate values
       strSQL = "if (SELECT COUNT(*) FROM tblExecutionLog WHERE strExecutionCode = '#DeleteDuplicatePayNIAndEmployeeBFNI' ) = 0  " &
-"delete from tblEmployeeBFNI where lngPKEmployeeBFNI IN ( " &
-"SELECT        MIN(tblEmployeeBFNI.lngPKEmployeeBFNI) AS lngPKEmployeeBFNI " &
+"delete from tblEmployeeBFNI where lngPKEmployeeBFNI NOT IN ( " &
+"SELECT        MAX(tblEmployeeBFNI.lngPKEmployeeBFNI) AS lngPKEmployeeBFNI " &
 "FROM            tblEmployeeBFNI " &
 "GROUP BY tblEmployeeBFNI.lngFKEmployee,tblEmployeeBFNI.lngFKLUNICode  " &
-"having  count(lngPKEmployeeBFNI) > 1)"
+"having  count(lngPKEmployeeBFNI) >= 1)"
 
-      ' In each employee and NI code group with more than one row, only the row with the lowest
-      ' key is deleted. For keys 5, 9 and 12 in one group, 5 is removed and 9 and 12 remain.
+      ' In each employee and NI code group, every row except the one with the highest key is
+      ' deleted. For keys 5, 9 and 12 in one group, 5 and 9 are removed and 12 remains.
       ' Because the step is logged, it makes one pass only.
       sqlCmd.CommandText = strSQL
       sqlCmd.ExecuteNonQuery()
 
       ' Only pay rows with blnBroughtForward = 1 are considered. Within each pay and NI code
-      ' group, the lowest lngPKPayNI is deleted when the group has more than one row, as in the
+      ' group, every row except the highest lngPKPayNI is deleted, as in the
       ' BFNI step above.
       strSQL = "if (SELECT COUNT(*) FROM tblExecutionLog WHERE strExecutionCode = '#DeleteDuplicatePayNIAndEmployeeBFNI' ) = 0  " &
-"delete from tblpayNI where lngPKPayNI IN (SELECT  MIN(tblPayNI.lngPKPayNI) AS lngPKPayNI " &
+"delete from tblpayNI where lngFKPay IN (SELECT lngPKPay FROM tblPay WHERE blnBroughtForward = 1) AND lngPKPayNI NOT IN (SELECT  MAX(tblPayNI.lngPKPayNI) AS lngPKPayNI " &
 "FROM            tblPayNI INNER JOIN tblPay ON tblPayNI.lngFKPay = tblPay.lngPKPay where blnBroughtForward = 1 " &
 "GROUP BY tblPayNI.lngFKPay,tblPayNI.lngFKLUNICode " &
-"having  count(lngPKPayNI) > 1)"
+"having  count(lngPKPayNI) >= 1)"
 
       sqlCmd.CommandText = strSQL
       sqlCmd.ExecuteNonQuery()
 
       ' The log row follows both deletes. A failure in either delete leaves
-      ' #DeleteDuplicatePayNIAndEmployeeBFNI unlogged, so the next run deletes the lowest key of
-      ' each remaining duplicate group again.
+      ' #DeleteDuplicatePayNIAndEmployeeBFNI unlogged, so the next run deletes any remaining
+      ' duplicates again.
       strSQL = "if (SELECT count(*) FROM tblExecutionLog WHERE strExecutionCode = '#DeleteDuplicatePayNIAndEmployeeBFNI') = 0  " &
        "INSERT INTO tblExecutionLog" &
        "([strExecutionCode], [dtmCreated], [lngFKUser]) VALUES ('#DeleteDuplicatePayNIAndEmployeeBFNI', GETDATE(), '0')"
@@ -1634,15 +1633,16 @@ Module modUpdateTables
       sqlCmd.ExecuteNonQuery()
 
     Catch SQLex As SqlException
-      ' Only SQL failures set the result to False. Any failing step stops the remaining ones,
+      ' Any failure sets the result to False. Any failing step stops the remaining ones,
       ' while steps already run stay applied. Because every step checks before acting or is
       ' logged, the function can be run again to finish the work.
       MsgBox(SQLex.Message)
       blnOK = False
     Catch Ex As Exception
-      ' A non-SQL exception is shown but leaves blnOK True, so the function returns True after
+      ' A non-SQL exception is shown and sets blnOK to False, so the function returns False after
       ' such an error.
       DisplayError(Ex, System.Reflection.MethodBase.GetCurrentMethod.Name)
+      blnOK = False
     Finally
       UpdateTables = blnOK 'Ensure that the procedure returns its result
     End Try
