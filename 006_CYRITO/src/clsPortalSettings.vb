@@ -64,7 +64,7 @@ Public Class clsPortalSetting
   End Property
 End Class
 
-<ProgId("clsTempHolMaint_NET.clsPortalSetting")> _
+<ProgId("clsTempHolMaint_NET.clsPortalSettings")> _
 Public Class clsPortalSettings
   Private Const mstr_MODULE_NAME As String = "clsPortalSetting"
   Private mcolPortalSetting As Collection
