@@ -351,7 +351,7 @@ Partial Public Class clsQTACBL
                 ReturnCollectionOfEntities = Me.CopyRstToCollForReportPayAnomaly(rstTorteTec, rcolEntities)
 
             Case Is = "rtidetails"
-                ReturnCollectionOfEntities = Me.CopyRstToCollForReportPayAnomaly(rstTorteTec, rcolEntities)
+                ReturnCollectionOfEntities = Me.CopyRstToCollForRTIDetails(rstTorteTec, rcolEntities)
 
             Case Is = "rtilog"
                 ReturnCollectionOfEntities = Me.CopyRstToCollForRTILog(rstTorteTec, rcolEntities)
