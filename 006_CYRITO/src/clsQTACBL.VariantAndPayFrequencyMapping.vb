@@ -362,7 +362,7 @@ PROC_ERR:
         objEmployeeForCompany = Nothing
         colEmployees = Nothing
 
-        CopyEmployeesForBatchRstToColl = True
+        CopyEmployeesForBatchRstToColl = fOK
 
         Exit Function
 
