@@ -178,7 +178,7 @@ ErrHandler:
             End If
 
             ' This closes the bracket opened by the first frequency included.
-            strWM = strWM & ")"
+            If blnStarted = True Then strWM = strWM & ")"
 
             strJoin = " from tblEmployee INNER JOIN tblPay ON tblEmployee.lngPKEmployee = tblPay.lngFKEmployee INNER JOIN tblLUPayFrequency ON tblPay.lngFKLUPayFrequency = tblLUPayFrequency.lngPKLUPayFrequency "
 
@@ -286,6 +286,7 @@ ErrHandler:
                     rstUpdateEmployee.Fields("lngCompanyIndex").Value = lngIndex
                     rstUpdateEmployee.Update()
                 End If
+                If rstUpdateEmployee.State = ADODB.ObjectStateEnum.adStateOpen Then rstUpdateEmployee.Close()
                 rstEmployee.MoveNext()
                 ' The counter advances even when no index row is found, so numbering follows the
                 ' position in the sorted list.
@@ -293,6 +294,7 @@ ErrHandler:
             Loop
         End If
         objCommand1 = Nothing
+        If rstEmployee.State = ADODB.ObjectStateEnum.adStateOpen Then rstEmployee.Close()
         rstEmployee = Nothing
         rstUpdateEmployee = Nothing
         objCommand2 = Nothing
