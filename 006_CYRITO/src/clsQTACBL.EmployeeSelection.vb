@@ -122,7 +122,7 @@ Partial Public Class clsQTACBL
 
 
                 ' The three level names are added only when not grouped, because a grouped select
-                ' already carries its own level's name. Only this QPay branch joins those three
+                ' already carries its own level's name. Only this QPay branch joins all three
                 ' tables.
                 If vlngGroupByLevel = qgDisplayLevelsEnum.qgDisplayLevelNone Then
 
@@ -153,6 +153,16 @@ Partial Public Class clsQTACBL
                  " tblLUPayFrequency.lngPKLUPayFrequency = tblEmployee.lngFKLUPayFrequency) ON " & _
                  " tblLUPayrollStatus.lngPKLUPayrollStatus = tblEmployee.lngFKLUPayrollStatus) " & _
                  " INNER JOIN tblUserEmployee ON tblEmployee.lngPKEmployee = tblUserEmployee.lngFKEmployee"
+
+                ' The grouped select names its level's table, so that table is joined here too.
+                Select Case vlngGroupByLevel
+                    Case qgDisplayLevelsEnum.qgDisplayLevelDivision
+                        strSelection = strSelection & " INNER JOIN tblDivision ON tblEmployee.lngFKDivision = tblDivision.lngPKDivision"
+                    Case qgDisplayLevelsEnum.qgDisplayLevelDepartment
+                        strSelection = strSelection & " INNER JOIN tblDepartment ON tblEmployee.lngFKDepartment = tblDepartment.lngPKDepartment"
+                    Case qgDisplayLevelsEnum.qgDisplayLevelLocation
+                        strSelection = strSelection & " INNER JOIN tblLocation ON tblEmployee.lngFKLocation = tblLocation.lngPKLocation"
+                End Select
 
             End If
 
@@ -222,7 +232,7 @@ Partial Public Class clsQTACBL
                         ' counts real characters. "son" gives RIGHT(field,3)='son'. "O'Neil" gives
                         ' 6, and the literal 'O''Neil' also stands for 6 characters.
                         lngSearchLen = Len(Trim(vstrSearchValue))
-                        strWhere = "RIGHT(" & strSearchField & "," & CStr(lngSearchLen) & ")='" & Replace(vstrSearchValue, "'", "''") & "'"
+                        strWhere = "RIGHT(" & strSearchField & "," & CStr(lngSearchLen) & ")='" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
 
                 End Select
             End If
@@ -416,8 +426,10 @@ ProcErr:
                         strSearchField = "strStaffNo"
                     Case TorteTecSearchField.qgSearchPayFrequency
                         strSearchField = "strPayFrequency"
-                    ' Trading name and company registration number have no mapping here, unlike
-                    ' the per-company query.
+                    Case TorteTecSearchField.qgSearchTradingName
+                        strSearchField = "strTradingName"
+                    Case TorteTecSearchField.qgSearchCompanyRegNumber
+                        strSearchField = "strCompanyRegistrationNumber"
                     Case TorteTecSearchField.qgSearchIRPRNumber
                         strSearchField = "strIRPRNumber"
                 End Select
@@ -452,7 +464,7 @@ ProcErr:
                 strSelection = strSelection & " FROM tblEmployee, tblCompany,  "
                 intUserEmployee = 1
             Else
-                strSelection = strSelection & " FROM tblEmployee "
+                strSelection = strSelection & " FROM tblEmployee, tblCompany, "
                 intUserEmployee = 0
             End If
 
@@ -489,7 +501,7 @@ ProcErr:
 
                     Case TorteTecSearchComparison.qgSearchComparisonEnds
                         lngSearchLen = Len(Trim(vstrSearchValue))
-                        strWhere = "RIGHT(" & strSearchField & "," & CStr(lngSearchLen) & ")='" & Replace(vstrSearchValue, "'", "''") & "'"
+                        strWhere = "RIGHT(" & strSearchField & "," & CStr(lngSearchLen) & ")='" & Replace(Trim(vstrSearchValue), "'", "''") & "'"
 
                 End Select
             End If
