@@ -200,7 +200,7 @@ ErrLabel:
                         objEntity.PayFrequencyDescription = "" & .Fields("strPayFrequency").Value ' String type
                         objEntity.PayRollStatus = "" & .Fields("strPayrollStatus").Value ' String type
                         objEntity.StartPayWM = "" & .Fields("lngStartPayWM").Value ' Long type
-                        objEntity.Notes = .Fields("strNotes").Value ' String type
+                        objEntity.Notes = "" & .Fields("strNotes").Value ' String type
                         objEntity.Subcontractor = .Fields("blnSubcontractor").Value '    Boolean type
                         objEntity.Locked = .Fields("blnLocked").Value '      Boolean type
                         objEntity.FPSSubmitted = .Fields("blnFPSSubmitted").Value '      Boolean type
