@@ -39,7 +39,7 @@ Partial Public Class clsQTACBL
                 blnIsValid = False
                 rstrDescription = "Employer Pay Reference can not be blank"
             Else
-                If InStr(gstr_VALID_ALPHAS, UCase(vstrPAYERef)) > 0 Then
+                If HasCharsOutsideValidAlphas(vstrPAYERef) Then
                     blnIsValid = False
                     rstrDescription = "Employer Pay Reference must be Alpha Numeric "
                 End If
@@ -60,6 +60,16 @@ Err_Handler:
             .Raise(.Number, .Source, .Description)
         End With
 
+    End Function
+
+    Private Function HasCharsOutsideValidAlphas(ByVal vstrValue As String) As Boolean
+        Dim intPos As Integer
+        For intPos = 1 To Len(vstrValue)
+            If InStr(gstr_VALID_ALPHAS, UCase(Mid(vstrValue, intPos, 1))) = 0 Then
+                Return True
+            End If
+        Next
+        Return False
     End Function
 
     ''' <summary>
@@ -791,7 +801,7 @@ Err_Handler:
         objCommand = Nothing
 
         ' An empty or unopened result gives 0.
-        If Not (rstrTortetec.EOF And rstrTortetec.BOF) Then
+        If blnOK AndAlso Not (rstrTortetec.EOF And rstrTortetec.BOF) Then
             rstrTortetec.MoveFirst()
             Do Until rstrTortetec.EOF
                 lngCount = lngCount + 1
