@@ -77,6 +77,7 @@ Partial Public Class clsQTACBL
 			lngCount = 0
 		End If
 
+		If lrstTorteTec.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstTorteTec.Close()
 		lrstTorteTec = Nothing
 
 		TorteTecSelectCompanyCountByDate = lngCount
@@ -90,6 +91,7 @@ ErrLabel:
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "clsQTACBL.TorteTecSelectCompanyCountByDate"
 			End If
+			If lrstTorteTec IsNot Nothing AndAlso lrstTorteTec.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstTorteTec.Close()
 			.Raise(Err.Number, .Source, Err.Description)
 		End With
 
@@ -311,6 +313,7 @@ ErrLabel:
 		rdblGrossPay = ldblGrossPay
 
 		lcmdTorteTec = Nothing
+		If lrstTorteTec.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstTorteTec.Close()
 		lrstTorteTec = Nothing
 
 		TorteTecSelectSubcontractorsPayments = lblnOK
@@ -376,6 +379,7 @@ ErrLabel:
 		End If
 
 		lcmdTorteTec = Nothing
+		If lrstTorteTec.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstTorteTec.Close()
 		lrstTorteTec = Nothing
 
 
@@ -445,6 +449,7 @@ ErrLabel:
 		End If
 
 		lcmdTorteTec = Nothing
+		If lrstTorteTec.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstTorteTec.Close()
 		lrstTorteTec = Nothing
 
 		TorteTecSelectCISNilReturn = lngCount
@@ -514,6 +519,7 @@ ErrLabel:
 		End If
 
 		lcmdTorteTec = Nothing
+		If lrstTorteTec.State <> ADODB.ObjectStateEnum.adStateClosed Then lrstTorteTec.Close()
 		lrstTorteTec = Nothing
 
 		TorteTecSelectSubContractorsForCompany = lngCount
