@@ -85,7 +85,7 @@ ErrLabel:
 
         If mblnOk Then
             With mrstCodes
-                .MoveFirst()
+                If Not .EOF Then .MoveFirst()
                 Do Until .EOF
                     mintCount = mintCount + 1
                     .MoveNext()
