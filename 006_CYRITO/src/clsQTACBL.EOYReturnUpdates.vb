@@ -114,7 +114,7 @@ Optional ByVal vlngGroupByLevel As qgDisplayLevelsEnum = qgDisplayLevelsEnum.qgD
 					Case qgDisplayLevelsEnum.qgDisplayLevelLocation
 						lstrGroupByClause = "lngFKLocation"
 				End Select
-				lstrSQL = lstrSQL & " GROUP BY " & lstrGroupByClause
+				lstrSQL = lstrSQL & " ORDER BY " & lstrGroupByClause
 			End If
 
 			.CommandText = lstrSQL
@@ -464,8 +464,8 @@ PROC_ERR:
 
             .ActiveConnection = mcnnTorteTec
             .CommandType = ADODB.CommandTypeEnum.adCmdText
-            .CommandText = "UPDATE tblCompany SET tblCompany.strEOYP35PartStatus = '" & "P" & "' WHERE " & _
-                           " tblCompany.strEOYP35PartStatus='S' AND " & _
+            .CommandText = "UPDATE tblCompany SET tblCompany.strEOYP35PartStatus = '" & "S" & "' WHERE " & _
+                           " tblCompany.strEOYP35PartStatus='P' AND " & _
                            "tblCompany.lngPKCompany IN " & vstrSQLCompanies
 
         End With
@@ -512,8 +512,8 @@ PROC_ERR:
 
             .ActiveConnection = mcnnTorteTec
             .CommandType = ADODB.CommandTypeEnum.adCmdText
-            .CommandText = "UPDATE tblCompany SET tblCompany.strEOYP14PartStatus = '" & "P" & "' WHERE " & _
-                           " tblCompany.strEOYP14PartStatus='S' AND " & _
+            .CommandText = "UPDATE tblCompany SET tblCompany.strEOYP14PartStatus = '" & "S" & "' WHERE " & _
+                           " tblCompany.strEOYP14PartStatus='P' AND " & _
                            "tblCompany.lngPKCompany IN " & vstrSQLCompanies
 
         End With
