@@ -219,7 +219,7 @@ PROC_ERR:
         With lcmdTorteTec
             .ActiveConnection = mcnnTorteTec
             .CommandType = ADODB.CommandTypeEnum.adCmdText
-            .CommandText = "UPDATE tblEmployee" & _
+            .CommandText = "UPDATE tblPreviousEmployment" & _
                             " SET  tblPreviousEmployment.strP453Status = 'S' " & _
                             "FROM tblEmployee LEFT OUTER JOIN " & _
                             " tblPreviousEmployment ON tblEmployee.lngPKEmployee = tblPreviousEmployment.lngFKEmployee LEFT OUTER JOIN" & _
@@ -544,7 +544,7 @@ PROC_ERR:
     Public Function ConvertDateToXMLDateString(ByVal dtmDateToConvert As Date) As String
         Dim strXMLDateString As String = ""
         Try
-            strXMLDateString = dtmDateToConvert.ToString.Substring(6, 4) + "-" + dtmDateToConvert.ToString.Substring(3, 2) + "-" + dtmDateToConvert.ToString.Substring(0, 2)
+            strXMLDateString = dtmDateToConvert.ToString("yyyy-MM-dd", System.Globalization.CultureInfo.InvariantCulture)
             Return strXMLDateString
         Catch ex As Exception
             MsgBox(Err.Description)
