@@ -43,9 +43,9 @@ Partial Public Class clsQTACBL
             .Parameters.Append(.CreateParameter("lngFKCompany:", ADODB.DataTypeEnum.adInteger, _
                                                 ADODB.ParameterDirectionEnum.adParamInput, , _
                                                 CInt(vlngFKCompany)))
-            .Parameters.Append(.CreateParameter("strP451CorrelationID:", ADODB.DataTypeEnum.adInteger, _
+            .Parameters.Append(.CreateParameter("strP451CorrelationID:", ADODB.DataTypeEnum.adVarChar, _
                                                 ADODB.ParameterDirectionEnum.adParamInput, _
-                                                , vstrP451CorrelationID))
+                                                Len(vstrP451CorrelationID), vstrP451CorrelationID))
             ' The status is declared with size 1, so it is passed as a single-character code.
             .Parameters.Append(.CreateParameter("strStatus:", ADODB.DataTypeEnum.adVarChar, _
                                                 ADODB.ParameterDirectionEnum.adParamInput, 1, _
@@ -805,7 +805,7 @@ PROC_ERR:
 
             'Add parameter for stored procedure
             .Parameters.Append(.CreateParameter("strSection:", ADODB.DataTypeEnum.adVarChar, _
-                                                ADODB.ParameterDirectionEnum.adParamInput, , _
+                                                ADODB.ParameterDirectionEnum.adParamInput, Len(vstrSectionList), _
                                                 vstrSectionList))
 
         End With
