@@ -168,9 +168,11 @@ ProcError:
         If mobjQtacDA.QtacGetRecordset(lcmdGet, lrstData, 1) Then
             ' RecordCount is the number of returned rows, not a value read from a column.
             TorteTecSelectSalaryExchangePayPensionCount = lrstData.RecordCount
+            lrstData.Close()
         End If
 
         lcmdGet = Nothing
+        lrstData = Nothing
 
 ProcExit:
         Exit Function
