@@ -120,7 +120,7 @@ Partial Public Class clsQTACBL
             If UCase(.Description) = UCase(mstr_BUREAU_DESC_HOLIDAY_PAY) And .Holiday = False And .Addition = True Then
                 objError = rcolErrors.Add("")
                 With objError
-                    .ErrorPropertyName = "Addition Description"
+                    .ErrorPropertyName = "AdditionDescription"
                     strError = "Holiday is a reserved word for additions"
                     .ErrorDescription = strError
                     .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
@@ -502,7 +502,7 @@ ProcError:
                 strError = "Bank Sort Code already exists."
                 objError = rcolErrors.Add("")
                 With objError
-                    .ErrorPropertyName = ".BankSortCode"
+                    .ErrorPropertyName = "BankSortCode"
                     .ErrorDescription = strError
                     .ErrorImportance = clsQTACError.qgErrorImportanceEnum.qgErrorImportanceCritical
                 End With
