@@ -288,7 +288,7 @@ ErrLabel:
 		
 		If Err.Number = -2147467259 Then
 			
-			mcnnQtac = Nothing
+			mcnnSQL = Nothing
 			OpenSQLConnection = False
 			
 			Resume Next
@@ -623,8 +623,9 @@ ErrLabel:
 		
 		On Error GoTo ErrLabel
 		
-		' Only resets the counter to zero. RollbackTrans is never called on the connection here.
+		' Calls RollbackTrans once for each counted transaction until the counter reaches zero.
 		While mlngTransactionLevel > 0
+			mcnnQtac.RollbackTrans()
 			
 			mlngTransactionLevel = mlngTransactionLevel - 1
 			
@@ -653,8 +654,9 @@ ErrLabel:
 		
 		On Error GoTo ErrLabel
 		
-		' Only resets the counter to zero. CommitTrans is never called on the connection here.
+		' Calls CommitTrans once for each counted transaction until the counter reaches zero.
 		While mlngTransactionLevel > 0
+			mcnnQtac.CommitTrans()
 			
 			mlngTransactionLevel = mlngTransactionLevel - 1
 			
