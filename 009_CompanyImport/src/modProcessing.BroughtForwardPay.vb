@@ -295,14 +295,16 @@ Partial Module modProcessing
 						.SecTToPriTEarn = objEmployeeBFNI.SecTToPriTEarnings
 						.PriTToUAPEarn = objEmployeeBFNI.PriTToUAPEarnings
 						If objEmployeeBFNI.NIGross = 0 Then
-							.NIGrs = .UP2LELEarn + .LELToPriTEarn + .PriTToSecTEarn + .SecT2UEL
+							.NIGrs = .UP2LELEarn + .LELToSecTEarn + .SecTToPriTEarn + .PriTToUAPEarn + .UAP2UEL
 						End If
 					End If
 				End With
 
-				' The result is overwritten on each pass, so it reports only the last PayNI
-				' insert. With no NI records it keeps the Pay insert result.
-				InsertPayRecord = gobjCYRITO.TorteTecInsertEntity("PayNI", objPayNI)
+				' Any failed PayNI insert makes the result False. With no NI records it keeps the
+				' Pay insert result.
+				If Not gobjCYRITO.TorteTecInsertEntity("PayNI", objPayNI) Then
+					InsertPayRecord = False
+				End If
 			Next 'objEmployeeBFNI
 
 		End If
