@@ -326,7 +326,7 @@ Module modProcessing
                 colFields.Add("SHAREDPLRECLAIM")
 
             Case qgInputFileEnum.qgInputFileEmployeeBFNI
-                lngNumberOfFields = 15
+                lngNumberOfFields = 16
                 strInputFileName = "EMPLOYEEBFNI"
 
                 colFields.Add("STAFFNO")
@@ -347,7 +347,7 @@ Module modProcessing
                 colFields.Add("PRITTOUAPEARNINGS")
 
             Case qgInputFileEnum.qgInputFileEmployeeAdditionDeduction
-                lngNumberOfFields = 105
+                lngNumberOfFields = 10
                 strInputFileName = "EMPLOYEEADDITIONDEDUCTION"
 
                 colFields.Add("STAFFNO")
@@ -523,6 +523,8 @@ Module modProcessing
                 End With
             End With
         End With
+
+        objTextStream.Close()
 
 
         ' A rejected column always exits the loop with lngStartPos still in range. This reports
