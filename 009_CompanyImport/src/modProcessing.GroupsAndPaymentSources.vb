@@ -34,12 +34,12 @@ Partial Module modProcessing
                             ' Day number of the pay date within the tax year: the pay date
                             ' minus 6 April of the tax-year-start year, plus one. A pay date
                             ' of 6 April gives 1; 5 May gives 30.
-                            lngPayDate = CInt(objCompanyMonths.Item(.TaxWM).PayDate.ToOADate - CDate("06" & DateSeparator() & "04" & DateSeparator() & CStr(Year((GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart)))).ToOADate + 1)
+                            lngPayDate = CInt(objCompanyMonths.Item(.TaxWM).PayDate.ToOADate - New Date(Year(GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart), 4, 6).ToOADate + 1)
                         End If
                     Case "Weekly"
                         objCompanyWeeks = New clsCompanyWeeks
                         If gobjCYRITO.TorteTecSelectCompanyWeeksForCompany(CInt(vlngPKCompany), objCompanyWeeks) Then
-                            lngPayDate = CInt(objCompanyWeeks.Item(.TaxWM).PayDate.ToOADate - CDate("06" & DateSeparator() & "04" & DateSeparator() & CStr(Year((GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart)))).ToOADate + 1)
+                            lngPayDate = CInt(objCompanyWeeks.Item(.TaxWM).PayDate.ToOADate - New Date(Year(GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart), 4, 6).ToOADate + 1)
                         End If
                 End Select
                 ' lngPayDate stays 0 when the frequency is neither "Monthly" nor "Weekly" or
@@ -182,6 +182,7 @@ ErrHandler:
         Next
 
         If Not blnFound Then
+            objAEGroup = New clsAEGroup
             objAEGroup.AEGroup = "(None)"
             objAEGroup.FKCompany = vlngTargetPKCompany
 
@@ -224,6 +225,7 @@ ErrHandler:
         Next
 
         If Not blnFound Then
+            objPaymentSource = New clsPaymentSource
             objPaymentSource.PaymentSource = "(None)"
             objPaymentSource.FKCompany = vlngTargetPKCompany
 
@@ -269,14 +271,20 @@ ErrHandler:
         End If
 
         If Not blnFound Then
+            objAEGroup = New clsAEGroup
             objAEGroup.AEGroup = vstrAEGroup
             objAEGroup.FKCompany = vlngTargetPKCompany
             blnOK = InsertAEGroupRecord(objAEGroup, lngPKAEGroup)
+            If Not blnOK Then
+                ProcessAEGroup = False
+                GoTo CleanUp
+            End If
             rlngPKAEGroup = lngPKAEGroup
         End If
 
         ' The caller's collection is replaced by a fresh load, so a newly inserted group is
-        ' found on the next call. The return value reflects only this reload, not the insert.
+        ' found on the next call. A failed insert returns False; otherwise the return value
+        ' reflects this reload.
         rcolTargetAEGroups = New clsAEGroups
         blnOK = gobjCYRITO.TorteTecSelectEntityByFK("AEGroup", "Company", CInt(vlngTargetPKCompany), rcolTargetAEGroups, "")
 
@@ -323,14 +331,20 @@ ErrHandler:
         End If
 
         If Not blnFound Then
+            objPaymentSource = New clsPaymentSource
             objPaymentSource.PaymentSource = vstrPaymentSource
             objPaymentSource.FKCompany = vlngTargetPKCompany
             blnOK = InsertPaymentSourceRecord(objPaymentSource, lngPKPaymentSource)
+            If Not blnOK Then
+                ProcessPaymentSource = False
+                GoTo CleanUp
+            End If
             rlngPKPaymentSource = lngPKPaymentSource
         End If
 
         ' The caller's collection is replaced by a fresh load, so a newly inserted source is
-        ' found on the next call. The return value reflects only this reload, not the insert.
+        ' found on the next call. A failed insert returns False; otherwise the return value
+        ' reflects this reload.
         rcolTargetPaymentSources = New clsPaymentSources
         blnOK = gobjCYRITO.TorteTecSelectEntityByFK("PaymentSource", "Company", CInt(vlngTargetPKCompany), rcolTargetPaymentSources, "")
 
@@ -377,9 +391,9 @@ ErrHandler:
                         .lngWPKPayrollGroup = 0
                         .strPayrollGroupName = CStr(colPayrollGroup(lngIndex))
                     End With
-                    ' blnOK is overwritten on each save, so the result reflects only the last
+                    ' blnOK stays False once any save fails, so the result reflects every
                     ' group saved.
-                    blnOK = objPayrollGroup.SaveRow(objDataRow, intPKPayrollGroup, arrBLLMsgs)
+                    blnOK = objPayrollGroup.SaveRow(objDataRow, intPKPayrollGroup, arrBLLMsgs) And blnOK
                 End If
             Next
 
@@ -431,14 +445,14 @@ ErrHandler:
             ValidateCompany = False
             Exit Function
         End If
-        ' A company whose postcode is DBNull passes validation at once, before the name and
-        ' postcode checks.
-        If IsDBNull(objCompany.Postcode) Then
-            Exit Function
-        End If
         If IsDBNull(objCompany.CompanyName) Then
             WriteToFile("Company Name is null", False, "")
             ValidateCompany = False
+            Exit Function
+        End If
+        ' A company whose postcode is DBNull passes validation at once, before the
+        ' postcode check.
+        If IsDBNull(objCompany.Postcode) Then
             Exit Function
         End If
         ValidateCompany = True
