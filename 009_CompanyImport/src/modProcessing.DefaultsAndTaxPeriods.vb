@@ -288,7 +288,7 @@ Partial Module modProcessing
             If IsDate(mstrPreviousPayDate) Then
                 mobjCompanyMonth.MonthEndDate = CDate(mstrPreviousPayDate)
             Else
-                mstrPreviousPayDate = RightString("00" & CStr(mlngToDay - 1), 2) & Mid(mstrPayDate, 3)
+                mstrPreviousPayDate = RightString("00" & CStr(mlngFromMonth - 1), 2) & Mid(mstrPayDate, 3)
                 mobjCompanyMonth.MonthEndDate = CDate(mstrPreviousPayDate)
             End If
 
@@ -472,7 +472,7 @@ Partial Module modProcessing
             If IsDate(mstrPreviousPayDate) Then
                 mObjCompanyMonth.MonthEndDate = CDate(mstrPreviousPayDate)
             Else
-                mstrPreviousPayDate = RightString("00" & CStr(mlngFromMonth), 2) & Mid(mstrPayDate, 3)
+                mstrPreviousPayDate = RightString("00" & CStr(mlngFromMonth - 1), 2) & Mid(mstrPayDate, 3)
                 mObjCompanyMonth.MonthEndDate = CDate(mstrPreviousPayDate)
             End If
 
