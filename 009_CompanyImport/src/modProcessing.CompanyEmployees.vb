@@ -206,14 +206,9 @@ Partial Module modProcessing
                 End If
 
 
+                ' ProcessEmployee moves the bar on and shows the running count through
+                ' DisplayProgress, so the total above stays shown.
                 For Each objEmployee In colEmployees.CollectionObj
-
-                    With gfrmMainObject
-                        .lblEmployeeQty.Text = 0
-
-                        .lblEmployeeCount.Text = 0
-
-                    End With
 
                     'check if required Employee fields are populated before processing/updating Employee Record
                     If objEmployee.Surname = "" Or objEmployee.Forenames = "" Or objEmployee.Gender = "" Then
