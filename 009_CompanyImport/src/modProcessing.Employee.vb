@@ -81,6 +81,8 @@ Partial Module modProcessing
 		Dim lngPKAEGroup As Long
 		Dim lngPKPaymentSource As Long
 		Dim strUpdatedEmployeeIds As String = ""
+		Dim strBFNICodesSeen As String = ","
+		Dim blnAddDedFound As Boolean
 		Dim lngPKAddDed As Integer
 		Dim lngBankAccountNo As Integer
 		Dim strNoPayUntilApril As String = ""
@@ -1187,13 +1189,14 @@ Partial Module modProcessing
 				End If
 
 				With objEmployeeBFNI
-					If lngPKLUNICode <> .FKLUNICode And .FKLUNICode <> 0 Then
+					If strBFNICodesSeen.Contains("," & lngPKLUNICode & ",") Then
 						WriteToFile(vbNewLine & "* Employee " & _
 						 vobjSourceEmployee.StaffNo & _
 						 " has multiple BFNI records on the same NI Code." & vbNewLine & _
 						 "Please ensure all staff numbers are padded with the correct amount of leading zeroes where necessary", False, "[" & gobjGlobalData.CurrentCompanyName & "]")
 						Return blnSuccess
 					End If
+					strBFNICodesSeen = strBFNICodesSeen & lngPKLUNICode & ","
 					.FKEmployee = lngPKEmployee
 					.FKLUNICode = lngPKLUNICode
 
@@ -1734,14 +1737,28 @@ Partial Module modProcessing
 
 					End If
 
-					' If no source addition or deduction matches, lngPKAddDed keeps its value from
-					' the previous row, or 0 on the first row.
+					' If no source addition or deduction matches, the row is logged and not
+					' imported.
+					lngPKAddDed = 0
+					blnAddDedFound = False
 					For Each objSourceAddDed In vcolSourceAdditionDeductions.CollectionObj
 						If objSourceAddDed.PKAdditionDeduction = objSourceEmpAddDed.FKAdditionDeduction Then
 							lngPKAddDed = objSourceAddDed.PKAdditionDeductionQTAC
+							blnAddDedFound = True
 							Exit For
 						End If
 					Next
+
+					If Not blnAddDedFound Then
+						WriteToFile(vbNewLine & _
+							  "* Employee " & _
+							  vobjSourceEmployee.StaffNo & _
+							  vobjSourceEmployee.Surname & _
+							  " " & _
+							  vobjSourceEmployee.Forenames & _
+							  " has an addition or deduction that matches no company addition or deduction. It has not been imported.", False, "[" & gobjGlobalData.CurrentCompanyName & "]")
+						Continue For
+					End If
 
 					With objEmployeeAddDed
 						.FKAdditionDeduction = lngPKAddDed
@@ -1948,12 +1965,13 @@ Partial Module modProcessing
 		End If
 
 		With objEmployee
-			' These overwrite the holiday values read from the employee source earlier. With no
-			' EmployeeBF row they are all 0, and HolidayGPPer and both holiday credit totals are
-			' saved as 0.
-			.CFHolidayCreditsAccrued = dblAEGPBFAccrued
-			.CFHolidayCreditsTaken = dblAEGPTakenBF
-			.HolidayGPPer = dblHolidyGPPerc
+			' When an EmployeeBF row was read, these overwrite the holiday values read from the
+			' employee source earlier. Otherwise the employee source values are kept.
+			If objEmployeeBF IsNot Nothing Then
+				.CFHolidayCreditsAccrued = dblAEGPBFAccrued
+				.CFHolidayCreditsTaken = dblAEGPTakenBF
+				.HolidayGPPer = dblHolidyGPPerc
+			End If
 
 			' FPSSubmitted is set only when an EmployeeBF row was actually inserted, which means a
 			' non-zero TaxWM.
