@@ -16,9 +16,9 @@ Partial Module modProcessing
         On Error GoTo CDate2Julian_error
 
         Dim pdtmBaseDate As Date 'The day one year before the beginning of (Julian) century.
-        ' The date is converted from a string literal, so the day/month order comes from the
-        ' current culture.
-        pdtmBaseDate = "31/12/1951"
+        ' The date is built from its year, month and day, so it does not depend on the current
+        ' culture.
+        pdtmBaseDate = New Date(1951, 12, 31)
         CDate2Julian = FormatString(CStr(MyDate.ToOADate - pdtmBaseDate.ToOADate), "000")
 
         Exit Function
@@ -61,13 +61,19 @@ CDate2Julian_error:
                 If pobjPayrollGroup.InsertRow(CType(objNewPayrollGroupRow, IXVENOR.Datasets.Standard.dstPayrollGroup.tblPayrollGroupRow),
                                         plngPKJustInserted, pcolBLLMessages) = False Then
                     InsertNewPayrollGroup = False
-                    rstrErrorMsg = pcolBLLMessages(0).MessageDescription
+                    If pcolBLLMessages.Count > 0 Then
+                        rstrErrorMsg = pcolBLLMessages(0).MessageDescription
+                    Else
+                        rstrErrorMsg = "The payroll group could not be inserted."
+                    End If
                     Exit Function
                 End If
             End With
+            InsertNewPayrollGroup = True
 
         Catch ex As Exception
             InsertNewPayrollGroup = False
+            rstrErrorMsg = ex.Message
             Exit Function
         End Try
 
@@ -244,6 +250,7 @@ InsertAEHistoryfromEmployee_error:
                 'Look for it in Deductions now
                 pcolDeductions = New CYRITO.clsAdditionDeductions
                 pblnFlagIt = gobjCYRITO.TorteTecSelectDeductionsForCompany(vlngPKCompany, pcolDeductions)
+                pblnFlagIt = False
                 With pcolDeductions
                     For plngCounter = 1 To .Count
                         pobjAddDed = pcolDeductions(plngCounter)
