@@ -148,6 +148,7 @@ Partial Module modSource
         Exit Function
 
 ErrLabel:
+        If intFileHandle <> 0 Then FileClose(intFileHandle)
         With Err
             ' Only errors raised by this application are relabelled. Errors from other sources
             ' keep their own source.
