@@ -414,11 +414,13 @@ Partial Module modSource
 					.BOBSAutopayNo = vobjSourceCompany.BOBSAutopayNo
 				End With
 				
-				' Builds 12 monthly periods for the tax year starting in 2018, with dates from
-				' CalcDatesForMonth.
+				' Builds 12 monthly periods for the tax year whose weeks are loaded into period,
+				' with dates from CalcDatesForMonth.
+				Dim period As New CYRITO.clsPeriodWeeks
+				Call SelectTargetPeriodWeekRecordsForCurrentTaxYear(period)
 				For lngIterator = 1 To 12
 					
-					Call CalcDatesForMonth(2018, lngIterator, dtmMonthStartDate, dtmMonthEndDate, dtmPayDate)
+					Call CalcDatesForMonth(VB.Year(period(1).WeekStartDate), lngIterator, dtmMonthStartDate, dtmMonthEndDate, dtmPayDate)
 					
 					objCompanyMonth = rcolCompanyMonths.Add("")
 					
@@ -435,8 +437,6 @@ Partial Module modSource
 				
 				' period must hold at least 53 weeks. The two-weekly and four-weekly loops below
 				' read from the same collection.
-				Dim period As New CYRITO.clsPeriodWeeks
-				Call SelectTargetPeriodWeekRecordsForCurrentTaxYear(period)
 				For lngIterator = 1 To 53
 					objCompanyWeek = rcolCompanyWeeks.Add("")
 					
@@ -518,6 +518,7 @@ Partial Module modSource
 				' The file is closed straight after the single read. Everything below works on the
 				' copy in udtGoldCoRecord.
 				FileClose(lngFileNumber)
+				lngFileNumber = 0
 				
 				Call IdentifyLUBACSFileFormatRecord(lngLUCompanyDefault, vcolLUBACSFileFormats, lngLUBACSFileFormat)
 				
@@ -624,9 +625,11 @@ Partial Module modSource
 				
 				' For this source only monthly and weekly calendars are built. The two-weekly and
 				' four-weekly collections stay as the caller passed them.
+				Dim period As New CYRITO.clsPeriodWeeks
+				Call SelectTargetPeriodWeekRecordsForCurrentTaxYear(period)
 				For lngIterator = 1 To 12
 					
-					Call CalcDatesForMonth(2018, lngIterator, dtmMonthStartDate, dtmMonthEndDate, dtmPayDate)
+					Call CalcDatesForMonth(VB.Year(period(1).WeekStartDate), lngIterator, dtmMonthStartDate, dtmMonthEndDate, dtmPayDate)
 					
 					objCompanyMonth = rcolCompanyMonths.Add("")
 					
@@ -640,9 +643,6 @@ Partial Module modSource
 					
 				Next 
 				
-
-				Dim period As New CYRITO.clsPeriodWeeks
-				Call SelectTargetPeriodWeekRecordsForCurrentTaxYear(period)
 				For lngIterator = 1 To 53
 					objCompanyWeek = rcolCompanyWeeks.Add("")
 					
@@ -672,6 +672,7 @@ ErrLabel:
 			If UCase(.Source) = UCase(My.Application.Info.Title) Then
 				.Source = "modSource.SelectSourceCompanyRecord"
 			End If
+			If lngFileNumber <> 0 Then FileClose(lngFileNumber)
 			.Raise(.Number, .Source, .Description)
 		End With
 	End Function
