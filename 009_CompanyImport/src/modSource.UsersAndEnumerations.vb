@@ -160,6 +160,7 @@ ProcError:
       If UCase(.Source) = UCase(My.Application.Info.Title) Then
         .Source = "modSource.SelectSourceUserRecords"
       End If
+      If lintNextFreeFile <> 0 Then FileClose(lintNextFreeFile)
       .Raise(Err.Number, .Source, Err.Description)
     End With
   End Function
@@ -239,6 +240,7 @@ ProcError:
       If UCase(.Source) = UCase(My.Application.Info.Title) Then
         .Source = "modSource.SelectSourceUserRecord"
       End If
+      If lintNextFreeFile <> 0 Then FileClose(lintNextFreeFile)
       .Raise(Err.Number, .Source, Err.Description)
     End With
   End Function
@@ -378,6 +380,7 @@ ProcError:
       If UCase(.Source) = UCase(My.Application.Info.Title) Then
         .Source = "modSource.EnumeratePayPeriods"
       End If
+      If lintNextFreeFile <> 0 Then FileClose(lintNextFreeFile)
       .Raise(Err.Number, .Source, Err.Description)
     End With
   End Function
@@ -392,9 +395,9 @@ ProcError:
 
     Do Until lstrDirName = ""
       If (lstrDirName <> ".") And (lstrDirName <> "..") Then
-        ' The comparison needs the attributes to be exactly Directory, so a folder that also
-        ' carries another flag such as Hidden or ReadOnly is not listed.
-        If GetAttr(vstrDirectoryPath & lstrDirName) = FileAttribute.Directory Then
+        ' Only the Directory flag is tested, so a folder that also carries another flag such
+        ' as Hidden or ReadOnly is still listed.
+        If (GetAttr(vstrDirectoryPath & lstrDirName) And FileAttribute.Directory) = FileAttribute.Directory Then
           rcolDirectories.Add(lstrDirName)
         End If
       End If
