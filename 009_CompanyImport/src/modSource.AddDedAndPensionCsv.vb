@@ -163,6 +163,7 @@ Partial Module modSource
 
         Loop
 
+        tsSource.Close()
         tsSource = Nothing
         rsSource = Nothing
 
@@ -171,6 +172,8 @@ Partial Module modSource
         Exit Function
 
 Error_Trap:
+
+        If Not (tsSource Is Nothing) Then tsSource.Close()
 
         ' The source is replaced only when it is the application title, so errors raised inside
         ' other components keep their own source.
@@ -337,6 +340,7 @@ Error_Trap:
 
         Loop
 
+        tsSource.Close()
         tsSource = Nothing
         rsSource = Nothing
 
@@ -345,6 +349,8 @@ Error_Trap:
         Exit Function
 
 Error_Trap:
+
+        If Not (tsSource Is Nothing) Then tsSource.Close()
 
         With Err
             ' The source is replaced only when it is the application title, so errors raised
