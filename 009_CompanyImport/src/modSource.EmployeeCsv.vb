@@ -108,6 +108,7 @@ Partial Module modSource
                             ' Returns False with earlier rows, and the partly filled employee from
                             ' this row, already in rcolSourceEmployees. rlngEmployeeNoDigits is
                             ' not set on this path.
+                            ts.Close()
                             PopulateSourceEmployees = False
                             Exit Function
                         End If
@@ -344,7 +345,7 @@ Partial Module modSource
                             ' Truncation happens first, so only a blank column falls back to
                             ' GetTaxCode.
                             If Trim(strField) = "" Then
-                                .CurTaxCode = GetTaxCode(2018) 'using current year
+                                .CurTaxCode = GetTaxCode(Year(GalneRen.Payroll.clsConstTaxYear.clsDates.dtmTaxYearStart)) 'using current tax year
                             Else
                                 .CurTaxCode = strField
                             End If
@@ -540,6 +541,7 @@ Partial Module modSource
                             End If
                         Case 38
                             ' BankSortCode
+                            strBankSortCode = ""
                             If Len(strField) = 6 Or Len(strField) = 8 Then
                                 ' Only sort codes of 6 or 8 characters are accepted. Any other
                                 ' non-blank value is logged and BankSortCode is left unset.
@@ -1087,7 +1089,7 @@ Partial Module modSource
                                 'Fault 8040<Start
                                 '8040 Originally replaced due to problems funding P45 leavers.
                                 ' Last pay period may be not present when field not used and still be OK
-                                If .P45GP.Length > 0 Then
+                                If CType(.P45GP, String).Trim.Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
                                     WriteToFile("Last Pay period not entered when P45GP figure is present. - " & .StaffNo & " " & .Surname & " , " & strField, False, "")
                                 End If
                                 'Fault 8040 End>
@@ -1504,6 +1506,7 @@ Partial Module modSource
 
         Loop
 
+        ts.Close()
         ts = Nothing
         fso = Nothing
 
@@ -1524,6 +1527,8 @@ PopulateSourceEmployees_Error:
             If UCase(.Source) = UCase(My.Application.Info.Title) Then
                 .Source = "modSource.PopulateSourceEmployees"
             End If
+
+            If Not ts Is Nothing Then ts.Close()
 
             ' The error is re-raised to the caller, so this function returns False only for a
             ' wrong column count.
