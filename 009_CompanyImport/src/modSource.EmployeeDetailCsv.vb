@@ -81,18 +81,18 @@ Partial Module modSource
 					End If
 					lstrEmpNo = Trim(lstrData)
 					' The width is the length of the requested number, so only the file's number
-					' is padded or cut to fit it. A request for "0042" gives width 4, and a file
-					' value of "42" becomes "0042" and matches.
+					' is padded, or stripped of extra leading zeros, to fit it. A request for "0042"
+					' gives width 4, and a file value of "42" becomes "0042" and matches.
 					lintNoOfDigitsInEmpNo = Len(Trim(vstrEmployeeNumber))
 
 					If rblnAlphaNumericStaffNumber Then
 						' Alphanumeric numbers are compared trimmed, with no padding.
 						lstrEmpNo = Trim(lstrEmpNo)
 					Else
-						' Pads with zeros, then keeps the rightmost digits. At width 5, "42"
-						' becomes "00042", while a longer value such as "1234567" keeps only
-						' "34567".
-						lstrEmpNo = VB.Right(New String("0", lintNoOfDigitsInEmpNo) & Trim(lstrEmpNo), lintNoOfDigitsInEmpNo)
+						' Drops leading zeros, then pads with zeros. At width 5, "42"
+						' becomes "00042", while a longer value such as "1234567" is kept
+						' whole.
+						lstrEmpNo = Trim(lstrEmpNo).TrimStart("0"c).PadLeft(lintNoOfDigitsInEmpNo, "0"c)
 					End If
 
 					If lstrEmpNo = Trim(vstrEmployeeNumber) Then
@@ -219,12 +219,15 @@ Partial Module modSource
 		PopulateSourceEmployeePensions = True
 
 		'--release objects from memory
+		lts.Close()
 		lts = Nothing
 		lfs = Nothing
 
 		Exit Function
 
 PopulateSourceEmployeePensions_Error:
+
+		If Not lts Is Nothing Then lts.Close()
 
 		'--we don't use global error handling for this function
 		'--because this function may be called more than once
@@ -321,7 +324,7 @@ PopulateSourceEmployeePensions_Error:
 					If rblnAlphaNumericStaffNumber Then
 						lstrEmpNo = Trim(lstrEmpNo)
 					Else
-						lstrEmpNo = VB.Right(New String("0", lintNoOfDigitsInEmpNo) & Trim(lstrEmpNo), lintNoOfDigitsInEmpNo)
+						lstrEmpNo = Trim(lstrEmpNo).TrimStart("0"c).PadLeft(lintNoOfDigitsInEmpNo, "0"c)
 					End If
 
 					If lstrEmpNo = Trim(vstrEmployeeNumber) Then
@@ -405,12 +408,15 @@ PopulateSourceEmployeePensions_Error:
 		PopulateSourceEmployeeAdditionDeductions = True
 
 		'--release objects from memory
+		lts.Close()
 		lts = Nothing
 		lfs = Nothing
 
 		Exit Function
 
 PopulateSourceEmployeeAdditionDeductions_Error:
+
+		If Not lts Is Nothing Then lts.Close()
 
 		'--we don't use global error handling for this function
 		'--because this function may be called more than once
@@ -615,12 +621,15 @@ PopulateSourceEmployeeAdditionDeductions_Error:
 		PopulateSourceEmployeeBFs = True
 
 		'--release objects from memory
+		lts.Close()
 		lts = Nothing
 		lfs = Nothing
 
 		Exit Function
 
 PopulateSourceEmployeeBFs_Error:
+
+		If Not lts Is Nothing Then lts.Close()
 
 		'--we don't use global error handling for this function
 		'--because this function may be called more than once
@@ -823,12 +832,15 @@ PopulateSourceEmployeeBFs_Error:
 		PopulateSourceEmployeeBFNIs = True
 
 		'--release objects from memory
+		lts.Close()
 		lts = Nothing
 		lfs = Nothing
 
 		Exit Function
 
 PopulateSourceEmployeeBFNIs_Error:
+
+		If Not lts Is Nothing Then lts.Close()
 
 		'--we don't use global error handling for this function
 		'--because this function may be called more than once
