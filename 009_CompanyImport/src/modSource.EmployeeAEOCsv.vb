@@ -89,8 +89,11 @@ Partial Module modSource
                 lstrSourceEmployeeNumber = Trim(lstrSourceEmployeeNumber)
             Else
                 ' Example: employee number "00123" and source "123" give "00000123", cut to
-                ' "00123". A longer source number keeps only its rightmost characters.
-                lstrSourceEmployeeNumber = Right(New String("0", lintLength) & Trim(lstrSourceEmployeeNumber), lintLength)
+                ' "00123". A longer source number is cut only when the characters dropped are zeros.
+                lstrSourceEmployeeNumber = Trim(lstrSourceEmployeeNumber)
+                If Len(lstrSourceEmployeeNumber) <= lintLength OrElse Left(lstrSourceEmployeeNumber, Len(lstrSourceEmployeeNumber) - lintLength) = New String("0", Len(lstrSourceEmployeeNumber) - lintLength) Then
+                    lstrSourceEmployeeNumber = Right(New String("0", lintLength) & lstrSourceEmployeeNumber, lintLength)
+                End If
             End If
 
             If lstrSourceEmployeeNumber = Trim(vstrEmployeeNumber) Then ' matching staffnumbers
@@ -170,6 +173,7 @@ Partial Module modSource
             End If
 
         Loop
+        lfstmSearchFile.Close()
         lfstmSearchFile = Nothing
         lfsoSearchFile = Nothing
         PopulateSourceEmployeeAEOs = True
@@ -177,6 +181,8 @@ Partial Module modSource
 
 PopulateSourceEmployeeAEOs_Error:
 
+        If Not lfstmSearchFile Is Nothing Then lfstmSearchFile.Close()
+        lfstmSearchFile = Nothing
         With Err
             If UCase(.Source) = UCase(My.Application.Info.Title) Then .Source = "modSource.PopulateSourceEmployeeAEOs"
             ' Errors are always re-raised to the caller, so the function returns True or raises
