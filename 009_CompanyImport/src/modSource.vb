@@ -540,6 +540,7 @@ err_ExitProc:
 		' **********************************************************
 		' ERROR HANDLER
 err_Handler:
+		FileClose(6)
 		If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
 			Err.Source = "modSource.SelectSourceGLRecords"
 		End If
@@ -818,6 +819,7 @@ err_ExitProc:
 		' **********************************************************
 		' ERROR HANDLER
 err_Handler:
+		FileClose(3)
 		If UCase(Err.Source) = UCase(My.Application.Info.Title) Then
 			Err.Source = "modSource.SelectSourceAddDedRecords"
 		End If
