@@ -1104,7 +1104,7 @@ Partial Class frmBACS
 		'
 		'frmBACS
 		'
-		Me.AcceptButton = Me.cmdCancel
+		Me.AcceptButton = Me.cmdOK
 		Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 14.0!)
 		Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
 		Me.AutoScroll = True
