@@ -187,6 +187,10 @@ Partial Friend Class frmBACS
         ' The company record holds the narratives and payment type set above, so it is saved only
         ' after all of them are assigned.
         blnSuccess = gobjCYRITO.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
+        If Not blnSuccess Then
+            MsgBox("The company settings could not be saved.", MsgBoxStyle.Exclamation, My.Application.Info.Title)
+            Exit Sub
+        End If
 
         gobjGlobalData.BACSFormat = lngFormat
         SetBACSFormat(CStr(lngFormat))
