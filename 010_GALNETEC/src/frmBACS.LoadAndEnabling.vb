@@ -242,7 +242,7 @@ ErrLabel:
             Me.Height = TwipsToPixelsYNET(3700)
         End If
 
-        ' RTI Mode - don't allow user to change BACS Format.
+        ' RTI Mode with BACSTEL-IP - only (None), Apacs 18 and BACSTEL-IP RTI can be chosen.
         If gobjGlobalData.CurrentCompany.RTIEnabled And gobjGlobalData.CurrentCompany.BACSTELIP Then
 
             optBACSAIB.Enabled = False
@@ -267,6 +267,10 @@ ErrLabel:
             RadNatWestBankLine.Enabled = False
             radLloydsCOL.Enabled = False
             optBACSLloydsCommercialBankingOnline.Enabled = False
+            radNorthernBank.Enabled = False
+            optSantanderConnect.Enabled = False
+            optSEB.Enabled = False
+            radNatwestBanklineAdhoc.Enabled = False
 
         End If
 
