@@ -939,7 +939,7 @@ LocalErr:
 								' Update the user
 								If Not gobjCYRITO.TorteTecUpdateEntity("User", objUser) Then
 									' Keep a note of which users failed to get unlocked
-									strErrorMessage = strErrorMessage & "*  " & objTempUser.UserName
+									strErrorMessage = strErrorMessage & "*  " & objTempUser.UserName & vbNewLine
 								End If
 							End If
 						Else
