@@ -101,7 +101,7 @@ Public Class frmBatchListToProcess
         Return blnRetVal
     End Function
 
-    Private Sub lstBatchList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub lstBatchList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lstBatchList.SelectedIndexChanged
         Try
             Call EnableButtons()
         Catch exError As Exception
