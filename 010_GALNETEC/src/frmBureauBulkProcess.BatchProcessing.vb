@@ -61,7 +61,8 @@ Partial Friend Class frmBureauBulkProcess
                     CreateNoTempBatchInputRecordsAnomalyRecord(objBatchProcessingKeyAndNumber.intBatchNumber)
                     lngAnomaliesCount = lngAnomaliesCount + 1
 
-
+                Else
+                    Return (True)
                 End If
 
             Else
@@ -316,6 +317,9 @@ ErrorHandler:
         Proceed = gobjCYRITO.TorteTecUpdateEntity("Company", gobjGlobalData.CurrentCompany)
 
 
+        cmdContinue.Enabled = False
+        cmdCancel.Enabled = False
+
         If BulkProcess() = True Then
             lblTitle2.Text = "All Batches Processed " & vbCrLf & "for Company " & gobjGlobalData.CurrentCompany.CompanyName & "."
         Else
@@ -328,6 +332,7 @@ ErrorHandler:
         ' After a completed run the form can only be closed. A second run needs the form reopened.
         cmdContinue.Enabled = False
         cmdCancel.Text = "&Close"
+        cmdCancel.Enabled = True
 
         System.Windows.Forms.Cursor.Current = strCurrentCursor
 
@@ -341,6 +346,9 @@ ErrorHandler:
         If UCase(vErrObject.Source) = "GALNETEC" Then
             vErrObject.Source = mstr_MODULE_NAME & ".cmdContinue_Click"
         End If
+
+        cmdContinue.Enabled = True
+        cmdCancel.Enabled = True
 
         Call DisplayErrorMessage(Err)
         vErrObject = Nothing
