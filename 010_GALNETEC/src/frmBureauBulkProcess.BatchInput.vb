@@ -230,10 +230,10 @@ Partial Friend Class frmBureauBulkProcess
                         End If
                     End If
 
-                    ' Combined and extra payments are exempt from the pay period range check.
+                    ' Only a TAXWM input's Amount is a pay period, so only it is range-checked.
                     If vobjTempBatchInput.BatchExtraInputType = PayInputTypeAllocation.COMBINED_PAYMENT Then
                         SecondPayment = True
-                    ElseIf vobjTempBatchInput.BatchExtraInputType <> PayInputTypeAllocation.EXTRA_PAYMENT Then
+                    ElseIf vobjTempBatchInput.BatchExtraInputType = QTACMPLPAYROLL_EXTRAINPUTTYPE_TAXWEEK Then
 
                         ' Here Amount is read as a pay period number. The upper limits are 12 for
                         ' monthly, quarterly, half-yearly and annual, 53 for weekly, 54 for
@@ -259,9 +259,6 @@ Partial Friend Class frmBureauBulkProcess
                     'New code to pass above checks where using a previous HMRC file. 
 
                     With gobjGlobalData.CurrentEmployee
-                        'ADD TO EMPLOYEE LIST
-                        gobjGlobalData.EmployeeList =
-                            gobjGlobalData.EmployeeList & rlngPKEmployee & ","
                         'DOWNLOAD EMPLOYEE RECORD
                         If EmpChangesOnly = False Then
 
