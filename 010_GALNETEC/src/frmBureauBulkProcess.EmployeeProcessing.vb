@@ -229,7 +229,7 @@ ProcErr:
                     End If
                     .Rate = CDbl(FormatString(CStr(.Rate), "###################0.0000"))
                     If vobjAddition.Var Then
-                        .OriginalRateForVar = CDbl(FormatString(CStr(gobjGlobalData.CurrentEmployee.PayRate), "###################0.0000"))
+                        .OriginalRateForVar = CDbl(FormatString(CStr(.OriginalRateForVar), "###################0.0000"))
                     End If
 
                     .Amount = CDbl(FormatString(CStr(.Rate * .NumberOfHours), "################0.00"))
@@ -274,7 +274,7 @@ ProcErr:
         Dim strErrorMsg As String
 
 
-        CheckPayHistoryRate = True
+        CheckPayHistoryRate = False
 
         blnSuccess = gobjCYRITO.TorteTecSelectPayHistoryByEmployee(objPayHistorys, vlngPKEmployee)
 
@@ -421,6 +421,7 @@ ProcErr:
         If (ValidateEmployee(rlngAnomaliesCount, gobjGlobalData.PaySelectionTaxWm) = True) And EmpChangesOnly = False Then
 
             If PayEmployee(gobjGlobalData.PaySelectionTaxWm, rlngPaidCount, rlngAnomaliesCount, lngNoOfMonths, rblnRunAnomaly, rlngWarningsCount) Then
+                ProcessEmployee = True
                 ' SecondPayment is cleared after the first close, so later employees in the run
                 ' are closed only when CloseBatch is set.
                 If CloseBatch Or SecondPayment Then
