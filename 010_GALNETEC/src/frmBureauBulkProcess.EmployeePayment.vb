@@ -188,7 +188,7 @@ PROC_ERR:
 
             ' Which branch runs depends on LastPayStatus. The status numbers are used as the
             ' shared code defines them.
-            If .LastPayStatus = 3 Or .LastPayStatus = 5 Then
+            If .LastPayStatus = 3 Then
                 ' Pay only if the requested period is not behind the last taxed period and the
                 ' main form's period is past it. For example, with LastTaxWM 4, period 5 and PayWM
                 ' 5 pay, while PayWM 4 is rejected as already paid. A positive second payment
@@ -248,8 +248,12 @@ PROC_ERR:
                                     If frmMain.Pay.Tax < 0 Then
                                         rblnRunAnomaly = True
                                         InsertReportPayAnomalyRecord(lstrEmployeeName, lstrStaffNo, "Employee has a Tax Refund", gobjGlobalData.CurrentCompany.CompanyName, gobjGlobalData.CurrentCompany.ClientNumber, "")
-                                        .SavePay(qgPayStatus.qgPayStatus_Paid, SaveError.None)
-                                        rlngPaidCount = rlngPaidCount + 1
+                                        If .SavePay(qgPayStatus.qgPayStatus_Paid, SaveError.None) Then
+                                            rlngPaidCount = rlngPaidCount + 1
+                                        Else
+                                            rlngAnomaliesCount = rlngAnomaliesCount + 1
+                                            lblnOK = False
+                                        End If
                                         rlngWarningsCount = rlngWarningsCount + 1
                                     Else
                                         ' A failed save counts as a rejection but writes no report
