@@ -158,8 +158,8 @@ ErrLabel:
                         If Not CopyAdditionToPayAddition(lobjPayAddDed, lobjHolsAddDeds.Item(lintloop), lobjTempBatchInput.Hours, lobjTempBatchInput.Amount, rstrMsg, ldblRate, lobjTempBatchInput.VarName) Then
                             If Len(rstrMsg) = 0 Then
                                 rstrMsg = "Holiday Hours Addition not set up correctly"
-                                lblnOK = False
                             End If
+                            lblnOK = False
                         End If
 
 
@@ -337,7 +337,7 @@ ErrLabel:
                     lblnFound = True
                 ElseIf vobjAddDed.Var Then
                     lblnFound = False
-                    GoTo ExitProc
+                    Continue For
                 Else
                     lblnFound = True
                 End If
