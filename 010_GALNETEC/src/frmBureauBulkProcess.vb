@@ -582,8 +582,11 @@ ERROR_HANDLER:
 
     Catch exThrown As Exception
 
-      ' Any failure goes back to the caller. The bulk flags are left as they were at the point of
-      ' failure.
+      ' Any failure goes back to the caller. The bulk flags are cleared and the progress bar is
+      ' hidden first.
+      gobjGlobalData.BulkProcess = False
+      gobjGlobalData.BureauBulkPay = False
+      prgEmployeesProcessed.Visible = False
       Throw exThrown
 
     End Try
