@@ -431,9 +431,11 @@ ErrorHandler:
             lblInfo.Text = lblInfo.Text & intCount & " Addition Deductions" & " Created. " & vbCrLf
         End If
 
-        Cursor.Current = Cursors.WaitCursor
+        If rrstTable.State = ObjectStateEnum.adStateOpen Then rrstTable.Close()
+        Cursor.Current = Cursors.Default
         Exit Function
 ErrorHandler:
+        If Not rrstTable Is Nothing AndAlso rrstTable.State = ObjectStateEnum.adStateOpen Then rrstTable.Close()
         With Err
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmCompanyUpdate.AdditionDeductionCSVExport"
@@ -516,9 +518,11 @@ ErrorHandler:
             lblInfo.Text = lblInfo.Text & intCount & " Pensions" & " Created. " & vbCrLf
         End If
 
-        Cursor.Current = Cursors.WaitCursor
+        If rrstTable.State = ObjectStateEnum.adStateOpen Then rrstTable.Close()
+        Cursor.Current = Cursors.Default
         Exit Function
 ErrorHandler:
+        If Not rrstTable Is Nothing AndAlso rrstTable.State = ObjectStateEnum.adStateOpen Then rrstTable.Close()
         With Err
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmCompanyUpdate.PensionCSVExport"
