@@ -90,7 +90,7 @@ Partial Class frmCompanyUpdate
             EmployeeBFCSVExport = modVizualPayroll.PrintVPRecord(strOutput, strFilePath)
 
         End If
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
         Exit Function
 Err_Handler:
@@ -188,7 +188,7 @@ Err_Handler:
             EmployeeBFNICSVExport = modVizualPayroll.PrintVPRecord(strOutput, strFilePath)
 
         End If
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
         Exit Function
 Err_Handler:
         With Err
@@ -276,7 +276,7 @@ Err_Handler:
 
             EmployeeAdditionDeductionCSVExport = modVizualPayroll.PrintVPRecord(strOutput, strFilePath)
         End If
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
 
 
         Exit Function
@@ -377,7 +377,7 @@ Err_Handler:
 
             EmployeePensionCSVExport = modVizualPayroll.PrintVPRecord(strOutput, strFilePath)
         End If
-        Cursor.Current = Cursors.No
+        Cursor.Current = Cursors.Default
         Exit Function
 Err_Handler:
         With Err
