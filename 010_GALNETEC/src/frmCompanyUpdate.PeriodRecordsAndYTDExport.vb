@@ -106,19 +106,22 @@ SelectSourceUserRecord_Error:
 		Dim objUserCompanys As clsUserCompanys
 		Dim intFKUser As Integer
 		Dim objUserCompany As clsUserCompany
+		Dim blnLinked As Boolean
 
 		For Each objUser As clsUser In objUsers.CollectionObj
 			If objUser.UserName = "SVR" Then     'get userpk for svr
 				intFKUser = objUser.PKUser
 				objUserCompanys = New clsUserCompanys
 				gobjCYRITO.TorteTecSelectEntityByFK("UserCompany", "Company", vlngPKCompany, objUserCompanys)
+				blnLinked = False
 				For Each objUserCompany In objUserCompanys.CollectionObj
 					If objUserCompany.FKUser = intFKUser And objUserCompany.FKCompany = vlngPKCompany Then
-						' This leaves both loops, so no later SVR user is checked. It returns
-						' False, because the result has not been set yet.
-						Exit Function
+						' This user is already linked, so it is skipped and the next SVR user is checked.
+						blnLinked = True
+						Exit For
 					End If
 				Next
+				If blnLinked Then Continue For
 				objUserCompany = New clsUserCompany
 				With objUserCompany
 					.CompanyEdit = True
@@ -177,10 +180,10 @@ AddUserCompanyForSVR_Error:
 			Case 4, 6, 9, 11
 				rdtmPeriodStart = DateSerial(vlngTaxYear1, lngMonth, 1)
 				rdtmPeriodEnd = DateSerial(vlngTaxYear1, lngMonth, 30)
-			' The end is fixed at the 28th whatever the year.
+			' The end is the last day of February in that year.
 			Case 2
 				rdtmPeriodStart = DateSerial(lngYear, 2, 1)
-				rdtmPeriodEnd = DateSerial(lngYear, 2, 28)
+				rdtmPeriodEnd = DateSerial(lngYear, 2, Date.DaysInMonth(lngYear, 2))
 			Case 1, 3
 				rdtmPeriodStart = DateSerial(lngYear, lngMonth, 1)
 				rdtmPeriodEnd = DateSerial(lngYear, lngMonth, 31)
@@ -531,9 +534,12 @@ SelectTargetLUTaxYearRecords_Error:
 				' If a company has no client number, its name is used as the reference.
 				If strCompanyRef.Length = 0 Then
 					strCompanyRef = rstExportCount.Fields("strCompanyName").Value
+					If strCompanyRef.Contains(",") Then
+						strCompanyRef = """" & strCompanyRef.Replace("""", """""") & """"
+					End If
 				End If
 
-				' Values are joined with bare commas and are not quoted.
+				' Values are joined with bare commas; only a company name holding a comma is quoted.
 				strExport = strExport & strCompanyRef & _
 				 "," & rstExportCount.Fields("strStaffNo").Value & _
 				 "," & FormatString(CStr(rstExportCount.Fields("SumofdblGrossPay").Value), "################0.00") & _
