@@ -58,6 +58,9 @@ Partial Friend Class frmCompanyUpdate
         Dim booEmployee As Boolean
         Dim booAuditCreated As Boolean
         Dim booBanChanged As Boolean
+        Dim booNICMethodSet As Boolean
+        Dim booCalculationTypeSet As Boolean
+        Dim booPayFrequencySet As Boolean
 
         Dim intBlankBankAccountID As Integer
         Dim intCompanyID As Integer
@@ -157,7 +160,7 @@ Partial Friend Class frmCompanyUpdate
         ' Dir returns an empty string when no file matches, so a missing file stops the import
         ' before any row is read.
         If Len(Dir(lblDestination.Text, FileAttribute.Normal)) = 0 Then
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
 
             strMessage = "File does not exist."
             DisplayWarningMessage(strMessage)
@@ -237,6 +240,7 @@ Partial Friend Class frmCompanyUpdate
                 If booCheckForHeader Then
                     booCheckForHeader = False
                     strFileLine = objStreamReader.ReadLine
+                    If strFileLine Is Nothing Then Exit Do
                 Else
                     strFileLine = objStreamReader.ReadLine
 
@@ -353,6 +357,7 @@ Partial Friend Class frmCompanyUpdate
                         ' file values from the columns below are written on top. The contact
                         ' inserted just above goes onto it, and that contact is written whether or
                         ' not the row is later saved.
+                        lngBankAccountID = 0
                         objUpdateCompany = New CYRITO.clsCompany
                         With objUpdateCompany
                             ' Every new company starts with the blank bank account; column 22
@@ -414,6 +419,7 @@ Partial Friend Class frmCompanyUpdate
                             booAnomaly = True
 
                             intCountImportAnomalies = intCountImportAnomalies + 1
+                            booContinue = True
 
                             If objPreviousCompany Is Nothing Then
                                 booFound = InsertReportPayAnomalyRecord("", "", "Company Reference: " & strBuild & " does not exist." + "Company not created", "", "", "")
@@ -474,27 +480,27 @@ Partial Friend Class frmCompanyUpdate
                                         ' second case an empty Address 3 in the file clears the
                                         ' stored one.
                                         If Len(objPreviousCompany.Address3) > 0 Or Len(objPreviousCompany.Address1) > 0 And Len(objPreviousCompany.Address2) > 0 Then
-                                            .Address3 = objPreviousCompany.Address3
                                             If .Address3 <> objPreviousCompany.Address3 Then
                                                 AddAudit(objAudit, intCompanyID, "Address 3 Changed.", objPreviousCompany.Address3)
                                             End If
+                                            .Address3 = objPreviousCompany.Address3
                                         End If
 
                                         ' Same grouping as Address 3: an empty Address 4 clears
                                         ' the stored one when the file gives both Address 1 and
                                         ' Address 2.
                                         If Len(objPreviousCompany.Address4) > 0 Or Len(objPreviousCompany.Address1) > 0 And Len(objPreviousCompany.Address2) > 0 Then
-                                            .Address4 = objPreviousCompany.Address4
                                             If .Address4 <> objPreviousCompany.Address4 Then
                                                 AddAudit(objAudit, intCompanyID, "Address 4 Changed.", objPreviousCompany.Address4)
                                             End If
+                                            .Address4 = objPreviousCompany.Address4
                                         End If
 
                                         If Len(objPreviousCompany.Postcode) > 0 Then
-                                            .Postcode = objPreviousCompany.Postcode
                                             If .Postcode <> objPreviousCompany.Postcode Then
                                                 AddAudit(objAudit, intCompanyID, "Postcode Changed.", objPreviousCompany.Postcode)
                                             End If
+                                            .Postcode = objPreviousCompany.Postcode
                                         End If
 
                                         If Len(objPreviousCompany.Country) > 0 Then
@@ -506,25 +512,23 @@ Partial Friend Class frmCompanyUpdate
                                         End If
 
                                         If Len(objPreviousCompany.PhoneNumber) > 0 Then
-                                            .PhoneNumber = objPreviousCompany.PhoneNumber
                                             If .PhoneNumber <> objPreviousCompany.PhoneNumber Then
                                                 AddAudit(objAudit, intCompanyID, "PhoneNumber Changed.", objPreviousCompany.PhoneNumber)
                                             End If
+                                            .PhoneNumber = objPreviousCompany.PhoneNumber
                                         End If
 
                                         If Len(objPreviousCompany.TaxRef) > 0 Then
 
-                                            .TaxRef = objPreviousCompany.TaxRef
                                             If .TaxRef <> objPreviousCompany.TaxRef Then
                                                 AddAudit(objAudit, intCompanyID, "TaxRef Changed.", objPreviousCompany.TaxRef)
                                             End If
+                                            .TaxRef = objPreviousCompany.TaxRef
                                         End If
 
                                         ' Only a district key above 1, taken from column 11 of the
                                         ' file, replaces the stored district.
                                         If objPreviousCompany.FKTaxDistrict > 1 Then
-                                            .FKTaxDistrict = objPreviousCompany.FKTaxDistrict
-
                                             If .FKTaxDistrict <> objPreviousCompany.FKTaxDistrict Then
                                                 For Each objTaxDistrict In mobjTaxDistricts.CollectionObj
                                                     If objTaxDistrict.PKTaxDistrict = objPreviousCompany.FKTaxDistrict Then
@@ -534,10 +538,10 @@ Partial Friend Class frmCompanyUpdate
 
                                                 AddAudit(objAudit, intCompanyID, "TaxDistrict Changed.", strTaxDistrictNumber)
                                             End If
+                                            .FKTaxDistrict = objPreviousCompany.FKTaxDistrict
                                         End If
 
-                                        .NICMethod = objPreviousCompany.NICMethod
-                                        If .NICMethod <> objPreviousCompany.NICMethod Then
+                                        If booNICMethodSet And .NICMethod <> objPreviousCompany.NICMethod Then
                                             If objPreviousCompany.NICMethod = 0 Then
                                                 strOld = "Exact"
                                             Else
@@ -546,15 +550,16 @@ Partial Friend Class frmCompanyUpdate
 
                                             AddAudit(objAudit, intCompanyID, "NICMethod Changed.", CStr(objPreviousCompany.NICMethod))
                                         End If
+                                        If booNICMethodSet Then .NICMethod = objPreviousCompany.NICMethod
 
-                                        .CalculationType = objPreviousCompany.CalculationType
-                                        If .CalculationType <> objPreviousCompany.CalculationType Then
+                                        If booCalculationTypeSet And .CalculationType <> objPreviousCompany.CalculationType Then
                                             If objPreviousCompany.CalculationType = 0 Then
                                                 strOld = "Gross to Net"
                                             Else : strOld = "Net to Gross"
                                             End If
                                             AddAudit(objAudit, intCompanyID, "Calculation Type Changed.", CStr(objPreviousCompany.CalculationType))
                                         End If
+                                        If booCalculationTypeSet Then .CalculationType = objPreviousCompany.CalculationType
 
 
                                         ' The stored company's bank account key is kept before it
@@ -568,8 +573,7 @@ Partial Friend Class frmCompanyUpdate
                                             End If
                                         End If
 
-                                        .FKLUPayFrequency = objPreviousCompany.FKLUPayFrequency
-                                        If .FKLUPayFrequency <> objPreviousCompany.FKLUPayFrequency Then
+                                        If booPayFrequencySet And .FKLUPayFrequency <> objPreviousCompany.FKLUPayFrequency Then
                                             For Each objLUPayFrequency In mobjLUPayFrequencys.CollectionObj
                                                 If objLUPayFrequency.PKLUPayFrequency = objPreviousCompany.FKLUPayFrequency Then
                                                     strPayFrequency = objLUPayFrequency.PayFrequency
@@ -579,6 +583,7 @@ Partial Friend Class frmCompanyUpdate
                                             AddAudit(objAudit, intCompanyID, "PayFrequency Changed.", strPayFrequency)
 
                                         End If
+                                        If booPayFrequencySet Then .FKLUPayFrequency = objPreviousCompany.FKLUPayFrequency
                                     End With 'objupdatecompany
                                 End If
                             Else 'IdentifyCompanyRecordByClientNumber
@@ -683,12 +688,14 @@ Partial Friend Class frmCompanyUpdate
                             Case 12 'NICMethod
                                 ' CInt raises on non-numeric text, which ends the whole import
                                 ' through CatchError. The same holds for column 13.
+                                booNICMethodSet = (Trim(strBuild) <> "")
                                 If Trim(strBuild) = "" Then
                                     .NICMethod = objCompanyDefault.NICMethod
                                 Else : .NICMethod = CInt(strBuild)
                                 End If
 
                             Case 13 'Calculation Type
+                                booCalculationTypeSet = (Trim(strBuild) <> "")
                                 If Trim(strBuild) = "" Then
                                     .CalculationType = objCompanyDefault.CalculationType
                                 Else : .CalculationType = CInt(strBuild)
@@ -735,6 +742,7 @@ Partial Friend Class frmCompanyUpdate
                                 strBobsnumber = strBuild
 
                             Case 21 'Pay Frequency
+                                booPayFrequencySet = (Trim(strBuild) <> "")
                                 If Trim(strBuild) = "" Then
                                     .FKLUPayFrequency = objCompanyDefault.FKLUPayFrequency
                                 Else
@@ -822,6 +830,7 @@ Partial Friend Class frmCompanyUpdate
                                     Else
                                         booError = True
                                         strAnomolytext = "Bank Sort code required."
+                                        If lngBankAccountID > 0 Then .FKBankAccount = lngBankAccountID
                                     End If
                                 Else        'bank account no 
                                     ' With no account number, an unresolved bank is looked up by
@@ -1174,6 +1183,7 @@ Partial Friend Class frmCompanyUpdate
                     ' bad row can add several.
                     If booError Then
                         intCountImportAnomalies = intCountImportAnomalies + 1
+                        booContinue = True
                         'insert into anomolies table
 
                         If IsNothing(objUpdateCompany.CompanyName) Then
@@ -1336,11 +1346,11 @@ Partial Friend Class frmCompanyUpdate
                                     .WeekStartDate = DateAdd(DateInterval.Day, 1, objCompanyTwoWeek.WeekEndDate)
 
                                     ' The extra period starts the day after week 52 ends. It ends
-                                    ' on a date built as day 05, month 04, using the local
-                                    ' separator and the year of week 52's pay date.
+                                    ' on a date built as day 05, month 04, with the year of
+                                    ' week 52's pay date.
                                     strWeekEnd = RightString(FormatString(CStr(objCompanyTwoWeek.PayDate), "dd/mm/yyyy"), 4)
-                                    .WeekEndDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & strWeekEnd)
-                                    .PayDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & strWeekEnd)
+                                    .WeekEndDate = New Date(CInt(strWeekEnd), 4, 5)
+                                    .PayDate = New Date(CInt(strWeekEnd), 4, 5)
                                 End With
                                 'set up four week weeks
                                 objCompanyFourWeeks = New CYRITO.clsCompanyFourWeeks
@@ -1365,8 +1375,8 @@ Partial Friend Class frmCompanyUpdate
                                     .WeekStartDate = DateAdd(DateInterval.Day, 1, objCompanyFourWeek.WeekEndDate)
 
                                     strWeekEnd = RightString(FormatString(CStr(objCompanyFourWeek.PayDate), "dd/mm/yyyy"), 4)
-                                    .WeekEndDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & strWeekEnd)
-                                    .PayDate = CDate("05" & DateSeparator() & "04" & DateSeparator() & strWeekEnd)
+                                    .WeekEndDate = New Date(CInt(strWeekEnd), 4, 5)
+                                    .PayDate = New Date(CInt(strWeekEnd), 4, 5)
 
                                 End With
                                 'save date ranges of company
@@ -1391,7 +1401,6 @@ Partial Friend Class frmCompanyUpdate
                                     objCompanyFourWeek.FKCompany = objUpdateCompany.PKCompany
                                     InsertCompanyFourWeekRecord(objCompanyFourWeek)
                                 Next objCompanyFourWeek
-                            End If
                             'setup other departments, divisions and locations
                             Dim objDepartment As New CYRITO.clsDepartment
                             Dim objDivision As New CYRITO.clsDivision
@@ -1408,7 +1417,8 @@ Partial Friend Class frmCompanyUpdate
                             booFound = gobjCYRITO.TorteTecInsertEntity("Location", objLocation, -1)
 
                             'Audit the client creation event
-                            AddAudit(objAudit, intCompanyID, "***** " & objUpdateCompany.CompanyName & " " & objUpdateCompany.ClientNumber, "***COMPANY CREATED***")
+                            AddAudit(objAudit, CInt(lngNewID), "***** " & objUpdateCompany.CompanyName & " " & objUpdateCompany.ClientNumber, "***COMPANY CREATED***")
+                            End If
 
                         Else
                             If IsNothing(objUpdateCompany.CompanyName) Then
@@ -1487,10 +1497,9 @@ Partial Friend Class frmCompanyUpdate
         '   SET REPORT VALUES ACCORDINGLY
         '*********************************
         'Errors found
-        If booAuditCreated = True Then
+        If booAuditCreated = True Or intCountImportAnomalies > 0 Then
 
-            ' The anomaly report is shown only when at least one audit was written and at least
-            ' one anomaly was counted.
+            ' The anomaly report is shown when at least one anomaly was counted.
             If intCountImportAnomalies > 0 Then
                 objReportValuesTemp = New clsReportValues
                 objReportValuesTemp.ReportId = 50
@@ -1503,7 +1512,7 @@ Partial Friend Class frmCompanyUpdate
 
 clear:
         prgEmployeeImport.Visible = False
-        Cursor.Current = Cursors.WaitCursor
+        Cursor.Current = Cursors.Default
         Return booFound
 CatchError:
         ' Errors whose source is GALNETEC are relabelled with this form and method before being
