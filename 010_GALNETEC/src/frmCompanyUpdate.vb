@@ -228,6 +228,7 @@ Partial Friend Class frmCompanyUpdate
                         ' inserted or updated. Columns that set only blnErrorFound report the
                         ' problem, but the row is still saved.
                         blnErrorFound2 = glngFALSE
+                        lngFKBankAccount = 0
                         If (blnPass1) Then
                             blnPass1 = glngFALSE
 
@@ -385,10 +386,9 @@ Partial Friend Class frmCompanyUpdate
                                     Exit For
                                 End If
 
-                                ' The client number is matched against the company list read once
-                                ' before the loop. A company created by an earlier row of the same
-                                ' file is not in that list, so a repeated client number creates a
-                                ' second company.
+                                ' The client number is matched against the company list, which is
+                                ' read again after each company is created, so a repeated client
+                                ' number finds the company created by an earlier row.
                                 If IdentifyCompanyRecordByClientNumber(strField, objCompanys, lngCompanyKey) Then
 
                                     ' The pension funds loaded here for the matched company are
@@ -441,22 +441,22 @@ Partial Friend Class frmCompanyUpdate
                                                 .Address2 = objCompany2.Address2
                                             End If
                                             If Len(objCompany2.Address3) > 0 Or (Len(objCompany2.Address1) > 0 And Len(objCompany2.Address2) > 0) Then
-                                                .Address3 = objCompany2.Address3
                                                 If .Address3 <> objCompany2.Address3 Then
                                                     Call AddAudit(objAudits, lngCompanyKey, "Address 3 Changed.", objCompany2.Address3)
                                                 End If
+                                                .Address3 = objCompany2.Address3
                                             End If
                                             If Len(objCompany2.Address4) > 0 Or (Len(objCompany2.Address1) > 0 And Len(objCompany2.Address2) > 0) Then
-                                                .Address4 = objCompany2.Address4
                                                 If .Address4 <> objCompany2.Address4 Then
                                                     Call AddAudit(objAudits, lngCompanyKey, "Address 4 Changed.", objCompany2.Address4)
                                                 End If
+                                                .Address4 = objCompany2.Address4
                                             End If
                                             If Len(objCompany2.Postcode) > 0 Then
-                                                .Postcode = objCompany2.Postcode
                                                 If .Postcode <> objCompany2.Postcode Then
                                                     Call AddAudit(objAudits, lngCompanyKey, "Postcode Changed.", objCompany2.Postcode)
                                                 End If
+                                                .Postcode = objCompany2.Postcode
                                             End If
                                             If Len(objCompany2.Country) > 0 Then
                                                 If .Country <> objCompany2.Country Then
@@ -465,22 +465,21 @@ Partial Friend Class frmCompanyUpdate
                                                 .Country = objCompany2.Country
                                             End If
                                             If Len(objCompany2.PhoneNumber) > 0 Then
-                                                .PhoneNumber = objCompany2.PhoneNumber
                                                 If .PhoneNumber <> objCompany2.PhoneNumber Then
                                                     Call AddAudit(objAudits, lngCompanyKey, "PhoneNumber Changed.", objCompany2.PhoneNumber)
                                                 End If
+                                                .PhoneNumber = objCompany2.PhoneNumber
                                             End If
                                             If Len(objCompany2.TaxRef) > 0 Then
-                                                .TaxRef = objCompany2.TaxRef
                                                 If .TaxRef <> objCompany2.TaxRef Then
                                                     Call AddAudit(objAudits, lngCompanyKey, "TaxRef Changed.", objCompany2.TaxRef)
                                                 End If
+                                                .TaxRef = objCompany2.TaxRef
                                             End If
 
                                             ' Only a tax district key above 1 replaces the stored
                                             ' one.
                                             If objCompany2.FKTaxDistrict > 1 Then
-                                                .FKTaxDistrict = objCompany2.FKTaxDistrict
                                                 If .FKTaxDistrict <> objCompany2.FKTaxDistrict Then
                                                     For Each objTaxDistrict In objTaxDistricts.CollectionObj
                                                         If objTaxDistrict.PKTaxDistrict = objCompany2.FKTaxDistrict Then
@@ -489,13 +488,13 @@ Partial Friend Class frmCompanyUpdate
                                                     Next
                                                     Call AddAudit(objAudits, lngCompanyKey, "TaxDistrict Changed.", strTaxDistrict)
                                                 End If
+                                                .FKTaxDistrict = objCompany2.FKTaxDistrict
                                             End If
 
                                             ' NIC method, calculation type, bank account key and
                                             ' pay frequency always take the imported value. For
                                             ' columns 12, 13 and 21, a blank field has already
                                             ' been replaced by the default company's value.
-                                            .NICMethod = objCompany2.NICMethod
                                             If .NICMethod <> objCompany2.NICMethod Then
 
                                                 If objCompany2.NICMethod = 0 Then
@@ -506,7 +505,7 @@ Partial Friend Class frmCompanyUpdate
                                                 Call AddAudit(objAudits, lngCompanyKey, "NICMethod Changed.", objCompany2.NICMethod)
 
                                             End If
-                                            .CalculationType = objCompany2.CalculationType
+                                            .NICMethod = objCompany2.NICMethod
                                             If .CalculationType <> objCompany2.CalculationType Then
 
                                                 If objCompany2.CalculationType = 0 Then
@@ -516,11 +515,12 @@ Partial Friend Class frmCompanyUpdate
                                                 End If
                                                 Call AddAudit(objAudits, lngCompanyKey, "Calculation Type Changed.", objCompany2.CalculationType)
                                             End If
+                                            .CalculationType = objCompany2.CalculationType
                                             ' The stored company's bank account key is kept here
                                             ' before it is overwritten by the imported value.
                                             ' Column 22 later uses it to update that same account
-                                            ' instead of creating one. This variable is assigned
-                                            ' only in this merge and is not reset between rows.
+                                            ' instead of creating one. This variable is cleared
+                                            ' at the start of every row.
                                             lngFKBankAccount = .FKBankAccount
                                             .FKBankAccount = objCompany2.FKBankAccount
                                             If .FKBankAccount <> objCompany2.FKBankAccount Then
@@ -529,7 +529,6 @@ Partial Friend Class frmCompanyUpdate
                                                 End If
                                             End If
 
-                                            .FKLUPayFrequency = objCompany2.FKLUPayFrequency
                                             If .FKLUPayFrequency <> objCompany2.FKLUPayFrequency Then
                                                 For Each objLUPayFrequency In objLUPayFrequencys.CollectionObj
                                                     If objLUPayFrequency.PKLUPayFrequency = objCompany2.FKLUPayFrequency Then
@@ -538,6 +537,7 @@ Partial Friend Class frmCompanyUpdate
                                                 Next
                                                 Call AddAudit(objAudits, lngCompanyKey, "PayFrequency Changed.", strAEGroup)
                                             End If
+                                            .FKLUPayFrequency = objCompany2.FKLUPayFrequency
 
                                             If .enmPortalRowStatus = RowStatus.NewRow Then
                                                 .enmPortalRowStatus = RowStatus.NotChanged
@@ -559,6 +559,7 @@ Partial Friend Class frmCompanyUpdate
                                         ' through the remaining columns.
                                         blnAssessmentDate = glngFALSE
                                         blnErrorFound = glngTRUE
+                                        blnErrorFound2 = glngTRUE
                                         blnValidName = glngTRUE
                                         lngNumberOfCompaniesInInvalidFormat = lngNumberOfCompaniesInInvalidFormat + 1
                                         If objCompany2 Is Nothing Then
@@ -1787,7 +1788,10 @@ Partial Friend Class frmCompanyUpdate
                                         ' strLongReportAnomolyDescription.
                                         blnResult = InsertNewPayrollGroup(objCompany.PKCompany, "(None)", lngNewPayrollGroupKey, strLongReportAnomolyDescription)
 
-                                        Call AddAudit(objAudits, lngCompanyKey, "***** " & objCompany.CompanyName & " " & objCompany.ClientNumber, "***COMPANY CREATED***")
+                                        Call AddAudit(objAudits, objCompany.PKCompany, "***** " & objCompany.CompanyName & " " & objCompany.ClientNumber, "***COMPANY CREATED***")
+
+                                        objCompanys = New clsCompanys
+                                        Call gobjCYRITO.TorteTecSelectCompanies(objCompanys)
 
                                     Else
                                         lngNumberOfCompaniesInInvalidFormat = lngNumberOfCompaniesInInvalidFormat + 1
@@ -1804,10 +1808,9 @@ Partial Friend Class frmCompanyUpdate
                                     blnResult = InsertReportPayAnomalyRecord("", "", "Company with a Client number of " & objCompany.ClientNumber & " does not exist.", strCompanyName, "", "")
                                 End If
                             Else
-                                ' blnErrorFound here is the flag left by the last column processed
-                                ' (column 68), not a summary of the row. Errors in earlier columns
-                                ' that set only blnErrorFound do not stop this update.
-                                If blnErrorFound = glngFALSE Then
+                                ' Errors in columns that set only blnErrorFound are reported above
+                                ' and do not stop this update.
+                                If blnErrorFound2 = glngFALSE Then
                                     If gobjCYRITO.TorteTecUpdateEntity("company", objCompany) Then
                                         lngNumberOfCompaniesUpdated = lngNumberOfCompaniesUpdated + 1
                                         Call AddAudit(objAudits, lngCompanyKey, "Company " & objCompany.CompanyName & " " & objCompany.ClientNumber & " updated ", (Trim(strField)))
@@ -1912,10 +1915,13 @@ Partial Friend Class frmCompanyUpdate
                 objAudits = Nothing
 
             End If
+            If objStreamReader IsNot Nothing Then
+                objStreamReader.Dispose()
+            End If
             ' The progress bar is hidden on every exit, including after an exception.
             prgEmployeeImport.Visible = glngFALSE
 
-            Cursor.Current = Cursors.WaitCursor
+            Cursor.Current = Cursors.Default
 
             ' blnResult is overwritten by most inserts, updates and lookups above, so the returned
             ' value reflects the last of them rather than the import as a whole.
