@@ -98,6 +98,12 @@ Partial Friend Class frmDefaultCompanyTemplate
             ' clear the items collection
             .Items.Clear()
 
+            ' if the sections could not be selected, return the failure
+            If PopulateSections = False Then
+                Cursor.Current = objCurrentCursor
+                Exit Function
+            End If
+
             ' Add the rows
             If mcolSections.Count > 0 Then
 
@@ -114,7 +120,7 @@ Partial Friend Class frmDefaultCompanyTemplate
             End If
 
             '  select the first item
-            cboSection.SelectedIndex = 0
+            If .Items.Count > 0 Then cboSection.SelectedIndex = 0
 
             ' The loop selects the item whose ID matches vlngCurrentSection. If no item matches,
             ' the first item stays selected.
@@ -725,6 +731,9 @@ err_cboSection_Click:
 
             ' Ticking umbrella expense clears tax, NI, gross-up and CIS deduction.
             SetCheckBoxesForUmbrellaExpense()
+
+            ' set the dirty flag 
+            Dirty = True
 
 
         Catch objException As Exception
