@@ -109,7 +109,6 @@ Partial Friend Class frmDefaultCompanyTemplate
                 lobjCompany.FourWeeklyPostponement = .FourWeeklyPostponement
                 lobjCompany.MonthlyPostponement = .MonthlyPostponement
                 lobjCompany.HMRCPayment = .HMRCPayment
-                lobjCompany.FKTaxDistrict = .FKTaxDistrict
                 lobjCompany.NICMethod = .NICMethod
                 lobjCompany.SchemeType = .SchemeType
                 lobjCompany.FKLUNICode = .FKLUNICode
@@ -193,10 +192,10 @@ Partial Friend Class frmDefaultCompanyTemplate
                                   lobjDefaultCompany.FirstWeeklyPayPeriodEndDate, lobjCompany.PKCompany)
 
             Call GenerateTaxTwoWeeks(lobjDefaultCompany.FirstTwoWeeklyPayslipDate,
-                                     lobjDefaultCompany.FirstTwoWeeklyPayslipDate, lobjCompany.PKCompany)
+                                     lobjDefaultCompany.FirstTwoWeeklyPayPeriodEndDate, lobjCompany.PKCompany)
 
             Call GenerateTaxFourWeeks(lobjDefaultCompany.FirstFourWeeklyPayslipDate,
-                                      lobjDefaultCompany.FirstFourWeeklyPayslipDate, lobjCompany.PKCompany)
+                                      lobjDefaultCompany.FirstFourWeeklyPayPeriodEndDate, lobjCompany.PKCompany)
 
             ' This option button is read once per company, so every company in the section gets
             ' the same kind of monthly calendar.
@@ -322,8 +321,8 @@ ErrLabel:
                     lstrNewPayPeriodEndDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, lintWeekdayDifference, ldatPayDate)
                     .PayDate = lstrNewPayPeriodEndDate
                 End If
-                ' A pay date on or before 5 April 2018 is moved forward one week.
-                If .PayDate <= (DateAdd(Microsoft.VisualBasic.DateInterval.Year, -1, CType("2019-04-05", Date))) Then
+                ' A pay date on or before 5 April of the tax year's first year is moved forward one week.
+                If .PayDate <= DateSerial(Year(CDate(mcolCompanyMonths.Item(1).MonthEndDate)), 4, 5) Then
                     .PayDate = DateAdd(DateInterval.Day, 7, .PayDate)
                     DisplayInformationMessage("Payslip Date for April has been moved forward 1 week," & vbNewLine & "to make it within this tax year.")
                 End If
@@ -376,8 +375,8 @@ ErrLabel:
                 .MonthStartDate = DateAdd(Microsoft.VisualBasic.DateInterval.Day, 1, .MonthStartDate)
 
 
-                ' A start date on or before 5 April 2018 is moved forward one week.
-                If .MonthStartDate <= DateAdd(DateInterval.Year, -1, CType("2019-04-05", Date)) Then
+                ' A start date on or before 5 April of the tax year's first year is moved forward one week.
+                If .MonthStartDate <= DateSerial(Year(CDate(mcolCompanyMonths.Item(1).MonthEndDate)), 4, 5) Then
                     .MonthStartDate = DateAdd(DateInterval.Day, 7, .MonthStartDate)
                 End If
             End With
