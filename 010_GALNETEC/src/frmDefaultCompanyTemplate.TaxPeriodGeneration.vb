@@ -189,9 +189,9 @@ Partial Friend Class frmDefaultCompanyTemplate
                     .MonthStartDate = DateAdd(DateInterval.Day, 7, .MonthStartDate)
                 End If
             End With
-            ' Saves each month as it goes. The function result is overwritten each pass, so it
-            ' reflects only the last update, not the select or earlier saves.
-            GenerateDefaultTaxMonthsWithDifferentDates = gobjCYRITO.TorteTecUpdateEntity("CompanyMonth", clsCompanyMonth)
+            ' Saves each month as it goes. The function result stays False once the select or
+            ' any save has failed.
+            GenerateDefaultTaxMonthsWithDifferentDates = gobjCYRITO.TorteTecUpdateEntity("CompanyMonth", clsCompanyMonth) And GenerateDefaultTaxMonthsWithDifferentDates
         Next
 
 
@@ -248,13 +248,17 @@ Partial Friend Class frmDefaultCompanyTemplate
                 ' every pass.
                 intPreviousMonthEndDateDayNumber = intMonthEndDateDayNumber
 
-                If intSelectedMonth < 6 Then
+                If .MonthNumber = 1 Then
+                    intCalendarYear = Year(.MonthStartDate)
+                End If
+                If intSelectedMonth < 6 And .MonthNumber = 1 Then
                     'add 1 month to calendar month
                     intCalendarMonth = intCalendarMonth + 1
                 End If
-                ' After December the count wraps to January.
+                ' After December the count wraps to January of the next year.
                 If intCalendarMonth > 12 Then	'Begin counting again...
                     intCalendarMonth = 1
+                    intCalendarYear = intCalendarYear + 1
                 End If
 
                 ' These cases are calendar months (2 is February, 4/6/9/11 are 30-day). The
@@ -303,11 +307,11 @@ Partial Friend Class frmDefaultCompanyTemplate
                 End Select
 
 
-                ' Builds dd/MM/yyyy, with the year taken from a fixed literal, so the year part is
-                ' the same for every month. IsDate then checks it against the current culture.
+                ' Builds dd/MM/yyyy, with the year taken from the tax year's first month and moved
+                ' on after December. IsDate then checks it against the current culture.
                 strDateFound = RightString("00" & CStr(intSelectedMonth), 2) & "/" & _
             IIf(intCalendarMonth.ToString.Length = 1, "0" & intCalendarMonth, intCalendarMonth) & "/" & _
-                Year(CDate("06/04/2018"))
+                intCalendarYear
 
                 If IsDate(strDateFound) Then
                     .PayDate = strDateFound
@@ -316,7 +320,7 @@ Partial Friend Class frmDefaultCompanyTemplate
                     ' If the day is invalid for the month, tries one day earlier.
                     strDateFound = RightString("00" & CStr(intSelectedMonth - 1), 2) & "/" & _
                                    IIf(intCalendarMonth.ToString.Length = 1, "0" & intCalendarMonth, intCalendarMonth) & "/" & _
-                                   Year(CDate("06/04/2018"))
+                                   intCalendarYear
 
                     If IsDate(strDateFound) Then
                         .PayDate = strDateFound
@@ -373,8 +377,8 @@ Partial Friend Class frmDefaultCompanyTemplate
                 If IsDate(strDateFound) Then
                     .MonthEndDate = strDateFound
                 Else
-                    ' This fallback uses the payslip day less one, not the month-end day.
-                    strDateFound = RightString("00" & CStr(intSelectedMonth - 1), 2) & Mid(strTaxMonthWeekendDate, 3)
+                    ' This fallback uses the month-end day less one.
+                    strDateFound = RightString("00" & CStr(intPreviousMonthEndDateDayNumber - 1), 2) & Mid(strTaxMonthWeekendDate, 3)
                     .MonthEndDate = strDateFound
                 End If
 
