@@ -481,12 +481,12 @@ End Sub
 
             ' Each branch sets all three controls, so no earlier choice stays checked. An
             ' unmatched setting leaves them as they were.
-            If .enmMonthlyPayslipDateSetting = enumkDefaultCompanyMonthlyPayslipDateSetting.LastDayOfTheMonth Then
+            If .enmMonthlyPayslipDateSetting = enumkDefaultCompanyMonthlyPayslipDateSetting.DayOfMonth Then
                 optMonthRepeatedType(0).Checked = True
                 optMonthRepeatedType(1).Checked = False
                 radLastDayOfMonth.Checked = False
 
-            ElseIf .enmMonthlyPayslipDateSetting = enumkDefaultCompanyMonthlyPayslipDateSetting.DayOfMonth Then
+            ElseIf .enmMonthlyPayslipDateSetting = enumkDefaultCompanyMonthlyPayslipDateSetting.LastDayOfTheMonth Then
                 radLastDayOfMonth.Checked = True
                 optMonthRepeatedType(0).Checked = False
                 optMonthRepeatedType(1).Checked = False
