@@ -240,8 +240,14 @@ ErrLabel:
         Dim blnSuccess As Boolean
         blnSuccess = True
 
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
+
 		' start your transaction '
         blnSuccess = gobjCYRITO.TorteTecBeginTransaction()
+        lblnInTransaction = blnSuccess
         ' When the transaction starts, the new primary key is written back into
         ' mlngPKDefaultCompany through the ByRef argument of InsertDefaultCompany.
         If blnSuccess Then
@@ -270,6 +276,7 @@ ErrLabel:
                     blnSuccess = False
                 End If
             End If
+            lblnInTransaction = False
         Else
             ' must have failed to start generate error '
             lstrErrorString = "Failed to open transaction"
@@ -291,6 +298,14 @@ ErrLabel:
         With Err()
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmDefaultCompany.InsertData"
+            End If
+            If lblnInTransaction Then
+                lintErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                lblnInTransaction = False
+                gobjCYRITO.TorteTecRollbackTransaction()
+                .Raise(lintErrNumber, lstrErrSource, lstrErrDescription)
             End If
             .Raise(Err.Number, .Source, Err.Description)
         End With
@@ -347,8 +362,14 @@ ErrLabel:
 
         lstrErrorString = ""
 
+        Dim lblnInTransaction As Boolean
+        Dim lintErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
+
         blnSuccess = True
         blnSuccess = gobjCYRITO.TorteTecBeginTransaction()
+        lblnInTransaction = blnSuccess
         If blnSuccess Then
             ' Transaction started, do update '
             If UpdateDefaultCompany() Then
@@ -374,6 +395,7 @@ ErrLabel:
                     blnSuccess = False
                 End If
             End If
+            lblnInTransaction = False
         Else
             ' must have failed to start generate error '
             lstrErrorString = "Failed to open transaction"
@@ -395,6 +417,14 @@ ErrLabel:
         With Err()
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmDefaultCompany.UpdateData"
+            End If
+            If lblnInTransaction Then
+                lintErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                lblnInTransaction = False
+                gobjCYRITO.TorteTecRollbackTransaction()
+                .Raise(lintErrNumber, lstrErrSource, lstrErrDescription)
             End If
             .Raise(Err.Number, .Source, Err.Description)
         End With
