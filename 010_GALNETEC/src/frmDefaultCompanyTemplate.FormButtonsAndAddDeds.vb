@@ -242,6 +242,7 @@ ErrLabel:
 
         With frmTaxDistrict
             .ShowDialog()
+            .Dispose()
         End With
 
         ' Release project form object.
