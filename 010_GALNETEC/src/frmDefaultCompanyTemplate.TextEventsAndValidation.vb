@@ -77,9 +77,9 @@ Partial Friend Class frmDefaultCompanyTemplate
 		'---------------------------------------------------------------------------------------
 		
 		Dim Cancel As Boolean = eventArgs.Cancel
-		' CInt raises an error on blank or non-numeric text. April has 30 days, so 30 is the
+		' Val treats blank or non-numeric text as zero. April has 30 days, so 30 is the
 		' highest day that builds a valid date below.
-		If CInt(txtDayNumber.Text) > 30 Then txtDayNumber.Text = "30"
+		If Val(txtDayNumber.Text) > 30 Then txtDayNumber.Text = "30"
 
 		' This pads to two digits so the masked dd/MM/yyyy boxes fill correctly, for example "7"
 		' becomes "07".
@@ -290,7 +290,7 @@ Partial Friend Class frmDefaultCompanyTemplate
 						' This checks the date as typed, not the shifted date. An early-April date
 						' fails here and is handled by the branch below.
 						If IsDateWithinTaxYear(ldtIoStartDate, ldtIoPayslipDate) = False Then
-							If Month(ldtIoPayslipDate) = 4 And DatePart(Microsoft.VisualBasic.DateInterval.Day, ldtIoPayslipDate) < 6 Then
+							If Month(ldtIoPayslipDate) = 4 And DatePart(Microsoft.VisualBasic.DateInterval.Day, ldtIoPayslipDate) < 6 And IsDateWithinTaxYear(ldtIoStartDate, mcolCompanyMonths.Item(i).PayDate) Then
 							' For the early-April case, the box is rewritten with the shifted date
 							' and validation still passes. Any other date outside the tax year is
 							' rejected.
@@ -312,8 +312,8 @@ Partial Friend Class frmDefaultCompanyTemplate
 								strTempEndDate = CDbl(strTempStartDate) + 3
 								blnLeapYear = False
 							End If
-							testDate = "06" & DateSeparator() & strTempEndDate & DateSeparator() & LeftString("2019-04-05", 4)
-							ppe = "05" & DateSeparator() & strTempEndDate & DateSeparator() & LeftString("2019-04-05", 4)
+							testDate = "06" & DateSeparator() & strTempEndDate & DateSeparator() & CStr(CInt(ldtIoStartDate) + 1)
+							ppe = "05" & DateSeparator() & strTempEndDate & DateSeparator() & CStr(CInt(ldtIoStartDate) + 1)
 							ppe = DateAdd(Microsoft.VisualBasic.DateInterval.Month, 1, ppe)
 
 
@@ -375,8 +375,10 @@ Partial Friend Class frmDefaultCompanyTemplate
 						lblnValidated = False
 					Else
 						' check pp enddate is circa 4-5 weeks less than payslip date
-						If CDate(strFromDate) < DateAdd(Microsoft.VisualBasic.DateInterval.Day, -35, CDate(mecFourWeekPayslipDate.Text)) _
-								Or CDate(strFromDate) > DateAdd(Microsoft.VisualBasic.DateInterval.Day, 14, CDate(mecFourWeekPayslipDate.Text)) Then
+						strToDate = mecFourWeekPayslipDate.Text
+						strToDate = RightString(strToDate, 4) & DateSeparator() & Mid(strToDate, 4, 2) & DateSeparator() & LeftString(strToDate, 2)
+						If IsDate(strToDate) AndAlso (CDate(strFromDate) < DateAdd(Microsoft.VisualBasic.DateInterval.Day, -35, CDate(strToDate)) _
+								Or CDate(strFromDate) > DateAdd(Microsoft.VisualBasic.DateInterval.Day, 14, CDate(strToDate))) Then
 							DisplayWarningMessage("Warning Pay Period End Date " & mecFourWeekPayPeriodEnd.Text & " is not near the Payslip Date")
 						End If
 						' The end date is stored even when the warning above was shown.
