@@ -308,7 +308,7 @@ ErrorTrap:
         If (CDbl(vstrTaxMonth) > 9) Then
             If (CDbl(vstrTaxMonth) - 9 <> CDbl(vintEndMonth)) Then
                 vblnOK = False
-                vstrMessage = "The pay period end date must be in " & FormatString("01/" & CStr(CDbl(vstrTaxMonth) + 3) & "/" & CStr(CDbl(LeftString("2019-04-05", 4)) - 1), "mmmm")
+                vstrMessage = "The pay period end date must be in " & FormatString("01/" & CStr(CDbl(vstrTaxMonth) - 9) & "/" & CStr(CDbl(LeftString("2019-04-05", 4)) - 1), "mmmm")
                 DisplayValidationMessage(vstrMessage)
             End If
         Else
