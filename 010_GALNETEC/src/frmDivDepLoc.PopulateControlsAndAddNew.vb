@@ -51,10 +51,12 @@ Partial Friend Class frmDivDepLoc
                     If Not mobjDivision Is Nothing Then
 
                         ' A blank name shows "(None)" in the description and short code. The GL
-                        ' code box is not set in this branch, so it keeps whatever it held before.
+                        ' code and logo boxes show the stored values of the selected division.
                         If Trim$(mobjDivision.DivisionName) = "" Then
                             txtDivisionDescription.Text = "(None)"
                             txtDivisionShortCode.Text = "(None)"
+                            txtDivisionGLCode.Text = Trim$(mobjDivision.DivisionGLCode)
+                            txtDivisionLogo.Text = mobjDivision.LogoLocation
                         Else
                             txtDivisionDescription.Text = Trim$(mobjDivision.DivisionName)
                             txtDivisionShortCode.Text = Trim$(mobjDivision.ShortCode)
@@ -63,7 +65,7 @@ Partial Friend Class frmDivDepLoc
                                 txtDivisionLogo.Text = ""
                             Else
                                 '** Check if we are executing from the development path.
-                                If System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\" & "C:\TALMEVIK Developer") Then
+                                If System.IO.Directory.Exists("C:\TALMEVIK Developer") Then
                                     '** Do we have read access to the location specified?
                                     '** If not, pick up the filename and add it to the datafiles subdirectory.
                                     If Not DriveExists(mobjDivision.LogoLocation) Then
@@ -102,6 +104,7 @@ Partial Friend Class frmDivDepLoc
                         If Trim$(mobjDepartment.DepartmentName) = "" Then
                             txtDepartmentDescription.Text = "(None)"
                             txtDepartmentShortCode.Text = "(None)"
+                            txtDepartmentGLCode.Text = Trim$(mobjDepartment.DepartmentGLCode)
                         Else
                             txtDepartmentDescription.Text = Trim$(mobjDepartment.DepartmentName)
                             txtDepartmentShortCode.Text = Trim$(mobjDepartment.ShortCode)
