@@ -805,10 +805,10 @@ ErrLabel:
                     If blnValid Then
                         blnOK = gobjCYRITO.TorteTecUpdateEntity("Division", objDivision)
 
-                        ' The logo is saved after the division update, using the stored key and
-                        ' the current logo text. It is called even when the text box is empty,
-                        ' unlike on insert.
-                        If UpdateDivisionLogo(CInt(objDivision.PKDivision), txtDivisionLogo.Text) Then
+                        ' The logo is saved after a successful division update, using the stored
+                        ' key and the current logo text. It is called even when the text box is
+                        ' empty, unlike on insert.
+                        If blnOK AndAlso UpdateDivisionLogo(CInt(objDivision.PKDivision), txtDivisionLogo.Text) Then
                             blnOK = True
                         Else
                             blnOK = False
