@@ -370,6 +370,9 @@ ErrLabel:
 
         On Error GoTo ErrLabel
 
+        Dim objLogoStream As ADODB.Stream = Nothing
+        Dim rsLogoDivision As ADODB.Recordset = Nothing
+
         ' Starts as True, so a division row that is not found also counts as success.
         UpdateDivisionLogo = True
 
@@ -380,6 +383,7 @@ ErrLabel:
                 Dim strSQL As String = "Select * from tblDivision where lngPKDivision = " & vlngPKDivision
                 Dim rsDivision As ADODB.Recordset
                 rsDivision = New ADODB.Recordset
+                rsLogoDivision = rsDivision
                 ' An optimistic lock is needed so the row can be written back with Update.
                 rsDivision.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
@@ -402,6 +406,7 @@ ErrLabel:
                     ' The file is read as binary so the image bytes are stored exactly as they are
                     ' on disk.
                     Dim objStream = New ADODB.Stream
+                    objLogoStream = objStream
                     With objStream
                         .Type = ADODB.StreamTypeEnum.adTypeBinary
                         .Open()
@@ -412,6 +417,7 @@ ErrLabel:
                     Dim strSQL As String = "Select * from tblDivision where lngPKDivision = " & vlngPKDivision
                     Dim rsDivision As ADODB.Recordset
                     rsDivision = New ADODB.Recordset
+                    rsLogoDivision = rsDivision
                     rsDivision.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
                     If gobjCYRITO.TorteTecSelectRecordset(strSQL, rsDivision, ADODB.LockTypeEnum.adLockOptimistic) Then
@@ -443,6 +449,12 @@ CleanUp:
 
 ErrLabel:
         On Error GoTo 0
+        If objLogoStream IsNot Nothing AndAlso objLogoStream.State = ADODB.ObjectStateEnum.adStateOpen Then
+            objLogoStream.Close()
+        End If
+        If rsLogoDivision IsNot Nothing AndAlso rsLogoDivision.State = ADODB.ObjectStateEnum.adStateOpen Then
+            rsLogoDivision.Close()
+        End If
         With Err
             If UCase(.Source) = UCase("GALNETEC") Then
                 .Source = "frmDivDepLoc.UpdateDivisionLogo"
