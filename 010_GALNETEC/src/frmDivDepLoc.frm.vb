@@ -387,10 +387,14 @@ PROC_ERR:
             Call ModificationActions(qgModificationActionEnum.qgModificationActionSave)
         End If
         Exit Sub
-' Every error raised while validating or saving is reported as the duplicate-company message,
-' whatever its cause.
+' Every error raised while validating or saving is reported with its own details.
 _ErrorHandler:
-        DisplayInformationMessage("This company has already been entered")
+        With Err()
+            If UCase(.Source) = "GALNETEC" Then
+                .Source = "frmDivDepLoc.cmdSave_Click"
+            End If
+            DisplayErrorMessage(Err)
+        End With
     End Sub
 
 
