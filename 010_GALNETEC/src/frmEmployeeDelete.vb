@@ -73,9 +73,8 @@ Friend Class frmEmployeeDelete
 
 
                     ' The core delete has already succeeded by this point, so a failed staging
-                    ' insert only skips the count decrement and audit entry and shows the failure
-                    ' warning.
-                    blnReturn = False
+                    ' insert only shows a warning; the count decrement and audit entry still happen.
+                    Call DisplayWarningMessage("Employee deleted, but the portal deletion could not be recorded")
 
                 End If
 
@@ -84,7 +83,7 @@ Friend Class frmEmployeeDelete
             ' If any of this failed, warn the user.
             If blnReturn = False Then
 
-                ' The employee count is lowered only when every requested step returned True.
+                ' The employee count is lowered only when the core delete returned True.
                 Call DisplayWarningMessage("Employee deletion failed")
             Else
 
