@@ -164,6 +164,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 clsPayFrequency.GetPayFrequencyEnumFromControls(clsPayFrequency, enmPayFrequency)
             Else
                 clsPayFrequency.GetPayFrequencyEnumFromControls(clsPayFrequency, SelectionActivity.enmPayFrequency)
+                enmPayFrequency = SelectionActivity.enmPayFrequency
             End If
 
             'StartPayPeriod
@@ -254,6 +255,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     btnBack.Visible = False
                     btnNext.Visible = True
                     btnProcessReports.Visible = False
+                    btnExportResults.Visible = False
                     btnClose.Text = "Close"
                 End If
             End If
