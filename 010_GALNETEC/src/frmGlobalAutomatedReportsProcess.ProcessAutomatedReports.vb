@@ -81,11 +81,11 @@ Partial Class frmGlobalAutomatedReportsProcess
     End Function
 
     ''' <summary>
-    ''' Only the first message in the list is shown. An empty list gets a generic failure text.
+    ''' Only the most recent message in the list is shown. An empty list gets a generic failure text.
     ''' </summary>
     Private Sub UpdateErrors(dgvR As DataGridViewRow, lsBLLError As List(Of clsBLLMessage))
         If lsBLLError.Count > 0 Then
-            UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+            UpdateDGVRStatus(dgvR, lsBLLError(lsBLLError.Count - 1).MessageDescription)
         Else
             UpdateDGVRStatus(dgvR, "Report Failed/No Data")
         End If
@@ -200,18 +200,6 @@ Partial Class frmGlobalAutomatedReportsProcess
                                 ' Records this row's company so the next row's change check
                                 ' compares against it.
                                 intFKCompanyChange = dgvR.Cells("lngFKCompany").Value
-                                ' intReportNumber equals the row count only on the last row, so
-                                ' company attachments still queued at the end of the grid go out
-                                ' in one email here. Example: with 5 rows this fires when
-                                ' intReportNumber reaches 5.
-                                If intReportNumber = dgvAutomatedReports.Rows.Count And mlsCompanyAttachmentLocations.Count > 0 Then
-                                    If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                        UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
-                                        blnOK = False
-
-                                    End If
-                                End If
-
                             End If
                         Case ReportAction.Print
                             UpdateDGVRStatus(dgvR, "Printing Report")
@@ -222,6 +210,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
                                     UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations = New List(Of CompanyPDFLocation)
                                 End If
@@ -268,6 +257,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
                                     UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations.Clear()
                                 End If
@@ -353,6 +343,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
                                     UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations = New List(Of CompanyPDFLocation)
                                 End If
@@ -392,6 +383,17 @@ Partial Class frmGlobalAutomatedReportsProcess
                             ' this company.
                             intFKCompanyChange = dgvR.Cells("lngFKCompany").Value
                     End Select
+                    ' intReportNumber equals the row count only on the last row, so
+                    ' company attachments still queued at the end of the grid go out
+                    ' in one email here. Example: with 5 rows this fires when
+                    ' intReportNumber reaches 5.
+                    If intReportNumber = dgvAutomatedReports.Rows.Count And mlsCompanyAttachmentLocations.Count > 0 Then
+                        If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
+                            UpdateErrors(dgvR, lsBLLError)
+                            blnOK = False
+
+                        End If
+                    End If
                 Catch ex As NoDataFoundException
                     'There are no employee for selection to print
                     UpdateDGVRStatus(dgvR, "No Data for Selection")
