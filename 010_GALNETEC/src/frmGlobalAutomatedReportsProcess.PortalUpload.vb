@@ -171,7 +171,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     lstReport.Add(objReport)
                     ' API version 2 builds and submits a payload through the report service
                     ' instead of calling CreatePortalReport. Messages from SubmitReportDto go to
-                    ' the local lstMessages, not to rlsBLLError.
+                    ' the local lstMessages and are copied to rlsBLLError when any is an error.
                     If gobjGlobalData.APIVersion = 2 Then
                         Dim objBllFactory As CyteFen.Factory.IBllFactory = New CyteFen.Factory.BllFactory
                         Dim objReportServiceC3 As CyteFen.Abstract.IReportService = New CyteFen.Concrete.ReportService(objReport, objBllFactory)
@@ -180,12 +180,19 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                         If objReportDtoPayload.HasDependenciesRequiringSynchronisation = True Then
                             UpdateDGVRStatus(vdgvR, "Company synchronisation required before report can be uploaded")
                             blnRes = False
+                        Else
+
+                            Dim lstMessages As New List(Of clsBLLMessage)
+                            objReportServiceC3.SubmitReportDto(objReportDtoPayload, gobjGlobalData.CurrentUser.PKUser, lstMessages)
+
+                            If lstMessages.Exists(Function(m) m.MessageType = clsEnum.enmMessageType.Error) Then
+                                rlsBLLError.AddRange(lstMessages)
+                                UpdateDGVRStatus(vdgvR, "Failed to submit report")
+                                blnRes = False
+                            Else
+                                UpdateDGVRStatus(vdgvR, "Successfully Sent")
+                            End If
                         End If
-
-                        Dim lstMessages As New List(Of clsBLLMessage)
-                        objReportServiceC3.SubmitReportDto(objReportDtoPayload, gobjGlobalData.CurrentUser.PKUser, lstMessages)
-
-                        UpdateDGVRStatus(vdgvR, "Successfully Sent")
                     Else
 
                         ' lstReport holds exactly one report, the one built above. Failure details
@@ -212,8 +219,9 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 
         Catch Exp As Exception
             ' Exceptions are shown to the user, not added to rlsBLLError. The function then
-            ' returns blnRes as it stood when the exception occurred.
+            ' returns False.
             gobjMessage.DisplayExceptionError(Exp)
+            blnRes = False
         End Try
 
         Return blnRes
@@ -365,13 +373,17 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 ' CreateP45Report takes a list of portal employee keys. Here it always holds the
                 ' single leaver being processed.
                 lstEmployeeID.Add(drEmployee.lngWPKEmployee)
+                Dim intMessageCount As Integer = rlsMessage.Count
                 blnRes = objPortalReport.CreateP45Report(lstEmployeeID, gobjGlobalData.CurrentUser.PKUser, rlsMessage)
                 If blnRes = True Then
                     UpdateDGVRStatus(vdgvR, "Successfully Sent")
                 Else
-                    ' The status shows the first entry of the list passed in, so the list must
-                    ' hold at least one message whenever CreateP45Report returns False.
-                    UpdateDGVRStatus(vdgvR, rlsMessage(0).MessageDescription)
+                    ' The status shows the first message added by CreateP45Report, if it added any.
+                    If rlsMessage.Count > intMessageCount Then
+                        UpdateDGVRStatus(vdgvR, rlsMessage(intMessageCount).MessageDescription)
+                    Else
+                        UpdateDGVRStatus(vdgvR, "Failed to submit report")
+                    End If
                 End If
             Else
                 UpdateDGVRStatus(vdgvR, "Synchronisation not enabled for company")
@@ -494,13 +506,16 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                     objReport.bytReport = GalneRen.Generic.clsIO.CovertFileToBytes(strReportDestination)
                     objReport.lngenmPayFrequency = DerivePayFrequency("")
                     objReport.lngWFKCompany = drCompany.lngWPKCompany
-                    objReport.lngWFKPayrollGroup = vdgvR.Cells("lngPKPayrollGroup").Value
+                    objReport.lngWFKPayrollGroup = vdgvR.Cells("lngWPKPayrollGroup").Value
                     lstReport.Add(objReport)
-                    ' Errors from CreatePortalReport stay in the local lstBLLErrors. Only a failed
-                    ' report run adds to rlsBLLError, and a failed upload leaves the row status
-                    ' unchanged.
+                    ' Errors from CreatePortalReport are collected in the local lstBLLErrors and
+                    ' copied to rlsBLLError when the upload fails, which also sets the row status.
                     If (objPortal.CreatePortalReport(lstReport, gobjGlobalData.CurrentUser.PKUser, lstBLLErrors) = True) Then
                         UpdateDGVRStatus(vdgvR, "Successfully Sent")
+                    Else
+                        rlsBLLError.AddRange(lstBLLErrors)
+                        UpdateDGVRStatus(vdgvR, "Failed to submit report")
+                        blnRes = False
                     End If
 
                 Else
