@@ -122,6 +122,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                                     objAdditions, objDeductions, objPensionfunds,
                                     lngPKCompany, strCompanyName, lstrFilePath, blnIncludeHoursOnPaySpreadsheet,
                                     strFilePath, strFileName) Then
+                    BuildPaySpreadsheet = True
                 Else
 
                 End If
@@ -331,7 +332,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 If Len(rstrDeptDivLoc) > 0 Then
                     rstrDeptDivLoc = rstrDeptDivLoc & "," & UCase("Division")
                 Else
-                    rstrDeptDivLoc = UCase("Location")
+                    rstrDeptDivLoc = UCase("Division")
                 End If
             End If
 
