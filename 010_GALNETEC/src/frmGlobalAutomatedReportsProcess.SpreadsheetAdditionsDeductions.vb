@@ -106,6 +106,9 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 				Loop 
 			End If
 			
+			lblnOK = True
+			BuildStringForEachEmployee = lblnOK
+			
 		Catch ex As Exception
 			Call gobjMessage.DisplayExceptionError(ex)
 		End Try
@@ -148,7 +151,11 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 			End If
 			
 			If gobjGlobalData.CurrentCompany.SortByCurrentTaxPeriod = True Then
-				lstrOrderbySQL = lstrOrderbySQL & " ,lngPayWM"
+				If lstrOrderbySQL = "" Then
+					lstrOrderbySQL = " ORDER BY lngPayWM"
+				Else
+					lstrOrderbySQL = lstrOrderbySQL & " ,lngPayWM"
+				End If
 			End If
 			
 			'Build recordset
@@ -228,6 +235,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 		Dim i As Integer
 		Dim ldblAdditionValues() As Double
 		Dim ldblAdditionHours() As Double
+		Dim lclsAdditionDeduction As CYRITO.clsAdditionDeduction
 		
 		lstrWhereSQL = ""
 		
@@ -258,15 +266,20 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 					rrstAdditions.MoveNext()
 				Loop 
 				
-				For i = 1 To vcolAdds.Count
+				' As BuildTitles lays out the titles, each addition gives its amount, its grossed-up
+				' amount when it grosses up, then its hours when it has an optional rate.
+				i = 0
+				For Each lclsAdditionDeduction In rcolAdditions.CollectionObj
+					i = i + 1
 					rstrAdditions = rstrAdditions & FormatString(CStr(ldblAdditionValues(i)), "0.00") & ","
-					
-					If vblnIncludeHoursOnPaySpreadsheet = True Then
-						If ldblAdditionHours(i) > 0 Then
-							rstrAdditions = rstrAdditions & FormatString(CStr(ldblAdditionHours(i)), "0.00") & ","
-						End If
+					If lclsAdditionDeduction.GrossUp = True Then
+						rstrAdditions = rstrAdditions & FormatString(CStr(ldblAdditionValues(i + 1)), "0.00") & ","
 					End If
-				Next i
+					If vblnIncludeHoursOnPaySpreadsheet = True And lclsAdditionDeduction.OptionalRate > 0 Then
+						rstrAdditions = rstrAdditions & FormatString(CStr(ldblAdditionHours(i)), "0.00") & ","
+					End If
+					If lclsAdditionDeduction.GrossUp = True Then i = i + 1
+				Next lclsAdditionDeduction
 				
 				' Drop the trailing comma and add a leading one so the block fits between the
 				' brought-forward rounding and tax columns. For example, amounts 12.5 and 0 give
@@ -282,6 +295,9 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
 				For i = 1 To vcolAdds.Count
 					rstrAdditions = rstrAdditions & "0.00,"
 				Next i
+				For Each lclsAdditionDeduction In rcolAdditions.CollectionObj
+					If vblnIncludeHoursOnPaySpreadsheet = True And lclsAdditionDeduction.OptionalRate > 0 Then rstrAdditions = rstrAdditions & "0.00,"
+				Next lclsAdditionDeduction
 				
 				If Len(rstrAdditions) > 0 Then
 					rstrAdditions = "," & LeftString(rstrAdditions, Len(rstrAdditions) - 1)
