@@ -303,13 +303,13 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
             cboGroupLevel3.Enabled = False
         ElseIf cboGroupLevel2.Text = "Company" Then
             cboGroupLevel3.Text = "Company"
-            cboGroupLevel2.Enabled = True
+            cboGroupLevel2.Enabled = cboGroupLevel1.Enabled
 
             cboGroupLevel3.Enabled = False
         Else
 
-            cboGroupLevel2.Enabled = True
-            cboGroupLevel3.Enabled = True
+            cboGroupLevel2.Enabled = cboGroupLevel1.Enabled
+            cboGroupLevel3.Enabled = cboGroupLevel1.Enabled
 
         End If
 
@@ -359,6 +359,7 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
                 Call PopulateReportCbo(cboReport, CInt(clsReportListBO.enmReportCategory))
 
                 cboReport.SelectedIndex = GetListIndexFromItemDataCbo(cboReport, CInt(clsCompanyAutomatedReportBo.ReportNumber))
+                cboAction.SelectedIndex = GetListIndexFromItemDataCbo(cboAction, CInt(clsCompanyAutomatedReportBo.EnumAction))
 
 
                 ' Company-only reports always load with Company as recipient, whatever recipient
@@ -404,7 +405,6 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                 chkChecking.Checked = clsCompanyAutomatedReportBo.CheckingReport
                 chkFinalReport.Checked = clsCompanyAutomatedReportBo.FinalReport
-                cboAction.SelectedIndex = GetListIndexFromItemDataCbo(cboAction, CInt(clsCompanyAutomatedReportBo.EnumAction))
 
                 chkOnlyDisplayEmployeesBelonging.Checked = clsCompanyAutomatedReportBo.RestrictToEmployeesWithinPayrollGroup
 
@@ -606,12 +606,16 @@ Friend Class frmGlobalAutomatedReportsSetupRecord
 
                     ' After Items.Clear the index is -1, so only the first assignment changes it
                     ' and raises SelectedIndexChanged. Later passes leave it at 0.
-                    cboReport.SelectedIndex = 0
+                    If cboReport.Items.Count > 0 Then
+                        cboReport.SelectedIndex = 0
+                    End If
 
                     lrstListData.MoveNext()
                 End While
 
             End If
+
+            lrstListData.Close()
 
         Catch excExcepton As Exception
             '   Unexpected Error
@@ -850,6 +854,10 @@ PROC_ERR:
         Dim llngPKCompanyAutomatedReport As Integer
 
         Dim lstrInsertFailureMessage As String = ""
+        Dim lblnTransactionOpen As Boolean = False
+        Dim llngErrNumber As Integer
+        Dim lstrErrSource As String = ""
+        Dim lstrErrDescription As String = ""
 
         On Error GoTo PROC_ERR
 
@@ -865,6 +873,7 @@ PROC_ERR:
         lblnReturn = gobjCYRITO.TorteTecBeginTransaction
 
         If lblnReturn = True Then
+            lblnTransactionOpen = True
 
             If InsertCompanyAutomatedReport(llngPKCompanyAutomatedReport) = True Then
                 lblnReturn = True
@@ -886,6 +895,7 @@ PROC_ERR:
                     lblnReturn = False
                 End If
             End If
+            lblnTransactionOpen = False
 
         Else
             lstrInsertFailureMessage = "Failed to open transaction"
@@ -904,6 +914,14 @@ PROC_ERR:
 PROC_ERR:
         With Err()
             If UCase(.Source) = "GALNETEC" Then .Source = mstr_MODULE_NAME & ".InsertData"
+            If lblnTransactionOpen = True Then
+                llngErrNumber = .Number
+                lstrErrSource = .Source
+                lstrErrDescription = .Description
+                lblnTransactionOpen = False
+                lblnReturn = gobjCYRITO.TorteTecRollbackTransaction
+                .Raise(llngErrNumber, lstrErrSource, lstrErrDescription, Nothing, Nothing)
+            End If
             .Raise(Err.Number, .Source, Err.Description, Nothing, Nothing)
         End With
 
@@ -1176,7 +1194,7 @@ PROC_ERR:
     End Sub
 
     ''' <summary>
-    ''' The first list entry, no selection, and report 2001 all return False, the default. Otherwise
+    ''' No selection and report 2001 both return False, the default. Otherwise
     ''' grouping is offered when the selection code contains "09".
     ''' </summary>
     Private Function DoesReportSupportGrouping() As Boolean
@@ -1187,7 +1205,7 @@ PROC_ERR:
             gObjReportValues = New clsReportValues
         End If
 
-        If cboReport.SelectedIndex > 0 Then
+        If cboReport.SelectedIndex >= 0 Then
             ldataitem = CType(cboReport.Items(cboReport.SelectedIndex), DataItem)
             ' ReportId is assigned on the shared gObjReportValues before BuildReportSelectionCode
             ' runs.
