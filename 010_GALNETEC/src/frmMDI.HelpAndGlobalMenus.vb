@@ -629,6 +629,7 @@ ErrorHandler:
         End If
 
         Call DisplayErrorMessage(Err)
+        gobjGlobalData.DuplicateP14P60 = False
     End Sub
 
     Private Sub mnuGlobalP45Click()
@@ -646,6 +647,8 @@ ErrorHandler:
                 .SSRS = False
                 InitReport(objReportValues, Nothing)
             Else
+                .SSRS = True
+                gObjReportValues = objReportValues
                 RunReportDll(33, dsP45, True, Nothing)
             End If
         End With
@@ -727,7 +730,7 @@ ErrorHandler:
         Dim frmPaySpreadsheet As frmPaySpreadsheet
 
         ' Both globals are set before the form is created so the spreadsheet can see them.
-        ' ShowDialog blocks, so the flag is lowered only after the form closes.
+        ' ShowDialog blocks, so the flag is lowered only after the form closes or fails.
         gobjGlobalData.GlobalSpreadsheet = True
         gObjReportValues = New clsReportValues
         gObjReportValues.ReportId = 1
@@ -749,6 +752,7 @@ ErrorHandler:
         End If
 
         Call DisplayErrorMessage(Err)
+        gobjGlobalData.GlobalSpreadsheet = False
 
     End Sub
 
