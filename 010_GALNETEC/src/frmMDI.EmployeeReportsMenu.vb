@@ -549,8 +549,8 @@ Err_Handler:
 
         rptValues = Nothing
 
-        ' This reset runs only on the success path. If an error jumps to Err_Handler,
-        ' EmpAddDedAnalysis stays True.
+        ' This reset runs on the success path. Err_Handler clears EmpAddDedAnalysis
+        ' when an error occurs.
         gobjGlobalData.EmpAddDedAnalysis = False
 
         Exit Sub
@@ -560,6 +560,8 @@ Err_Handler:
         If UCase(Err.Source) = "GALNETEC" Then
             Err.Source = "frmMDI.mnuReportsPayperiodAddsanddeds_Click"
         End If
+
+        gobjGlobalData.EmpAddDedAnalysis = False
 
         DisplayErrorMessage(Err)
 
