@@ -681,6 +681,7 @@ PRESENTATION_ERROR:
 			' ShowDialog blocks until the form closes, so this method returns only after the user
 			' has finished with it.
 			.ShowDialog()
+			.Dispose()
 		End With
 
 		Exit Sub
