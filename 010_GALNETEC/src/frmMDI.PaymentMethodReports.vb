@@ -55,6 +55,7 @@ ErrHandler:
 
         ' The error is shown, not rethrown, so the menu command ends after the message.
         DisplayErrorMessage(Err())
+        gobjGlobalData.GLCodeNegateDeduction = False
     End Sub
 
     ''' <summary>
