@@ -426,6 +426,7 @@ ErrorHandler:
         fc.ShowDialog()
 
         fc.Close()
+        fc.Dispose()
 
         fc = Nothing
         Exit Sub
@@ -537,7 +538,7 @@ ErrorHandler:
 
         ' if RTI is working
         If (gobjGlobalData.CurrentUserCompany.RTIActionAfterP32 = 1 _
-        Or gobjGlobalData.CurrentUserCompany.RTIActionAfterPayslip = 2) Then
+        Or gobjGlobalData.CurrentUserCompany.RTIActionAfterP32 = 2) Then
 
             ' if RTI has failed to sent the message with username and pass then show the company system set up details with credentials
             If gobjGlobalData.CurrentCompany.SenderId = "" Or gobjGlobalData.CurrentCompany.AuthenicationValue.Trim = "" Then
@@ -803,6 +804,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        gobjGlobalData.DuplicateP14P60 = False
         With Err
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmMDI.mnuReportsYearendP14_Click"
@@ -873,9 +875,8 @@ ErrorHandler:
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
             .ReportId = 18
 
-            ' Option Strict Off lets the string result take part in arithmetic. The first four
-            ' characters "2019" give a TaxYear of 2018.
-            .TaxYear = LeftString("2019-04-05", 4) - 1
+            ' TaxYear comes from the tax year combo on this form.
+            .TaxYear = LeftString(cboTaxYear.Text, 4)
             .TaxPeriodStart = 1 ' start from period 1
             ' Periods 1 to 12 with Monthly frequency cover a full monthly tax year.
             .TaxPeriodEnd = 12 '
