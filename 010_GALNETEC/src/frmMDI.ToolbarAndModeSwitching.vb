@@ -295,7 +295,7 @@ ProcError:
                 If (gobjGlobalData.Bureau = True) Or (gobjGlobalData.Specialist = True) Then
                     objCurrentSection = New frmCurrentSection
                     objCurrentSection.ShowDialog()
-                    objCurrentSection.Close()
+                    objCurrentSection.Dispose()
                     objCurrentSection = Nothing
                 End If
 
