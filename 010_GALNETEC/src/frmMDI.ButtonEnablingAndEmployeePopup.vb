@@ -130,9 +130,8 @@ DisableButtons_Error:
         With objReportValues
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
             .ReportId = 18            '-- FBI Report
-            ' LeftString gives "2019", which is implicitly converted and reduced by one, so
-            ' TaxYear is always 2018 whatever the current date.
-            .TaxYear = LeftString("2019-04-05", 4) - 1
+            ' TaxYear is the start year of the tax year the program is set to.
+            .TaxYear = LeftString(gobjGlobalData.TaxYear, 4)
             ' Periods 1 to 12 cover the whole tax year.
             .TaxPeriodStart = 1
             .TaxPeriodEnd = 12
@@ -140,7 +139,7 @@ DisableButtons_Error:
 
         SetUpConnection()
         ' The flag is only meant to be True while BuildStatPaymentsRS runs. If that call raises,
-        ' the handler is reached with the flag still True.
+        ' the handler clears it.
         gobjGlobalData.EOYTotalForm = True
 
         '-- calls a procedure that builds a string to be inserted to the SQL statement
@@ -159,6 +158,7 @@ DisableButtons_Error:
 
 FBIEOYTotalsError:
 
+        gobjGlobalData.EOYTotalForm = False
         If UCase(Err.Source) = "GALNETEC" Then
             Err.Source = "frmMDI.mnuFBIEOYTotals"
         End If
@@ -215,8 +215,10 @@ TidyUpError:
         With System.Windows.Forms.Application.OpenForms
             treeCurrentNode = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
         End With
-        ' Read even for a global report, so a tree node must be selected in every case.
-        stringNodeValue = treeCurrentNode.SelectedNode.Name
+        ' Read only for a non-global report, where a tree node must be selected.
+        If vblnGlobalReport = False Then
+            stringNodeValue = treeCurrentNode.SelectedNode.Name
+        End If
 
         Dim objReportValues As New clsReportValues
         With objReportValues
@@ -833,8 +835,8 @@ LocalErr:
     End Sub
 
     ''' <summary>
-    ''' There is no On Error handler here, so a missing frmMain or a failure inside
-    ''' OpenandPayEmployee goes to the Click event. StopTimer is then skipped.
+    ''' There is no On Error handler here, so a missing frmMain goes to the Click event.
+    ''' A failure inside OpenandPayEmployee is displayed and StopTimer still runs.
     ''' </summary>
     Private Sub OpenAndPayEmployeeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenAndPayEmployeeToolStripMenuItem.Click
         Dim objMain As frmMain
@@ -847,11 +849,15 @@ LocalErr:
 
             StartTimer()
 
-            'Open and pay employee 
-            objMain.OpenandPayEmployee()
-
-            ' The usage name labels the timing recorded since StartTimer.
-            StopTimer(usageName)
+            Try
+                'Open and pay employee 
+                objMain.OpenandPayEmployee()
+            Catch
+                DisplayErrorMessage(Err)
+            Finally
+                ' The usage name labels the timing recorded since StartTimer.
+                StopTimer(usageName)
+            End Try
 
         Else
             DisplayInformationMessage("An employee must be selected from the list before they can be openend and paid.")
