@@ -754,11 +754,11 @@ ErrorHandler:
                 .Source = "frmMDI.mnuFilePrinterSetup_Click"
             End If
             ' Error 5 is "invalid procedure call or argument". It gets fresh printer settings and
-            ' then Resume runs the failing statement again. Every other error is shown.
+            ' then Resume Next carries on after the failing statement. Every other error is shown.
             If Err.Number = 5 Then
-                PageSetupDialog1.PrinterSettings = New Printing.PrinterSettings
-                PageSetupDialog1.ShowNetwork = True
-                Resume
+                PrintDialog1.PrinterSettings = New Printing.PrinterSettings
+                PrintDialog1.ShowNetwork = True
+                Resume Next
             End If
             DisplayErrorMessage(Err)
         End With
