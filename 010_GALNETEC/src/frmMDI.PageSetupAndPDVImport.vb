@@ -140,7 +140,8 @@ PAGESETUP_ERR:
         ' error is shown to the user and the dialog is not opened.
         If Err.Number = 5 Then 'Error 5 = Invalid procedure call or argument
             'the printer settings stored are not found, use the default settings
-            PageSetupDialog1.PrinterSettings = New System.Drawing.Printing.PrinterSettings
+            objPrintDocument.PrinterSettings = New System.Drawing.Printing.PrinterSettings
+            PageSetupDialog1.PrinterSettings = objPrintDocument.PrinterSettings
             PageSetupDialog1.ShowNetwork = True
             ' Resume runs the failing statement again, now against a fresh default
             ' PrinterSettings, so a stored printer that no longer exists falls back to the default
