@@ -67,6 +67,7 @@ Partial Friend Class frmMDI
         Dim strOldTaxCode As String
         Dim strOtherSurname As String
         Dim strAuditDetailsOld As String
+        Dim strTaxCodeAuditOld As String
         Dim strValuesFromPD As String
         Dim blnInvalidData As Boolean
         Dim blnLeaver As Boolean
@@ -182,9 +183,11 @@ Partial Friend Class frmMDI
                 End If
 
                 'Remove any commas from the record:
+                If sInputLine Is Nothing Then Exit Do
                 strDontTest = sInputLine.Replace(",", "")
                 If sInputLine.Length = 0 Then
                     sInputLine = objReader.ReadLine
+                    If sInputLine Is Nothing Then Exit Do
                     If sInputLine.IndexOf("Tax code") = -1 And sInputLine.IndexOf("Effective date") = -1 Then
                         Call DisplayValidationMessage("Invalid file format")
                         Exit Do
@@ -193,6 +196,7 @@ Partial Friend Class frmMDI
                 Else
                     If strDontTest.Length = 0 Then
                         sInputLine = objReader.ReadLine
+                        If sInputLine Is Nothing Then Exit Do
                         If sInputLine.IndexOf("Tax code") = -1 And sInputLine.IndexOf("Effective date") = -1 Then
                             Call DisplayValidationMessage("Invalid file format")
                             Exit Do
@@ -203,13 +207,16 @@ Partial Friend Class frmMDI
 
                 ' Covers an empty line straight after a header, so the row parse below never
                 ' starts on a blank line.
+                If sInputLine Is Nothing Then Exit Do
                 If sInputLine.Length = 0 Then
                     sInputLine = objReader.ReadLine
+                    If sInputLine Is Nothing Then Exit Do
                     If sInputLine.IndexOf("Tax code") = -1 And sInputLine.IndexOf("Effective date") = -1 Then
                         Call DisplayValidationMessage("Invalid file format")
                         Exit Do
                     End If
                     sInputLine = objReader.ReadLine
+                    If sInputLine Is Nothing Then Exit Do
                 End If
 
                 strGetTaxCode = ""
@@ -334,7 +341,7 @@ Partial Friend Class frmMDI
                                                 objCompany2 = New clsCompany
                                                 If colAllCompanys.Count > 1 Then
                                                     For Each objCompany2 In colAllCompanys.CollectionObj
-                                                        If (strTaxRef.ToUpper = strDateApp & "/" & objCompany2.TaxRef.ToUpper) And (strCompanyPK.Contains(CStr(objCompany2.PKCompany)) = False) Then
+                                                        If (strTaxRef.ToUpper = strDateApp & "/" & objCompany2.TaxRef.ToUpper) And (objCompany2.FKTaxDistrict = objCompany.FKTaxDistrict) And (("," & strCompanyPK).Contains("," & CStr(objCompany2.PKCompany) & ",") = False) Then
                                                             strCompanyPK = strCompanyPK & CStr(objCompany2.PKCompany) & ","
                                                         End If
                                                     Next
@@ -533,7 +540,7 @@ Partial Friend Class frmMDI
                     ' Any exception while parsing a column is reported with the column number and
                     ' raw value. It is counted as a failed update.
                     blnSuccess = InsertReportPayAnomalyRecord(strSurname, strEmployeeIDNumber, "PDV:" & strEmployeeNINumber & " Column " & i & " " & strValue & " is in an invalid format.", strCompanyName, strClientNumber, strClientNumber & " " & strCompanyName & " " & strTaxRef)
-                    lngFailedUpdates = lngFailedUpdates + 1
+                    blnInvalidData = True
 
                 End Try
 
@@ -590,6 +597,7 @@ Partial Friend Class frmMDI
                                     strAuditDetailsOld = objEmployee.CurTaxCode
                                     objEmployee.NewTaxCode = strNewTaxCode
                                 End If
+                                strTaxCodeAuditOld = strAuditDetailsOld
 
                                 dtmDateAssigned = objEmployee.NewTaxCodeEffectiveDate
                                 objEmployee.NewTaxCodeEffectiveDate = dtmEffectiveDate
@@ -673,8 +681,8 @@ Partial Friend Class frmMDI
 
                                 ' objPreviousEmployment is one object created before the loop and
                                 ' reused for every row that needs an insert. The flag is cleared
-                                ' only after a successful insert, so a failed insert leaves it set
-                                ' for later rows.
+                                ' after every insert attempt, so it never carries over to later
+                                ' rows.
                                 If blnFoundEmployment = True Then
                                     strAuditDetailsOld = ""
                                     strValuesFromPD = ""
@@ -702,14 +710,14 @@ Partial Friend Class frmMDI
                                         lngRecordsUpdated = lngRecordsUpdated + 1
                                         blnSuccess = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Previous Employment value added", "", strValuesFromPD, gobjGlobalData.CurrentUser.UserName, False)
 
-                                        blnFoundEmployment = False
                                     End If
+                                    blnFoundEmployment = False
                                 End If
 
                                 'Update the Employee record with the tax code and Tax Code Effective data and Values from PD:
                                 If gobjCYRITO.TorteTecUpdateEntity("Employee", objEmployee) = True Then
                                     lngRecordsUpdated = lngRecordsUpdated + 1
-                                    blnSuccess = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:New Tax Code added", strAuditDetailsOld & " " & dtmDateAssigned, strNewTaxCode & " " & dtmEffectiveDate, gobjGlobalData.CurrentUser.UserName, False)
+                                    blnSuccess = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:New Tax Code added", strTaxCodeAuditOld & " " & dtmDateAssigned, strNewTaxCode & " " & dtmEffectiveDate, gobjGlobalData.CurrentUser.UserName, False)
                                 End If
                         End Select
                     End If
@@ -753,6 +761,8 @@ Partial Friend Class frmMDI
 
         Catch O As Exception
 
+            If objReader IsNot Nothing Then objReader.Close()
+            If objProgress IsNot Nothing Then objProgress.Dispose()
             Throw
 
         End Try
