@@ -143,6 +143,7 @@ Partial Friend Class frmMDI
                 ' once more below, so up to two blank lines can come before a header.
                 If strFileLine.Length = 0 Then
                     strFileLine = objStreamReader.ReadLine
+                    If strFileLine Is Nothing Then Exit Do
                     If Not strFileLine.Contains("Tax code") And Not strFileLine.Contains("Effective date") Then
                         DisplayValidationMessage("Invalid file format")
                         Exit Do
@@ -152,6 +153,7 @@ Partial Friend Class frmMDI
                 End If
                 If strFileLine.Length = 0 Then
                     strFileLine = objStreamReader.ReadLine
+                    If strFileLine Is Nothing Then Exit Do
                     If Not strFileLine.Contains("Tax code") And Not strFileLine.Contains("Effective date") Then
                         DisplayValidationMessage("Invalid file format")
                         Exit Do
@@ -177,6 +179,7 @@ Partial Friend Class frmMDI
                 strNINumber = ""
                 strClientNumber = ""
                 intEmpID = 0
+                strP11CStatus = ""
                 Try
                     For intColumn = 1 To 16
                         If strFileLine.Length > 0 Then
@@ -228,7 +231,7 @@ Partial Friend Class frmMDI
                                 strPDVAnomalies = ""
                                 ' The first three characters of the PAYE reference must be
                                 ' numeric.
-                                If Not IsNumeric(strTaxRef.Substring(0, 3)) Then
+                                If strTaxRef.Length > 0 AndAlso (strTaxRef.Length < 3 OrElse Not IsNumeric(strTaxRef.Substring(0, 3))) Then
                                     blnInvalidRow = True
                                     strInvalidMessage = "PAYE reference is in invalid format."
                                 End If
@@ -265,9 +268,9 @@ Partial Friend Class frmMDI
                                                         ' The leading comma stops partial matches: with
                                                         ' "12," already listed, PK 2 is tested as ",2,"
                                                         ' against ",12," and is correctly not found. Other
-                                                        ' companies with the same full reference are added
-                                                        ' as well.
-                                                        If strTaxRef.ToUpper = strValue & "/" & objcmpNewCompany.TaxRef.ToUpper And ("," & strPDVAnomalies).Contains("," & objcmpNewCompany.PKCompany & ",") = False Then
+                                                        ' companies with the same district and reference
+                                                        ' are added as well.
+                                                        If strTaxRef.ToUpper = strValue & "/" & objcmpNewCompany.TaxRef.ToUpper And objcmpNewCompany.FKTaxDistrict = objcmpCompany.FKTaxDistrict And ("," & strPDVAnomalies).Contains("," & objcmpNewCompany.PKCompany & ",") = False Then
                                                             strPDVAnomalies = strPDVAnomalies & objcmpNewCompany.PKCompany & ","
                                                         End If
                                                     Next
@@ -285,6 +288,7 @@ Partial Friend Class frmMDI
                                         If gobjCYRITO.TorteTecSelectCompanyByTaxRef(strValue, collNewCompany) Then
                                         End If
 
+                                        Dim objcmpMatch As clsCompany = Nothing
                                         For Each objcmpCompany In collNewCompany.CollectionObj
                                             strValue = ""
                                             If gobjCYRITO.TorteTecSelectEntity("TaxDistrict", objcmpCompany.FKTaxDistrict, collTaxDistricts1) Then
@@ -295,8 +299,10 @@ Partial Friend Class frmMDI
                                                 strCompanyName = objcmpCompany.CompanyName
                                                 objprgProgress.lblInfo.Text = "Tax Code update " & strP11CStatus & " " & strCompanyName
                                                 strPDVAnomalies = strPDVAnomalies & objcmpCompany.PKCompany & ","
+                                                objcmpMatch = objcmpCompany
                                             End If
                                         Next
+                                        objcmpCompany = objcmpMatch
                                     End If
 
                                     If blnCompanyFound = False Then
@@ -373,7 +379,7 @@ Partial Friend Class frmMDI
                                     End If
                                 End If
                             Case 10
-                                strP11CStatus = strSurname
+                                strP11CStatus = strSurname.ToUpper
 
                                 'P9 form: the only field that can change (through their website) is the New Tax Code
                                 'P6 form can change 'Please move employee to basic Tax Code, change to W1M1 [Tax Basis Indicator] to Cumulative.
@@ -437,6 +443,7 @@ Partial Friend Class frmMDI
                     blnOK = InsertReportPayAnomalyRecord(strPayrollID, strEmplPayrollID, "PDV:" & strNINumber & " Column " & intColumn & " " & strSurname & " is in an invalid format.",
                                                                      strCompanyName, strClientNumber, strClientNumber & " " & strCompanyName & " " & strTaxRef)
                     lngInvalid = lngInvalid + 1
+                    strP11CStatus = ""
 
                 End Try
                 ' For an invalid row, only one of the invalid, warning and blank messages is
@@ -511,6 +518,7 @@ Partial Friend Class frmMDI
                                 objempEmployee.NewTaxCodeTaxBasis = True
                             End If
                             'Do not update the tax district from the import
+                            Dim strOldTaxCode As String = strTaxCode
 
                             If dblP45GP > 0.0 Or dblP45Tax > 0.0 Then
                                 If gobjCYRITO.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", objempEmployee.PKEmployee,
@@ -595,8 +603,8 @@ Partial Friend Class frmMDI
                                     blnOK = InsertAuditRecord(objempEmployee.FKCompany, objempEmployee.PKEmployee,
                                                                    "PDV:Previous Employment value added",
                                                                     "", strNewValue, gobjGlobalData.CurrentUser.UserName, False)
-                                    blnNewPrevEmployment = False
                                 End If
+                                blnNewPrevEmployment = False
                             End If
 
                             ' The employee is saved last so that the P45 figures and P6Details set
@@ -605,7 +613,7 @@ Partial Friend Class frmMDI
                                 lngUpdated = lngUpdated + 1
                                 blnOK = InsertAuditRecord(objempEmployee.FKCompany, objempEmployee.PKEmployee,
                                                                    "PDV:New Tax Code added",
-                                                                   strTaxCode & " " & datEnd, strP11CTaxCode & " " & datBegin, gobjGlobalData.CurrentUser.UserName, False)
+                                                                   strOldTaxCode & " " & datEnd, strP11CTaxCode & " " & datBegin, gobjGlobalData.CurrentUser.UserName, False)
                             End If
 
                         End If
@@ -643,6 +651,13 @@ Partial Friend Class frmMDI
             objprgProgress = Nothing
         Catch exc As Exception
             Throw
+        Finally
+            If Not objStreamReader Is Nothing Then
+                objStreamReader.Close()
+            End If
+            If Not objprgProgress Is Nothing Then
+                objprgProgress.Dispose()
+            End If
         End Try
 
     End Function
