@@ -116,6 +116,7 @@ Partial Friend Class frmMDI
             If strFileLine.Length = 0 Then
                 'get next line
                 strFileLine = objReader.ReadLine()
+                If strFileLine Is Nothing Then Exit Do
                 'test if it's a header
                 If strFileLine.IndexOf("Submission ID") = -1 Then
                     'if not return an error
@@ -129,6 +130,7 @@ Partial Friend Class frmMDI
             ElseIf strLine.Length = 0 Then
                 'get next line
                 strFileLine = objReader.ReadLine()
+                If strFileLine Is Nothing Then Exit Do
                 'test if it's a header
                 If strFileLine.IndexOf("Submission ID") = -1 Then
                     'if not return an error
@@ -145,6 +147,7 @@ Partial Friend Class frmMDI
             If strFileLine.Length = 0 Then
                 'get next line
                 strFileLine = objReader.ReadLine()
+                If strFileLine Is Nothing Then Exit Do
                 'test if it's a header
                 If strFileLine.IndexOf("Submission ID") = -1 Then
                     'if not return an error
@@ -168,6 +171,7 @@ Partial Friend Class frmMDI
             strEmployeeNI = ""
             strClientNumberUpd = ""
             strEmployeeNewNI = ""
+            strEmployeeNINumber = ""
 
             'get the fields. A comma delimited string
             For intCounter = 1 To 15
@@ -179,7 +183,7 @@ Partial Friend Class frmMDI
                         strAnomaly = GetNextStr(strFileLine, """,""")
                     ElseIf strFileLine.Substring(0, 2) = ",," Then
                         strAnomaly = GetNextStr(strFileLine, ",")
-                    ElseIf strFileLine.Substring(0, 2) = ",''" Then
+                    ElseIf strFileLine.StartsWith(",''") Then
                         strAnomaly = GetNextStr(strFileLine, ",")
                     Else
                         strAnomaly = GetNextStr(strFileLine, """,""")
@@ -214,7 +218,7 @@ Partial Friend Class frmMDI
                         objProgress.lblInfo.Text = "Student Loan update " & strTPPAYEReference
                         strCompanyNumber = ""
                         'check if it's numeric
-                        If Not IsNumeric(strTPPAYEReference.Substring(0, 3)) Then
+                        If strTPPAYEReference.Length > 0 AndAlso (strTPPAYEReference.Length < 3 OrElse Not IsNumeric(strTPPAYEReference.Substring(0, 3))) Then
                             booError = True
                             strEmployeeError = "PAYE reference is in invalid format."
                         End If
@@ -318,7 +322,8 @@ Partial Friend Class frmMDI
                                             booEmployeeFound = False
                                             ' An IRPR match is tested before an NI match on each
                                             ' employee. An empty IRPR never matches, so those rows
-                                            ' fall through to the NI comparison.
+                                            ' fall through to the NI comparison, where an empty NI
+                                            ' never matches either.
                                             If strEmployeeIRPR = colEmployees.Item(lngEmployeeARecord).IRPRNumber And Not strEmployeeIRPR = "" Then
                                                 objEmployee = colEmployees.Item(lngEmployeeARecord)
                                                 booEmployeeFound = True
@@ -336,7 +341,7 @@ Partial Friend Class frmMDI
 
                                                 Exit For
 
-                                            ElseIf strEmployeeNI = colEmployees.Item(lngEmployeeARecord).NINumber Then
+                                            ElseIf strEmployeeNI = colEmployees.Item(lngEmployeeARecord).NINumber And Not strEmployeeNI = "" Then
                                                 objEmployee = colEmployees.Item(lngEmployeeARecord)
                                                 booEmployeeFound = True
                                                 'check the employee status
@@ -509,6 +514,8 @@ Partial Friend Class frmMDI
         Exit Function
 
 L0:
+        If Not objReader Is Nothing Then objReader.Close()
+        If Not objProgress Is Nothing Then objProgress.Dispose()
         With Err()
             ' Errors whose source is "GALNETEC" are relabelled with this method's name before being
             ' re-raised to the caller.
