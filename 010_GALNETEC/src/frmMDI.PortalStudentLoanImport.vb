@@ -88,9 +88,12 @@ Partial Class frmMDI
         Dim rptValues As clsReportValues
         Dim objEmployeesForCompanys As clsEmployeesForCompanys
 
+        Dim file As System.IO.StreamReader = Nothing
+        Dim frmProgress As frmProgress = Nothing
+
         Try
 
-            Dim file As System.IO.StreamReader = System.IO.File.OpenText(vstrFilePath)
+            file = System.IO.File.OpenText(vstrFilePath)
 
             blnOpeningLine = True
 
@@ -103,7 +106,7 @@ Partial Class frmMDI
             ' SLCompanys is refilled by the tax-reference lookup in field 4.
             blnOK = gobjCYRITO.TorteTecSelectEntities("Company", 1, SLCompanys, Nothing, 0)
 
-            Dim frmProgress As frmProgress = New frmProgress
+            frmProgress = New frmProgress
             With frmProgress.prgProgress
                 .Minimum = 0
                 .Maximum = lngEmployees
@@ -188,7 +191,7 @@ Partial Class frmMDI
                                 strField = Trim(strField.Replace("""", " "))
                             End If
                         Else
-                            strContents = file.ReadLine
+                            strField = ""
                         End If
 
                         Select Case fldCnt
@@ -212,7 +215,7 @@ Partial Class frmMDI
                                 strCoPK = ""
 
                                 'test to see if PAYE ref is in correct format - if not reject
-                                If Not IsNumeric(strPayeDistrictRef.Substring(0, 3)) Then
+                                If strPayeDistrictRef.Length > 0 AndAlso (strPayeDistrictRef.Length < 3 OrElse Not IsNumeric(strPayeDistrictRef.Substring(0, 3))) Then
                                     blnRefAnomaly = True
                                     errField = "PAYE reference is in invalid format."
                                 End If
@@ -448,7 +451,7 @@ Partial Class frmMDI
                     ' Any exception while parsing a field ends parsing of this row and records the
                     ' column number that failed.
                     blnAnomalyInserted = InsertReportPayAnomalyRecord(strCommand, strPayrollId, "PDV:" & strNINumber & " Column " & fldCnt & " " & strField & " is in an invalid format.", clientNumber, strPresentEmployer, strPresentEmployer & " " & clientNumber & " " & strPayeDistrictRef)
-                    lngTotalInvalidData += 1
+                    blnAnomaly = True
                 End Try
 
 
@@ -520,6 +523,7 @@ Partial Class frmMDI
                                 ' A stop notice for an employee without a loan is reported as an
                                 ' anomaly, but it is not counted in lngTotalInvalidData.
                                 If objEmployee.StudentLoan = True Then
+                                    dtCeaseDate = objEmployee.SLoanStopDate
                                     objEmployee.SLoanStopDate = dtEffectiveDate
 
                                     blnOK = gobjCYRITO.TorteTecUpdateEntity("Employee", objEmployee)
@@ -579,6 +583,8 @@ Partial Class frmMDI
             frmProgress = Nothing
 
         Catch ex As Exception
+            If Not file Is Nothing Then file.Dispose()
+            If Not frmProgress Is Nothing Then frmProgress.Dispose()
             ' Throw without an argument rethrows and keeps the original stack trace.
             Throw
         End Try
