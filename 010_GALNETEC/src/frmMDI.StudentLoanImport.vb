@@ -109,7 +109,7 @@ Partial Class frmMDI
                             End If
                         End If
                     Else
-                        strLine = myfile.ReadLine
+                        Exit While
                     End If
                 End If
 
@@ -118,6 +118,7 @@ Partial Class frmMDI
                 strLineValues = strLine.Replace(",", "")
                 If strLine.Length = 0 Then
                     strLine = myfile.ReadLine
+                    If strLine Is Nothing Then Exit While
                     If strLine.IndexOf("Start/Stop date") = -1 Then
                         DisplayValidationMessage("Invalid file format")
                         Exit While
@@ -125,6 +126,7 @@ Partial Class frmMDI
                     strLine = myfile.ReadLine
                 ElseIf strLineValues.Length = 0 Then
                     strLine = myfile.ReadLine
+                    If strLine Is Nothing Then Exit While
                     If strLine.IndexOf("Start/Stop date") = -1 Then
                         DisplayValidationMessage("Invalid file format")
                         Exit While
@@ -136,6 +138,7 @@ Partial Class frmMDI
                 ' be followed by a heading line.
                 If strLine.Length = 0 Then
                     strLine = myfile.ReadLine
+                    If strLine Is Nothing Then Exit While
                     If strLine.IndexOf("Start/Stop date") = -1 Then
                         DisplayValidationMessage("Invalid file format")
                         Exit While
@@ -165,7 +168,7 @@ Partial Class frmMDI
                                 strValue = GetNextStr(strLine, """,""")
                             ElseIf strLine.Substring(0, 2) = ",," Then
                                 strValue = GetNextStr(strLine, ",")
-                            ElseIf strLine.Substring(0, 2) = ",''" Then
+                            ElseIf strLine.StartsWith(",''") Then
                                 strValue = GetNextStr(strLine, ",")
                             Else
                                 strValue = GetNextStr(strLine, """,""")
@@ -202,7 +205,7 @@ Partial Class frmMDI
 
                                 strCollectorsPKs = ""
                                 'Check reference is valid format.
-                                If Not IsNumeric(strPAYERef.Substring(0, 3)) Then
+                                If strPAYERef.Length > 0 AndAlso (strPAYERef.Length < 3 OrElse Not IsNumeric(strPAYERef.Substring(0, 3))) Then
                                     blnError = True
                                     strCompanyError = "PAYE reference is in invalid format."
                                 End If
@@ -403,7 +406,7 @@ Partial Class frmMDI
                     ' Records the column number and raw value that failed. The remaining columns
                     ' of the row are not read.
                     blnResult = InsertReportPayAnomalyRecord(strSurname, strPayrollId, "PDV:" & strNINumber & " Column " & intCol & " " & strValue & " is in an invalid format.", strName, strClientRef, strClientRef & " " & strName & " " & strPAYERef)
-                    lngRejected = lngRejected + 1
+                    blnEmployeeError = True
                 End Try
 
                 ' A company error is always logged. After it, only the first non-empty message
@@ -448,10 +451,11 @@ Partial Class frmMDI
                         ' Otherwise an anomaly is logged, but the row is not counted in
                         ' lngRejected.
                         If objEmployee.StudentLoan Then
+                            Dim strOldStopDate As String = CStr(objEmployee.SLoanStopDate)
                             objEmployee.SLoanStopDate = dtmDate
                             If gobjCYRITO.TorteTecUpdateEntity("Employee", objEmployee) Then
                                 lngUpdated = lngUpdated + 1
-                                blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Student Loan stop date added", CStr(dtmOldStartDate), CStr(dtmDate), gobjGlobalData.CurrentUser.UserName, False)
+                                blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Student Loan stop date added", strOldStopDate, CStr(dtmDate), gobjGlobalData.CurrentUser.UserName, False)
                             End If
                         Else
                             blnResult = InsertReportPayAnomalyRecord(strSurname, strPayrollId, "PDV:" & strNINumber & " No Student Loan is set up.", strName, strClientRef, strClientRef & " " & strName & " " & strPAYERef)
@@ -494,6 +498,8 @@ Partial Class frmMDI
             objProgress = Nothing
 
         Catch ex As Exception
+            If Not myfile Is Nothing Then myfile.Close()
+            If Not objProgress Is Nothing Then objProgress.Dispose()
             Throw
         End Try
     End Function
