@@ -85,7 +85,7 @@ ERROR_HANDLER:
             End With
 
 
-            objCSVEmployeeImport.Close()
+            objCSVEmployeeImport.Dispose()
             objCSVEmployeeImport = Nothing
 
         Catch ex As Exception
@@ -261,13 +261,13 @@ ERROR_HANDLER:
 L_NormalExit:
         Exit Sub
 
-' This handler re-raises the error to the caller instead of displaying it.
+' This handler displays the error to the user.
 ERROR_HANDLER:
         With Err()
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmMDI." & "SetIrregularPaymentToolStripMenuItem_Click"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            Call DisplayErrorMessage(Err())
         End With
     End Sub
 #End Region
@@ -332,7 +332,7 @@ ERROR_HANDLER:
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "frmMDI." & "ProcessHoliday"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            Call DisplayErrorMessage(Err())
         End With
     End Sub
 
