@@ -62,7 +62,7 @@ RTIAtLeastOneEmployeeIsClosed_Error:
 
         ' Opens the address with the shell "open" verb, which uses the default browser, with this
         ' window as owner.
-        ShellExecute(Me.Handle.ToInt32, "open", "http://www.billpayment.co.uk/HMRC", vbNullString, "", 0)
+        ShellExecute(Me.Handle.ToInt32, "open", "http://www.billpayment.co.uk/HMRC", vbNullString, "", 1)
 
         Exit Sub
 
@@ -123,10 +123,14 @@ mnuCompany_Click_Error:
 
             mcnnSQLQGold.Close()
 
+            objSelectCommand.Dispose()
             objSelectCommand = Nothing
 
         Catch Ex As Exception
             MsgBox("ImportFromNetsuiteToolStripMenuItem_Click " & Ex.Message)
+        Finally
+            If mcnnSQLQGold IsNot Nothing Then mcnnSQLQGold.Close()
+            If objSelectCommand IsNot Nothing Then objSelectCommand.Dispose()
         End Try
 
     End Sub
