@@ -66,6 +66,11 @@ namespace ADODB
             get { return mintPosition >= Records.Rows.Count; }
         }
 
+        public int State
+        {
+            get { return mdtRecords == null ? (int)ObjectStateEnum.adStateClosed : (int)ObjectStateEnum.adStateOpen; }
+        }
+
         public int RecordCount
         {
             get { return Records.Rows.Count; }

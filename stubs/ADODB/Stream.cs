@@ -9,6 +9,11 @@ namespace ADODB
 
         public StreamTypeEnum Type { get; set; } = StreamTypeEnum.adTypeText;
 
+        public int State
+        {
+            get { return mobjBuffer == null ? (int)ObjectStateEnum.adStateClosed : (int)ObjectStateEnum.adStateOpen; }
+        }
+
         public void Open()
         {
             mobjBuffer = new MemoryStream();
