@@ -39,6 +39,34 @@ Namespace CYRITO
             Assert.Equal("Layers Group Ltd", Execute("SELECT strCompanyName FROM tblCompany WHERE lngPKCompany = " & lngPKCompany))
         End Sub
 
+        ' The main screen's tree of a payroll (not bureau) user grouped by division: one row per division.
+        <Fact>
+        Public Sub EmployeesOfAUserGroupedByDivisionGiveOneRowPerDivision()
+            Dim objBL As New clsQTACBL
+            Dim objCompany As New clsCompany
+            Dim objDivision As New clsDivision
+            Dim lngPKCompany As Long
+            Dim lngPKDivision As Long
+            Dim colEmployees As New clsEmployeesForCompanys
+
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            objCompany.CompanyName = "Levels Ltd"
+            Assert.True(objBL.TorteTecInsertEntity("Company", objCompany, lngPKCompany))
+            objDivision.FKCompany = lngPKCompany
+            objDivision.DivisionName = "North"
+            Assert.True(objBL.TorteTecInsertEntity("Division", objDivision, lngPKDivision))
+            For Each strSurname As String In {"Smith", "Jones"}
+                Execute("INSERT INTO tblEmployee (lngFKCompany, lngFKDivision, strSurname, lngFKLUPayrollStatus, lngFKLUPayFrequency) VALUES (" & lngPKCompany & ", " & lngPKDivision & ", '" & strSurname & "', 1, 1)",
+                        "INSERT INTO tblUserEmployee (lngFKUser, lngFKEmployee) SELECT 1, MAX(lngPKEmployee) FROM tblEmployee")
+            Next
+
+            Assert.True(objBL.TorteTecSelectEmployeesForCompany(CInt(lngPKCompany), False, colEmployees, 1, vlngGroupByLevel:=clsQTACBL.qgDisplayLevelsEnum.qgDisplayLevelDivision))
+
+            Assert.Equal(1, colEmployees.Count)
+            Assert.Equal(lngPKDivision, colEmployees(1).FKDivision)
+        End Sub
+
     End Class
 
 End Namespace
