@@ -711,7 +711,7 @@ Public Class frmBackupAndRestore
             If dirDebugMessages.Exists Then
                 MsgBox("An error occured copying the backup file to the required location.")
                 MsgBox(ex.Message.ToString)
-                MsgBox(ex.InnerException.ToString)
+                MsgBox(If(ex.InnerException Is Nothing, "", ex.InnerException.ToString))
             End If
 
             CopyFiles = False
@@ -835,7 +835,7 @@ Public Class frmBackupAndRestore
             If dirDebugMessages.Exists Then
                 MsgBox("*** Microsoft.SqlServer.Management.Smo.SmoException ***")
                 MsgBox("*** SmoExceptionType = " & ex.SmoExceptionType.ToString & " ***")
-                MsgBox("*** InnerException = " & ex.InnerException.ToString & " ***")
+                MsgBox("*** InnerException = " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " ***")
                 MsgBox("*** Message = " & ex.Message.ToString & " ***")
             End If
             If vblnSecondAttempt Then
@@ -1086,7 +1086,7 @@ Public Class frmBackupAndRestore
             If dirDebugMessages.Exists Then
                 MsgBox("*** Microsoft.SqlServer.Management.Smo.SmoException ***")
                 MsgBox("*** SmoExceptionType = " & ex.SmoExceptionType.ToString & " ***")
-                MsgBox("*** InnerException = " & ex.InnerException.ToString & " ***")
+                MsgBox("*** InnerException = " & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString) & " ***")
                 MsgBox("*** Message = " & ex.Message.ToString & " ***")
             End If
 
@@ -1699,7 +1699,7 @@ Public Class frmBackupAndRestore
         Catch ex As Exception
             If dirDebugMessages.Exists Then
                 MsgBox(ex.Message.ToString)
-                MsgBox(ex.InnerException.Message.ToString)
+                MsgBox(If(ex.InnerException Is Nothing, "", ex.InnerException.Message))
             End If
             GetDatabaseFromCollection = False
         End Try
