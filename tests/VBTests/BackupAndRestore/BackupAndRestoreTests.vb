@@ -59,5 +59,15 @@ Namespace BackupAndRestore
             Assert.Matches("^\d{4}-\d{2}-\d{2}@\d{6}$", strStamp)
             Assert.StartsWith(DateTime.Now.ToString("yyyy-MM-dd"), strStamp)
         End Sub
+
+        ' A copy over a file of the same name (the restore's copy into the server's folder, the backup's copy out of it)
+        ' leaves the new file there.
+        <Fact>
+        Public Sub CopyReplacesAnOlderFileOfTheSameName()
+            File.WriteAllText(mstrFolder & "\PAYROLL1819.bak", "new")
+            File.WriteAllText(mstrFolder & "\Saved.bak", "old")
+            Assert.True(mfrmBackup.CopyFiles(mstrFolder & "\PAYROLL1819.bak", mstrFolder & "\Saved.bak"))
+            Assert.Equal("new", File.ReadAllText(mstrFolder & "\Saved.bak"))
+        End Sub
     End Class
 End Namespace

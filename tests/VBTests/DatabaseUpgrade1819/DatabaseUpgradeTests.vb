@@ -125,5 +125,37 @@ Namespace DatabaseUpgrade1819
             Assert.Empty(RunUpgrade())
             Assert.Equal(strUpgraded, Schema())
         End Sub
+
+        ' A tax month ends on the 5th of the next calendar month, as VALRAVAN reads it from 003's function.
+        <Fact>
+        Public Sub TaxMonthEndsOnTheFifth()
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    Assert.Equal(New Date(2018, 5, 5), New Global.VALRAVAN.clsPay().GetEndOfTaxMonth(1, False))
+                    Assert.Equal(New Date(2018, 7, 5), New Global.VALRAVAN.clsPay().GetEndOfTaxMonth(3, False))
+                End Sub)
+        End Sub
+
+        ' The upgrade's one-off clean-up leaves one brought-forward NI row per employee (or pay) and NI code, the last
+        ' one, and leaves the NI rows of pays that are not brought forward alone.
+        <Fact>
+        Public Sub UpgradeKeepsOneBroughtForwardNIRowPerNICode()
+            Const strPays As String = "FROM tblPay WHERE lngFKEmployee = 990001 AND blnBroughtForward = "
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("DELETE FROM tblExecutionLog WHERE strExecutionCode = '#DeleteDuplicatePayNIAndEmployeeBFNI'",
+                "INSERT INTO tblPay (lngFKEmployee, blnBroughtForward) VALUES (990001, 1)", "INSERT INTO tblPay (lngFKEmployee, blnBroughtForward) VALUES (990001, 0)")
+            For intRow As Integer = 1 To 3
+                Global.VBTests.GALNETEC.PayrollDatabase.Execute("INSERT INTO tblEmployeeBFNI (lngFKEmployee, lngFKLUNICode) VALUES (990001, 1)",
+                    "INSERT INTO tblPayNI (lngFKPay, lngFKLUNICode) SELECT lngPKPay, 1 " & strPays & "1",
+                    "INSERT INTO tblPayNI (lngFKPay, lngFKLUNICode) SELECT lngPKPay, 1 " & strPays & "0")
+            Next
+            Dim objLast As Object = Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT MAX(lngPKEmployeeBFNI) FROM tblEmployeeBFNI WHERE lngFKEmployee = 990001")
+
+            Assert.Empty(RunUpgrade())
+            Assert.Equal(objLast, Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT MIN(lngPKEmployeeBFNI) FROM tblEmployeeBFNI WHERE lngFKEmployee = 990001"))
+            Assert.Equal(1, CInt(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay " & strPays & "1)")))
+            Assert.Equal(3, CInt(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT COUNT(*) FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay " & strPays & "0)")))
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("DELETE FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay FROM tblPay WHERE lngFKEmployee = 990001)",
+                "DELETE FROM tblPay WHERE lngFKEmployee = 990001", "DELETE FROM tblEmployeeBFNI WHERE lngFKEmployee = 990001")
+        End Sub
     End Class
 End Namespace
