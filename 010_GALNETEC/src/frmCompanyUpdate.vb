@@ -938,6 +938,7 @@ Partial Friend Class frmCompanyUpdate
 
                                                 blnErrorFound = glngTRUE
                                                 strLongReportAnomolyDescription = "Bank Sort code required."
+                                                If lngFKBankAccount > 0 Then .FKBankAccount = lngFKBankAccount
                                             End If
 
                                         Else
