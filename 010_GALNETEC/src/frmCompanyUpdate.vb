@@ -21,6 +21,9 @@ Partial Friend Class frmCompanyUpdate
         Dim blnValidateOnly As Boolean
         Dim blnErrorFound As Boolean
         Dim blnErrorFound2 As Boolean
+        Dim blnNICMethodSet As Boolean
+        Dim blnCalculationTypeSet As Boolean
+        Dim blnPayFrequencySet As Boolean
         Dim blnPass1 As Boolean ' first time any actions are taken
         Dim blnAssessmentDate As Boolean
         Dim blnVolumentaryOpt As Boolean
@@ -492,10 +495,9 @@ Partial Friend Class frmCompanyUpdate
                                             End If
 
                                             ' NIC method, calculation type, bank account key and
-                                            ' pay frequency always take the imported value. For
-                                            ' columns 12, 13 and 21, a blank field has already
-                                            ' been replaced by the default company's value.
-                                            If .NICMethod <> objCompany2.NICMethod Then
+                                            ' pay frequency take the imported value. A blank column
+                                            ' 12, 13 or 21 keeps the stored value.
+                                            If blnNICMethodSet And .NICMethod <> objCompany2.NICMethod Then
 
                                                 If objCompany2.NICMethod = 0 Then
                                                     strNICMethod = "Exact"
@@ -505,8 +507,8 @@ Partial Friend Class frmCompanyUpdate
                                                 Call AddAudit(objAudits, lngCompanyKey, "NICMethod Changed.", objCompany2.NICMethod)
 
                                             End If
-                                            .NICMethod = objCompany2.NICMethod
-                                            If .CalculationType <> objCompany2.CalculationType Then
+                                            If blnNICMethodSet Then .NICMethod = objCompany2.NICMethod
+                                            If blnCalculationTypeSet And .CalculationType <> objCompany2.CalculationType Then
 
                                                 If objCompany2.CalculationType = 0 Then
                                                     strDelimeter = "Gross to Net"
@@ -515,7 +517,7 @@ Partial Friend Class frmCompanyUpdate
                                                 End If
                                                 Call AddAudit(objAudits, lngCompanyKey, "Calculation Type Changed.", objCompany2.CalculationType)
                                             End If
-                                            .CalculationType = objCompany2.CalculationType
+                                            If blnCalculationTypeSet Then .CalculationType = objCompany2.CalculationType
                                             ' The stored company's bank account key is kept here
                                             ' before it is overwritten by the imported value.
                                             ' Column 22 later uses it to update that same account
@@ -529,7 +531,7 @@ Partial Friend Class frmCompanyUpdate
                                                 End If
                                             End If
 
-                                            If .FKLUPayFrequency <> objCompany2.FKLUPayFrequency Then
+                                            If blnPayFrequencySet And .FKLUPayFrequency <> objCompany2.FKLUPayFrequency Then
                                                 For Each objLUPayFrequency In objLUPayFrequencys.CollectionObj
                                                     If objLUPayFrequency.PKLUPayFrequency = objCompany2.FKLUPayFrequency Then
                                                         strAEGroup = objLUPayFrequency.PayFrequency
@@ -537,7 +539,7 @@ Partial Friend Class frmCompanyUpdate
                                                 Next
                                                 Call AddAudit(objAudits, lngCompanyKey, "PayFrequency Changed.", strAEGroup)
                                             End If
-                                            .FKLUPayFrequency = objCompany2.FKLUPayFrequency
+                                            If blnPayFrequencySet Then .FKLUPayFrequency = objCompany2.FKLUPayFrequency
 
                                             If .enmPortalRowStatus = RowStatus.NewRow Then
                                                 .enmPortalRowStatus = RowStatus.NotChanged
@@ -734,6 +736,7 @@ Partial Friend Class frmCompanyUpdate
                                     Case 12
                                         ' A blank or non-numeric value falls back to the default
                                         ' company's NIC method.
+                                        blnNICMethodSet = (Trim(strField) <> "")
                                         If Trim(strField) = "" Then
                                             .NICMethod = objDefaultCompany.NICMethod
                                         Else
@@ -748,6 +751,7 @@ Partial Friend Class frmCompanyUpdate
                                         End If
 
                                     Case 13
+                                        blnCalculationTypeSet = (Trim(strField) <> "")
                                         If Trim(strField) = "" Then
                                             .CalculationType = objDefaultCompany.CalculationType
                                         Else
@@ -834,6 +838,7 @@ Partial Friend Class frmCompanyUpdate
                                     ' A blank pay frequency takes the default company's value. Any
                                     ' other text is looked up by description.
                                     Case 21 ' Pay Frequency
+                                        blnPayFrequencySet = (Trim(strField) <> "")
                                         If Trim(strField) = "" Then
                                             .FKLUPayFrequency = objDefaultCompany.FKLUPayFrequency
                                         Else
