@@ -568,7 +568,7 @@ SelectTargetLUTaxYearRecords_Error:
 		' Write progress label to the display
 		lblInfo.Text = lngEmployee & " Employees YTD Created." & vbNewLine
 
-		Cursor.Current = Cursors.WaitCursor
+		Cursor.Current = Cursors.Default
 
 
 		Exit Function
