@@ -43,9 +43,14 @@ Namespace GALNETEC
         ' Imports vstrCompanyName with client number vstrClientNumber from a company.csv of 22 columns
         ' (name, address 1, postcode, pay frequency, client number), creating new companies.
         Private Function ImportCompanyCsv(ByVal vstrCompanyName As String, ByVal vstrClientNumber As String) As frmCompanyUpdate
+            Return ImportCompanyRows(vstrCompanyName & ",1 High Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly," & vstrClientNumber)
+        End Function
+
+        ' Imports the rows vstrRows of company.csv (after its header line), creating new companies.
+        Private Function ImportCompanyRows(ByVal ParamArray vstrRows() As String) As frmCompanyUpdate
             Dim frm As frmCompanyUpdate
 
-            File.WriteAllLines(Path.Combine(mstrFolder, "company.csv"), {"CompanyName,Address1", vstrCompanyName & ",1 High Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly," & vstrClientNumber})
+            File.WriteAllLines(Path.Combine(mstrFolder, "company.csv"), {"CompanyName,Address1"}.Concat(vstrRows))
             gobjGlobalData.CurrentVariant.CSVEmployeeImportPath = mstrFolder
             frm = New frmCompanyUpdate With {.ImportExportOption = qgImportExportOption.qgCompanyUpdateImport}
             Answering.RunAnswering(Sub()
@@ -70,6 +75,42 @@ Namespace GALNETEC
                     Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblPaymentSource INNER JOIN tblCompany ON lngPKCompany = lngFKCompany WHERE strCompanyName = 'Acme Import Ltd'")))
                     Assert.Single(Directory.GetFiles(mstrFolder, "Company Imported *.csv"))
                     Assert.False(File.Exists(Path.Combine(mstrFolder, "company.csv")))
+                End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub CompanyUpdateImport_UpdatesTheCompanyThatAnEarlierRowOfTheFileCreated()
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    Dim frm As frmCompanyUpdate = ImportCompanyRows("Twice Ltd,1 High Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly,TWICE1",
+                                                                    "Twice Ltd,2 Low Street,,,,AB1 2CD,,,,,,,,,,,,,,,Monthly,TWICE1")
+
+                    Assert.StartsWith("1 Companies Created. " & vbCrLf & "1 Companies Updated. ", frm.lblInfo.Text)
+                    Assert.Equal("2 Low Street", CStr(Execute("SELECT strAddress1 FROM tblCompany WHERE strClientNumber = 'TWICE1'")))
+                    Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblCompany WHERE strClientNumber = 'TWICE1'")))
+                End Sub)
+        End Sub
+
+        ' The default import (customer type 0) and the Simplicity import (2) each keep an updated company's values.
+        <Theory>
+        <InlineData(0, "Bank Ltd", "BANK1")>
+        <InlineData(2, "Simple Ltd", "SIMP1")>
+        Public Sub CompanyUpdateImport_AnUpdateKeepsTheCompanysPayFrequencyAndBankAccount_WhereTheFileLeavesOutThePayFrequencyOrTheSortCode(ByVal intCustomerType As Integer, ByVal strName As String, ByVal strClientNumber As String)
+            gobjGlobalData.CurrentConfiguration.CustomerTypeEnum = intCustomerType
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    ImportCompanyRows(strName & ",1 High Street,,,,AB1 2CD,,,,,,,,Bank,123456,,12345678," & strName & ",,,Weekly," & strClientNumber)
+                    Dim strStored As String = CStr(Execute("SELECT CAST(lngFKLUPayFrequency AS varchar(9)) + ' ' + CAST(lngFKBankAccount AS varchar(9)) FROM tblCompany WHERE strClientNumber = '" & strClientNumber & "'"))
+                    Assert.Equal("12345678", CStr(Execute("SELECT strBankAccountNo FROM tblBankAccount INNER JOIN tblCompany ON lngPKBankAccount = lngFKBankAccount WHERE strClientNumber = '" & strClientNumber & "'")))
+
+                    Dim frm As frmCompanyUpdate = ImportCompanyRows(strName & ",2 Low Street,,,,AB1 2CD,,,,,,,,Bank,12-34-56,,12345678," & strName & ",,,," & strClientNumber)
+
+                    Assert.StartsWith("0 Companies Created. " & vbCrLf & "1 Companies Updated. ", frm.lblInfo.Text)
+                    Assert.Equal("2 Low Street", CStr(Execute("SELECT strAddress1 FROM tblCompany WHERE strClientNumber = '" & strClientNumber & "'")))
+                    Assert.Equal("2 " & strStored.Split(" "c)(1), strStored)
+                    Assert.Equal(strStored, CStr(Execute("SELECT CAST(lngFKLUPayFrequency AS varchar(9)) + ' ' + CAST(lngFKBankAccount AS varchar(9)) FROM tblCompany WHERE strClientNumber = '" & strClientNumber & "'")))
                 End Sub)
         End Sub
 
