@@ -576,9 +576,8 @@ ERROR_HANDLER:
 
       End With
 
-      ' Every path that returns sets False, so callers cannot use the result to tell success from
-      ' the blocked case.
-      BulkProcess = False
+      ' True once the batches are run; only the blocked case above returns False.
+      BulkProcess = True
 
     Catch exThrown As Exception
 
