@@ -90,6 +90,41 @@ Namespace GALNETEC
             Assert.True(String.IsNullOrEmpty(gObjReportValues.ProcessingDate))
         End Sub
 
+        <Fact>
+        Public Sub BACSFile_WhoseCompanyCannotBeSaved_SaysSo_AndStaysOpen()
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    ' The company is deleted elsewhere while its BACS screen is open.
+                    Dim intPKCompany As Integer = CInt(Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection) VALUES ('Gone Ltd', 1)", "SELECT MAX(lngPKCompany) FROM tblCompany"))
+                    Dim colCompanys As New Global.CYRITO.clsCompanys
+                    Assert.True(gobjCYRITO.TorteTecSelectEntity("Company", intPKCompany, colCompanys))
+                    gobjGlobalData.CurrentCompany = colCompanys.Item(1)
+                    Execute("DELETE FROM tblCompany WHERE lngPKCompany = " & intPKCompany)
+                    Dim frm As New frmBACS With {.BacsMode = True}
+
+                    RunAnswering(Sub() frm.Show())
+                    RunAnswering(Sub() frm.optBACSHSBC.Checked = True)
+                    mcolMessages.Clear()
+                    RunAnswering(Sub() frm.cmdOK.PerformClick())
+
+                    Assert.Equal({"The company settings could not be saved."}, mcolMessages)
+                    Assert.True(frm.Visible)
+                End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub BACSFile_UnderRTIWithBACSTELIP_OffersOnlyTheBACSTELIPFormats()
+            gobjGlobalData.CurrentCompany.RTIEnabled = True
+            gobjGlobalData.CurrentCompany.BACSTELIP = True
+            Dim frm As New frmBACS With {.BacsMode = True}
+
+            RunAnswering(Sub() frm.Show())
+            Assert.Equal({False, False, False, False, False, True, True, True},
+                         {frm.optBACSHSBC.Enabled, frm.radNorthernBank.Enabled, frm.optSantanderConnect.Enabled, frm.optSEB.Enabled, frm.radNatwestBanklineAdhoc.Enabled,
+                          frm.optBACNone.Enabled, frm.optBACSApacs18.Enabled, frm.radBacsTel.Enabled})
+        End Sub
+
     End Class
 
 End Namespace

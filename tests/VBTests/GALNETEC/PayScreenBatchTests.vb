@@ -186,12 +186,17 @@ Namespace GALNETEC
                     colShown.AddRange(mcolMessages)
                     mcolMessages.Clear()
                     OnDialog(Of frmBatchListToProcess)(Sub() objMDI.mnuBatchMaintenance_Click(objMDI.mnuBatchMaintenance(5), EventArgs.Empty),
-                                                       Sub(frmDialog) colShown.AddRange(frmDialog.lstBatchList.Items.Cast(Of Object)().Select(Function(objItem) frmDialog.lstBatchList.GetItemText(objItem))))
+                                                       Sub(frmDialog)
+                                                           colShown.AddRange(frmDialog.lstBatchList.Items.Cast(Of Object)().Select(Function(objItem) frmDialog.lstBatchList.GetItemText(objItem)))
+                                                           ' With no batch selected there is nothing to continue with.
+                                                           frmDialog.lstBatchList.ClearSelected()
+                                                           colShown.Add(CStr(frmDialog.Controls.Find("btnAction", True)(0).Enabled))
+                                                       End Sub)
                     colShown.AddRange(mcolMessages)
                 End Sub)
             File.Delete(strFile)
             ' The batch list offers the imported batch by its number.
-            Assert.Equal({"False", "Successful Import of Batch 1", "1"}, colShown)
+            Assert.Equal({"False", "Successful Import of Batch 1", "1", "False"}, colShown)
             Assert.Equal("E1 150 1", CStr(Execute("SELECT strStaffNo + ' ' + CAST(CAST(dblAmount AS int) AS varchar(9)) + ' ' + CAST(lngBatchCode AS varchar(9)) FROM tblTempBatchInput INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee " &
                                             "INNER JOIN tblAdditionDeduction ON lngPKAdditionDeduction = lngFKAdditionDeduction WHERE strShortDesc = 'OVT'")))
         End Sub
