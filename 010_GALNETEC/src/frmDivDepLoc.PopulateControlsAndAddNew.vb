@@ -129,6 +129,7 @@ Partial Friend Class frmDivDepLoc
                         If Trim$(mobjLocation.LocationName) = "" Then
                             txtLocationDescription.Text = "(None)"
                             txtLocationShortCode.Text = "(None)"
+                            txtLocationGLCode.Text = Trim$(mobjLocation.LocationGLCode)
                         Else
                             txtLocationDescription.Text = Trim$(mobjLocation.LocationName)
                             txtLocationShortCode.Text = Trim$(mobjLocation.ShortCode)
