@@ -152,9 +152,8 @@ Partial Class frmGlobalAutomatedReportsProcess
                             clsCompany.GetCompanyEmailDeliveryMethod(dgvR.Cells("lngFKCompany").Value, enmEmailDeliveryMethod)
                             If CheckForCompanyChange(intFKCompanyChange, dgvR, lsBLLError) = False Then
                                 ' The failure from CheckForCompanyChange is written on the
-                                ' previous grid row, not this one. lsBLLError(0) assumes the call
-                                ' added at least one message before returning False.
-                                UpdateDGVRStatus(dgvAutomatedReports.Rows(dgvR.Index - 1), lsBLLError(0).MessageDescription)
+                                ' previous grid row, not this one.
+                                UpdateErrors(dgvAutomatedReports.Rows(dgvR.Index - 1), lsBLLError)
                                 blnOK = False
                             End If
 
@@ -209,7 +208,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                             ' next flush.
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                    UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    UpdateErrors(dgvR, lsBLLError)
                                     blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations = New List(Of CompanyPDFLocation)
@@ -256,7 +255,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                         Case ReportAction.Export
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                    UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    UpdateErrors(dgvR, lsBLLError)
                                     blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations.Clear()
@@ -342,7 +341,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                         Case ReportAction.Portal
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                    UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    UpdateErrors(dgvR, lsBLLError)
                                     blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations = New List(Of CompanyPDFLocation)
