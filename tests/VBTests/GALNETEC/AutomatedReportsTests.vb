@@ -53,6 +53,37 @@ Namespace GALNETEC
             objMDI.Dispose()
         End Sub
 
+        ' The pay screen's Pay Spreadsheet for a company sorted by tax period alone, with a division: the CSV lists the
+        ' month 1 pay of the employee, under a DIVISION column that holds the division's name.
+        <Fact>
+        Public Sub PaySpreadsheet_SortedByTaxPeriodAlone_ListsThePayUnderItsDivision()
+            Dim objMDI As New frmMDI
+            ' A folder under the working one: the program's path check (GalneRen's clsIO) takes a leading "/" off.
+            Dim strFolder As String = "PaySpreadsheet" & Guid.NewGuid().ToString("N")
+
+            UsingPayrollDatabase(
+                Sub()
+                    Dim intPKCompany As Integer = CInt(Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection, blnSortByCurrentTaxPeriod) VALUES ('Sheet Ltd', 1, 1)", "SELECT MAX(lngPKCompany) FROM tblCompany"))
+                    Dim intPKDivision As Integer = CInt(Execute("INSERT INTO tblDivision (lngFKCompany, blnModifiable, strDivisionName) VALUES (" & intPKCompany & ", 1, 'North')", "SELECT MAX(lngPKDivision) FROM tblDivision"))
+                    Dim intPKEmployee As Integer = CInt(Execute("INSERT INTO tblEmployee (lngFKCompany, lngFKDivision, strStaffNo, strSurname, strForenames, lngFKLUPayrollStatus, lngFKLUPayFrequency, lngLastPayWM) VALUES (" & intPKCompany & ", " & intPKDivision & ", 'S1', 'Payee', 'Pat', 1, 1, 1)", "SELECT MAX(lngPKEmployee) FROM tblEmployee"))
+                    Execute("INSERT INTO tblPay (lngFKEmployee, lngFKDivision, lngFKLUPayFrequency, lngTaxWM, lngPayWM, dtmPayDate, lngPayStatus, dblBasicPay, dblTax, dblNetPay) VALUES (" & intPKEmployee & ", " & intPKDivision & ", 1, 1, 1, '2018-04-27', 3, 1000, 200, 800)")
+                    Dim colCompanys As New Global.CYRITO.clsCompanys
+                    Assert.True(ConnectToDatabase())
+                    Assert.True(gobjCYRITO.TorteTecSelectEntity("Company", intPKCompany, colCompanys))
+                    gobjGlobalData.CurrentCompany = colCompanys(1)
+                End Sub)
+            OnScreen(Of frmPaySpreadsheet)(Sub() objMDI.mnuPopupPaySpreadsheet.PerformClick(),
+                Sub(frmScreen)
+                    frmScreen.txtFolder.Text = strFolder
+                    frmScreen.cmdOK.PerformClick()
+                End Sub, mcolMessages)
+            Dim colLines As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(strFolder).Single())
+            Assert.StartsWith("STAFF NO,SURNAME,FORENAMES,DIVISION,PAY WM,", colLines(0))
+            Assert.StartsWith("S1,Payee,Pat,North,1,", colLines(1))
+            IO.Directory.Delete(strFolder, True)
+            objMDI.Dispose()
+        End Sub
+
     End Class
 
 End Namespace
