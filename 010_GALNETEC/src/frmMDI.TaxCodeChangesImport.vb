@@ -258,7 +258,7 @@ Partial Friend Class frmMDI
                                 If sInputLine.Substring(0, 2) = ",," Then
                                     strValue = GetNextStr(sInputLine, ",")
                                 Else
-                                    If sInputLine.Substring(0, 2) = ",''" Then
+                                    If sInputLine.StartsWith(",''") Then
                                         strValue = GetNextStr(sInputLine, ",")
                                     Else
                                         strValue = GetNextStr(sInputLine, """,""")
@@ -298,9 +298,9 @@ Partial Friend Class frmMDI
 
                                 strCompanyPK = ""
                                 ' The tax reference is expected as district/reference with a
-                                ' numeric district, e.g. "123/AB456". A value shorter than three
-                                ' characters throws here and is reported as a column 4 error.
-                                If IsNumeric(strTaxRef.Substring(0, 3)) = False Then
+                                ' numeric district, e.g. "123/AB456". A blank value is reported
+                                ' as blank below.
+                                If strTaxRef.Length > 0 AndAlso (strTaxRef.Length < 3 OrElse IsNumeric(strTaxRef.Substring(0, 3)) = False) Then
                                     blnInvalidData = True
                                     strInvalidDataReason = "PAYE reference is in invalid format."
                                 End If
@@ -357,6 +357,7 @@ Partial Friend Class frmMDI
                                         strDateApp = strValue.Substring(iPos + 1)
                                         'Now get the open company with this taxref from the master data file:
                                         Call gobjCYRITO.TorteTecSelectCompanyByTaxRef(strDateApp, colAllCompanys)
+                                        Dim objCompanyMatch As clsCompany = Nothing
                                         For Each objCompany In colAllCompanys.CollectionObj
 
                                             strDateApp = ""
@@ -371,8 +372,10 @@ Partial Friend Class frmMDI
                                                 objProgress.lblInfo.Text = "Tax Code update " & strFormType & " " & strCompanyName
 
                                                 strCompanyPK = strCompanyPK & CStr(objCompany.PKCompany) & ","
+                                                objCompanyMatch = objCompany
                                             End If
                                         Next
+                                        objCompany = objCompanyMatch
                                     End If
                                     ' No company means no employee search in column 9. The row is
                                     ' counted as failed below.
@@ -572,7 +575,7 @@ Partial Friend Class frmMDI
                         lngFailedUpdates = lngFailedUpdates + 1
                     Else
 
-                        Select Case strFormType
+                        Select Case strFormType.ToUpper
                             Case "P9"
                                 ' For a P9 row the employee is written only when a new tax code
                                 ' was given. The basis always becomes cumulative.
