@@ -258,6 +258,7 @@ Partial Friend Class frmMDI
                                 If gobjCYRITO.TorteTecSelectCompanyByTaxRef(strTaxDistrict, colCompanys) Then
 
                                 End If
+                                Dim objCompanyMatch As clsCompany = Nothing
                                 For Each objCompany In colCompanys.CollectionObj
                                     strTaxDistrict = ""
                                     If gobjCYRITO.TorteTecSelectEntity("TaxDistrict", objCompany.FKTaxDistrict, objTaxDistricts) Then
@@ -271,9 +272,11 @@ Partial Friend Class frmMDI
                                         strClientNumber = objCompany.CompanyName
                                         objProgress.lblInfo.Text = "NOT update " & strClientNumber
                                         strCompanyNumber = strCompanyNumber & CStr(objCompany.PKCompany) & ","
+                                        objCompanyMatch = objCompany
                                     End If
 
                                 Next
+                                objCompany = objCompanyMatch
                             End If
 
                             If Not booFound Then
@@ -386,8 +389,7 @@ Partial Friend Class frmMDI
                         strUpdateType = strAnomaly
                         objProgress.lblInfo.Text &= " " & strUpdateType
                         ' A type other than NOT or NVR in any case reuses the leaver flag, so the
-                        ' row is reported and skipped. Only exact upper-case values reach an
-                        ' update below.
+                        ' row is reported and skipped.
                         If strUpdateType.ToUpper <> "NOT" And strUpdateType.ToUpper <> "NVR" Then
                             booIsLeaver = True
                             strAnomalyTitle = "Form type in invalid format."
@@ -446,7 +448,7 @@ Partial Friend Class frmMDI
 
                 ' NOT changes the NI number only when a new one is supplied. An empty old NI is
                 ' audited as "added", otherwise as "changed".
-                If strUpdateType = "NOT" Then
+                If strUpdateType.ToUpper = "NOT" Then
                     If strEmployeeNewNI <> "" Then
                         objEmployee.NINumber = strEmployeeNewNI
                         If strEmployeeNI = "" Then
@@ -463,7 +465,7 @@ Partial Friend Class frmMDI
 
                         End If
                     End If
-                ElseIf strUpdateType = "NVR" Then
+                ElseIf strUpdateType.ToUpper = "NVR" Then
                     ' NVR sets status "A" only on employees that already have an NVR correlation
                     ' ID.
                     If objEmployee.NVRCorrID.Length > 0 Then
