@@ -253,6 +253,7 @@ Partial Class frmMDI
                                         ' Every company whose district and tax reference match is
                                         ' added. A reference shared by two companies gives a list
                                         ' such as "12,57,", which column 9 then consumes.
+                                        Dim objCompanyMatch As clsCompany = Nothing
                                         For Each objCompany In colCompanysToCheck.CollectionObj
                                             strTaxDistrict = ""
                                             'Get the company tax district.
@@ -266,8 +267,10 @@ Partial Class frmMDI
                                                 'Update the label text in the progress form.
                                                 objProgress.lblInfo.Text = "Tax Code update " & strFormType & " " & strName
                                                 strCollectorsPKs = strCollectorsPKs & objCompany.PKCompany & ","
+                                                objCompanyMatch = objCompany
                                             End If
                                         Next
+                                        objCompany = objCompanyMatch
 
                                     End If
 
@@ -431,7 +434,7 @@ Partial Class frmMDI
                     lngRejected = lngRejected + 1
                 ElseIf blnEmployeeError Then
                     lngRejected = lngRejected + 1
-                ElseIf strFormType = "SL1" Then
+                ElseIf strFormType.ToUpper = "SL1" Then
                     ' Rows whose date is still the marker date change nothing.
                     If dtmDate <> CDate("01/01/1800") Then
                         objEmployee.StudentLoan = True
@@ -445,7 +448,7 @@ Partial Class frmMDI
                             blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Student Loan start date added from PDV", CStr(dtmOldStartDate), CStr(dtmDate), gobjGlobalData.CurrentUser.UserName, False)
                         End If
                     End If
-                ElseIf strFormType = "SL2" Then
+                ElseIf strFormType.ToUpper = "SL2" Then
                     If dtmDate <> CDate("01/01/1800") Then
                         ' A stop date is only set for employees already on a student loan.
                         ' Otherwise an anomaly is logged, but the row is not counted in
