@@ -271,8 +271,9 @@ Partial Class frmMDI
 
                                         ' Every company sharing the tax reference is checked,
                                         ' because only the district part tells them apart.
-                                        ' objCompany is left as the last company in the
-                                        ' collection, which becomes the cache for the next row.
+                                        ' objCompany is left as the last matching company,
+                                        ' which becomes the cache for the next row.
+                                        Dim objCompanyMatch As clsCompany = Nothing
                                         For Each objCompany In SLCompanys.CollectionObj
 
 
@@ -289,9 +290,11 @@ Partial Class frmMDI
                                                 frmProgress.lblInfo.Text = "Tax Code update " & strFormType & " " & clientNumber
 
                                                 strCoPK = strCoPK & objCompany.PKCompany & ","
+                                                objCompanyMatch = objCompany
                                             End If
 
                                         Next 'objcompany
+                                        objCompany = objCompanyMatch
                                     End If
                                     If blnOK = False Then
                                         objCompany = Nothing
