@@ -506,13 +506,13 @@ PopulateSourceEmployeeAdditionDeductions_Error:
 					lstrEmpNo = Trim(lstrData)
 					' The width comes from the caller, and the requested number is padded the same
 					' way as the file's. At width 4, "42" and "0042" both become "0042" and match.
-					' A width of zero makes both sides empty, so every row matches.
+					' A longer number in the file is kept whole, so it matches no other employee's.
 					lintNoOfDigitsInEmpNo = vlngEmployeeNoDigits
 
 					If rblnAlphaNumericStaffNumber Then
 						lstrEmpNo = Trim(lstrEmpNo)
 					Else
-						lstrEmpNo = VB.Right(New String("0", lintNoOfDigitsInEmpNo) & Trim(lstrEmpNo), lintNoOfDigitsInEmpNo)
+						lstrEmpNo = Trim(lstrEmpNo).TrimStart("0"c).PadLeft(lintNoOfDigitsInEmpNo, "0"c)
 						' The parameter is passed by value, so the caller's value is unchanged.
 						' Repadding an already padded number on each row gives the same result.
 						vstrEmployeeNumber = VB.Right(New String("0", lintNoOfDigitsInEmpNo) & Trim(vstrEmployeeNumber), lintNoOfDigitsInEmpNo)
@@ -717,13 +717,13 @@ PopulateSourceEmployeeBFs_Error:
 						lstrData = VB.Left(lstrRecord, lintCommaPos - 1)
 					End If
 					lstrEmpNo = Trim(lstrData)
-					' A width of zero makes both sides empty, so every row matches.
+					' A longer number in the file is kept whole, so it matches no other employee's.
 					lintNoOfDigitsInEmpNo = vlngEmployeeNoDigits
 
 					If rblnAlphaNumericStaffNumber Then
 						lstrEmpNo = Trim(lstrEmpNo)
 					Else
-						lstrEmpNo = VB.Right(New String("0", lintNoOfDigitsInEmpNo) & Trim(lstrEmpNo), lintNoOfDigitsInEmpNo)
+						lstrEmpNo = Trim(lstrEmpNo).TrimStart("0"c).PadLeft(lintNoOfDigitsInEmpNo, "0"c)
 						' The parameter is passed by value, so the caller's value is unchanged.
 						' Repadding on each row gives the same result.
 						vstrEmployeeNumber = VB.Right(New String("0", lintNoOfDigitsInEmpNo) & Trim(vstrEmployeeNumber), lintNoOfDigitsInEmpNo)
