@@ -603,11 +603,14 @@ Partial Module modSource
 
         End With
 
+        objTextStream.Close()
         ' The return sits before the label so that a normal run does not fall into the error
         ' handler.
         Return True
 
 Trap_Error:
+
+        If Not objTextStream Is Nothing Then objTextStream.Close()
 
         With Err
             ' Errors raised by this application are given this method's name as their source.
