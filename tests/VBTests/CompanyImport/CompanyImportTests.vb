@@ -166,6 +166,22 @@ Namespace CompanyImport
         End Sub
 
         <Fact>
+        Public Sub ALongerStaffNumberInTheEmployeeFilesIsNotCutToMatchAnotherEmployee()
+            WriteCsv("EmployeePension", "header", Line(23, 1, "112", 2, "3"), Line(23, 1, "12", 2, "4"))
+            WriteCsv("EmployeeAEO", "header", Line(16, 1, "112", 2, "DEO"), Line(16, 1, "12", 2, "CSA"))
+            WriteCsv("EmployeeBF", "header", Line(21, 1, "112", 3, "10"), Line(21, 1, "12", 3, "20"))
+            Dim colPensions As clsSourceEmpPensions = Nothing
+            Assert.True(modSource.PopulateSourceEmployeePensions(mstrSourceFolder, mstr_COMPANY, "12", colPensions, False))
+            Assert.Equal({"4"}, colPensions.CollectionObj.Cast(Of clsSourceEmpPension).Select(Function(o) o.FKPensionFund))
+            Dim colAEOs As clsSourceEmpAEOs = Nothing
+            Assert.True(modSource.PopulateSourceEmployeeAEOs(mstrSourceFolder, mstr_COMPANY, "12", colAEOs, False))
+            Assert.Equal({"CSA"}, colAEOs.CollectionObj.Cast(Of clsSourceEmpAEO).Select(Function(o) o.AEOType))
+            Dim colBFs As clsSourceEmpBFs = Nothing
+            Assert.True(modSource.PopulateSourceEmployeeBFs(mstrSourceFolder, mstr_COMPANY, "12", colBFs, False, 2))
+            Assert.Equal({"20"}, colBFs.CollectionObj.Cast(Of clsSourceEmpBF).Select(Function(o) o.GP))
+        End Sub
+
+        <Fact>
         Public Sub BadValuesAreLoggedAndLeaveTheFieldAsItWas()
             WriteCsv("Company", "header", Line(68, 1, mstr_COMPANY, 27, New String("x"c, 45), 49, "someday", 67, "lots"))
             Dim objCompany As clsSourceCompany = Nothing
@@ -255,6 +271,40 @@ Namespace CompanyImport
             Assert.Equal("1 companies and 1 employees imported. The details are in " & gobjGlobalData.LogFile & ".", strMessage)
             Assert.Equal("Smith", Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT strSurname FROM tblEmployee INNER JOIN tblCompany ON lngPKCompany = tblEmployee.lngFKCompany WHERE strCompanyName = '" & mstr_COMPANY & "'"))
             Assert.Equal("Staff Scheme", Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT strPensionFundName FROM tblPensionFund INNER JOIN tblCompany ON lngPKCompany = tblPensionFund.lngFKCompany WHERE strCompanyName = '" & mstr_COMPANY & "'"))
+        End Sub
+
+        ' Imports the company folder and returns what vstrSQL selects for the latest employee Smith
+        ' (the tests share one database).
+        Private Function ImportAndSelect(ByVal vstrSQL As String) As Object
+            gobjCYRITO = New Global.CYRITO.clsQTACBL
+            gfrmMainObject = New frmMain
+            Dim strMessage As String = "", objResult As Object = Nothing
+            Dim colNames As New Collection
+            colNames.Add(mstr_COMPANY)
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    Assert.True(modImport.ImportCompanies(colNames, strMessage), strMessage)
+                    objResult = Global.VBTests.GALNETEC.PayrollDatabase.Execute(vstrSQL & " WHERE strSurname = 'Smith' ORDER BY lngPKEmployee DESC")
+                End Sub)
+            Return objResult
+        End Function
+
+        <Fact>
+        Public Sub ImportBuildsABlankBroughtForwardNIGrossFromTheBandsItWrites()
+            WriteGoodCompanyFolder()
+            ' NIEarnings, UpToLEL, LEL to ST and ST to PT: the gross is their sum of bands.
+            WriteCsv("EmployeeBFNI", ColumnHeaders.strEmployeeBFNI, Line(15, 1, "12", 2, "A", 9, "1700", 10, "1000", 13, "500", 14, "200"))
+            Assert.Equal(1700.0, CDbl(ImportAndSelect("SELECT dblNIGrs FROM tblPayNI INNER JOIN tblPay ON lngPKPay = lngFKPay INNER JOIN tblEmployee ON lngPKEmployee = tblPay.lngFKEmployee")))
+        End Sub
+
+        <Fact>
+        Public Sub ImportKeepsTheEmployeesHolidayFiguresWhenThereIsNoBroughtForwardFile()
+            WriteGoodCompanyFolder()
+            For Each strFile As String In {"EmployeeBF.csv", "EmployeeBF.CSV", "EMPLOYEEBF.CSV", "EMPLOYEEBF.csv"}
+                File.Delete(Path.Combine(mstrCompanyFolder, strFile))
+            Next
+            WriteCsv("Employee", ColumnHeaders.strEmployee, Line(109, 1, "12", 3, "Smith", 4, "Jane", 6, "F", 15, "01/02/1990", 23, "AB123456C", 24, "A", 47, "Active", 48, "6", 49, "M", 77, "12.5", 109, ""))
+            Assert.Equal(12.5, CDbl(ImportAndSelect("SELECT dblHolidayGPPer FROM tblEmployee")))
         End Sub
 
         <Fact>
