@@ -576,14 +576,16 @@ ERROR_HANDLER:
 
       End With
 
-      ' Every path that returns sets False, so callers cannot use the result to tell success from
-      ' the blocked case.
-      BulkProcess = False
+      ' True once the batches are run; only the blocked case above returns False.
+      BulkProcess = True
 
     Catch exThrown As Exception
 
-      ' Any failure goes back to the caller. The bulk flags are left as they were at the point of
-      ' failure.
+      ' Any failure goes back to the caller. The bulk flags are cleared and the progress bar is
+      ' hidden first.
+      gobjGlobalData.BulkProcess = False
+      gobjGlobalData.BureauBulkPay = False
+      prgEmployeesProcessed.Visible = False
       Throw exThrown
 
     End Try

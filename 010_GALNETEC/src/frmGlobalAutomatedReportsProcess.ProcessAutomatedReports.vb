@@ -81,11 +81,11 @@ Partial Class frmGlobalAutomatedReportsProcess
     End Function
 
     ''' <summary>
-    ''' Only the first message in the list is shown. An empty list gets a generic failure text.
+    ''' Only the most recent message in the list is shown. An empty list gets a generic failure text.
     ''' </summary>
     Private Sub UpdateErrors(dgvR As DataGridViewRow, lsBLLError As List(Of clsBLLMessage))
         If lsBLLError.Count > 0 Then
-            UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+            UpdateDGVRStatus(dgvR, lsBLLError(lsBLLError.Count - 1).MessageDescription)
         Else
             UpdateDGVRStatus(dgvR, "Report Failed/No Data")
         End If
@@ -152,9 +152,8 @@ Partial Class frmGlobalAutomatedReportsProcess
                             clsCompany.GetCompanyEmailDeliveryMethod(dgvR.Cells("lngFKCompany").Value, enmEmailDeliveryMethod)
                             If CheckForCompanyChange(intFKCompanyChange, dgvR, lsBLLError) = False Then
                                 ' The failure from CheckForCompanyChange is written on the
-                                ' previous grid row, not this one. lsBLLError(0) assumes the call
-                                ' added at least one message before returning False.
-                                UpdateDGVRStatus(dgvAutomatedReports.Rows(dgvR.Index - 1), lsBLLError(0).MessageDescription)
+                                ' previous grid row, not this one.
+                                UpdateErrors(dgvAutomatedReports.Rows(dgvR.Index - 1), lsBLLError)
                                 blnOK = False
                             End If
 
@@ -200,18 +199,6 @@ Partial Class frmGlobalAutomatedReportsProcess
                                 ' Records this row's company so the next row's change check
                                 ' compares against it.
                                 intFKCompanyChange = dgvR.Cells("lngFKCompany").Value
-                                ' intReportNumber equals the row count only on the last row, so
-                                ' company attachments still queued at the end of the grid go out
-                                ' in one email here. Example: with 5 rows this fires when
-                                ' intReportNumber reaches 5.
-                                If intReportNumber = dgvAutomatedReports.Rows.Count And mlsCompanyAttachmentLocations.Count > 0 Then
-                                    If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                        UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
-                                        blnOK = False
-
-                                    End If
-                                End If
-
                             End If
                         Case ReportAction.Print
                             UpdateDGVRStatus(dgvR, "Printing Report")
@@ -221,7 +208,8 @@ Partial Class frmGlobalAutomatedReportsProcess
                             ' next flush.
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                    UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    UpdateErrors(dgvR, lsBLLError)
+                                    blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations = New List(Of CompanyPDFLocation)
                                 End If
@@ -267,7 +255,8 @@ Partial Class frmGlobalAutomatedReportsProcess
                         Case ReportAction.Export
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                    UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    UpdateErrors(dgvR, lsBLLError)
+                                    blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations.Clear()
                                 End If
@@ -352,7 +341,8 @@ Partial Class frmGlobalAutomatedReportsProcess
                         Case ReportAction.Portal
                             If mlsCompanyAttachmentLocations.Count > 0 Then
                                 If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
-                                    UpdateDGVRStatus(dgvR, lsBLLError(0).MessageDescription)
+                                    UpdateErrors(dgvR, lsBLLError)
+                                    blnOK = False
                                 Else
                                     mlsCompanyAttachmentLocations = New List(Of CompanyPDFLocation)
                                 End If
@@ -392,6 +382,17 @@ Partial Class frmGlobalAutomatedReportsProcess
                             ' this company.
                             intFKCompanyChange = dgvR.Cells("lngFKCompany").Value
                     End Select
+                    ' intReportNumber equals the row count only on the last row, so
+                    ' company attachments still queued at the end of the grid go out
+                    ' in one email here. Example: with 5 rows this fires when
+                    ' intReportNumber reaches 5.
+                    If intReportNumber = dgvAutomatedReports.Rows.Count And mlsCompanyAttachmentLocations.Count > 0 Then
+                        If EmailCompanyReports(dgvR, intFKCompanyChange, lsBLLError) = False Then
+                            UpdateErrors(dgvR, lsBLLError)
+                            blnOK = False
+
+                        End If
+                    End If
                 Catch ex As NoDataFoundException
                     'There are no employee for selection to print
                     UpdateDGVRStatus(dgvR, "No Data for Selection")

@@ -116,6 +116,7 @@ Partial Friend Class frmMDI
             If strFileLine.Length = 0 Then
                 'get next line
                 strFileLine = objReader.ReadLine()
+                If strFileLine Is Nothing Then Exit Do
                 'test if it's a header
                 If strFileLine.IndexOf("Submission ID") = -1 Then
                     'if not return an error
@@ -129,6 +130,7 @@ Partial Friend Class frmMDI
             ElseIf strLine.Length = 0 Then
                 'get next line
                 strFileLine = objReader.ReadLine()
+                If strFileLine Is Nothing Then Exit Do
                 'test if it's a header
                 If strFileLine.IndexOf("Submission ID") = -1 Then
                     'if not return an error
@@ -145,6 +147,7 @@ Partial Friend Class frmMDI
             If strFileLine.Length = 0 Then
                 'get next line
                 strFileLine = objReader.ReadLine()
+                If strFileLine Is Nothing Then Exit Do
                 'test if it's a header
                 If strFileLine.IndexOf("Submission ID") = -1 Then
                     'if not return an error
@@ -168,6 +171,7 @@ Partial Friend Class frmMDI
             strEmployeeNI = ""
             strClientNumberUpd = ""
             strEmployeeNewNI = ""
+            strEmployeeNINumber = ""
 
             'get the fields. A comma delimited string
             For intCounter = 1 To 15
@@ -179,7 +183,7 @@ Partial Friend Class frmMDI
                         strAnomaly = GetNextStr(strFileLine, """,""")
                     ElseIf strFileLine.Substring(0, 2) = ",," Then
                         strAnomaly = GetNextStr(strFileLine, ",")
-                    ElseIf strFileLine.Substring(0, 2) = ",''" Then
+                    ElseIf strFileLine.StartsWith(",''") Then
                         strAnomaly = GetNextStr(strFileLine, ",")
                     Else
                         strAnomaly = GetNextStr(strFileLine, """,""")
@@ -214,7 +218,7 @@ Partial Friend Class frmMDI
                         objProgress.lblInfo.Text = "Student Loan update " & strTPPAYEReference
                         strCompanyNumber = ""
                         'check if it's numeric
-                        If Not IsNumeric(strTPPAYEReference.Substring(0, 3)) Then
+                        If strTPPAYEReference.Length > 0 AndAlso (strTPPAYEReference.Length < 3 OrElse Not IsNumeric(strTPPAYEReference.Substring(0, 3))) Then
                             booError = True
                             strEmployeeError = "PAYE reference is in invalid format."
                         End If
@@ -254,6 +258,7 @@ Partial Friend Class frmMDI
                                 If gobjCYRITO.TorteTecSelectCompanyByTaxRef(strTaxDistrict, colCompanys) Then
 
                                 End If
+                                Dim objCompanyMatch As clsCompany = Nothing
                                 For Each objCompany In colCompanys.CollectionObj
                                     strTaxDistrict = ""
                                     If gobjCYRITO.TorteTecSelectEntity("TaxDistrict", objCompany.FKTaxDistrict, objTaxDistricts) Then
@@ -267,9 +272,11 @@ Partial Friend Class frmMDI
                                         strClientNumber = objCompany.CompanyName
                                         objProgress.lblInfo.Text = "NOT update " & strClientNumber
                                         strCompanyNumber = strCompanyNumber & CStr(objCompany.PKCompany) & ","
+                                        objCompanyMatch = objCompany
                                     End If
 
                                 Next
+                                objCompany = objCompanyMatch
                             End If
 
                             If Not booFound Then
@@ -318,7 +325,8 @@ Partial Friend Class frmMDI
                                             booEmployeeFound = False
                                             ' An IRPR match is tested before an NI match on each
                                             ' employee. An empty IRPR never matches, so those rows
-                                            ' fall through to the NI comparison.
+                                            ' fall through to the NI comparison, where an empty NI
+                                            ' never matches either.
                                             If strEmployeeIRPR = colEmployees.Item(lngEmployeeARecord).IRPRNumber And Not strEmployeeIRPR = "" Then
                                                 objEmployee = colEmployees.Item(lngEmployeeARecord)
                                                 booEmployeeFound = True
@@ -336,7 +344,7 @@ Partial Friend Class frmMDI
 
                                                 Exit For
 
-                                            ElseIf strEmployeeNI = colEmployees.Item(lngEmployeeARecord).NINumber Then
+                                            ElseIf strEmployeeNI = colEmployees.Item(lngEmployeeARecord).NINumber And Not strEmployeeNI = "" Then
                                                 objEmployee = colEmployees.Item(lngEmployeeARecord)
                                                 booEmployeeFound = True
                                                 'check the employee status
@@ -381,8 +389,7 @@ Partial Friend Class frmMDI
                         strUpdateType = strAnomaly
                         objProgress.lblInfo.Text &= " " & strUpdateType
                         ' A type other than NOT or NVR in any case reuses the leaver flag, so the
-                        ' row is reported and skipped. Only exact upper-case values reach an
-                        ' update below.
+                        ' row is reported and skipped.
                         If strUpdateType.ToUpper <> "NOT" And strUpdateType.ToUpper <> "NVR" Then
                             booIsLeaver = True
                             strAnomalyTitle = "Form type in invalid format."
@@ -441,7 +448,7 @@ Partial Friend Class frmMDI
 
                 ' NOT changes the NI number only when a new one is supplied. An empty old NI is
                 ' audited as "added", otherwise as "changed".
-                If strUpdateType = "NOT" Then
+                If strUpdateType.ToUpper = "NOT" Then
                     If strEmployeeNewNI <> "" Then
                         objEmployee.NINumber = strEmployeeNewNI
                         If strEmployeeNI = "" Then
@@ -458,7 +465,7 @@ Partial Friend Class frmMDI
 
                         End If
                     End If
-                ElseIf strUpdateType = "NVR" Then
+                ElseIf strUpdateType.ToUpper = "NVR" Then
                     ' NVR sets status "A" only on employees that already have an NVR correlation
                     ' ID.
                     If objEmployee.NVRCorrID.Length > 0 Then
@@ -509,6 +516,8 @@ Partial Friend Class frmMDI
         Exit Function
 
 L0:
+        If Not objReader Is Nothing Then objReader.Close()
+        If Not objProgress Is Nothing Then objProgress.Dispose()
         With Err()
             ' Errors whose source is "GALNETEC" are relabelled with this method's name before being
             ' re-raised to the caller.

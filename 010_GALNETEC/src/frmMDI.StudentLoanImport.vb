@@ -109,7 +109,7 @@ Partial Class frmMDI
                             End If
                         End If
                     Else
-                        strLine = myfile.ReadLine
+                        Exit While
                     End If
                 End If
 
@@ -118,6 +118,7 @@ Partial Class frmMDI
                 strLineValues = strLine.Replace(",", "")
                 If strLine.Length = 0 Then
                     strLine = myfile.ReadLine
+                    If strLine Is Nothing Then Exit While
                     If strLine.IndexOf("Start/Stop date") = -1 Then
                         DisplayValidationMessage("Invalid file format")
                         Exit While
@@ -125,6 +126,7 @@ Partial Class frmMDI
                     strLine = myfile.ReadLine
                 ElseIf strLineValues.Length = 0 Then
                     strLine = myfile.ReadLine
+                    If strLine Is Nothing Then Exit While
                     If strLine.IndexOf("Start/Stop date") = -1 Then
                         DisplayValidationMessage("Invalid file format")
                         Exit While
@@ -136,6 +138,7 @@ Partial Class frmMDI
                 ' be followed by a heading line.
                 If strLine.Length = 0 Then
                     strLine = myfile.ReadLine
+                    If strLine Is Nothing Then Exit While
                     If strLine.IndexOf("Start/Stop date") = -1 Then
                         DisplayValidationMessage("Invalid file format")
                         Exit While
@@ -165,7 +168,7 @@ Partial Class frmMDI
                                 strValue = GetNextStr(strLine, """,""")
                             ElseIf strLine.Substring(0, 2) = ",," Then
                                 strValue = GetNextStr(strLine, ",")
-                            ElseIf strLine.Substring(0, 2) = ",''" Then
+                            ElseIf strLine.StartsWith(",''") Then
                                 strValue = GetNextStr(strLine, ",")
                             Else
                                 strValue = GetNextStr(strLine, """,""")
@@ -202,7 +205,7 @@ Partial Class frmMDI
 
                                 strCollectorsPKs = ""
                                 'Check reference is valid format.
-                                If Not IsNumeric(strPAYERef.Substring(0, 3)) Then
+                                If strPAYERef.Length > 0 AndAlso (strPAYERef.Length < 3 OrElse Not IsNumeric(strPAYERef.Substring(0, 3))) Then
                                     blnError = True
                                     strCompanyError = "PAYE reference is in invalid format."
                                 End If
@@ -250,6 +253,7 @@ Partial Class frmMDI
                                         ' Every company whose district and tax reference match is
                                         ' added. A reference shared by two companies gives a list
                                         ' such as "12,57,", which column 9 then consumes.
+                                        Dim objCompanyMatch As clsCompany = Nothing
                                         For Each objCompany In colCompanysToCheck.CollectionObj
                                             strTaxDistrict = ""
                                             'Get the company tax district.
@@ -263,8 +267,10 @@ Partial Class frmMDI
                                                 'Update the label text in the progress form.
                                                 objProgress.lblInfo.Text = "Tax Code update " & strFormType & " " & strName
                                                 strCollectorsPKs = strCollectorsPKs & objCompany.PKCompany & ","
+                                                objCompanyMatch = objCompany
                                             End If
                                         Next
+                                        objCompany = objCompanyMatch
 
                                     End If
 
@@ -403,7 +409,7 @@ Partial Class frmMDI
                     ' Records the column number and raw value that failed. The remaining columns
                     ' of the row are not read.
                     blnResult = InsertReportPayAnomalyRecord(strSurname, strPayrollId, "PDV:" & strNINumber & " Column " & intCol & " " & strValue & " is in an invalid format.", strName, strClientRef, strClientRef & " " & strName & " " & strPAYERef)
-                    lngRejected = lngRejected + 1
+                    blnEmployeeError = True
                 End Try
 
                 ' A company error is always logged. After it, only the first non-empty message
@@ -428,7 +434,7 @@ Partial Class frmMDI
                     lngRejected = lngRejected + 1
                 ElseIf blnEmployeeError Then
                     lngRejected = lngRejected + 1
-                ElseIf strFormType = "SL1" Then
+                ElseIf strFormType.ToUpper = "SL1" Then
                     ' Rows whose date is still the marker date change nothing.
                     If dtmDate <> CDate("01/01/1800") Then
                         objEmployee.StudentLoan = True
@@ -442,16 +448,17 @@ Partial Class frmMDI
                             blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Student Loan start date added from PDV", CStr(dtmOldStartDate), CStr(dtmDate), gobjGlobalData.CurrentUser.UserName, False)
                         End If
                     End If
-                ElseIf strFormType = "SL2" Then
+                ElseIf strFormType.ToUpper = "SL2" Then
                     If dtmDate <> CDate("01/01/1800") Then
                         ' A stop date is only set for employees already on a student loan.
                         ' Otherwise an anomaly is logged, but the row is not counted in
                         ' lngRejected.
                         If objEmployee.StudentLoan Then
+                            Dim strOldStopDate As String = CStr(objEmployee.SLoanStopDate)
                             objEmployee.SLoanStopDate = dtmDate
                             If gobjCYRITO.TorteTecUpdateEntity("Employee", objEmployee) Then
                                 lngUpdated = lngUpdated + 1
-                                blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Student Loan stop date added", CStr(dtmOldStartDate), CStr(dtmDate), gobjGlobalData.CurrentUser.UserName, False)
+                                blnResult = InsertAuditRecord(objEmployee.FKCompany, objEmployee.PKEmployee, "PDV:Student Loan stop date added", strOldStopDate, CStr(dtmDate), gobjGlobalData.CurrentUser.UserName, False)
                             End If
                         Else
                             blnResult = InsertReportPayAnomalyRecord(strSurname, strPayrollId, "PDV:" & strNINumber & " No Student Loan is set up.", strName, strClientRef, strClientRef & " " & strName & " " & strPAYERef)
@@ -494,6 +501,8 @@ Partial Class frmMDI
             objProgress = Nothing
 
         Catch ex As Exception
+            If Not myfile Is Nothing Then myfile.Close()
+            If Not objProgress Is Nothing Then objProgress.Dispose()
             Throw
         End Try
     End Function
