@@ -1722,8 +1722,6 @@ Public Class frmBackupAndRestore
             ShareFolder = True
         Catch ex As Exception
             ShareFolder = False
-        Finally
-            ShareFolder = ShareFolder
         End Try
 
 
