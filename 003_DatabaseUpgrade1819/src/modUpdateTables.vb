@@ -1541,8 +1541,7 @@ Module modUpdateTables
 "delete from tblEmployeeBFNI where lngPKEmployeeBFNI NOT IN ( " &
 "SELECT        MAX(tblEmployeeBFNI.lngPKEmployeeBFNI) AS lngPKEmployeeBFNI " &
 "FROM            tblEmployeeBFNI " &
-"GROUP BY tblEmployeeBFNI.lngFKEmployee,tblEmployeeBFNI.lngFKLUNICode  " &
-"having  count(lngPKEmployeeBFNI) >= 1)"
+"GROUP BY tblEmployeeBFNI.lngFKEmployee,tblEmployeeBFNI.lngFKLUNICode)"
 
       ' In each employee and NI code group, every row except the one with the highest key is
       ' deleted. For keys 5, 9 and 12 in one group, 5 and 9 are removed and 12 remains.
@@ -1556,8 +1555,7 @@ Module modUpdateTables
       strSQL = "if (SELECT COUNT(*) FROM tblExecutionLog WHERE strExecutionCode = '#DeleteDuplicatePayNIAndEmployeeBFNI' ) = 0  " &
 "delete from tblpayNI where lngFKPay IN (SELECT lngPKPay FROM tblPay WHERE blnBroughtForward = 1) AND lngPKPayNI NOT IN (SELECT  MAX(tblPayNI.lngPKPayNI) AS lngPKPayNI " &
 "FROM            tblPayNI INNER JOIN tblPay ON tblPayNI.lngFKPay = tblPay.lngPKPay where blnBroughtForward = 1 " &
-"GROUP BY tblPayNI.lngFKPay,tblPayNI.lngFKLUNICode " &
-"having  count(lngPKPayNI) >= 1)"
+"GROUP BY tblPayNI.lngFKPay,tblPayNI.lngFKLUNICode)"
 
       sqlCmd.CommandText = strSQL
       sqlCmd.ExecuteNonQuery()
