@@ -88,12 +88,10 @@ Partial Module modSource
             If rblnAlphaNumericStaffNumber Then
                 lstrSourceEmployeeNumber = Trim(lstrSourceEmployeeNumber)
             Else
-                ' Example: employee number "00123" and source "123" give "00000123", cut to
-                ' "00123". A longer source number is cut only when the characters dropped are zeros.
-                lstrSourceEmployeeNumber = Trim(lstrSourceEmployeeNumber)
-                If Len(lstrSourceEmployeeNumber) <= lintLength OrElse Left(lstrSourceEmployeeNumber, Len(lstrSourceEmployeeNumber) - lintLength) = New String("0", Len(lstrSourceEmployeeNumber) - lintLength) Then
-                    lstrSourceEmployeeNumber = Right(New String("0", lintLength) & lstrSourceEmployeeNumber, lintLength)
-                End If
+                ' Drops leading zeros, then pads with zeros, as the other employee files' readers
+                ' do: employee number "00123" and source "123" give "00123", while a longer source
+                ' number is kept whole.
+                lstrSourceEmployeeNumber = Trim(lstrSourceEmployeeNumber).TrimStart("0"c).PadLeft(lintLength, "0"c)
             End If
 
             If lstrSourceEmployeeNumber = Trim(vstrEmployeeNumber) Then ' matching staffnumbers
