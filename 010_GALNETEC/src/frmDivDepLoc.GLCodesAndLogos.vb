@@ -370,8 +370,8 @@ ErrLabel:
 
         On Error GoTo ErrLabel
 
-        Dim objLogoStream As ADODB.Stream = Nothing
-        Dim rsLogoDivision As ADODB.Recordset = Nothing
+        Dim objStream As ADODB.Stream = Nothing
+        Dim rsDivision As ADODB.Recordset = Nothing
 
         ' Starts as True, so a division row that is not found also counts as success.
         UpdateDivisionLogo = True
@@ -381,9 +381,7 @@ ErrLabel:
             If vstrLogoFile = "" Then
 
                 Dim strSQL As String = "Select * from tblDivision where lngPKDivision = " & vlngPKDivision
-                Dim rsDivision As ADODB.Recordset
                 rsDivision = New ADODB.Recordset
-                rsLogoDivision = rsDivision
                 ' An optimistic lock is needed so the row can be written back with Update.
                 rsDivision.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
@@ -405,8 +403,7 @@ ErrLabel:
 
                     ' The file is read as binary so the image bytes are stored exactly as they are
                     ' on disk.
-                    Dim objStream = New ADODB.Stream
-                    objLogoStream = objStream
+                    objStream = New ADODB.Stream
                     With objStream
                         .Type = ADODB.StreamTypeEnum.adTypeBinary
                         .Open()
@@ -415,9 +412,7 @@ ErrLabel:
                     End With
 
                     Dim strSQL As String = "Select * from tblDivision where lngPKDivision = " & vlngPKDivision
-                    Dim rsDivision As ADODB.Recordset
                     rsDivision = New ADODB.Recordset
-                    rsLogoDivision = rsDivision
                     rsDivision.LockType = ADODB.LockTypeEnum.adLockOptimistic
 
                     If gobjCYRITO.TorteTecSelectRecordset(strSQL, rsDivision, ADODB.LockTypeEnum.adLockOptimistic) Then
@@ -449,11 +444,11 @@ CleanUp:
 
 ErrLabel:
         On Error GoTo 0
-        If objLogoStream IsNot Nothing AndAlso objLogoStream.State = ADODB.ObjectStateEnum.adStateOpen Then
-            objLogoStream.Close()
+        If objStream IsNot Nothing AndAlso objStream.State = ADODB.ObjectStateEnum.adStateOpen Then
+            objStream.Close()
         End If
-        If rsLogoDivision IsNot Nothing AndAlso rsLogoDivision.State = ADODB.ObjectStateEnum.adStateOpen Then
-            rsLogoDivision.Close()
+        If rsDivision IsNot Nothing AndAlso rsDivision.State = ADODB.ObjectStateEnum.adStateOpen Then
+            rsDivision.Close()
         End If
         With Err
             If UCase(.Source) = UCase("GALNETEC") Then
