@@ -367,18 +367,25 @@ LocalErr:
     Public Function SetOldPayrollIDFlag()
         On Error GoTo LocalErr
         Dim bUpdated As Boolean
+        Dim bAllUpdated As Boolean = False
         Dim oEmployee As clsEmployee
         Dim oEmployees As New clsEmployees
         If gobjCYRITO.TorteTecSelectEntityByFK("Employee", "Company", gobjGlobalData.CurrentCompany.PKCompany, oEmployees, "") = True Then
+            bAllUpdated = True
             For Each oEmployee In oEmployees.CollectionObj
                 oEmployee.OldPayrollIDUnknown = True
                 oEmployee.OldIRPRNo = "NewToTALMEVIK"
                 bUpdated = gobjCYRITO.TorteTecUpdateEntity("Employee", oEmployee)
+                If Not bUpdated Then bAllUpdated = False
             Next
         End If
-        ' This message is shown whether or not the lookup returned any employees.
-        DisplayInformationMessage("All Payroll ID flags have been set for every employee in the company.")
-        Return True
+        ' This message is shown only when the lookup and every update succeeded.
+        If bAllUpdated Then
+            DisplayInformationMessage("All Payroll ID flags have been set for every employee in the company.")
+        Else
+            DisplayWarningMessage("Payroll ID flags could not be set for every employee in the company.")
+        End If
+        Return bAllUpdated
 ' On an error the function shows it here and returns without a value, not True.
 LocalErr:
         With Err()
