@@ -59,9 +59,11 @@ Partial Friend Class frmMDI
                 ' All addition and deduction rows for the company are loaded here only to test
                 ' whether any exist.
                 objAdditionDeduction.GetRowsByFKCompany(gobjGlobalData.CurrentCompany.PKCompany, dstAdditions)
-                ' The ordinary-pay prompt appears only when the company already has at least one
-                ' addition or deduction row. With none, it is skipped entirely.
-                If dstAdditions.Rows.Count > 0 Then
+                ' With no addition or deduction rows, ordinary pay cannot exist, so the prompt is
+                ' shown straight away.
+                If dstAdditions.Rows.Count = 0 Then
+                    ShowOrdinaryPayMessageBox()
+                Else
                     'If one of the employees has a pay frequency of 99M or 99W, then they will have their hours set to zero by default
                     'The average pay for these employees will be based on additions of ordinary pay (both recurring and non-reccuring)
                     'If this doesn't exist, then prompt the user to create it in additions & deductions
@@ -185,9 +187,11 @@ Partial Friend Class frmMDI
         If NumOfEmployees > gobjGlobalData.PortalPayslipJobThreshold Then
             objFrmPayslipSynchronisation = New frmPayslipSynchronisationJob
             objFrmPayslipSynchronisation.ShowDialog()
+            objFrmPayslipSynchronisation.Dispose()
         Else
             objFrmLegacyPayslipSynchronisation = New frmPayslipSynchronisation
             objFrmLegacyPayslipSynchronisation.ShowDialog()
+            objFrmLegacyPayslipSynchronisation.Dispose()
         End If
 
     End Sub
@@ -368,6 +372,7 @@ ErrorCatch:
             objPortalSyncCompanyForm = New frmPortalSychroniseCompany
             With objPortalSyncCompanyForm
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             MessageBox.Show("This company has not been configured to allow synchronisation with the portal. This can be enabled in Company Maintenance.", _
@@ -385,6 +390,7 @@ ErrorCatch:
         Dim objSynchroniseP45sForm As frmP45Synchronisation = New frmP45Synchronisation
         With objSynchroniseP45sForm
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -395,6 +401,7 @@ ErrorCatch:
         Dim objSynchroniseP60sForm As frmP60Synchronisation = New frmP60Synchronisation
         With objSynchroniseP60sForm
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -407,6 +414,7 @@ ErrorCatch:
                 objDocumentUploadForm = New frmDocumentUpload
                 With objDocumentUploadForm
                     .ShowDialog()
+                    .Dispose()
                 End With
             Else
                 MessageBox.Show("This company has not been configured to allow synchronisation with the portal. This can be enabled in Company Maintenance.", _
@@ -426,6 +434,7 @@ ErrorCatch:
                 objPayslipRecallCompany = New frmPayslipRecallCompany
                 With objPayslipRecallCompany
                     .ShowDialog()
+                    .Dispose()
                 End With
             Else
                 MessageBox.Show("This company has not been configured to allow synchronisation with the portal. This can be enabled in Company Maintenance.", _
@@ -542,6 +551,7 @@ ErrorCatch:
                     .PKEmployee = intPKEmployee
                     .EmployeeName = strEmployeeName
                     .ShowDialog()
+                    .Dispose()
                 End With
 
             Else
@@ -552,6 +562,7 @@ ErrorCatch:
                     .PKEmployee = intPKEmployee
                     .EmployeeName = strEmployeeName
                     .ShowDialog()
+                    .Dispose()
                 End With
             End If
 
@@ -600,6 +611,7 @@ ErrorCatch:
                     .PKEmployee = intPKEmployee
                     .EmployeeName = strEmployeeName
                     .ShowDialog()
+                    .Dispose()
                 End With
             Else
                 'V1
@@ -610,6 +622,7 @@ ErrorCatch:
                     .PKEmployee = intPKEmployee
                     .EmployeeName = strEmployeeName
                     .ShowDialog()
+                    .Dispose()
                 End With
             End If
         Else
@@ -649,6 +662,7 @@ ErrorCatch:
                     .PKEmployee = intPKEmployee
                     .EmployeeName = strEmployeeName
                     .ShowDialog()
+                    .Dispose()
                 End With
             Else
                 'V1
@@ -659,6 +673,7 @@ ErrorCatch:
                     .PKEmployee = intPKEmployee
                     .EmployeeName = strEmployeeName
                     .ShowDialog()
+                    .Dispose()
                 End With
             End If
 
@@ -698,6 +713,7 @@ ErrorCatch:
                 .PKEmployee = intPKEmployee
                 .EmployeeName = strEmployeeName
                 .ShowDialog()
+                .Dispose()
             End With
         Else
             MessageBox.Show("This company has not been configured to allow synchronisation with the portal. This can be enabled in Company Maintenance.", _
