@@ -95,6 +95,7 @@ Partial Class frmMDI
         ' check, unlike the Synchronise menu items.
         With New frmSynchroniseCompanyP45s
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -219,10 +220,12 @@ Partial Class frmMDI
                     ' transaction are looked up twice.
                     If Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.CompanySync) And Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.CompanySync) Then
                         MessageBox.Show("There is another portal job currently in progress for this company. This job must be completed before sychronising company data.", "Job still in progress", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                        .Dispose()
                         Exit Sub
                     End If
 
                     .ShowDialog()
+                    .Dispose()
                     ' ShowDialog blocks until the dialog closes, so the main form's portal-job
                     ' warning is refreshed only after whatever the dialog did.
                     UpdatePortalJobStatusWarningMessage()
@@ -263,10 +266,12 @@ Partial Class frmMDI
                 ' type.
                 If Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.CompanyP45s) Then
                     MessageBox.Show("There is another portal job currently in progress for this company. This job must be completed before sychronising P45s.", "Job still in progress", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    .Dispose()
                     Exit Sub
                 End If
 
                 .ShowDialog()
+                .Dispose()
                 UpdatePortalJobStatusWarningMessage()
             Catch ex As Exception
                 gobjMessage.DisplayExceptionError(ex)
@@ -286,10 +291,12 @@ Partial Class frmMDI
             Try
                 If Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.CompanyP60s) Then
                     MessageBox.Show("There is another portal job currently in progress for this company. This job must be completed before sychronising P60s.", "Job still in progress", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    .Dispose()
                     Exit Sub
                 End If
 
                 .ShowDialog()
+                .Dispose()
                 UpdatePortalJobStatusWarningMessage()
             Catch ex As Exception
                 gobjMessage.DisplayExceptionError(ex)
@@ -308,6 +315,7 @@ Partial Class frmMDI
         With New frmSettings
             Try
                 .ShowDialog()
+                .Dispose()
             Catch ex As Exception
                 gobjMessage.DisplayExceptionError(ex)
             End Try
@@ -349,10 +357,12 @@ Partial Class frmMDI
         With New frmSynchroniseCompanyPayslips
             If Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.CompanyPayslips) Then
                 MessageBox.Show("There is another portal job currently in progress for this company. This job must be completed before sychronising payslips.", "Job still in progress", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                .Dispose()
                 Exit Sub
             End If
 
             .ShowDialog()
+            .Dispose()
 
             ' not bothering to wrap in Try Catch
             UpdatePortalJobStatusWarningMessage()
@@ -413,10 +423,12 @@ Partial Class frmMDI
             With New frmRecallCompanyP60s
                 If Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.RecallCompanyP60s) Then
                     MessageBox.Show("There is another portal job currently in progress for this company. This job must be completed before recalling P60s.", "Job still in progress", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                    .Dispose()
                     Exit Sub
                 End If
 
                 .ShowDialog()
+                .Dispose()
                 UpdatePortalJobStatusWarningMessage()
             End With
         Catch ex As Exception
@@ -462,6 +474,7 @@ Partial Class frmMDI
                     .WPKEmployee = gobjGlobalData.CurrentEmployee.WPKEmployee
                     .EmployeeName = gobjGlobalData.CurrentEmployee.Forenames & " " & gobjGlobalData.CurrentEmployee.Surname
                     .ShowDialog()
+                    .Dispose()
                 End With
             End If
         Catch ex As Exception
@@ -507,10 +520,12 @@ Partial Class frmMDI
             ' propagates out of the click handler.
             If Not ShouldAllowAccessToPortalFeature(GalneRen.Portal.Enums.PortalTransactionType.RecallCompanyP45s) Then
                 MessageBox.Show("There is another portal job currently in progress for this company. This job must be completed before recalling P45s.", "Job still in progress", MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1)
+                .Dispose()
                 Exit Sub
             End If
 
             .ShowDialog()
+            .Dispose()
             UpdatePortalJobStatusWarningMessage()
         End With
     End Sub
@@ -559,6 +574,7 @@ Partial Class frmMDI
         ' The global screens make no company portal setting check and no pending-job check.
         With New frmSynchroniseGlobalPayslips
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
