@@ -111,15 +111,15 @@ Partial Friend Class frmMDI
                 mnuCalculatorReset.Enabled = True
                 mnuCalculatorLoad.Enabled = True
                 mnuCalculatorAddsanddeds.Enabled = True
-                ' frm is dereferenced here without the Nothing check used for the P45 item above.
-                If frm.Calculated Then
+                ' frm can be Nothing here, as for the P45 item above.
+                If frm IsNot Nothing AndAlso frm.Calculated Then
                     mnuCalculatorCarryforward.Enabled = True
                 Else
                     mnuCalculatorCarryforward.Enabled = False
                 End If
                 tbrMain.Items(7).Enabled = False
                 mnuCalculatorOptions.Enabled = True
-                If frm.Calculated Then
+                If frm IsNot Nothing AndAlso frm.Calculated Then
                     mnuCalculatorSave.Enabled = True
                 Else
                     mnuCalculatorSave.Enabled = False
@@ -686,14 +686,14 @@ Partial Friend Class frmMDI
             End If
         End If
 
-        ' Checks the company but reads CurrentEmployee.P45GP, so an employee must be set whenever
-        ' a company is. Any non-zero P45GP enables the starter items, overriding the leaver rule
+        ' Checks the company and reads CurrentEmployee.P45GP only when an employee is set. Any
+        ' non-zero P45GP enables the starter items, overriding the leaver rule
         ' above.
         If gobjGlobalData.CurrentCompany Is Nothing Then
             P453StarterToolStripMenuItem.Enabled = False
             mnuReportsEmployeeP45Starter.Enabled = False
         Else
-            If Not gobjGlobalData.CurrentEmployee.P45GP = 0 Then
+            If gobjGlobalData.CurrentEmployee IsNot Nothing AndAlso Not gobjGlobalData.CurrentEmployee.P45GP = 0 Then
                 P453StarterToolStripMenuItem.Enabled = True
                 mnuReportsEmployeeP45Starter.Enabled = True
             Else
@@ -793,10 +793,9 @@ Partial Friend Class frmMDI
         If gobjGlobalData.CurrentCompany Is Nothing Then
             _mnuCompany_31.Visible = False
         Else
-            ' VB "And" evaluates every operand, so CurrentEmployee is read even when an earlier
-            ' condition is False. CurrentEmployee must therefore be set whenever CurrentCompany
-            ' is.
-            If gobjGlobalData.CurrentConfiguration.RTIEnabled And gobjGlobalData.CurrentUser.FBIAllowed And gobjGlobalData.CurrentCompany.RTIEnabled And Not gobjGlobalData.CurrentEmployee.FPSSubmitted And gobjGlobalData.CurrentEmployee.LastPayStatus = 3 Then
+            ' VB "And" evaluates every operand, so AndAlso guards the CurrentEmployee reads, which
+            ' happen only when CurrentEmployee is set.
+            If gobjGlobalData.CurrentConfiguration.RTIEnabled And gobjGlobalData.CurrentUser.FBIAllowed And gobjGlobalData.CurrentCompany.RTIEnabled AndAlso gobjGlobalData.CurrentEmployee IsNot Nothing AndAlso Not gobjGlobalData.CurrentEmployee.FPSSubmitted AndAlso gobjGlobalData.CurrentEmployee.LastPayStatus = 3 Then
                 ' The submit-RTI item in the company menu is shown only when _mnuCompany_30 is
                 ' itself currently visible.
                 If Not _mnuCompany_30.Visible Then
@@ -1024,9 +1023,9 @@ Partial Friend Class frmMDI
             CreateNILFPSToolStripMenuItem1.Visible = False
         End If
 
-        ' CurrentEmployee is read without a Nothing check. Resubmission needs an FPS already
+        ' CurrentEmployee may be Nothing. Resubmission needs an FPS already
         ' submitted for the employee.
-        If gobjGlobalData.CurrentEmployee.FPSSubmitted Then
+        If gobjGlobalData.CurrentEmployee IsNot Nothing AndAlso gobjGlobalData.CurrentEmployee.FPSSubmitted Then
             ResubmitFPSToolStripMenuItem.Enabled = True
         Else
             ResubmitFPSToolStripMenuItem.Enabled = False
