@@ -197,6 +197,7 @@ PROC_ERR:
         Dim objPayFrequency As CYRITO.clsLUPayFrequency
         Dim objPayFrequencys As CYRITO.clsLUPayFrequencys
         Dim cboPF As System.Windows.Forms.ComboBox
+        Dim intSelectedIndex As Integer
         Dim curPrevious As System.Windows.Forms.Cursor = System.Windows.Forms.Cursor.Current
 
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -219,27 +220,34 @@ PROC_ERR:
 
                         Case "MONTHLY"
                             .Items.Add(New DataItem(1, objPayFrequency.PayFrequency))
+                            If gobjGlobalData.PayFrequency = 1 Then intSelectedIndex = .Items.Count - 1
                         Case "WEEKLY"
                             .Items.Add(New DataItem(2, objPayFrequency.PayFrequency))
+                            If gobjGlobalData.PayFrequency = 2 Then intSelectedIndex = .Items.Count - 1
                         Case "2-WEEKLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(3, objPayFrequency.PayFrequency))
+                                If gobjGlobalData.PayFrequency = 3 Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "4-WEEKLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(4, objPayFrequency.PayFrequency))
+                                If gobjGlobalData.PayFrequency = 4 Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "QUARTERLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(5, objPayFrequency.PayFrequency))
+                                If gobjGlobalData.PayFrequency = 5 Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "HALF-YEARLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(6, objPayFrequency.PayFrequency))
+                                If gobjGlobalData.PayFrequency = 6 Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "ANNUAL"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(7, objPayFrequency.PayFrequency))
+                                If gobjGlobalData.PayFrequency = 7 Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case Else
                             ' An unrecognised name still takes a slot, as a blank item with value
@@ -253,9 +261,9 @@ PROC_ERR:
                     If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyNone Then
                         .SelectedIndex = 0
                     Else
-                        ' Depends on list position i holding frequency value i + 1 in this list's
-                        ' order. For example, Weekly (2) selects index 1.
-                        .SelectedIndex = CInt(gobjGlobalData.PayFrequency - 1)
+                        ' Selects the position recorded when the matching frequency was added, or
+                        ' the first item when that frequency is not in the list.
+                        .SelectedIndex = intSelectedIndex
                     End If
                 End If
             End With
@@ -488,6 +496,7 @@ PROC_ERR:
                 End If
 
             End With
+            frmEmployeeChanges.Dispose()
             frmEmployeeChanges = Nothing
             frmMain = Nothing
 
