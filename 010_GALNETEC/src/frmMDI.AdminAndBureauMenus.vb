@@ -349,7 +349,7 @@ ErrorHandler:
         Dim objBatchInputRows As New CYRITO.clsTempBatchInputs
 
         If gobjCYRITO.TorteTecSelectTempBatchInputByCompany(gobjGlobalData.CurrentCompany.PKCompany, objBatchInputRows) Then
-            If objBatchInputRows.Count > 1 Then
+            If objBatchInputRows.Count > 0 Then
                 blnEmpDataExists = False
 
                 ' The loop stops at the first unprocessed row whose type is in the list. Processed
