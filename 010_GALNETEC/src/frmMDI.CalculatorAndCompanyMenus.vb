@@ -430,7 +430,7 @@ ErrHandler:
                 strTitle = "Selection Criteria for Global RTI EPS creation"
                 .AddAllSection = True
             End If
-            ' The flag is set here and not cleared in this method.
+            ' The flag is set here and cleared once the dialog closes.
             gobjGlobalData.PayAllCompanies = True
 
             .FormCaption = strTitle
@@ -441,6 +441,8 @@ ErrHandler:
         End With
 
         formGlobalRTI = Nothing
+
+        gobjGlobalData.PayAllCompanies = False
 
         Call formMain.PopulateTreeView(gobjGlobalData.CurrentCompany.CompanyName)
         With formMain
@@ -750,6 +752,7 @@ ErrHandler:
 ErrHandler:
 
         If UCase(Err.Source) = "GALNETEC" Then
+            Err.Source = "frmMDI.mnuCompanyBulk_Click"
         End If
         DisplayErrorMessage(Err)
     End Sub
