@@ -162,6 +162,8 @@ Partial Friend Class frmMain
                                 lintStatus = 3
                             Case UCase("Deceased")
                                 lintStatus = 4
+                            Case Else
+                                lintStatus = 0
                         End Select
 
 
