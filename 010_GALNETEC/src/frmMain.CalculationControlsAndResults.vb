@@ -66,7 +66,7 @@ Partial Friend Class frmMain
                     MsgBox("set calc controls for net to gross")
                 End If
             Case 3
-                If UCase(frmMDI.cboPayFrequency.Text) <> "MONTHLY" Or UCase(frmMDI.cboPayFrequency.Text) <> "WEEKLY" Then
+                If UCase(frmMDI.cboPayFrequency.Text) <> "MONTHLY" And UCase(frmMDI.cboPayFrequency.Text) <> "WEEKLY" Then
                     frmMDI.cboPayFrequency.SelectedIndex = 0
                 End If
                 frmMDI.PopulatePayFrequencyCombo(True)
