@@ -17,8 +17,8 @@ Partial Friend Class frmMain
         'with valid AE cessation reason (Other Appropriate Pension)
         Dim blnLeftWithEmployeeActiveInAEPension As Boolean = False
 
-        ' Starts at 0 and is only ever added to. It accumulates across every salary exchange AE
-        ' fund in the loop below.
+        ' Reset to 0 for each salary exchange AE fund in the loop below and accumulates that
+        ' fund's deductions.
         Dim sngTotalAVCReinvestment As Double
         Dim lngFKSecondPaymentAdditionDeduction, lngFKAlreadyPaidDeductionAdditionDeduction As Integer
         Dim lngFKBlankBankAccount, lngFKPaymentMethod As Integer
@@ -502,6 +502,7 @@ nextemployeeadddedn:
                     'CR13008 Adjust the net pay by the reinvestment figure - should be added to employers nic
                     'Get the reinvestment figure for the pay period. Add to the employers nic figure and reinvest to employee
                     'to ensure the AVC is grossed up. The figure will be transferred to the employee as a grossed up amount. Not subject to tax!
+                    sngTotalAVCReinvestment = 0
                     objPensionFunds = New clsPensionFunds
                     If gobjCYRITO.TorteTecSelectEntity("PensionFund", objPayPensionFundNew.FKPensionFund, objPensionFunds) Then
                     End If
