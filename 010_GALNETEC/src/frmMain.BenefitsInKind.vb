@@ -100,6 +100,7 @@ Partial Friend Class frmMain
                 ' Car benefits take their taxable value from the car table below. Every other type
                 ' is spread from its annual figure further down.
                 If rrowEBIK.lngenmBenefitInKindType = BenefitInKindTypes.Car Then
+                    rdblTotalTaxableBenefitForYear = 0
                     rclsEmployeeCarBenefitInKind.GetRowsByFKEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, rdtEmployeeCarBenefitInKind)
                     'expecting 1 or 0 rows.
                     For Each rrowEmployeeCarBenefitInKind In rdtEmployeeCarBenefitInKind.Rows
@@ -162,8 +163,7 @@ Partial Friend Class frmMain
                                 'Calculate CE
                                 .dblCashEquivalent = CalculateTaxableBenefitThisPeriod(lngAnnualPayPeriods, _
                                                                                               lngNoOfPeriods, _
-                                                                                              (rrowEmployeeCarBenefitInKind.dblCashEquivalentOfCar + _
-                                                                                               rrowEmployeeCarBenefitInKind.dblCashEquivalentOfFuel), _
+                                                                                              rrowEmployeeCarBenefitInKind.dblCashEquivalentOfCar, _
                                                                                                .dblBFCashEquivalent, _
                                                                                                vintTaxWM)
 
@@ -205,6 +205,7 @@ Partial Friend Class frmMain
                             ' The flag is cleared here and saved with the employee car row below.
                             rrowEmployeeCarBenefitInKind.blnRTIFieldsUpdated = False
                             rdblTotalTaxableBenefitForYear = rdblTotalTaxableBenefitForYear + rrowPCBIK.dblCashEquivalent + rrowPCBIK.dblFuelCashEquivalent
+                            rclsEmployeeCarBenefitInKind.SaveRow(rrowEmployeeCarBenefitInKind, lngUpdateCounter, rclsBLLMessages)
                         Else
                             'paying in the past for benefit that no longer exists - don't create record.
                         End If 'employee car BIK within start and end date.
@@ -212,7 +213,6 @@ Partial Friend Class frmMain
                     ' For a car benefit, the taxable value is this period's car plus fuel amounts.
                     ' It is not spread again further down.
                     .dblTaxableBenefit = rdblTotalTaxableBenefitForYear
-                    rclsEmployeeCarBenefitInKind.SaveRow(rrowEmployeeCarBenefitInKind, lngUpdateCounter, rclsBLLMessages)
                 Else
                     'Do not copy non-carbenefit BIK types, everything else is fixed.
                 End If
