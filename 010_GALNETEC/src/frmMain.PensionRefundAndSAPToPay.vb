@@ -569,6 +569,8 @@ ErrorHandler:
 
                             AverageWeeklyEarningsSAP = objClsAvgWeeklyEarnings.AverageWeeklyEarnings
 
+                            objClsAvgWeeklyEarnings.Dispose()
+
                         Else
 
                             If AverageWeeklyEarningsSAP <> -1 Then
@@ -686,6 +688,8 @@ ErrorHandler:
         ' Written back so the next run treats the figure as known at the check near the top and
         ' skips recalculating it.
         vobjEmployeeSAP.AverageWeeklyEarnings = AverageWeeklyEarningsSAP
+
+        CopyEmpSAPToPaySAP = blnSuccess
 
         Exit Function
 
