@@ -276,6 +276,7 @@ Partial Friend Class frmMain
 								' same search date.
 								frm.ShowDialog()
 								AverageWeeklyEarningsSPP = frm.AverageWeeklyEarnings
+								frm.Dispose()
 
 							Else
 
@@ -403,6 +404,8 @@ Partial Friend Class frmMain
 
 		' Saved so later runs reuse it instead of recalculating.
 		vobjEmployeeSPP.AverageWeeklyEarnings = AverageWeeklyEarningsSPP
+
+		CopyEmpSPPToPaySPP = True
 
 PROC_EXIT:
 		Exit Function
