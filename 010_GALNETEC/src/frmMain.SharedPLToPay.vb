@@ -195,6 +195,7 @@ Partial Friend Class frmMain
                                 frmAWE.SearchDate = DateAdd(DateInterval.Day, 6, dtmDateDuePrev)
                                 frmAWE.ShowDialog()
                                 Me.AverageWeeklyEarningsSharedPL = frmAWE.AverageWeeklyEarnings
+                                frmAWE.Dispose()
                             Else
                                 'AWE exists
                                 If AverageWeeklyEarningsSharedPL <> -1 Then
@@ -342,6 +343,8 @@ Partial Friend Class frmMain
 
         'bug 20083. insert the avg. value in the employeeSharedPl table. 
         vobjEmployeeSharedPL.AverageWeeklyEarnings = AverageWeeklyEarningsSharedPL
+
+        CopyEmpSharedPLToPaySharedPL = blnContinue
 
 
 Exit_CopyEmpSharedPLToPaySharedPL:
