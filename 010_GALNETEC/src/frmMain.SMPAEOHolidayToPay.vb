@@ -241,6 +241,7 @@ Partial Friend Class frmMain
                                 .ShowDialog()
                                 AverageWeeklyEarningsSMP = .AverageWeeklyEarnings
                                 frmAbsenceRecording.PopulateAverageWeeklyEarnings(frmAverageWeeklyEarningsInstance, blnUsed)
+                                .Dispose()
                             End With
 
                             'if an average weekly earnings value is returned use it
