@@ -222,6 +222,7 @@ PROC_ERR:
             End If
 
         Next
+        If rlngSearchCollectionIndex > mcolSearchEmployeesForCompanys.Count Then Exit Sub
         '
 
         'Set CurrentCompany
@@ -487,10 +488,8 @@ PROC_ERR:
 
             If blnStartNewPayPeriod Then
                 DisplayInformationMessage("Employee has not yet been paid in pay period." & vbNewLine & "Use Open & Pay to calculate the first pay period.")
-            Else
+            ElseIf objPays.Count > 0 AndAlso Not (objPays.Item(objPays.Count).PayStatus = 4) Then
 
-                ' mObjPay is assigned in this call only when the latest pay record's status is not
-                ' 4; on other paths it keeps its value from an earlier load.
                 If mObjPay.NIRecalcFromPeriod > 0 Then
 
                     DisplayNICRefundForm(qgNICRefundFormActionEnum.qgNICRefundFormActionRecalc)
@@ -502,6 +501,8 @@ PROC_ERR:
                     lblFP.Visible = False
                 End If
 
+            Else
+                lblFP.Visible = False
             End If
 			
 			objPays = Nothing
