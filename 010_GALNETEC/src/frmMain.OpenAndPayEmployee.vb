@@ -495,7 +495,10 @@ Partial Friend Class frmMain
             lstrNICode = LeftString((lcolLUNICode.Item(1)).NICode, 1)
         Else
             DisplayWarningMessage("Final payment after leaving should be entered in the first pay period of the following tax year")
-            Exit Function
+            lblnSuccess = False
+            lblnAdd = False
+            Call Me.SetEmployeeLock(lblnAdd, "Cancel")
+            GoTo PROC_EXIT
         End If
 
         lblnLeaving = False
@@ -538,7 +541,10 @@ Partial Friend Class frmMain
             ' paid again this year, so the function stops.
             If mObjPay.TaxWM = lintRTI_NIC And gobjGlobalData.CurrentEmployee.LastPayStatus = 3 Then
                 DisplayWarningMessage("Final payment after leaving should be entered in the first pay period of the following tax year")
-                Exit Function
+                lblnSuccess = False
+                lblnAdd = False
+                Call Me.SetEmployeeLock(lblnAdd, "Cancel")
+                GoTo PROC_EXIT
             Else
                 Call Me.CheckLeaveDate(lblnLeaving, lcolPays.Count)
             End If
@@ -1050,7 +1056,7 @@ Partial Friend Class frmMain
                                     mdblNICode2STtoUAP = .NICode2SecTtoUAP
                                     mdblNICode2LELtoPT = .NICode2LELtoPT
                                     mdblNICode2PTtoST = .NICode2PriTtoSecT
-                                    mdblNICode1STtoUEL = .NICode2SecTtoUEL
+                                    mdblNICode2STtoUEL = .NICode2SecTtoUEL
 
                                 End With
                             End If
