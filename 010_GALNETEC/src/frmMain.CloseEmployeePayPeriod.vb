@@ -242,16 +242,16 @@ Partial Friend Class frmMain
                         DisplayInformationMessage("Employee pay record has already been closed for this pay period.")
                     End If
 
+                Case gobjGlobalData.CurrentEmployee.LastPayStatus = 1, gobjGlobalData.CurrentEmployee.LastPayStatus = 8
+                    If vblnDisplayErrorMessages Then
+                        DisplayInformationMessage("The pay period can not be closed because the employee has not been paid" & vbCrLf & vbCrLf & " Please use the Open and Pay facility.")
+                    End If
+
                 ' Select Case True runs the first case whose expression is True; the True entries
                 ' listed here also count as matching expressions.
                 Case gobjGlobalData.CurrentEmployee.LastPayStatus = 5, True, True
                     If vblnDisplayErrorMessages Then
                         DisplayInformationMessage("Employee requires re-calculation before closing.")
-                    End If
-
-                Case gobjGlobalData.CurrentEmployee.LastPayStatus = 1, gobjGlobalData.CurrentEmployee.LastPayStatus = 8
-                    If vblnDisplayErrorMessages Then
-                        DisplayInformationMessage("The pay period can not be closed because the employee has not been paid" & vbCrLf & vbCrLf & " Please use the Open and Pay facility.")
                     End If
             End Select
         End If
