@@ -12,7 +12,7 @@ Partial Friend Class frmMain
         On Error GoTo ProcessNIHoliday_Error
         With vobjPAYEX
             .NICHOLIDAY()
-            If .PAYErr Then
+            If .PAYErr = False Then
                 robjPAYEData.NICEmployerHoliday = .NICErHol
             Else
                 'Error with rates so stop process
@@ -115,7 +115,7 @@ CalculateSMPSAPSPPReclaim_Error:
                                 .CFRound = .NetPay - lamount
                             End If
                         Else
-                            lamount = .NetPay - (Int(.NetPay))
+                            lamount = .NetPay
                             'need to round to 10
                             'find out how many 10's fit accurately
                             lLoop = Int(lamount / lRounding)
@@ -224,6 +224,7 @@ ProcessHolidayDeductions_Error:
         Dim lblnProcessAddition As Boolean
         Dim lblnProcessOptionalRate As Boolean
         Dim lintReductionPercent As Integer
+        Dim llngOriginalWks As Long
         Dim lobjPayAddition As clsPayAdditionDeduction
         Dim lobjEmployeeAddition As clsEmployeeAdditionDeduction
         On Error GoTo ProcessHolidayAdditions_Error
@@ -238,6 +239,10 @@ ProcessHolidayDeductions_Error:
         With mObjPay
             'Reduce Additions if required (Holidays not included)
             lintReductionPercent = mlngOriginalNoPayWksAdd
+            llngOriginalWks = mlngOriginalNoPayWksAdd
+            If llngOriginalWks = 0 Then
+                llngOriginalWks = 1
+            End If
             For Each lobjPayAddition In mcolPayAdditions.CollectionObj
                 'loop round payAdditions and find out if it needs to be reduced  If it does then process it
                 'we may need a holiday code - we are using a generic code with a reduce amount
@@ -267,10 +272,10 @@ ProcessHolidayDeductions_Error:
                                 mlngOriginalNoPayWksAdd = 1
                             End If
                             ' Hours are first divided by the weeks recorded in
-                            ' mlngOriginalNoPayWksAdd, with 0 treated as 1 to avoid division by
+                            ' mlngOriginalNoPayWksAdd before the loop, with 0 treated as 1 to avoid division by
                             ' zero. They are then multiplied by NoWksPay, and the field is set to
                             ' NoWksPay. With 1 stored and NoWksPay 3, 10 hours become 30.
-                            lobjPayAddition.NumberOfHours = lobjPayAddition.NumberOfHours / mlngOriginalNoPayWksAdd
+                            lobjPayAddition.NumberOfHours = lobjPayAddition.NumberOfHours / llngOriginalWks
                             mlngOriginalNoPayWksAdd = mObjPay.NoWksPay
                             lobjPayAddition.NumberOfHours = lobjPayAddition.NumberOfHours * mObjPay.NoWksPay
                             ' The rate is cut to 4 decimal places before multiplying, so the
@@ -282,7 +287,7 @@ ProcessHolidayDeductions_Error:
                             End If
                             ' Same scaling as for hours. With 1 stored and NoWksPay 3, 100.00
                             ' becomes 300.00, and the field then holds 3.
-                            lobjPayAddition.Amount = lobjPayAddition.Amount / mlngOriginalNoPayWksAdd
+                            lobjPayAddition.Amount = lobjPayAddition.Amount / llngOriginalWks
                             mlngOriginalNoPayWksAdd = mObjPay.NoWksPay
                             dblAmounttoUse = lobjPayAddition.Amount * mObjPay.NoWksPay
                             lobjPayAddition.Amount = dblAmounttoUse
