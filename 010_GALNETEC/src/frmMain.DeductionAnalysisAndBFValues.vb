@@ -286,6 +286,9 @@ ErrHandle:
                 .LELToSecTEarn = 0
                 .SecTToPriTEarn = 0
                 .PriTToUAPEarn = 0
+                .LELToPriTEarn = 0
+                .PriTToSecTEarn = 0
+                .SecTToUAPEarn = 0
                 .SecT2UEL = 0
 
                 'Clear additional code payni's we have just carried forward
@@ -382,11 +385,10 @@ ErrHandle:
                 .BFNIErRebate = .BFNIErRebate + .NIErRebate
                 .BFNIEeRefund = .BFNIEeRefund + .NIEeRefund
                 .BFNIErRefund = .BFNIErRefund + .NIErRefund
-                ' Uses the refund total updated just above, so the refund subtracted includes
-                ' earlier periods as well as this one. Moving these lines changes the result. For
-                ' example, BF 100 + NIEE 20 - (refund 5 + 3) = 112.
-                .BFNIEE = .BFNIEE + .NIEE - .BFNIEeRefund
-                .BFNIER = .BFNIER + .NIER - .BFNIErRefund
+                ' Subtracts only this period's refund, so it must stay before the refunds are
+                ' zeroed below. For example, BF 100 + NIEE 20 - refund 3 = 117.
+                .BFNIEE = .BFNIEE + .NIEE - .NIEeRefund
+                .BFNIER = .BFNIER + .NIER - .NIErRefund
 
                 .BFCOutEarn = .BFCOutEarn + .COutEarn
                 .BFCOutContributions = .BFCOutContributions + .COutContributions
@@ -701,7 +703,7 @@ ErrHandle:
             End If
 
             If oblnPensionable Then
-                odblAddPensionable = odblAddPensionable + CShort(odblValuestoAdd)
+                odblAddPensionable = odblAddPensionable + odblValuestoAdd
             End If
 
         Next
@@ -722,7 +724,7 @@ ErrHandle:
             odblValuestoAdd = mObjPayDeduction.Amount
 
             If oblnPensionable Then
-                odblDedPensionable = odblDedPensionable + CShort(odblValuestoAdd)
+                odblDedPensionable = odblDedPensionable + odblValuestoAdd
             End If
         Next
 
