@@ -201,9 +201,9 @@ LocalError:
         dlEndDatetmp = dtetmppayintervalenddate
         dlStartDatetmp = dtetmppayintervalstartdate
 
-        ' When the sickness ends before the pay period does, booKeepGoing is set here and the loop
-        ' never runs. No SSP rows are then added and the total stays 0.
-        If CDate2Julian(gobjGlobalData.CurrentEmployee.LongTermSicknessenddate) < CDate2Julian(dlEndDatetmp) Then
+        ' When the sickness ends before the pay period starts, booKeepGoing is set here and the
+        ' loop never runs. No SSP rows are then added and the total stays 0.
+        If CDate2Julian(gobjGlobalData.CurrentEmployee.LongTermSicknessenddate) < CDate2Julian(dlStartDatetmp) Then
             dlEndDatetmp = gobjGlobalData.CurrentEmployee.LongTermSicknessenddate
             booKeepGoing = True
         End If
