@@ -83,7 +83,8 @@ Partial Friend Class frmMain
                      ' Net pay arrangement funds take EePens3 and EePens4 off both GrossForTax and
                      ' CFPaytoDate. Passing the result through Format rounds it to 2 decimals
                      ' before it converts back to Double.
-                     If lclsPensionFunds.Item(1).NetPayArrangement Then
+                     If lclsPensionFunds.Item(1).NetPayArrangement And Not lblnFundIsNetPayArrangement Then
+                        lblnFundIsNetPayArrangement = True
                         'ROUNDING
                         .GrossForTax = Format(.GrossForTax - vobjPAYEX.EePens3 - vobjPAYEX.EePens4, mstr_CURRENCY_FORMAT)
                         'ROUNDING
@@ -282,7 +283,7 @@ Partial Friend Class frmMain
 
                   'NI - Earnings
                   .UpToLELEarnings = vobjPAYEX.UP2LELEarn - mcolPayNIs.Item(1).BFUP2LELEarn
-                  .TotalNIEarnings = vobjPAYEX.UP2LELEarn - mcolPayNIs.Item(1).BFNITotal
+                  .TotalNIEarnings = vobjPAYEX.UP2LELEarn - mcolPayNIs.Item(1).BFNIEarnings
                   .LELToEeTEarnings = vobjPAYEX.LEL2EeTEarn - mcolPayNIs.Item(1).BFLEL2EeTEarn
                   .LELToETEarnings = vobjPAYEX.LEL2EeTEarn - mcolPayNIs.Item(1).BFLEL2ETEarn
                   .EeTToErTEarnings = vobjPAYEX.EeT2ErTEarn - mcolPayNIs.Item(1).BFEeT2ErTEarn
