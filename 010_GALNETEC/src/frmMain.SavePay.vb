@@ -55,7 +55,7 @@ Partial Friend Class frmMain
     Dim mobjEmployeeAdditionDeduction As CYRITO.clsEmployeeAdditionDeduction
     Dim mcolEmployees As CYRITO.clsEmployees
     Dim mobjTaxCredit As CYRITO.clsTaxCredits
-    Dim mobjPayNI As New CYRITO.clsPayNI
+    Dim mobjPayNI As CYRITO.clsPayNI
     Dim mCollLUPayFrequencys As New CYRITO.clsLUPayFrequencys
     Dim mobjEmployeePensionFund As New CYRITO.clsEmployeePensionFund
     Dim mObjPayRS As New ADODB.Recordset
@@ -73,6 +73,7 @@ Partial Friend Class frmMain
     Dim _dtacModel As New VALRAVAN.clsPay
     Dim mblnHasPaymentBeenSuperseeded As Boolean = False
     Dim blnWorkersAssessed As Boolean = False
+    Dim blnTransBegun As Boolean = False
 
     Try
       Dim p_openforms As FormCollection = Application.OpenForms
@@ -140,6 +141,7 @@ Partial Friend Class frmMain
       ' those early Return False paths have nothing to roll back. From here on, lblnTransActive is
       ' overwritten by many calls, and its last value is what the function returns.
       Dim lblnTransActive As Boolean = gobjCYRITO.TorteTecBeginTransaction()
+      blnTransBegun = lblnTransActive
       ' lblnRecordSaved starts True and each failed write sets it False without stopping the save.
       ' Only at the end does it decide between commit and rollback, so one failed child row undoes
       ' the whole pay run.
@@ -249,9 +251,10 @@ Partial Friend Class frmMain
       End If
 
       Dim fSaved As Boolean = True
-      ' For an existing pay, every child table is deleted by FKPay and then re-inserted below.
-      ' Each child collection must therefore hold the complete set of rows for this pay, not only
-      ' the changed ones.
+      ' For an existing pay, every child table is deleted by FKPay and then re-inserted below,
+      ' except the auto-enrolment history, whose rows SetAutoEnrolHistory writes once. Each child
+      ' collection must therefore hold the complete set of rows for this pay, not only the changed
+      ' ones.
       If mObjPay.PKPay <> -1 Then
         'The Pay object exists
         If gobjCYRITO.TorteTecUpdateEntity("Pay", mObjPay) = False Then
@@ -270,6 +273,7 @@ Partial Friend Class frmMain
         lblnTransActive = gobjCYRITO.TorteTecDeleteEntityByFK("PaySharedPL", "Pay", mObjPay.PKPay) <> 0
         lblnTransActive = gobjCYRITO.TorteTecDeleteEntityByFK("PayBenefitInKind", "Pay", mObjPay.PKPay) <> 0
         lblnTransActive = gobjCYRITO.TorteTecDeleteEntityByFK("PayCarBenefitInKind", "Pay", mObjPay.PKPay) <> 0
+        lblnTransActive = gobjCYRITO.TorteTecDeleteEntityByFK("PayAbsence", "Pay", mObjPay.PKPay) <> 0
       Else
         If IsDBNull(mObjPay.PayDate) = True Then mObjPay.PayDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING
         If gobjCYRITO.TorteTecInsertEntity("Pay", mObjPay, lintPKPay) = False Then
@@ -277,12 +281,8 @@ Partial Friend Class frmMain
           fSaved = False
         Else
           fSaved = True
-          ' The new key is copied only while lblnTransActive is True. At this point it holds the
-          ' begin-transaction result, or, for a new employee, the result of
-          ' IdentifyLUPayFrequencyRecord.
-          If lblnTransActive = True Then
-            mObjPay.PKPay = lintPKPay
-          End If
+          ' The new key is copied onto the pay so that child rows refer to it.
+          mObjPay.PKPay = lintPKPay
         End If
       End If
 
@@ -450,7 +450,7 @@ Partial Friend Class frmMain
             'Move SPP to OSPP for additional PayNI to save as OSPP
             mObjPay.OSPP = mObjPay.SPP
             mObjPay.BFOSPP = mObjPay.BFSPP
-            mObjPay.OSPPReclaim = mObjPay.OSPPReclaim
+            mObjPay.OSPPReclaim = mObjPay.SPPReclaim
 
             If IsDBNull(mObjPay.PayDate) = True Then mObjPay.PayDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING
             If gobjCYRITO.TorteTecUpdateEntity("Pay", mObjPay) = False Then lblnRecordSaved = False
@@ -516,10 +516,10 @@ Partial Friend Class frmMain
             ' Validate the Addition being recorded
             Dim mobjAdditionDeductionR As New CYRITO.clsAdditionDeductions
             Dim mcolDepartmentsR As New CYRITO.clsDepartments
+            mstrDeptName = ""
             If gobjCYRITO.TorteTecSelectEntity("Department", CInt(mobjPayAdditionDeduction.FKDepartment), mcolDepartmentsR) = True Then
-              ' mstrDeptName is declared outside the loop and is not cleared per item. After the
-              ' first successful lookup, a later failed lookup leaves the earlier item's name in
-              ' place.
+              ' mstrDeptName is declared outside the loop and is cleared per item, so a failed
+              ' lookup leaves it empty.
               mstrDeptName = mcolDepartmentsR.Item(1).DepartmentName
             End If
             If gobjCYRITO.TorteTecSelectEntity("AdditionDeduction", CInt(mobjPayAdditionDeduction.FKAdditionDeduction), mobjAdditionDeductionR) = True Then
@@ -865,7 +865,7 @@ Partial Friend Class frmMain
       mObjPay.LeaverInPeriod = LeaverInPeriod(mObjPay.TaxWM, mObjPay.FKLUPayFrequency, gobjGlobalData.CurrentEmployee.LeaveDate)
 
       'Update the Pay object
-      lblnTransActive = gobjCYRITO.TorteTecUpdateEntity("Pay", mObjPay)
+      If gobjCYRITO.TorteTecUpdateEntity("Pay", mObjPay) = False Then lblnRecordSaved = False
 
       'Update the employee retirement age
       If gobjGlobalData.CurrentEmployee.RetirementAge = 0 Then gobjGlobalData.CurrentEmployee.RetirementAge = lintRetirementAge
@@ -997,7 +997,7 @@ Partial Friend Class frmMain
 
       'Update the Employee object withpossible updates to the pay frequency
       'and latest pay and tax period
-      lblnTransActive = gobjCYRITO.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee)
+      If gobjCYRITO.TorteTecUpdateEntity("Employee", gobjGlobalData.CurrentEmployee) = False Then lblnRecordSaved = False
       If lblnRecordSaved = True Then
         ' The match is case-insensitive, giving audit text such as "Week 12" or "Month 3".
         If InStr(1, UCase(My.Forms.frmMDI.cboPayFrequency.Text), "WEEK") > 0 Then
@@ -1023,6 +1023,7 @@ Partial Friend Class frmMain
           lblnTransActive = False
         End If
       End If
+      blnTransBegun = False
 
       ' Everything in this block runs after the commit, outside the transaction. Its failures
       ' cannot undo the saved pay, but they do change the returned value where they assign
@@ -1066,10 +1067,12 @@ Partial Friend Class frmMain
     Catch sqlexcp As SqlException
       ' After logging and showing the error, the function falls out of Try and returns False, the
       ' Boolean default.
-      If sqlexcp.ErrorCode = 1205 Or sqlexcp.Message.ToLower.Contains("transaction") Or sqlexcp.Message.ToLower.Contains("deadlock") Then WriteDeadlockTransactionLog()
+      If blnTransBegun = True Then gobjCYRITO.TorteTecRollbackTransaction()
+      If sqlexcp.Number = 1205 Or sqlexcp.Message.ToLower.Contains("transaction") Or sqlexcp.Message.ToLower.Contains("deadlock") Then WriteDeadlockTransactionLog()
       WriteErrorLog(sqlexcp.StackTrace.ToString, "")
       gobjMessage.DisplayExceptionError(sqlexcp)
     Catch except As System.Exception
+      If blnTransBegun = True Then gobjCYRITO.TorteTecRollbackTransaction()
       If except.Message.ToLower.Contains("transaction") Or except.Message.ToLower.Contains("deadlock") Then WriteDeadlockTransactionLog()
       WriteErrorLog(except.StackTrace.ToString, "")
       gobjMessage.DisplayExceptionError(except)
