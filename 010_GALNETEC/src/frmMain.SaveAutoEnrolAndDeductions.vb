@@ -39,10 +39,9 @@ Partial Friend Class frmMain
                     ' against the dates from ReturnDatesPrePostPonement, not against the pay
                     ' reference period.
                     If CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) <= CDate2Julian(dtmEnd) And CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) >= CDate2Julian(dtmEndPostponement) Then
-                        ' The birthday is placed in the start date's year. A 29 February birth
-                        ' date in a non-leap year makes this constructor throw, and the
-                        ' handler below re-raises it.
-                        dtmAutoEnrolDate = New Date(vdtmPayReferenceStartDate.Year, gobjGlobalData.CurrentEmployee.DOB.Month, gobjGlobalData.CurrentEmployee.DOB.Day)
+                        ' The enrolment date is the 22nd birthday itself. A 29 February birth
+                        ' date falls on 28 February in a non-leap year.
+                        dtmAutoEnrolDate = DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)
                         Call SetAutoEnrolHistory(rblnCommitTransaction, dtmAutoEnrolDate, 1, mObjPay.PKPay, dtmPostPoneDate)
                     Else
                         Call SetAutoEnrolHistory(rblnCommitTransaction, vdtmPayReferenceStartDate, 0, mObjPay.PKPay, dtmPostPoneDate)
@@ -53,7 +52,7 @@ Partial Friend Class frmMain
                     ' period records type 1 dated on that birthday. Otherwise type 0 is
                     ' recorded on the start date.
                     If (CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) <= CDate2Julian(vdtmPayReferenceEndDate) And CDate2Julian(DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)) >= CDate2Julian(vdtmPayReferenceStartDate)) Then
-                        dtmAutoEnrolDate = New Date(vdtmPayReferenceStartDate.Year, gobjGlobalData.CurrentEmployee.DOB.Month, gobjGlobalData.CurrentEmployee.DOB.Day)
+                        dtmAutoEnrolDate = DateAdd(DateInterval.Year, 22, gobjGlobalData.CurrentEmployee.DOB)
                         Call SetAutoEnrolHistory(rblnCommitTransaction, dtmAutoEnrolDate, 1, mObjPay.PKPay, dtmPostPoneDate)
                         lblnSucessfulInsert = True
                     Else
@@ -231,6 +230,7 @@ ErrLabel:
 
     Public Function SaveDeductions(ByRef rcolPayDeductions As clsPayAdditionDeductions, ByRef rcolEmployeeDeductions As clsEmployeeAdditionDeductions, ByVal vlngPayPK As Integer, ByRef rblnCommitTransaction As Boolean) As Boolean
         Dim lblnDeductionFound As Boolean
+        Dim lblnPayDeductionInserted As Boolean
         Dim lblnLoanDeductionFound As Boolean
         Dim ldblLoanDeduction As Double
         Dim llngELoanDeductionPK As Integer
@@ -250,6 +250,7 @@ ErrLabel:
             For Each vobjPayDeduction In rcolPayDeductions.CollectionObj
                 objPayDeduction = vobjPayDeduction
                 lblnDeductionFound = False
+                lblnPayDeductionInserted = False
 
                 ' Each pay deduction is tied to the pay being saved before any insert.
                 objPayDeduction.FKPay = vlngPayPK
@@ -307,15 +308,18 @@ ErrLabel:
                                     objPayDeduction.Amount = 0
                                 End If
                             End If
-                            ' This insert runs once for every employee deduction with the same
-                            ' FKAdditionDeduction. Pay deductions with no match are inserted
+                            ' This insert runs once, for the first employee deduction with the
+                            ' same FKAdditionDeduction. Pay deductions with no match are inserted
                             ' after the inner loop.
-                            If gobjCYRITO.TorteTecInsertEntity("PayAdditionDeduction", objPayDeduction) Then
-                                'OK
-                            Else
-                                ' A failed insert only clears the commit flag. The loop goes
-                                ' on, and the caller decides what to do with the transaction.
-                                rblnCommitTransaction = False
+                            If Not lblnPayDeductionInserted Then
+                                lblnPayDeductionInserted = True
+                                If gobjCYRITO.TorteTecInsertEntity("PayAdditionDeduction", objPayDeduction) Then
+                                    'OK
+                                Else
+                                    ' A failed insert only clears the commit flag. The loop goes
+                                    ' on, and the caller decides what to do with the transaction.
+                                    rblnCommitTransaction = False
+                                End If
                             End If
 
                             If lblnLoanDeductionFound Then
