@@ -205,6 +205,7 @@ Partial Friend Class frmMain
                                     Or (objLUAEOs(1).Description = "DEA - Fixed Value")) _
                                     And (objPayAEO.Amount <> objEmployeeAEO.LoanDeduction) Then
 
+                                blnClearReason = False
                                 'first check the Payroll Status (just done once)
                                 objLUPayrollStatuss = New clsLUPayrollStatuss
 
