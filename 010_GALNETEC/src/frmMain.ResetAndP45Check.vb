@@ -179,6 +179,8 @@ ErrorHandler:
                 If Len(txtPayWeeks.Text) > 0 Then
                     If CInt(txtPayWeeks.Text) > 1 Then
                         lintWeekAdjustment = (-7) * Pay.NoWksPay
+                    Else
+                        lintWeekAdjustment = (-14)
                     End If
                 Else
                     lintWeekAdjustment = (-14)
@@ -199,6 +201,8 @@ ErrorHandler:
                 If Len(txtPayWeeks.Text) > 0 Then
                     If CInt(txtPayWeeks.Text) > 1 Then
                         lintWeekAdjustment = (-7) * Pay.NoWksPay
+                    Else
+                        lintWeekAdjustment = (-28)
                     End If
                 Else
                     lintWeekAdjustment = (-28)
@@ -252,6 +256,8 @@ ErrorHandler:
         Else
             rdatEndNumberDaysPaid = vdatPayPeriodEnd
         End If
+
+        ReturnStartandEndCalcPeriod = True
 
         Exit Function
 ErrorHandler:
