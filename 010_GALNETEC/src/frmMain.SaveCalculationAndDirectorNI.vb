@@ -57,7 +57,7 @@ Partial Friend Class frmMain
         Else
             mObjPay.BasicRate = txtBasicRate.Text
         End If
-        If txtBasicRate.Text = "" Then
+        If mecPayslipDate.Text = "" Or mecPayslipDate.Text = DateEmpty() Then
             mObjPay.PayDate = GalneRen.Generic.Constants.clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING
         Else
             mObjPay.PayDate = mecPayslipDate.Text
@@ -66,6 +66,7 @@ Partial Friend Class frmMain
         f.ShowDialog()
         ' Reports whether the user changed anything in the additions and deductions dialog.
         ChangeAdditionsandDeductions = f.Dirty
+        f.Dispose()
         f = Nothing
 
         'Preserve the current calculation
@@ -144,6 +145,7 @@ ErrHandler:
                     End If
                 End If
             End With
+            frmSaveCyneTecCalcn.Dispose()
         End If
 
         If blnValueEntered = True Then
@@ -625,6 +627,7 @@ ErrHandler:
         Dirty = True
         objfrmBFNI = New frmBFNI
         objfrmBFNI.ShowDialog()
+        objfrmBFNI.Dispose()
         objfrmBFNI = Nothing
         Exit Sub
 ErrHandler:
