@@ -21,9 +21,9 @@ Partial Friend Class frmMain
         strSelNodeName = tvwCompany.SelectedNode.Name
         'The printing of P45 certificate should only be available for the employees who have been left. 
         If LeftString(strSelNodeName, 3) = "Emp" Then
-            ' The main-menu P45 report is enabled only when the employee has left and is a
+            ' The main-menu P45 report is enabled only when the employee has left and is not a
             ' subcontractor. Non-employee nodes leave it unchanged.
-            If IsEmployeeLeft(CInt(gobjGlobalData.CurrentEmployee.PKEmployee)) = True And gobjGlobalData.CurrentEmployee.Subcontractor = True Then
+            If IsEmployeeLeft(CInt(gobjGlobalData.CurrentEmployee.PKEmployee)) = True And gobjGlobalData.CurrentEmployee.Subcontractor = False Then
                 frmMDI.mnuReportsEmployeeP45.Enabled = True
             Else
                 frmMDI.mnuReportsEmployeeP45.Enabled = False
