@@ -651,6 +651,7 @@ ErrorHandler:
                                 nodNextNode = Nothing
                             Else
                                 tvwNodeCurrent = tvwNodeCurrent.NextNode
+                                nodNextNode = tvwNodeCurrent
                             End If
                         End If
 
@@ -693,6 +694,8 @@ ErrorHandler:
                         If gobjGlobalData.CurrentCompany.SortByCurrentTaxPeriod = True Then
                             ' If there is a top node
                             mblnEmployeeFound = False
+                            mblnGrandchild = False
+                            mblnGrandGrandChild = False
                             ' The Tag is searched up to three levels below each top-level node.
                             ' The flags break out of the enclosing loops once a match is selected.
                             Dim objTreeNodeTopNode As System.Windows.Forms.TreeNode
