@@ -358,7 +358,7 @@ Show_Client_Error:
       eventArgs.KeyChar = Chr(KeyAscii)
       If KeyAscii = 0 Then
          eventArgs.Handled = True
-      ElseIf (txtBasicHours.Text.IndexOf(".") > 0) And eventArgs.KeyChar = "." Then
+      ElseIf (txtBasicHours.Text.IndexOf(".") >= 0) And eventArgs.KeyChar = "." Then
          Message = "Only one decimal place may be entered."
          Call DisplayValidationMessage(Message)
          eventArgs.Handled = True
@@ -428,8 +428,8 @@ Show_Validate_Error:
          If UCase(.Source) = "GALNETEC" Then
             .Source = "frmMain.txtBasicHours_Validate"
          End If
-         ' Errors here are raised again to the caller instead of being shown.
-         .Raise(Err.Number, .Source, Err.Description)
+         ' Errors here are shown to the user.
+         DisplayErrorMessage(Err)
       End With
 
    End Sub
@@ -491,7 +491,7 @@ Show_Change_Error:
       ' The tooltip shows the calculation text built so far.
       ToolTip1.SetToolTip(txtBasicPay, CalculationText)
 
-      If (txtBasicPay.Text.IndexOf(".") > 0) And eventArgs.KeyChar = "." Then
+      If (txtBasicPay.Text.IndexOf(".") >= 0) And eventArgs.KeyChar = "." Then
          Message = "Only one decimal place may be entered."
          Call DisplayValidationMessage(Message)
          eventArgs.Handled = True
@@ -593,7 +593,7 @@ Show_Validate_Exit:
       eventArgs.KeyChar = Chr(KeyAscii)
       If KeyAscii = 0 Then
          eventArgs.Handled = True
-      ElseIf (txtBasicRate.Text.IndexOf(".") > 0) And eventArgs.KeyChar = "." Then
+      ElseIf (txtBasicRate.Text.IndexOf(".") >= 0) And eventArgs.KeyChar = "." Then
          Message = "Only one decimal place may be entered."
          Call DisplayValidationMessage(Message)
          eventArgs.Handled = True
@@ -637,7 +637,7 @@ Show_Validate_Error:
          If UCase(.Source) = "GALNETEC" Then
             .Source = "frmMain.txtBasicRate_Validate"
          End If
-         .Raise(Err.Number, .Source, Err.Description)
+         DisplayErrorMessage(Err)
       End With
 
 Show_Validate_Exit:
