@@ -309,21 +309,21 @@ ErrHandler:
 					strMessage = "This employee has already been saved at Tax Week " & .TaxWM & vbNewLine & "Do you want to delete the information for that pay period ?" & vbNewLine & vbNewLine & "If the employee has already been paid for that pay period and" & vbNewLine & "you wish to retain that payment information, select NO, then Close the" & vbNewLine & "pay period for this employee and Open & Pay to start the next pay period." & vbNewLine & vbNewLine & "Select YES if the information at the original pay period was saved in error." & vbNewLine & "That information will then be deleted and subsequently saved at the new pay period" & vbNewLine & "you have selected."
 					lngButtonSelect = MsgBox(strMessage, CShort(MsgBoxStyle.YesNo + MsgBoxStyle.Question), gobjGlobalData.CurrentVariant.ApplicationTitle)
 					
-					' Yes deletes the saved pay and sets PKPay to -1, so the next save creates it
-					' at the newly entered period.
+					' Yes deletes the saved pay and, when the delete succeeds, sets PKPay to -1,
+					' so the next save creates it at the newly entered period.
 					If lngButtonSelect = MsgBoxResult.Yes Then
 						blnResult = gobjCYRITO.TorteTecDeleteEntity("Pay", mObjPay)
-						mObjPay.PKPay = - 1
+						If blnResult Then mObjPay.PKPay = - 1
 
 					Else
                         ' "Weekly", "2-weekly" and "4-weekly" all contain WEEKLY, and they restore
                         ' the pay and tax weeks separately. The monthly-type frequencies restore
-                        ' the pay field from TaxWM.
+                        ' the pay field from PayWM.
                         If InStr(1, UCase(My.Forms.frmMDI.cboPayFrequency.Text), "WEEKLY") > 0 Then
                             Me.txtPayAtWM.Text = CStr(.PayWM)
                             Me.txtTaxAtWM.Text = CStr(.TaxWM)
                         Else
-                            Me.txtPayAtWM.Text = CStr(.TaxWM)
+                            Me.txtPayAtWM.Text = CStr(.PayWM)
                         End If
                         Me.mecPayslipDate.Text = FormatString(CStr(.PayDate), DateFormat)
 					End If
@@ -705,10 +705,10 @@ ErrHandler:
                             End
 
                         Else
-                            ' Shell starts regsvr32 and returns without waiting for it, so the
-                            ' unregister and register calls are launched one after the other.
-                            Shell(GetSystemDir() & "\regsvr32.exe " & "/u /s " & CStr(Chr(34)) & strDirectory & "PAYE1819.DLL" & CStr(Chr(34)), AppWinStyle.MinimizedFocus)
-                            Shell(GetSystemDir() & "\regsvr32.exe " & "/s " & CStr(Chr(34)) & strDirectory & "PAYE1819.DLL" & CStr(Chr(34)), AppWinStyle.MinimizedFocus)
+                            ' Shell waits for each regsvr32 call to finish, so the register call
+                            ' runs after the unregister call has completed.
+                            Shell(GetSystemDir() & "\regsvr32.exe " & "/u /s " & CStr(Chr(34)) & strDirectory & "PAYE1819.DLL" & CStr(Chr(34)), AppWinStyle.MinimizedFocus, True)
+                            Shell(GetSystemDir() & "\regsvr32.exe " & "/s " & CStr(Chr(34)) & strDirectory & "PAYE1819.DLL" & CStr(Chr(34)), AppWinStyle.MinimizedFocus, True)
 
                             Resume
 
