@@ -228,7 +228,7 @@ EventExitSub:
             e.Handled = True
         End If
 
-        KeyAscii = ValidDigit(KeyAscii, False, True)
+        If gobjGlobalData.CurrentEmployee.QPayMode Then KeyAscii = ValidDigit(KeyAscii, False, True)
         e.KeyChar = Chr(KeyAscii)
         If KeyAscii = 0 Then
             e.Handled = True
@@ -434,11 +434,10 @@ ErrorHandler:
                                     ' forward less 50.00 saved gives 250.00.
                                     .BFLoanDeduction = (FormatString((.BFLoanDeduction) - (objPayDeductions.Item(lngCounter).Amount), mstr_CURRENCY_FORMAT))
                                     ' The balance is the loan less the saved pay's brought-forward
-                                    ' deduction, for example 1000.00 - 250.00 = 750.00. A result
-                                    ' equal to the whole loan, which means nothing has been
-                                    ' deducted yet, is stored as 0.
+                                    ' deduction, for example 1000.00 - 250.00 = 750.00. When that
+                                    ' deduction equals the whole loan, the balance is stored as 0.
                                     .BFLoanAmount = FormatString(.LoanAmount - (objPayDeductions.Item(lngCounter).BFLoanDeduction), mstr_CURRENCY_FORMAT)
-                                    If .BFLoanAmount = .LoanAmount Then
+                                    If objPayDeductions.Item(lngCounter).BFLoanDeduction = .LoanAmount Then
                                         .BFLoanAmount = 0
                                     End If
                                 End With
