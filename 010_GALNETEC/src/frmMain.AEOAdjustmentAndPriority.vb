@@ -27,7 +27,7 @@ Partial Friend Class frmMain
         Dim mblnOK As Boolean
         mlngHighestWM = 0
 
-        For x = 1 To vcolPays.Count - 1
+        For x = 1 To vcolPays.Count
             With vcolPays.Item(x)
                 ' Pays with status 4 are skipped. The highest PayWM wins, and on a tie the first
                 ' pay found is kept.
