@@ -196,10 +196,10 @@ Partial Friend Class frmMain
 				If robjEmployeeAEO.CAOEARequired Then
 					lngAEOTypeID = qgAEOType.qgAEOTypeScottishArrestment
 					Call CallAEOFromTable(robjPayAEO, robjEmployeeAEO, vobjPay.PayDate, CInt(vobjPay.FKLUPayFrequency), rdblDeductionTaken, vobjLUAEO, dblAttachmentEarnings, lngAEOTypeID)
-					' The arrestment part is added to the running total here, so the maintenance
-					' call below counts it among the earlier deductions. That call then writes
-					' over rdblDeductionTaken.
-					rdblTotalAEODeductions = CDbl(FormatString(CStr(rdblTotalAEODeductions + rdblDeductionTaken), mstr_CURRENCY_FORMAT))
+					' When a maintenance part follows, the arrestment part is added to the running total
+					' here, so the maintenance call below counts it among the earlier deductions. That
+					' call then writes over rdblDeductionTaken.
+					If robjEmployeeAEO.LoanDeduction > 0 Then rdblTotalAEODeductions = CDbl(FormatString(CStr(rdblTotalAEODeductions + rdblDeductionTaken), mstr_CURRENCY_FORMAT))
 				End If
 				If robjEmployeeAEO.LoanDeduction > 0 Then
 					Call CalculateCMADeduction(robjPayAEO, robjEmployeeAEO, vobjPay.PayDate, rdblDeductionTaken, vobjLUAEO, dblAttachmentEarnings, CInt(vobjPay.FKLUPayFrequency), rdblTotalAEODeductions - rdblAdminCharge, rblnNotFullCMAPayment, rdblCMAFullAmount, rdblCMAEarnings)
@@ -207,7 +207,7 @@ Partial Friend Class frmMain
 		End Select
 
 		If vobjPay.NoWksPay > 1 Then
-			If vobjLUAEO.Description = "PAEO -Priority AEO" Or vobjLUAEO.Description = "DEO 2012 - Child Maintenance Payments" Or vobjLUAEO.Description = "DEO 1993 or 2003 - Deduction from Earnings Order" Or vobjLUAEO.Description = "CPAEO - Consolidated Priority AEO" Or vobjLUAEO.Description = "NPAEO - Non-Priority AEO" Or vobjLUAEO.Description = "CNPAEO - Consolidated non-priority AEO" Or vobjLUAEO.Description = "DEA - Fixed Value" Then
+			If vobjLUAEO.Description = "PAEO -Priority AEO" Or vobjLUAEO.Description = "DEO 2012 - Child Maintenance Payments" Or vobjLUAEO.Description = "DEO 1993 or 2003 - Deduction from Earnings Order" Or vobjLUAEO.Description = "CPAEO - Consolidated Priority AEO" Or vobjLUAEO.Description = "NPAEO - Non-Priority AEO" Or vobjLUAEO.Description = "CNPAEO - Consolidated non-priority AEO" Or vobjLUAEO.Description = "AE on AOS - Attachment of Earnings on an Admin Order" Or vobjLUAEO.Description = "DEA - Fixed Value" Then
 				' Fixed-amount and priority orders are scaled by NoWksPay / multiplier, not by
 				' NoWksPay alone. For example, 30 * (2 / 4) = 15.
 				rdblDeductionTaken = CDbl(FormatString(CStr(rdblDeductionTaken * (vobjPay.NoWksPay / lngNoPayFrequencys)), mstr_CURRENCY_FORMAT))
@@ -215,7 +215,7 @@ Partial Friend Class frmMain
 				rdblDeductionTaken = CDbl(FormatString(CStr(rdblDeductionTaken * vobjPay.NoWksPay), mstr_CURRENCY_FORMAT))
 			End If
 			'Fault 7846
-			' AEO Type is CTAEO, CCAEO, SCMA, DEA Percentage, AEO on AOS & DEA Higher Percentage then calculate the Deduction Balance
+			' AEO Type is CTAEO, CCAEO, SCMA, DEA Percentage & DEA Higher Percentage then calculate the Deduction Balance
 			' The Loan deduction will be Loan deduction * Number of weeks
 			' Check the Loan deduction taken with Total loan Deduction
 
