@@ -87,7 +87,7 @@ Partial Friend Class frmMain
                     ' The penny rule runs whichever branch was taken, including when no deduction
                     ' was set.
                     INTpos = InStr(1, CStr(ldblDeduction), ".", CompareMethod.Text)
-                    If CStr(ldblDeduction).Length > (INTpos + 2) Then
+                    If INTpos > 0 AndAlso CStr(ldblDeduction).Length > (INTpos + 2) Then
                         ' bug fix to ensure that payments are to the nearest penny, rather
                         ' than using digits after 2 decimal places
                         If CDbl(CStr(ldblDeduction).Substring(INTpos + 2, 1)) > 5 Then
@@ -100,7 +100,7 @@ Partial Friend Class frmMain
                 Case qgAEOType.qgAEOTypeDEAPercentage
                     ldblDeduction = (vdblAttachmentEarnings * (lobjLUAEODeduction.Item(1).DeductionPercentage / 100))
                     INTpos1 = InStr(1, CStr(ldblDeduction), ".", CompareMethod.Text)
-                    If CStr(ldblDeduction).Length > (INTpos1 + 2) Then
+                    If INTpos1 > 0 AndAlso CStr(ldblDeduction).Length > (INTpos1 + 2) Then
                         ' bug fix to ensure that payments are to the nearest penny, rather
                         ' than using digits after 2 decimal places
                         If CDbl(CStr(ldblDeduction).Substring(INTpos1 + 2, 1)) > 5 Then
@@ -114,7 +114,7 @@ Partial Friend Class frmMain
                 Case qgAEOType.qgAEOTypeDEAHigherPercentage
                     ldblDeduction = (vdblAttachmentEarnings * (lobjLUAEODeduction.Item(1).DeductionPercentage / 100))
                     INTpos2 = InStr(1, CStr(ldblDeduction), ".", CompareMethod.Text)
-                    If CStr(ldblDeduction).Length > (INTpos2 + 2) Then
+                    If INTpos2 > 0 AndAlso CStr(ldblDeduction).Length > (INTpos2 + 2) Then
                         ' bug fix to ensure that payments are to the nearest penny, rather
                         ' than using digits after 2 decimal places
                         If CDbl(CStr(ldblDeduction).Substring(INTpos2 + 2, 1)) > 5 Then
@@ -345,8 +345,8 @@ LocalErr:
         If vobjLUAEO.CFDeficit And vdblAttachmentEarnings * vlngPayFreqMultiplier < ldblCFDeficit * vlngPayFreqMultiplier + ldblEntitlement Then
 
             'Adjust entitlement for next period
-            If Not (vobjLUAEO.Description = "DEO 1993 or 2003 - Deduction from Earnings Order") Or _
-                            Not (vobjLUAEO.Description = "DEO 2012 - Child Maintenance Payments") Or _
+            If Not (vobjLUAEO.Description = "DEO 1993 or 2003 - Deduction from Earnings Order") And _
+                            Not (vobjLUAEO.Description = "DEO 2012 - Child Maintenance Payments") And _
                             Not (vobjLUAEO.Description = "DEA - Fixed Value") Then
                 ' Worked example: carried deficit 50, earnings 40, multiplier 1, entitlement 20
                 ' gives 10 + 20 = 30 for the next period.
