@@ -466,8 +466,8 @@ PopulateGrossToNet_ERROR:
             Case TORTETECPayFrequency.qgAnnual 'show basic pay as salary
                 txtBasicHours.Text = "0.00"
                 txtBasicRate.Text = FormatString(0, "###################0.0000")
-                ' For example, an annual salary of 30000 is shown as 2500.00.
-                txtBasicPay.Text = FormatString(objEmployee.Salary / 12, mstr_CURRENCY_FORMAT)
+                ' For example, an annual salary of 30000 is shown as 30000.00.
+                txtBasicPay.Text = FormatString(objEmployee.Salary, mstr_CURRENCY_FORMAT)
 
         End Select
 
