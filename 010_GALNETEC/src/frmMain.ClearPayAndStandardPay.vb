@@ -227,7 +227,7 @@ ErrLabel:
                     lngPayWM = 1
 
                 Case qgPayFrequencyEnum.qgPayFrequencyMonthly
-                    lngPayWM = 3
+                    lngPayWM = 1
 
                 Case qgPayFrequencyEnum.qgPayFrequencyQuarterly
                     lngPayWM = 6
@@ -347,7 +347,7 @@ ErrLabel:
                 lngPayWM = 1
 
             Case qgPayFrequencyEnum.qgPayFrequencyMonthly
-                lngPayWM = 3
+                lngPayWM = 1
 
             Case qgPayFrequencyEnum.qgPayFrequencyQuarterly
                 lngPayWM = 6
