@@ -431,8 +431,8 @@ Partial Friend Class frmMain
                 Else
                     If gobjCYRITO.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, objPays) Then
 
-                        ' Any pay from item 1 to Count - 1 with PayStatus 4 disables NI refund.
-                        For intIndex = 1 To (objPays.Count - 1)
+                        ' Any pay from item 1 to Count with PayStatus 4 disables NI refund.
+                        For intIndex = 1 To objPays.Count
                             objPay = objPays.Item(intIndex)
 
                             If objPay.PayStatus = 4 Then
