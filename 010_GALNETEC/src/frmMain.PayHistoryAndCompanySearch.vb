@@ -168,7 +168,7 @@ ErrLabel:
 
 		Case "Half-Yearly"
 			If gobjGlobalData.CurrentEmployee.LastPayStatus = qgEmployeeStatusEnum.qgEmployeeStatusTermination Then
-				lintEmployeeWMCount = lintEmployeeWMCount + 1
+				lintEmployeeWMCount = lintEmployeeWMCount + 6
 			Else
 				If lintEmployeeWMCount = 0 Then lintEmployeeWMCount = 6
 			End If
