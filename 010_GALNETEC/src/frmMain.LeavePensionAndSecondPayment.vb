@@ -245,7 +245,7 @@ Partial Friend Class frmMain
             End If
         End If
 
-        If Not (gobjGlobalData.BureauBulkPay) Then
+        If Not (gobjGlobalData.BureauBulkPay) AndAlso Not blnPaymentAlreadyMade Then
             Dim objfrmSecondPayment As New frmSecondPayment()
             With objfrmSecondPayment
                 .ShowDialog()
@@ -258,6 +258,7 @@ Partial Friend Class frmMain
                     LoadEmployee()
 
                 End If
+                .Dispose()
             End With
         End If
 
