@@ -164,10 +164,12 @@ Partial Friend Class frmMain
 						gobjGlobalData.CurrentEmployee.CalculationType = .CalculationType
 					End If
 
-					' In the list, type 2 is the only item, at index 0. Other types are used
-					' directly as the list index.
+					' In the list, type 2 is the only item, at index 0. Type 3 sits at index 2,
+					' and other types are used directly as the list index.
 					If gobjGlobalData.CurrentEmployee.CalculationType = 2 Then
 						My.Forms.frmMDI.cboCalcType.SelectedIndex = 0
+					ElseIf gobjGlobalData.CurrentEmployee.CalculationType = 3 Then
+						My.Forms.frmMDI.cboCalcType.SelectedIndex = 2
 					Else
 						My.Forms.frmMDI.cboCalcType.SelectedIndex = CInt(gobjGlobalData.CurrentEmployee.CalculationType)
 					End If
@@ -323,6 +325,8 @@ L0:
 					.SelectedIndex = 0
 				ElseIf gobjGlobalData.CurrentEmployee.CalculationType = 2 Then
 					.SelectedIndex = 0
+				ElseIf gobjGlobalData.CurrentEmployee.CalculationType = 3 Then
+					.SelectedIndex = 2
 				Else
 					.SelectedIndex = CInt(gobjGlobalData.CurrentEmployee.CalculationType)
 				End If
@@ -433,10 +437,11 @@ L0:
 				' later years but the apprentice rate in the first year.
 				If vblnApprentice Then
 					dblRate = CDbl(.NMWAgeApprentice)
-					' DateDiff by year counts calendar-year boundaries crossed, not full years of
-					' service. Joining in December 2017 with a pay end in January 2018 gives 1, so
-					' that apprentice is no longer treated as first-year.
+					' DateDiff by year counts calendar-year boundaries crossed, so one is taken off
+					' when that anniversary of joining falls after the pay end. Joining in December
+					' 2017 with a pay end in January 2018 gives 0, so that apprentice is first-year.
 					lngYearsServed = CInt(DateDiff(DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate))
+					If DateAdd(DateInterval.Year, lngYearsServed, gobjGlobalData.CurrentEmployee.JoinDate) > vdtmPayEndDate Then lngYearsServed = lngYearsServed - 1
 					If lngYearsServed < 1 Then
 						blnFirstYearApprentice = True
 					Else
@@ -473,6 +478,7 @@ L0:
 					If vblnApprentice Then
 						dblRate = CDbl(.NMWApprenticePreOct)
 						lngYearsServed = CInt(DateDiff(DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate))
+						If DateAdd(DateInterval.Year, lngYearsServed, gobjGlobalData.CurrentEmployee.JoinDate) > vdtmPayEndDate Then lngYearsServed = lngYearsServed - 1
 						If lngYearsServed < 1 Then
 							blnFirstYearApprentice = True
 						Else
@@ -508,6 +514,7 @@ L0:
 					If vblnApprentice Then
 						dblRate = CDbl(.NMWApprenticePostOct)
 						lngYearsServed = CInt(DateDiff(DateInterval.Year, gobjGlobalData.CurrentEmployee.JoinDate, vdtmPayEndDate))
+						If DateAdd(DateInterval.Year, lngYearsServed, gobjGlobalData.CurrentEmployee.JoinDate) > vdtmPayEndDate Then lngYearsServed = lngYearsServed - 1
 						If lngYearsServed < 1 Then
 							blnFirstYearApprentice = True
 						Else
