@@ -88,6 +88,7 @@ Partial Friend Class frmMain
 		Dim dblUmbrellaEmployeeEarnings As Double
 		Dim dblAltLowerEarningsLimit As Double
 		Dim dblAltUpperEarningsLimit As Double
+		Dim dblAltPayWks As Double
 		Dim dtmPayDate As Date
 		Dim enmPensionCalculationOperation As New GalneRen.AutoEnrolment.Enums.PensionCalculationOperation
 
@@ -495,11 +496,14 @@ Partial Friend Class frmMain
 							dblAltLowerEarningsLimit = robjPAYEX.WorkplacePensionQualEarnLETMonthly
 					End Select
 
-					If CDbl(curTotalTaxableGP + curTotalAERs) > dblAltUpperEarningsLimit * robjPAYEX.PayWks Then
+					dblAltPayWks = robjPAYEX.PayWks
+					If dblAltPayWks = 0 Then dblAltPayWks = 1
+
+					If CDbl(curTotalTaxableGP + curTotalAERs) > dblAltUpperEarningsLimit * dblAltPayWks Then
 						If blnRefund Then
 							curLoopMPER = 0
 						Else
-							curLoopMPER = CDec((dblAltUpperEarningsLimit * robjPAYEX.PayWks - dblAltLowerEarningsLimit * robjPAYEX.PayWks) * CDbl(curPNIClassA) / 100 - CDbl(curMPER))
+							curLoopMPER = CDec((dblAltUpperEarningsLimit * dblAltPayWks - dblAltLowerEarningsLimit * dblAltPayWks) * CDbl(curPNIClassA) / 100 - CDbl(curMPER))
 						End If
 
 						' Grosses up the surplus so that earnings plus employer NI on them fill
@@ -511,7 +515,7 @@ Partial Friend Class frmMain
 						curTotalMPER = Round(curMPER + curLoopMPER, 2)
 						curEmployersNIC = Round(curNIStartNIC + curNIER, 2)
 
-						If CDbl(curTotalTaxableGP + curOK) >= dblAltUpperEarningsLimit * robjPAYEX.PayWks Then
+						If CDbl(curTotalTaxableGP + curOK) >= dblAltUpperEarningsLimit * dblAltPayWks Then
 							curTotalGrossPay = Round(curTotalTaxableGP + curOK, 2) - curAdjustment4
 						Else
 							curTotalGrossPay = Round(curTotalTaxableGP + curOK, 2)
@@ -545,7 +549,7 @@ Partial Friend Class frmMain
 						If Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
 							MsgBox("End Umbrella loop")
 						End If
-						If CDbl(curTotalGrossPay) < dblAltUpperEarningsLimit * robjPAYEX.PayWks Then
+						If CDbl(curTotalGrossPay) < dblAltUpperEarningsLimit * dblAltPayWks Then
 							' Once gross has fallen below the upper limit, the surplus is split
 							' again with the pension rate in the divisor.
 							curOK = CDec(Round(CDbl((curTotalAERs * 100) / (100 + curNIRate + curPNIClassA)) + 0.005, 2))
@@ -576,8 +580,8 @@ Partial Friend Class frmMain
 							End If
 							curOK = curTotalAERs - curNIER - curLoopMPER
 							curTotalMPER = Round(curMPER + curLoopMPER, 2)
-							curEmployersNIC = CDec(Math.Round(mObjPay.BasicPay + CDbl(curAdjustment5) - CDbl(curTotalTaxableGP + curOK + curTotalMPER) - CDbl(curAdjustment4 + curTotalDeductions) + mObjPay.SSP - (dblMPEE2 + dblMPER1), 2))
-							curTotalGrossPay = CDec(mObjPay.BasicPay + CDbl(curAdjustment5) + mObjPay.SSP - CDbl(curTotalDeductions + curEmployersNIC + curTotalMPER) - CDbl(curAdjustment4) - (dblMPEE2 + dblMPER1))
+							curEmployersNIC = CDec(Math.Round(mObjPay.BasicPay + CDbl(curAdjustment5) - CDbl(curTotalTaxableGP + curOK + curTotalMPER) - CDbl(curAdjustment4 + curTotalDeductions) + mObjPay.SSP - (dblMPER2 + dblMPER1), 2))
+							curTotalGrossPay = CDec(mObjPay.BasicPay + CDbl(curAdjustment5) + mObjPay.SSP - CDbl(curTotalDeductions + curEmployersNIC + curTotalMPER) - CDbl(curAdjustment4) - (dblMPER2 + dblMPER1))
 						End If
 					Else
 						If blnRefund Then
