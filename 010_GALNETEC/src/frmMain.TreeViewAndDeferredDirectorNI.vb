@@ -71,7 +71,7 @@ Partial Friend Class frmMain
                         mdblNICode1AboveUEL = mdblNICode1AboveUEL + (objPayNI.AboveUELEarn)
                         mdblNICode1NIEE = mdblNICode1NIEE + objPayNI.NIEE - objPayNI.NIEeRebate
                         mdblNICode1NIER = mdblNICode1NIER + objPayNI.NIER - objPayNI.NIErRebate
-                        mdblNICode1NITotal = mdblNICode1NITotal + mdblNICode1NIEE + mdblNICode1NIER
+                        mdblNICode1NITotal = mdblNICode1NITotal + (objPayNI.NIEE - objPayNI.NIEeRebate) + (objPayNI.NIER - objPayNI.NIErRebate)
 
                         'Create an instance of PAYE sub-routine to calculate the deduction.
                         objPAYE = New QPAYE1819.PAYEX
@@ -188,7 +188,7 @@ Partial Friend Class frmMain
                             mdblNICode2AboveUEL = mdblNICode2AboveUEL + CDbl(.AboveUEL)
                             mdblNICode2NIEE = mdblNICode2NIEE + CDbl(.NIEE)
                             mdblNICode2NIER = mdblNICode2NIER + CDbl(.NIER)
-                            mdblNICode2NITotal = mdblNICode2NITotal + mdblNICode2NIEE + mdblNICode2NIER
+                            mdblNICode2NITotal = mdblNICode2NITotal + CDbl(.NIEE) + CDbl(.NIER)
                             mdblNICode2LELtoST = mdblNICode2LELtoST + CDbl(.LEL2SecTEarn)
                             mdblNICode2STtoPT = mdblNICode2STtoPT + CDbl(.SecT2PriTEarn)
                             mdblNICode2PTtoUAP = mdblNICode2PTtoUAP + CDbl(.PriT2UAPEarn)
