@@ -19,6 +19,7 @@ Partial Friend Class frmMain
             .ShowDialog()
             Me.BonusArrears = .BonusArrears()
             Me.FinalWage = .FinalWage
+            .Dispose()
         End With
 
 
