@@ -10,8 +10,12 @@ Partial Friend Class frmMain
     ''' again to the caller.
     ''' </summary>
     Public Function SavePay2(ByVal vlngPayStatus As qgPayStatus) As Boolean
-        Dim lobjPayNI As New CYRITO.clsPayNI
+        Dim lobjPayNI As CYRITO.clsPayNI
         Dim lblnRecordsUpdatedOK As Boolean
+        Dim lblnTransactionStarted As Boolean
+        Dim llngErrNumber As Integer
+        Dim lstrErrSource As String
+        Dim lstrErrDescription As String
         Dim lblnStatus As Boolean
         Dim lblnPayWeekToBeUpdated As Boolean
         Dim llngPayID As Integer
@@ -71,6 +75,7 @@ Partial Friend Class frmMain
 
         'Start a transaction - this gives us the ability to rollback if necessary
         lblnStatus = gobjCYRITO.TorteTecBeginTransaction
+        lblnTransactionStarted = True
 
         'Deletion of original entity records should only be done when the confirmation box in the main
         'update fct. - ie cmdSave is pressed. Otherwise commit of multiple payroll submit in ee sel fct will
@@ -213,6 +218,7 @@ Partial Friend Class frmMain
             lblnStatus = gobjCYRITO.TorteTecDeleteEntityByFK("PayASPP", "Pay", mObjPay.PKPay)
             lblnStatus = gobjCYRITO.TorteTecDeleteEntityByFK("PaySharedPL", "Pay", mObjPay.PKPay)
             lblnStatus = gobjCYRITO.TorteTecDeleteEntityByFK("PaySick", "Pay", mObjPay.PKPay)
+            lblnStatus = gobjCYRITO.TorteTecDeleteEntityByFK("PayAbsence", "Pay", mObjPay.PKPay)
         Else
 
             'RESET the OSPP value to the SPP value since we should be able to reclaim the
@@ -234,13 +240,8 @@ Partial Friend Class frmMain
                 'We are missing the post transaction stuff from gold - need to
                 'carry that forward in which case the record is reselected via its
                 'primary key - need to get the pkay from the insert transaction.
-                If lblnStatus Then
-                    ' The new key is adopted only while lblnStatus is True. lblnStatus was last
-                    ' set by the transaction start, or by the pay-frequency lookup for a new
-                    ' employee. Otherwise PKPay stays -1 and every child row below is written with
-                    ' FKPay -1.
-                    mObjPay.PKPay = llngPayID
-                End If
+                ' The new key is adopted so every child row below is written with it.
+                mObjPay.PKPay = llngPayID
 
             End If
 
@@ -478,21 +479,6 @@ Partial Friend Class frmMain
             SaveAEOs(mcolPayAEOs, mcolEmployeeAEOs, mObjPay.PKPay, lblnRecordsUpdatedOK, ldblTotalAdditions, lblnNewPayInstanceToBeCreated)
 
             SaveDeductions(mcolPayDeductions, mcolEmployeeDeductions, mObjPay.PKPay, lblnRecordsUpdatedOK)
-
-
-            If mcolPayPensionFunds.Count > 0 Then
-
-                'Loop through the collection later and alter any instance of the primary key if we
-                'we created a new record.
-                For Each lobjPayPensionFund In mcolPayPensionFunds.CollectionObj
-
-                    lobjPayPensionFund.FKPay = mObjPay.PKPay
-
-                    If gobjCYRITO.TorteTecInsertEntity("PayPensionFund", lobjPayPensionFund) = False Then
-                        lblnRecordsUpdatedOK = False
-                    End If
-                Next
-            End If
 
             'Create Employee Holiday objects for each holiday record if necessary
 
@@ -800,11 +786,15 @@ Partial Friend Class frmMain
         Exit Function
 
 PROC_ERR:
+        llngErrNumber = Err.Number
+        lstrErrSource = Err.Source
+        lstrErrDescription = Err.Description
+        If lblnTransactionStarted Then lblnStatus = gobjCYRITO.TorteTecRollbackTransaction
         With Err
             ' Only a source of GALNETEC is renamed. The error number and description pass through
             ' unchanged.
-            If UCase(.Source) = "GALNETEC" Then .Source = "frmMain.SavePay2"
-            .Raise(Err.Number, .Source, Err.Description)
+            If UCase(lstrErrSource) = "GALNETEC" Then lstrErrSource = "frmMain.SavePay2"
+            .Raise(llngErrNumber, lstrErrSource, lstrErrDescription)
         End With
     End Function
 End Class
