@@ -106,6 +106,7 @@ Partial Friend Class frmMain
                 If cmdRTI.Tag = 0 Then
                     Dim frm As New frmEPSSelection
                     frm.ShowDialog(frmMDI)
+                    frm.Dispose()
                     frm = Nothing
                 Else
                     objEmployees = New CYRITO.clsEmployees
@@ -467,6 +468,7 @@ Exit_Function: 'END OF PROCEDURE
 
 
 ErrHandler:
+        SavePayHolidayAddition = False
         'Set error source and display message
         With Err()
             If UCase(.Source) = "GALNETEC" Then
