@@ -50,7 +50,7 @@ Partial Friend Class frmMain
             End If
         End If
 
-        If AddAEPensionToPayPension = True Then
+        If AddAEPensionToPayPension = True AndAlso Not mcolEmployeePensionFunds Is Nothing Then
             For Each robjEmpPensionFund In mcolEmployeePensionFunds.CollectionObj
                 If robjEmpPensionFund.AEPension = True Then
                     rblnAEPensionfound = True
