@@ -459,13 +459,13 @@ Partial Friend Class frmMain
         If lclsPAYEX.Pens2EePerc <> 0 Then
             lclsPAYEX.EePens2 = lclsPAYEX.Pens2EeCont
         End If
-        If lclsPAYEX.Pens2EePerc <> 0 Then
+        If lclsPAYEX.Pens2ErPerc <> 0 Then
             lclsPAYEX.ErPens2 = lclsPAYEX.Pens2ErCont
         End If
         If lclsPAYEX.Pens3EePerc <> 0 Then
             lclsPAYEX.EePens3 = lclsPAYEX.Pens3EeCont
         End If
-        If lclsPAYEX.Pens3EePerc <> 0 Then
+        If lclsPAYEX.Pens3ErPerc <> 0 Then
             lclsPAYEX.ErPens3 = lclsPAYEX.Pens3ErCont
         End If
         If lclsPAYEX.Pens4EePerc <> 0 Then
