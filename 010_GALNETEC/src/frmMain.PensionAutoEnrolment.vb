@@ -316,7 +316,7 @@ Partial Friend Class frmMain
                 mobjAutoEnrolHistoryDeleted = New CYRITO.clsAutoEnrolHistory
                 mobjAutoEnrolHistoryDeleted = lobjEmployeeAutoEnrolHistory
 
-                For lintAdditionIterator = 1 To mcolPayPensionFunds.Count
+                For lintAdditionIterator = mcolPayPensionFunds.Count To 1 Step -1
                     If mcolPayPensionFunds.Item(lintAdditionIterator).AEPension Then
                         mcolPayPensionFunds.Remove(lintAdditionIterator)
                     End If
@@ -876,6 +876,12 @@ Partial Friend Class frmMain
                 ' used by all checks below.
                 ReturnPreviousPayReferencePeriod(ldtmEndOfPreviousMonth, ldtmEndOfTaxMonth, ldtmPayrollPeriodStart, ldtmPayrollPeriodEnd, mObjPay.FKLUPayFrequency)
 
+                ' Returns False before the final employee save.
+                If lobjEmployeePensionFund Is Nothing Then
+                    DisplayWarningMessage("You must set up a default AE Pension in Company Maintenance for Auto Enrolment.")
+                    Exit Function
+                End If
+
                 For Each lobjPreviousEmployeePensionFund In mcolEmployeePensionFunds.CollectionObj
                     If lobjPreviousEmployeePensionFund.PKEmployeePensionFund <> lobjEmployeePensionFund.PKEmployeePensionFund And
                         CDate2Julian(lobjPreviousEmployeePensionFund.PensionEndDate) > CDate2Julian(dtm_DEFAULT_VALUE_CHECKING) Then
@@ -884,12 +890,6 @@ Partial Friend Class frmMain
                         ldtmBuffer = lobjPreviousEmployeePensionFund.PensionEndDate
                     End If
                 Next lobjPreviousEmployeePensionFund
-
-                ' Returns False before the final employee save.
-                If lobjEmployeePensionFund Is Nothing Then
-                    DisplayWarningMessage("You must set up a default AE Pension in Company Maintenance for Auto Enrolment.")
-                    Exit Function
-                End If
 
                 ' does employee exist in a qualifying scheme prior to staging
                 If gobjGlobalData.CurrentEmployee.EmpInQualifyingSchemePriorToStaging And gobjGlobalData.CurrentEmployee.EJTriggeredDuringQualifyingPension = False Then
@@ -1094,12 +1094,10 @@ Partial Friend Class frmMain
                     If gobjCYRITO.TorteTecSelectEntity("Pensionfund", lobjEmployeePensionFund.FKPensionFund, lobjPensionFund) Then
                         If lobjPensionFund(1).DefaultAEPension Then
                             llngReenrolPrevPensionFundId = lobjEmployeePensionFund.FKPensionFund
-                            For Each lobjPayPensionFund In mcolPayPensionFunds.CollectionObj
+                            For lintPensionIterator = mcolPayPensionFunds.Count To 1 Step -1
+                                lobjPayPensionFund = mcolPayPensionFunds.Item(lintPensionIterator)
                                 If lobjPayPensionFund.FKPensionFund = llngReenrolPrevPensionFundId Then
-                                    lintPensionIterator = lintPensionIterator + 1
-                                    If lobjPayPensionFund.FKPensionFund = llngReenrolPrevPensionFundId Then
-                                        mcolPayPensionFunds.Remove(lintPensionIterator)
-                                    End If
+                                    mcolPayPensionFunds.Remove(lintPensionIterator)
                                 End If
                             Next
                             mblnPensionEndDate = True
@@ -1139,9 +1137,8 @@ Partial Friend Class frmMain
 
         'handle a negative pensionable pay
         If rdblPensionablePay3 < 0 Then
-            ' Runs once per pay pension row, so several rows mean several prompts or anomaly
-            ' records.
-            For Each lobjPayPensionFund In mcolPayPensionFunds.CollectionObj
+            ' Runs once when the pay has any pension rows.
+            If mcolPayPensionFunds.Count > 0 Then
                 If gobjGlobalData.BulkProcess Then
                     RemoveAEPayPension()
                     lblnOK = InsertReportPayAnomalyRecord(vstrEmployee, vstrStaffNumber, "Pensionable pay is negative. Pension not calculated.", gobjGlobalData.CurrentCompany.CompanyName, gobjGlobalData.CurrentCompany.ClientNumber, "")
@@ -1154,7 +1151,7 @@ Partial Friend Class frmMain
                         RemoveAEPayPension()
                     End If
                 End If
-            Next
+            End If
         End If
 
         ' The employee is always saved once more here and marked updated on the portal, even when
