@@ -95,13 +95,20 @@ ErrLabel:
         Dim intPositionInCollection As Integer
         Dim objPayPension As Object
 
+        Dim colAEPositions As New Collection
+        Dim intIndex As Integer
+
         For Each objPayPension In mcolPayPensionFunds.CollectionObj
 
+            intPositionInCollection = intPositionInCollection + 1
             If objPayPension.AEPension = True Then
-                intPositionInCollection = intPositionInCollection + 1
-                mcolPayPensionFunds.Remove(intPositionInCollection)
+                colAEPositions.Add(intPositionInCollection)
             End If
 
+        Next
+
+        For intIndex = colAEPositions.Count To 1 Step -1
+            mcolPayPensionFunds.Remove(CInt(colAEPositions(intIndex)))
         Next
         Exit Sub
 
@@ -161,6 +168,8 @@ ErrLabel:
             rdtmAdjustedDate = vdtmOriginalDate
 
         End If
+
+        AddOnePeriodToDate = True
 
         Exit Function
 
@@ -557,6 +566,8 @@ ErrLabel:
                 End If
             End If
 
+            If .State = ADODB.ObjectStateEnum.adStateOpen Then .Close()
+
             objLUNICodes = New clsLUNICodes()
             SelectLUNICodeRecords(objLUNICodes)
             For Each objLUNICode As Object In objLUNICodes.CollectionObj
@@ -619,7 +630,7 @@ ErrLabel:
                 robjPAYE2.NICode = strDirectorTaxedAtAPP
                 robjPAYE2.PayonOtherNICodeForDirector = 0
                 robjPAYE2.PayonOtherNICodeForDirectorYTD = 0
-                robjPAYE2.BasicPay = dblDirectorTaxablePayOnOtherLUNICode
+                robjPAYE2.BasicPay = dblDirectorTaxablePayOnAPP
                 robjPAYE2.NIC()
 
                 ' Debug.Print calls are compiled out of release builds, so they do not affect the
@@ -637,7 +648,7 @@ ErrLabel:
                 robjPAYE1.PayonOtherNICodeForDirector = dblDirectorTaxablePayOnAPP
                 robjPAYE1.PayonOtherNICodeForDirectorYTD = dblDirectorTaxablePayOnAPP
 
-                robjPAYE1.BasicPay = dblDirectorTaxablePayOnAPP
+                robjPAYE1.BasicPay = dblDirectorTaxablePayOnOtherLUNICode
                 robjPAYE1.NIC()
 
                 Debug.Print(robjPAYE1.UP2LELEarn)
@@ -651,6 +662,8 @@ ErrLabel:
             End If
         End With
 
+        CalcDirectorOnAlternateMethodForLastPayPeriod = True
+
         Exit Function
 
 ErrLabel:
@@ -660,6 +673,7 @@ ErrLabel:
             End If
             DisplayErrorMessage(Err())
         End With
+        If Not objRecordset Is Nothing AndAlso objRecordset.State = ADODB.ObjectStateEnum.adStateOpen Then objRecordset.Close()
     End Function
 
     Private Function ClearAEPensionCancelFields() As Boolean
