@@ -29,7 +29,7 @@ Partial Friend Class frmMain
 
         Dim lclsPortalTransaction As New clsPortalTransaction
         Dim ldtTransaction As New dstPortalTransaction.tblPortalTransactionDataTable
-        Dim lfrmForm As Form
+        Dim lfrmForm As Form = Nothing
 
         ' Only the first pending job is used. Its transaction is looked up by foreign key.
         If Not lclsPortalTransaction.GetPortalTransactionRow(mdtPortalJob(0).lngFKPortalTransaction, ldtTransaction) Then
@@ -67,6 +67,7 @@ Partial Friend Class frmMain
                 lfrmForm = New frmSynchroniseCompany
                 lfrmForm.ShowDialog()
         End Select
+        If lfrmForm IsNot Nothing Then lfrmForm.Dispose()
     End Sub
     Private Enum qgFormStateEnum
         qgFormStateDefault
