@@ -217,7 +217,7 @@ Partial Friend Class frmMain
                                     DisplayValidationMessage("The Pay week must be between 1 and 54")
                                     ValidateControl = False
                                 Else
-                                    If txtTaxAtWM.Text < txtPayAtWM.Text Then
+                                    If Val(txtTaxAtWM.Text) < intPayWeeks Then
                                         txtTaxAtWM.Text = txtPayAtWM.Text
                                     End If
                                     ' Rounds an odd tax week up to the next even week, so 7
@@ -235,7 +235,7 @@ Partial Friend Class frmMain
                                     DisplayValidationMessage("The Pay week must be between 4 and 56")
                                     ValidateControl = False
                                 Else
-                                    If txtTaxAtWM.Text < txtPayAtWM.Text Then
+                                    If Val(txtTaxAtWM.Text) < intPayWeeks Then
                                         txtTaxAtWM.Text = txtPayAtWM.Text
                                     End If
 
@@ -307,7 +307,7 @@ Partial Friend Class frmMain
 
                 If ValidateControl = False Then
                     SelectText(txtPayAtWM, 0)
-                Else
+                ElseIf txtPayAtWM.Text <> "" Then
 
                     ' A pay period at or below the last paid one is allowed in two cases. One is
                     ' when the last pay status is 0. The other is when the period equals the last
@@ -414,7 +414,7 @@ Partial Friend Class frmMain
                             End If
                         End If
 
-                        If mObjPay.NoWksPay <> intPayWeeks Then
+                        If IsNumeric(txtPayWeeks.Text) AndAlso mObjPay.NoWksPay <> CInt(txtPayWeeks.Text) Then
                             Me.Pay.NoWksPay = CInt(txtPayWeeks.Text)
                         End If
 
@@ -449,7 +449,7 @@ Partial Friend Class frmMain
 
                 ' The multi-period button is only ever disabled here, never re-enabled, once the
                 ' tax period is above 51.
-                If txtTaxAtWM.Text > 51 Then
+                If txtTaxAtWM.Text <> "" AndAlso txtTaxAtWM.Text > 51 Then
                     cmdMultiPeriod.Enabled = False
                 End If
 
