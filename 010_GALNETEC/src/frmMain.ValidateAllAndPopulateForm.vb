@@ -59,13 +59,14 @@ Partial Friend Class frmMain
                 And Not (gobjGlobalData.CurrentEmployee.CasualWorker) _
                 And Not (gobjGlobalData.CurrentCompany.SchemeType = "2") Then
                 ' The employee's age is taken at the payslip date, not today. The payslip text is
-                ' parsed here, before its control is validated further down, so text CDate cannot
-                ' parse raises into Err_Handler. Comparing the two FromOADate values is the same
+                ' parsed here only when it reads as a date; its control is validated further
+                ' down. Comparing the two FromOADate values is the same
                 ' as comparing the day difference with 5840. 5840 = 16 x 365, which ignores leap
                 ' days, so the warning can appear a few days before the 16th birthday.
                 If cboNICCode.Text = "X" _
-                    And System.DateTime.FromOADate(CDate(mecPayslipDate.Text).ToOADate - gobjGlobalData.CurrentEmployee.DOB.ToOADate) > System.DateTime.FromOADate(5840) _
-                    And Not IsEmployeeARetiree(gobjGlobalData.CurrentEmployee, CDate(mecPayslipDate.Text)) Then ' 5840 Days ~= 16 years
+                    AndAlso IsDate(mecPayslipDate.Text) _
+                    AndAlso System.DateTime.FromOADate(CDate(mecPayslipDate.Text).ToOADate - gobjGlobalData.CurrentEmployee.DOB.ToOADate) > System.DateTime.FromOADate(5840) _
+                    AndAlso Not IsEmployeeARetiree(gobjGlobalData.CurrentEmployee, CDate(mecPayslipDate.Text)) Then ' 5840 Days ~= 16 years
                     DisplayWarningMessage("This employee is now 16 and should be paying National Insurance")
 
                     ' This is a warning only and does not block the payslip.
