@@ -406,14 +406,16 @@ Err_Handler:
 					End If
 					objfrmMainOrig = Nothing
 				Next lintCount
+			Else
+				lblnContinueCalc = True
 			End If
 			
 			If lsngTargetNet > 0 Then
 				objfrmMain.txtTargetNetPay.Text = FormatString(CStr(lsngTargetNet), "################0.00")
 			End If
 			
-			' When start equals end the loop is skipped and lblnContinueCalc stays False, so the
-			' dialog closes without calculating. Any failed period also lands here with it False.
+			' When start equals end the loop is skipped and lblnContinueCalc is set True, so the
+			' start period is calculated here. Any failed period lands here with it False.
 			If lblnContinueCalc Then
 				gobjGlobalData.MultiPeriodCalc = False
 				gobjGlobalData.MultiPeriodCalcCompleted = True
@@ -443,7 +445,10 @@ Err_Handler:
 				End If
 				
 				If gobjGlobalData.CurrentUser.QPayMode Then
-					Call ReturnPayHolidayObject(CInt(gobjGlobalData.CurrentEmployee.PKEmployee), objfrmMain.PayHolidays.Item(1), frmMain.qgPayPeriodEnum.qgPayPeriodFirst)
+					If objfrmMain.PayHolidays.Count > 0 Then
+						lobjPayHoliday = objfrmMain.PayHolidays.Item(1)
+					End If
+					Call ReturnPayHolidayObject(CInt(gobjGlobalData.CurrentEmployee.PKEmployee), lobjPayHoliday, frmMain.qgPayPeriodEnum.qgPayPeriodFirst)
 				End If
 				
 				objfrmMain.CopyPAYObject(objfrmMain.Pay, objfrmMain.PaySaved)
