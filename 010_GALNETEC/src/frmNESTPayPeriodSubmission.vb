@@ -338,9 +338,10 @@ Public Class frmNESTPayPeriodSubmission
                 End Select
 
             Catch objException As Exception
-                ' Exceptions are handled here on the worker thread, so they do not reach
-                ' RunWorkerCompleted as e.Error.
-                gobjMessage.DisplayExceptionError(objException)
+                ' Exceptions are handled here on the worker thread and reported through e.Cancel
+                ' and the message list, so they do not reach RunWorkerCompleted as e.Error.
+                e.Cancel = True
+                Me.mlsBLLMessage.Add(New clsBLLMessage(objException.Message, clsEnum.enmMessageType.Error))
 
             End Try
         End If
@@ -375,7 +376,7 @@ Public Class frmNESTPayPeriodSubmission
             ElseIf e.Error IsNot Nothing Then
                 Me.LoadingPanel.processFailed("Submission Failed")
                 Me.LoadingPanel.ErrorFormTitle = "Submission Errors"
-                mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString() & " - " & e.Error.InnerException.ToString(), clsEnum.enmMessageType.Error))
+                mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString() & " - " & If(e.Error.InnerException Is Nothing, "", e.Error.InnerException.ToString()), clsEnum.enmMessageType.Error))
 
                 Me.LoadingPanel.ErrorList = mlsBLLMessage
             Else
