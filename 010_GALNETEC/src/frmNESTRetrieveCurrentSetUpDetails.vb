@@ -197,7 +197,8 @@ Public Class frmNESTRetrieveCurrentSetUpDetails
                 End If
 
             Catch ex As Exception
-                gobjMessage.DisplayExceptionError(ex)
+                mlsBLLMessage.Add(New VALRAVAN.clsBLLMessage(ex.Message, VALRAVAN.clsEnum.enmMessageType.Error))
+                e.Cancel = True
             End Try
         End If
     End Sub
@@ -220,7 +221,7 @@ Public Class frmNESTRetrieveCurrentSetUpDetails
             Else
                 If Not e.Error Is Nothing Then
                     LoadingPanel.processFailed("Submission Failed")
-                    mlsBLLMessage.Add(New VALRAVAN.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, VALRAVAN.clsEnum.enmMessageType.Error))
+                    mlsBLLMessage.Add(New VALRAVAN.clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException IsNot Nothing, " - " & e.Error.InnerException.ToString, ""), VALRAVAN.clsEnum.enmMessageType.Error))
                     LoadingPanel.ErrorList = mlsBLLMessage
                 Else
                     ' When the messages show the request is still pending, strNESTReference is
