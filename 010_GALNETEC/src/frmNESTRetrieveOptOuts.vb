@@ -249,9 +249,10 @@ Public Class frmNESTRetrieveOptOuts
                     mlsBLLMessage.Add(New clsBLLMessage("Unable to locate a NEST Pension", clsEnum.enmMessageType.Critical))
                 End If
             Catch ex As Exception
-                ' An exception handled here leaves e.Error empty and e.Cancelled false in
-                ' bw_Completed, and the message box is raised from the worker thread.
-                gobjMessage.DisplayExceptionError(ex)
+                ' An exception handled here marks the run as failed; bw_Completed shows its
+                ' message on the UI thread with the other collected messages.
+                e.Cancel = True
+                mlsBLLMessage.Add(New clsBLLMessage(ex.Message, clsEnum.enmMessageType.Critical))
             End Try
 
         End If
