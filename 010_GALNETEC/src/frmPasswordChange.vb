@@ -148,6 +148,10 @@ ErrorHandler:
         Next ctl
 		
 		ModificationActions(modEnums.qgModificationActionEnum.qgModificationActionSave)
+		If Dirty Then
+			DisplayWarningMessage("Password change was not saved.")
+			Exit Sub
+		End If
         DisplayInformationMessage("Password change successful.")
 		' After a mandatory change whose update did not succeed, FormClosing cancels this Close.
 		Close()
@@ -217,7 +221,7 @@ ErrorHandler:
 	End Sub
 
 	Private Sub txtConfirmPassword_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtConfirmPassword.Enter
-		SelectText(txtNewPassword)
+		SelectText(txtConfirmPassword)
 	End Sub
 
 	Private Sub txtConfirmPassword_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtConfirmPassword.KeyPress
@@ -230,7 +234,7 @@ ErrorHandler:
 	End Sub
 
 	Private Sub txtCurrentPassword_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCurrentPassword.Enter
-		SelectText(txtNewPassword)
+		SelectText(txtCurrentPassword)
 	End Sub
 
 	Private Sub txtCurrentPassword_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtCurrentPassword.Validating
@@ -238,10 +242,9 @@ ErrorHandler:
 		' moves on.
 		Dim Cancel As Boolean = eventArgs.Cancel
 		If ValidPassword(txtCurrentPassword.Text) Then
-			' Insert mode makes ModificationSave write nothing; the next text change in a password
-			' box sets Update again.
-			mlngModificationMode = modEnums.qgModificationModeEnum.qgModificationModeInsert
-			EnableControls(mlngModificationMode)
+			' Update mode lets ModificationSave write the new password.
+			mlngModificationMode = modEnums.qgModificationModeEnum.qgModificationModeUpdate
+			EnableControls(qgFormStateEnum.qgFormStatePasswordConfirmed)
 		Else
 			DisplayValidationMessage("Old password is invalid.")
 			txtCurrentPassword.Text = ""
@@ -299,9 +302,9 @@ ErrorHandler:
 		
         Select Case ModificationMode
             ' Only Update mode writes. Dirty sets it on any text change, and validating the old
-            ' password sets Insert, so Save writes nothing until another box changes.
+            ' password sets it too.
             Case modEnums.qgModificationModeEnum.qgModificationModeUpdate
-                UpdateUser()
+                blnResult = UpdateUser()
             Case Else
         End Select
 		
@@ -315,10 +318,14 @@ ErrorHandler:
 
 		Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
 
+		Dim objOldPassword As Object = mobjUser.Password
+		Dim objOldStatus As Object = mobjUser.enmPasswordStatus
+		Dim objOldLastChanged As Object = mobjUser.PasswordLastChanged
+
 		With mobjUser
 			' The status is set first because the same field tells GetPasswordByEncryptionStatus
-			' which form to store the password in. mobjUser keeps these new values whether or not
-			' the update below succeeds.
+			' which form to store the password in. mobjUser gets its old values back if the
+			' update below does not succeed.
 			.enmPasswordStatus = 1
 			.Password = VALRAVAN.clsUser.GetPasswordByEncryptionStatus(txtNewPassword.Text, .enmPasswordStatus)
 			.PasswordLastChanged = Date.Now
@@ -329,6 +336,12 @@ ErrorHandler:
 			' The plain-text password is kept in global data only after the update reports
 			' success.
 			gobjGlobalData.UserPassword = txtNewPassword.Text
+		Else
+			With mobjUser
+				.enmPasswordStatus = objOldStatus
+				.Password = objOldPassword
+				.PasswordLastChanged = objOldLastChanged
+			End With
 		End If
 			
 		Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
