@@ -302,6 +302,7 @@ PROC_ERR:
                 ' which is "53" again.
                 If iPayPeriodCount = intEnd / intStep Then
                     DisplayWarningMessage("Employee has reached last pay period.")
+                    PopulatePayPeriodCombo = False
                     iPayPeriodCount = intEnd \ intStep - 1
                     cboFromPayPeriod.SelectedIndex = iPayPeriodCount
                 Else
