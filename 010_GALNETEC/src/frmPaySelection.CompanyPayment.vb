@@ -108,6 +108,7 @@ Partial Friend Class frmPaySelection
         Exit Function
 
 ErrLabel:
+        gobjGlobalData.BulkProcess = False
         With Err
             ' Only errors tagged with the project name are relabelled, so a source already set
             ' deeper down keeps its origin.
@@ -171,11 +172,12 @@ ErrLabel:
                     ' Both ends of the date range are inclusive, so a PayDate equal to the start
                     ' or end date qualifies.
                     If lobjCM.PayDate >= vdtmStartDate And lobjCM.PayDate <= vdtmEndDate Then
-                        ' The if-test is on llngFKPayPeriod, not on the month fields, so check
-                        ' which branch runs before relying on the else branch.
+                        ' The first qualifying month is the period to process; later ones only
+                        ' raise the highest.
                         If llngFKPayPeriod = 0 Then
                             'Initialise - Pay Period and Highest Pay Period to Process to the same value
                             llngPayPeriodToProcess = lobjCM.MonthNumber
+                            llngFKPayPeriod = lobjCM.MonthNumber
                             llngHighestPayPeriod = lobjCM.MonthNumber
                         Else
                             'Find the highest payperiod number
@@ -339,7 +341,7 @@ ErrLabel:
 
         'Display warnings count
         If vlngWarningsCount > 0 Then
-            lstrMessagePart1 = lstrMessagePart1 & vlngWarningsCount & " Warnings"
+            lstrMessagePart1 = lstrMessagePart1 & " - " & vlngWarningsCount & " Warnings"
         End If
 
         DisplayInformationMessage(lstrMessagePart1)
