@@ -142,8 +142,6 @@ Partial Friend Class frmPaySelection
                     'For Quarterly
                     If lngStartmonth < 10 Then
                         lngStartmonth = lngStartmonth + 3
-                    End If
-                    If lngStartmonth < 10 Then
                         lngEndmonth = lngEndmonth + 3
                     End If
                 Else
@@ -373,8 +371,6 @@ opt4Weekly_Click_Error:
                     'For Quarterly
                     If lngStartmonth < 10 Then
                         lngStartmonth = lngStartmonth + 3
-                    End If
-                    If lngStartmonth < 10 Then
                         lngEndmonth = lngEndmonth + 3
                     End If
                 End If
@@ -405,7 +401,7 @@ opt4Weekly_Click_Error:
                 End If
 
                 PopulatePayPeriodCombo(Paystatus, lngPayPeriod)
-                GetCompanyCount(CInt(Paystatus), lngPayPeriod, "Annual", CInt(gobjGlobalData.CurrentUser.FKCurrentSection), datStartDate, datEndDate)
+                GetCompanyCount(CInt(Paystatus), lngPayPeriod, "Quarterly", CInt(gobjGlobalData.CurrentUser.FKCurrentSection), datStartDate, datEndDate)
                 Me.fraPayslipdate.Enabled = True
                 Me.fraPayPeriod.Enabled = False
             End If
@@ -574,6 +570,9 @@ opt4Weekly_Click_Error:
                     mecStartDate.Focus()
                 End If
             End If
+            ' Only an entered date that is wrong holds the focus; an empty box does not, so the
+            ' screen can still be closed (under Mono closing validates every box).
+            eventArgs.Cancel = Not blnIsValid
         Else
             Dim strMessageTxt As String
 
