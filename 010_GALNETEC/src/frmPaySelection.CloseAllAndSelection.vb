@@ -107,8 +107,10 @@ Partial Friend Class frmPaySelection
         Try
             ' Closing runs first so the refreshed tree shows the closed records. CallCloseAll
             ' handles its own errors, so the refresh and the form close still run after a failed
-            ' close.
-            CallCloseAll()
+            ' close. A missing company selection keeps the form open.
+            If CType(CallCloseAll(), Boolean) = False Then
+                Exit Sub
+            End If
             PopulateTreeView()
             Me.Close()
 
@@ -147,9 +149,9 @@ Partial Friend Class frmPaySelection
                     Case lstCompany.SelectedItems.Count = 0
                         strTextTemp = "A company must be selected from the list."
                         DisplayInformationMessage(strTextTemp)
-                        ' No record is closed on this path. The click handler still refreshes the
-                        ' tree and closes the form afterwards.
-                        Return True
+                        ' No record is closed on this path, and the click handler leaves the
+                        ' form open.
+                        Return False
 
                     Case lstCompany.SelectedItems.Count = 1
                         udtCompany = CType(lstCompany.SelectedItem, DataItem)
@@ -237,7 +239,9 @@ Partial Friend Class frmPaySelection
             lngPKPayFrequency = GetPayFrequencyPK()
 
             'Get the Pay Period Data
-            GetPayPeriodStartAndEnd(intTotalPayPeriods, intPayPeriodLocks, lngFKCompany)
+            If GetPayPeriodStartAndEnd(intTotalPayPeriods, intPayPeriodLocks, lngFKCompany) = False Then
+                Return intTotalPayPeriodRecords
+            End If
 
             ' Status keys are found by their description text, so these strings must match the
             ' stored descriptions exactly.
@@ -378,9 +382,10 @@ Partial Friend Class frmPaySelection
 
         Catch exErr As Exception
             gobjMessage.DisplayExceptionError(exErr)
+            blnResult = False
         End Try
 
-        Return True
+        Return blnResult
 
     End Function
 
