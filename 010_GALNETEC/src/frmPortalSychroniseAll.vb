@@ -227,6 +227,7 @@ Public Class frmPortalSychroniseAll
     End Sub
 
     Private Sub bw_Progress_NewRecords(ByVal sender As Object, ByVal e As ProgressChangedEventArgs)
+        If Me.IsDisposed Then Return
         Dim blnMakeSelected As String = False
 
         Try
@@ -244,6 +245,7 @@ Public Class frmPortalSychroniseAll
     End Sub
 
     Private Sub bw_Completed_NewRecords(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+        If Me.IsDisposed Then Return
         Try
             ' Rows are filled only when the step succeeded, so checking the count before Cancelled
             ' is safe.
@@ -289,6 +291,8 @@ Public Class frmPortalSychroniseAll
             bwUpdates.ReportProgress(100)
 
         Catch ex As Exception
+            _strUpdatesResult = ex.Message
+            e.Cancel = True
             gobjMessage.DisplayExceptionError(ex)
 
         End Try
@@ -296,6 +300,7 @@ Public Class frmPortalSychroniseAll
     End Sub
 
     Private Sub bw_Progress_Updates(ByVal sender As Object, ByVal e As ProgressChangedEventArgs)
+        If Me.IsDisposed Then Return
         Dim blnMakeSelected As String = False
 
         Try
@@ -312,6 +317,7 @@ Public Class frmPortalSychroniseAll
     End Sub
 
     Private Sub bw_Completed_Updates(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
+        If Me.IsDisposed Then Return
         Try
             ' Both success branches set _blnTempUpdatesSuccess. The cancelled branch leaves it
             ' False, which blocks the upload below.
@@ -383,6 +389,7 @@ Public Class frmPortalSychroniseAll
     End Sub
 
     Private Sub bw_Progress_LocalChanges(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs)
+        If Me.IsDisposed Then Return
 
         Dim blnMakeSelected As String = False
 
@@ -401,6 +408,7 @@ Public Class frmPortalSychroniseAll
     End Sub
 
     Private Sub bw_Completed_LocalChanges(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If Me.IsDisposed Then Return
         Try
 
             ' Success is checked first because it is set in DoWork, not taken from the event args.
@@ -417,7 +425,7 @@ Public Class frmPortalSychroniseAll
                 hlLocalChangesError.Text = "View errors"
 
             Else
-                lblLocalChangesResult.Text = "No new records to process."
+                lblLocalChangesResult.Text = "Local changes could not be processed."
 
             End If
 
@@ -487,15 +495,15 @@ Public Class frmPortalSychroniseAll
         Dim intOther As Integer = lsMessages.Where(Function(objMessage) objMessage.MessageType = VALRAVAN.clsEnum.enmMessageType.Other).Count
         Dim intSynchronisedRecords As Integer = lsMessages.Where(Function(objMessage) objMessage.MessageType = VALRAVAN.clsEnum.enmMessageType.SynchronisedRecord).Count
 
-        ' Checks run in order errors, synchronised records, warnings, then other. For 2 errors and
+        ' Checks run in order errors, warnings, synchronised records, then other. For 2 errors and
         ' 5 warnings the result is "2 errors encountered during processing.". With no counted
         ' messages it returns "0 messages returned.".
         If intErrors > 0 Then
             Return intErrors.ToString & " errors encountered during processing."
-        ElseIf intSynchronisedRecords > 0 Then
-            Return intSynchronisedRecords.ToString & " warnings encountered during processing."
         ElseIf intWarnings > 0 Then
             Return intWarnings.ToString & " warnings encountered during processing."
+        ElseIf intSynchronisedRecords > 0 Then
+            Return intSynchronisedRecords.ToString & " synchronised records returned."
         ElseIf intOther > 0 Then
             Return intOther.ToString & " messages returned."
         Else
@@ -562,6 +570,7 @@ Public Class frmPortalSychroniseAll
 
             ' Clearing the last pending update starts the upload that the updates step held back.
             ' RunWorkerAsync throws if the worker is still busy.
+            btnResync.Enabled = False
             bwLocalChanges.RunWorkerAsync()
         End If
     End Sub
