@@ -241,7 +241,8 @@ Public Class frmProcessUpdatesFromPortal
             lclsTempUpdate.ReturnTempUpdatesFromPortal(gobjGlobalData.CurrentUser.PKUser, lslsBLLMessage)
             lclsBLLMessage.ConvertBLLMessageToSharedMessage(mlsSharedMessage, lslsBLLMessage)
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            lslsBLLMessage.Add(New VALRAVAN.clsBLLMessage(ex.Message, VALRAVAN.clsEnum.enmMessageType.Errors))
+            lclsBLLMessage.ConvertBLLMessageToSharedMessage(mlsSharedMessage, lslsBLLMessage)
         End Try
 
     End Sub
@@ -290,7 +291,7 @@ Public Class frmProcessUpdatesFromPortal
                 ProcessAllTempUpdates()
             End If
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
     End Sub
 
@@ -318,16 +319,16 @@ Public Class frmProcessUpdatesFromPortal
         ' Fired when the background worker has completed or has been cancelled
         ' (This event handler is executed inside the Main Thread.)
         Try
-            ' When there are no messages, the grid is rebuilt from _dtTempUpdate instead of
-            ' showing the loading panel.
-            If mlsSharedMessage.Count > 0 Then
+            ' When there are no messages, errors or cancellation, the grid is rebuilt from the
+            ' pending rows instead of showing the loading panel.
+            If mlsSharedMessage.Count > 0 OrElse e.Cancelled OrElse e.Error IsNot Nothing Then
                 lclsBLLMessage.ConvertSharedMessageToBLLMessage(mlsSharedMessage, mlsBLLMessage)
 
                 If e.Cancelled Then
                     LoadingPanel1.ErrorList = mlsBLLMessage
                     LoadingPanel1.processMessages("Updates suspended")
                 ElseIf e.Error IsNot Nothing Then
-                    mlsBLLMessage.Add(New VALRAVAN.clsBLLMessage(e.Error.Message.ToString & " - " & e.Error.InnerException.ToString, VALRAVAN.clsEnum.enmMessageType.Errors))
+                    mlsBLLMessage.Add(New VALRAVAN.clsBLLMessage(e.Error.Message.ToString & If(e.Error.InnerException IsNot Nothing, " - " & e.Error.InnerException.ToString, ""), VALRAVAN.clsEnum.enmMessageType.Errors))
                     LoadingPanel1.ErrorList = mlsBLLMessage
                     LoadingPanel1.processFailed("An error has occured during the process")
                 Else
@@ -344,6 +345,9 @@ Public Class frmProcessUpdatesFromPortal
                 ' Display error messages
             Else
                 ' Display processed data
+                Dim lclsTempUpdate As New VALRAVAN.clsTempUpdate()
+                _dtTempUpdate = New IXVENOR.Datasets.Standard.dstTempUpdate.tblTempUpdateDataTable
+                lclsTempUpdate.GetTempUpdateRowsByenmProcessState(GalneRen.Payroll.Enums.SyncProcessState.Pending, _dtTempUpdate)
                 PopulateDGV()
             End If
 
@@ -643,6 +647,8 @@ Public Class frmProcessUpdatesFromPortal
                     .ShowDialog()
                     _lngenmSyncSelection = .SyncSelection
                 End With
+            Else
+                _lngenmSyncSelection = GalneRen.Payroll.Enums.SyncSelection.SelectedRows
             End If
 
         Catch ex As Exception
@@ -751,7 +757,7 @@ Public Class frmProcessUpdatesFromPortal
             lclsBLLMessage.ConvertBLLMessageToSharedMessage(mlsSharedMessage, lsBLLMessages)
 
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
     End Function
 #End Region
@@ -852,7 +858,7 @@ Public Class frmProcessUpdatesFromPortal
             lclsBLLMessage.ConvertBLLMessageToSharedMessage(mlsSharedMessage, lclsBLLMessages)
 
         Catch ex As Exception
-            gobjMessage.DisplayExceptionError(ex)
+            Throw
         End Try
 
     End Sub
