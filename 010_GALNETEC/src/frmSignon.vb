@@ -58,6 +58,7 @@ ErrorHandler:
             frm = New frmAutoClose
             frm.ShowDialog()
             tmrLogon.Enabled = False                                                         '* Fire timer event once only
+            frm.Dispose()
             frm = Nothing
         Else
             mlngTimer = mlngTimer + 1
@@ -381,7 +382,7 @@ ErrorHandler:
                     IsPasswordFollowingPasswordPolicy(Me.txtPassword.Text, objUser)
                 End If
 
-                If (strUsername = UCase("SVR")) And (UCase(Me.txtPassword.Text) = UCase(strDetails)) Then
+                If (strUsername = UCase("SVR")) And (Not rblnNoRegDetails) And (UCase(Me.txtPassword.Text) = UCase(strDetails)) Then
                     'system generated user, passwords cannot be saved onto DB, generated on the fly
                     rObjUser = objUser
                     blnOK = True
@@ -454,6 +455,7 @@ ErrorHandler:
             With frmPwChange
                 .MandatoryChange = True
                 .ShowDialog()
+                .Dispose()
             End With
 
         Catch ex As Exception
