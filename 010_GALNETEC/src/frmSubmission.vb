@@ -583,6 +583,7 @@ ErrLabel:
         Dim objSubmission As clsSubmission
         Dim lngPK As Integer
         Dim strUniqueID As String = ""
+        Dim blnRestartTimer As Boolean
 
         On Error GoTo ErrLabel
 
@@ -625,9 +626,10 @@ ErrLabel:
                         ' falls due at the start of its scheduled minute.
                         If objSubmission.FBIScheduleDateTime <= dteSystemDate & " " & Hour(Now) & ":" & Minute(Now) Then
                             ' No-delay mode stops the timer before the first due item and sends
-                            ' every due item in this pass back to back. Nothing in this handler
-                            ' turns the timer back on.
+                            ' every due item in this pass back to back. The timer is turned back
+                            ' on after the pass while the schedule is still active.
                             tmrSchedule.Enabled = False
+                            blnRestartTimer = True
                             RunSubmission(objSubmission.EOYFileName)
                             DeleteSubmission(objSubmission.PKSubmission)
                         End If
@@ -645,6 +647,10 @@ ErrLabel:
 
                 End If
             Next
+        End If
+
+        If blnRestartTimer And cmdDeactivate.Enabled Then
+            tmrSchedule.Enabled = True
         End If
 
         If lvwSubmissions.Items.Count = 0 Then
@@ -934,23 +940,23 @@ ErrLabel:
 
 
         ' The date must parse, and the time must be exactly five characters, meaning both digit
-        ' pairs are entered. The combined value must also format later than now.
+        ' pairs are entered. The combined value must also be later than now.
         If IsDate(mecScheduledDate.Text) Then
             If Len(mecScheduledTime.Text) = 5 Then
-                If FormatString(mecScheduledDate.Text & " " & mecScheduledTime.Text, mstr_DATE_TIME_FORMAT) > FormatString(Now(), mstr_DATE_TIME_FORMAT) Then
+                If CDate(FormatString(mecScheduledDate.Text & " " & mecScheduledTime.Text, mstr_DATE_TIME_FORMAT)) > Now() Then
                     ' Hour and minute text are compared as numbers, so "24:00" or "12:60" is
                     ' refused.
                     If LeftString(mecScheduledTime.Text, 2) < 24 And CDbl(RightString(mecScheduledTime.Text, 2)) < 60 Then
 
                         objTempSubmission = New clsSubmission
 
-                        ' Every selected file receives mlngPKCompany. That is the company id read
-                        ' from the topmost selected file in filSelection_SelectedIndexChanged, not
-                        ' one parsed for each file.
+                        ' Every selected file receives mlngPKCompany, which is parsed again from
+                        ' each selected file's own name.
                         For intCount = 0 To filSelection.Items.Count - 1
 
                             If filSelection.GetSelected(intCount) Then
                                 strFileName = filSelection.Items(intCount)
+                                mlngPKCompany = ReturnPKCompanyFromXML(strFileName)
 
                                 ' Matches against the list text, which is the stored name with
                                 ' "Scheduled " removed, so a plain file name compares directly.
@@ -1160,9 +1166,8 @@ ErrLabel:
 
                     objListSubItem = objListItem.SubItems.Add("")
                     If IsDate(DatePart(DateInterval.Day, mcolSubmissions.Item(intCount).FBIScheduleDateTime) & "/" & Month(mcolSubmissions.Item(intCount).FBIScheduleDateTime) & "/" & Year(mcolSubmissions.Item(intCount).FBIScheduleDateTime)) Then
-                        ' A date that compares lower than today's, with both formatted as
-                        ' dd/MM/yyyy text, is shown as today's date.
-                        If FormatString(DatePart(DateInterval.Day, mcolSubmissions.Item(intCount).FBIScheduleDateTime) & "/" & Month(mcolSubmissions.Item(intCount).FBIScheduleDateTime) & "/" & Year(mcolSubmissions.Item(intCount).FBIScheduleDateTime), "dd/MM/yyyy") < FormatString(dteDate, "dd/MM/yyyy") Then
+                        ' A date earlier than today's is shown as today's date.
+                        If CDate(mcolSubmissions.Item(intCount).FBIScheduleDateTime).Date < dteDate Then
                             objListSubItem.Text = FormatString(DatePart(DateInterval.Day, dteDate), "00") & "/" & FormatString(Month(dteDate), "00") & "/" & Year(dteDate)
                         Else
                             objListSubItem.Text = FormatString(DatePart(DateInterval.Day, mcolSubmissions.Item(intCount).FBIScheduleDateTime), "00") & "/" & FormatString(Month(mcolSubmissions.Item(intCount).FBIScheduleDateTime), "00") & "/" & Year(mcolSubmissions.Item(intCount).FBIScheduleDateTime)
@@ -1593,6 +1598,8 @@ ErrLabel:
                 If objCompany.Count = 0 Then
                     DisplayWarningMessage("Company does not exist for this XMl file.")
                     RunSubmission = False
+                    frmMain.Dispose()
+                    frmBlank.Dispose()
                     Exit Function
                 End If
 
@@ -1679,6 +1686,14 @@ ErrLabel:
 
 
             Err.Clear()
+
+            If frmMain Is Nothing = False Then
+                frmMain.Dispose()
+            End If
+
+            If frmBlank Is Nothing = False Then
+                frmBlank.Dispose()
+            End If
 
             RunSubmission = False
 
