@@ -127,7 +127,7 @@ L0:
         Dim dtmStartPeriod As Date
         Dim dtmEndPeriod As Date
         Dim dtmNewStartPeriod As Date
-        Dim dtmLinkedDate As Date
+        Dim dtmLinkedDate As Date = #1/1/1800#
         Dim dtmLastYearPayEndPeriod As Date
         Dim intMonthlyDivisor As Integer
         Dim intWeeklyDivisor As Integer
@@ -1960,9 +1960,8 @@ L0:
 
         CalcLastYearPayAvgWeeklyEarning = False
 
-        ' The irregular flag is always reset here, then set only by last-year pays whose frequency
+        ' The irregular flag passed in is kept, and is also set by last-year pays whose frequency
         ' differs from the first one seen.
-        rblnEmployeePaidIrregulaly = False
 
         objLastYearPays = New clsLastYearPays
         If gobjCYRITO.TorteTecSelectLastYearPaysLatestbyEmployee(CInt(gobjGlobalData.CurrentEmployee.PKEmployee), objLastYearPays) Then
