@@ -24,6 +24,8 @@ Module modDuplicate
         Dim stobjDup As clsDuplicatePay
         Dim sttypEmployee As New CYRITO.clsEmployees
         Dim slngBankKey As Long
+        Dim slngNewBankAccountKey As Integer
+        Dim blnInTransaction As Boolean
         Dim sblnAgain As Boolean
         Dim strBankAccountNumber As String = ""
         Dim strBankAccountName As String = ""
@@ -90,11 +92,13 @@ Module modDuplicate
                     vtypEmployee = rrstEmployee.Item(1)
 
                     ' Without BF figures, the original employee's ActiveAEPension is cleared and
-                    ' saved. This runs before the transaction begins, so the change stays even if
-                    ' the duplicate is rolled back later.
+                    ' saved. This runs inside the transaction, so the change is undone if the
+                    ' duplicate is rolled back later.
+                    sblnSuccess = gobjCYRITO.TorteTecBeginTransaction
+                    blnInTransaction = sblnSuccess
                     If stblnBFAdd = False Then
                         rrstEmployee.Item(1).ActiveAEPension = False
-                        sblnSuccess = gobjCYRITO.TorteTecUpdateEntity("Employee", rrstEmployee.Item(1))
+                        sblnSuccess = sblnSuccess AndAlso gobjCYRITO.TorteTecUpdateEntity("Employee", rrstEmployee.Item(1))
                     End If
 
                     Dim rrstLUPayrollStatus As New CYRITO.clsLUPayrollStatuss
@@ -164,17 +168,16 @@ Module modDuplicate
                     End With
 
                     'Create duplicate employee
-                    sblnSuccess = gobjCYRITO.TorteTecBeginTransaction
                     ' The audit row is written before the insert, so the new employee key is not
                     ' yet known here.
                     WriteAuditEmployee(gobjGlobalData.CurrentCompany, vtypEmployee, "INSERT", stlngPKDupEmp)
 
                     ' sglngPKemp receives the new employee's key and is used as FKEmployee for
                     ' every copied child row below.
-                    sblnSuccess = gobjCYRITO.TorteTecInsertEntity("Employee", vtypEmployee, sglngPKemp)
+                    sblnSuccess = sblnSuccess AndAlso gobjCYRITO.TorteTecInsertEntity("Employee", vtypEmployee, sglngPKemp)
 
                     ' Casual workers get a P46 declaration with only the second statement set.
-                    If vtypEmployee.CasualWorker Then
+                    If vtypEmployee.CasualWorker AndAlso sblnSuccess Then
                         'automatically add P46
                         Dim vobjP46 As New CYRITO.clsP46Declaration
                         vobjP46.FKEmployee = sglngPKemp
@@ -185,40 +188,41 @@ Module modDuplicate
                     End If
 
                     '******* Get employee addition or deduction for original employee
+                    ' A read that finds no rows returns False, so these reads leave sblnSuccess alone.
 
                     'All EmployeeAdditionDeduction records
                     Dim rrstEmployeeAdditionDeduction As New CYRITO.clsEmployeeAdditionDeductions
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntityByFK("EmployeeAdditionDeduction", "Employee", rlngPKEmployee, rrstEmployeeAdditionDeduction)
+                    gobjCYRITO.TorteTecSelectEntityByFK("EmployeeAdditionDeduction", "Employee", rlngPKEmployee, rrstEmployeeAdditionDeduction)
 
                     Dim rrstEmployeePensionFund As New CYRITO.clsEmployeePensionFunds
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntityByFK("EmployeePensionFund", "Employee", rlngPKEmployee, rrstEmployeePensionFund)
+                    gobjCYRITO.TorteTecSelectEntityByFK("EmployeePensionFund", "Employee", rlngPKEmployee, rrstEmployeePensionFund)
 
                     'Get employee AEO records
                     Dim rrstEmployeeAeo As New CYRITO.clsEmployeeAEOs
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntityByFK("EmployeeAEO", "Employee", rlngPKEmployee, rrstEmployeeAeo)
+                    gobjCYRITO.TorteTecSelectEntityByFK("EmployeeAEO", "Employee", rlngPKEmployee, rrstEmployeeAeo)
 
                     'Get employee last year pay records
                     Dim rrstLastYearPay As New CYRITO.clsLastYearPays
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntityByFK("LastYearPay", "Employee", rlngPKEmployee, rrstLastYearPay)
+                    gobjCYRITO.TorteTecSelectEntityByFK("LastYearPay", "Employee", rlngPKEmployee, rrstLastYearPay)
 
                     'Get employee previous employment records
                     Dim rrstPreviousEmployment As New CYRITO.clsPreviousEmployments
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", rlngPKEmployee, rrstPreviousEmployment)
+                    gobjCYRITO.TorteTecSelectEntityByFK("PreviousEmployment", "Employee", rlngPKEmployee, rrstPreviousEmployment)
 
                     'Get employee pay history records
                     Dim rrstPayHistory As New CYRITO.clsPayHistorys
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntityByFK("PayHistory", "Employee", rlngPKEmployee, rrstPayHistory)
+                    gobjCYRITO.TorteTecSelectEntityByFK("PayHistory", "Employee", rlngPKEmployee, rrstPayHistory)
 
                     'Get bank account 
 
                     Dim rrstBankAccount As New CYRITO.clsBankAccounts
-                    sblnSuccess = gobjCYRITO.TorteTecSelectEntity("BankAccount", vtypEmployee.FKBankAccount, rrstBankAccount)
+                    gobjCYRITO.TorteTecSelectEntity("BankAccount", vtypEmployee.FKBankAccount, rrstBankAccount)
 
                     '******
 
                     'blank records for bf figures
 
-                    If stblnBFAdd = True Then
+                    If stblnBFAdd = True AndAlso sblnSuccess Then
                         objInsBF = New CYRITO.clsEmployeeBF
                         objInsBfNI = New CYRITO.clsEmployeeBFNI
                         ' CreateEmployeeBF returns the original's tax week or month in
@@ -226,14 +230,14 @@ Module modDuplicate
                         ' CreatePayRecord. The flag is set after the call because the
                         ' clsDuplicatePay constructor starts it as False. CreatePayRecord copies
                         ' the BF and NI amounts only when the flag is True.
-                        CreateEmployeeBF(rlngPKEmployee, sglngPKemp, stlngEmpStartWM, False, objInsBF, stobjDup)
-                        CreateEmployeeBFNI(rlngPKEmployee, sglngPKemp, objInsBfNI)
+                        sblnSuccess = CreateEmployeeBF(rlngPKEmployee, sglngPKemp, stlngEmpStartWM, False, objInsBF, stobjDup)
+                        sblnSuccess = CreateEmployeeBFNI(rlngPKEmployee, sglngPKemp, objInsBfNI) And sblnSuccess
                         stobjDup.blnDuplicateEmployee = True
-                        CreatePayRecord(rlngPKEmployee, sglngPKemp, stlngEmpStartWM, objInsBF, objInsBfNI, stobjDup)
+                        sblnSuccess = CreatePayRecord(rlngPKEmployee, sglngPKemp, stlngEmpStartWM, objInsBF, objInsBfNI, stobjDup) And sblnSuccess
 
                         'Amend wm fields employee
                         Dim rrstEmployee1 As New CYRITO.clsEmployees
-                        sblnSuccess = gobjCYRITO.TorteTecSelectEntity("Employee", sglngPKemp, rrstEmployee1)
+                        sblnSuccess = gobjCYRITO.TorteTecSelectEntity("Employee", sglngPKemp, rrstEmployee1) And sblnSuccess
                         ' The duplicate starts paying in the period after the BF figures, and that
                         ' period is marked closed. If the BF figures run to week 20, StartPayWM is
                         ' 21 and LastTaxWM and LastPayWM are 20. With no BF rows stlngEmpStartWM
@@ -243,20 +247,19 @@ Module modDuplicate
                         rrstEmployee1.Item(1).LastPayWM = stlngEmpStartWM
                         rrstEmployee1.Item(1).LastPayStatus = GalneRen.Payroll.Enums.PayStatus.Closed
 
-                        sblnSuccess = gobjCYRITO.TorteTecUpdateEntity("Employee", rrstEmployee1.Item(1))
+                        sblnSuccess = gobjCYRITO.TorteTecUpdateEntity("Employee", rrstEmployee1.Item(1)) And sblnSuccess
 
                         '******* Get employee
-                        sblnSuccess = gobjCYRITO.TorteTecSelectEntity("Employee", rlngPKEmployee, rrstEmployee)
+                        sblnSuccess = gobjCYRITO.TorteTecSelectEntity("Employee", rlngPKEmployee, rrstEmployee) And sblnSuccess
 
                         rrstEmployee.Item(1).LastTaxWM = stlngEmpStartWM
                         rrstEmployee.Item(1).LastPayWM = stlngEmpStartWM
 
-                        sblnSuccess = gobjCYRITO.TorteTecUpdateEntity("Employee", rrstEmployee.Item(1))
+                        sblnSuccess = gobjCYRITO.TorteTecUpdateEntity("Employee", rrstEmployee.Item(1)) And sblnSuccess
 
                     End If
 
-                    ' sblnSuccess here holds only the most recent call's result: the bank account
-                    ' read, or the original's update when BF figures were added.
+                    ' sblnSuccess here is False if any step since the transaction began has failed.
                     If sblnSuccess = True Then
 
                         'duplicate records which have been collected for original employee
@@ -328,7 +331,7 @@ Module modDuplicate
                             For i As Long = 1 To rrstBankAccount.Count
 
                                 rrstBankAccount(i).PKBankAccount = -1
-                                sblnSuccess = gobjCYRITO.TorteTecInsertEntity("BankAccount", rrstBankAccount(i))
+                                sblnSuccess = gobjCYRITO.TorteTecInsertEntity("BankAccount", rrstBankAccount(i), slngNewBankAccountKey)
 
                                 slngBankKey = rrstBankAccount(i).FKLUBank
                                 strBankAccountNumber = rrstBankAccount(i).BankAccountNo
@@ -342,12 +345,12 @@ Module modDuplicate
 
                             rrstBankAccount = New CYRITO.clsBankAccounts
 
-                            ' The copied account is found by reading the newest BankAccount row
-                            ' and comparing bank, number, name, roll number and autopay number
+                            ' The copied account is read back by the key its insert returned, and
+                            ' bank, number, name, roll number and autopay number are compared
                             ' with the values remembered from the last copied row. Each pass that
                             ' does not match inserts another copy of the newest row and reads the
-                            ' newest again. The loop ends only when the newest row matches.
-                            If gobjCYRITO.TorteTecSelectEntityLatest("BankAccount", 0, rrstBankAccount) Then
+                            ' newest again. The loop ends only when the row read matches.
+                            If gobjCYRITO.TorteTecSelectEntity("BankAccount", slngNewBankAccountKey, rrstBankAccount) AndAlso rrstBankAccount.Count = 1 Then
                                 sblnAgain = False
                                 While sblnAgain = False
 
@@ -392,6 +395,7 @@ Module modDuplicate
                             sblnSuccess = False
                         End If
                     End If
+                    blnInTransaction = False
                     If sblnSuccess = False Then
                         'display error message, if one is returned
                         If strError <> "" Then
@@ -427,8 +431,15 @@ PROC_ERR:
         If UCase(objBL.Source) = "GALNETEC" Then
             objBL.Source = mstr_MODULE_NAME & ".DuplicateEmployee"
         End If
+        Dim lngErrNumber As Integer = objBL.Number
+        Dim strErrSource As String = objBL.Source
+        Dim strErrDescription As String = objBL.Description
+        If blnInTransaction Then
+            blnInTransaction = False
+            gobjCYRITO.TorteTecRollbackTransaction()
+        End If
         'display the error message
-        objBL.Raise(objBL.Number, objBL.Source, objBL.Description)
+        objBL.Raise(lngErrNumber, strErrSource, strErrDescription)
         objBL = Nothing
 
         GoTo PROC_EXIT
@@ -468,7 +479,7 @@ PROC_ERR:
                 .FKLUNICode = rrstPay.Item(rrstPay.Count).FKLUNICode
                 .FKPayrollGroup = rrstPay.Item(rrstPay.Count).FKPayrollGroup
                 .FKLUPayFrequency = rrstPay.Item(rrstPay.Count).FKLUPayFrequency
-                .FKLUPaymentMethod = rrstPay.Item(rrstPay.Count).FKLUPayFrequency
+                .FKLUPaymentMethod = rrstPay.Item(rrstPay.Count).FKLUPaymentMethod
                 .FKLUTaxYear = rrstPay.Item(rrstPay.Count).FKLUTaxYear
                 .FKPayBackProcessFirst = rrstPay.Item(rrstPay.Count).FKPayBackProcessFirst
                 .FKPayBackProcessNext = rrstPay.Item(rrstPay.Count).FKPayBackProcessNext
@@ -1019,6 +1030,8 @@ PROC_ERR:
         Dim lngNewAEGroupPK As Integer
         Dim blnCommit As Boolean
         Dim blnBlankGLCode As Boolean
+        Dim blnCopySuccess As Boolean
+        Dim blnInTransaction As Boolean
 
         rcolReturnKeys = New Collection
         rcolLUGenericDedns = New Collection
@@ -1047,6 +1060,7 @@ PROC_ERR:
                 Case 0
                     DisplayInformationMessage("There is no Company with this ID.")
                     blnSuccess = False
+                    Exit Function
                 Case 1
                     typCompany = New CYRITO.clsCompany
 
@@ -1106,10 +1120,11 @@ PROC_ERR:
             blnSuccess = gobjCYRITO.CopyTableObjectValues("Contact", rrstContact.Item(1), rrstContact1)
 
             blnSuccess = gobjCYRITO.TorteTecBeginTransaction
+            blnInTransaction = blnSuccess
             'insert bank account
-            blnSuccess = gobjCYRITO.TorteTecInsertEntity("BankAccount", rrstBank, lngInsertedPKDupBankAccount)
+            blnSuccess = blnSuccess AndAlso gobjCYRITO.TorteTecInsertEntity("BankAccount", rrstBank, lngInsertedPKDupBankAccount)
             'insert contact
-            blnSuccess = gobjCYRITO.TorteTecInsertEntity("Contact", rrstContact1, lngInsertedPKDupContact)
+            blnSuccess = blnSuccess AndAlso gobjCYRITO.TorteTecInsertEntity("Contact", rrstContact1, lngInsertedPKDupContact)
 
             ' The bank account and contact are inserted first because their new keys become the
             ' company's foreign keys.
@@ -1118,7 +1133,8 @@ PROC_ERR:
             ' The audit row is written before the insert, so PKCompany is still -1 here.
             WriteAuditCompany(typCompany, "INSERT")
             'insert company details 
-            blnSuccess = gobjCYRITO.TorteTecInsertEntity("Company", typCompany, lngInsertedPKDupCompany)
+            blnSuccess = blnSuccess AndAlso gobjCYRITO.TorteTecInsertEntity("Company", typCompany, lngInsertedPKDupCompany)
+            blnCopySuccess = blnSuccess
 
             '******* Get company extension for original company
             rrstCompanyExtension = New CYRITO.clsCompanyExtensions
@@ -1164,7 +1180,7 @@ PROC_ERR:
             objPayrollGroup.GetRowsByFKCompany(gobjGlobalData.CurrentCompany.PKCompany, vstrPayrollGroup)
 
             'Check transactions below are successful
-            If blnSuccess = True Then
+            If blnSuccess = True AndAlso blnCopySuccess Then
                 ' The new company is linked to itself.
                 rrstCompanyLink = New CYRITO.clsCompanyLink
                 With rrstCompanyLink
@@ -1198,7 +1214,7 @@ PROC_ERR:
                         If objGLCode.GLCode = "" Then
                             blnBlankGLCode = True
                         End If
-                        blnSuccess = gobjCYRITO.TorteTecInsertEntity("GeneralLedger", objGLCode)
+                        blnSuccess = gobjCYRITO.TorteTecInsertEntity("GeneralLedger", objGLCode) And blnSuccess
 
                         'select the latest gl code
                         rrstGLReturn = New CYRITO.clsGeneralLedgers
@@ -1271,7 +1287,7 @@ PROC_ERR:
                         rrstStandardGeneralLedger.FKPL_ASPRecovery = ReturnKeys(rrstStandardGeneralLedger.FKPL_ASPRecovery, rcolReturnKeys, rcolLUGenericDedns)
                         rrstStandardGeneralLedger.FKPL_ASPCompensation = ReturnKeys(rrstStandardGeneralLedger.FKPL_ASPCompensation, rcolReturnKeys, rcolLUGenericDedns)
                     End With
-                    blnSuccess = gobjCYRITO.TorteTecInsertEntity("CompanyStandardGL", rrstStandardGeneralLedger)
+                    blnSuccess = gobjCYRITO.TorteTecInsertEntity("CompanyStandardGL", rrstStandardGeneralLedger) And blnSuccess
                 End If
 
 
@@ -1314,7 +1330,7 @@ PROC_ERR:
                             ' Every fund's FKGeneralLedger is set to that blank ledger, whatever
                             ' ledger the original fund used.
                             If blnBlankGLCode = False Then
-                                blnSuccess = InsertBlankGeneralLedger(lngNewlyInsertedPKGLCode, lngInsertedPKDupCompany)
+                                blnSuccess = InsertBlankGeneralLedger(lngNewlyInsertedPKGLCode, lngInsertedPKDupCompany) And blnSuccess
                                 If blnSuccess Then
                                     blnBlankGLCode = True
                                 End If
@@ -1371,7 +1387,7 @@ PROC_ERR:
                             End If
 
                         End With
-                        blnSuccess = gobjCYRITO.TorteTecInsertEntity("PensionFund", objPensionFund)
+                        blnSuccess = gobjCYRITO.TorteTecInsertEntity("PensionFund", objPensionFund) And blnSuccess
                     Next
 
                 End If
@@ -1434,11 +1450,12 @@ PROC_ERR:
                     Next
                 End If
 
+                blnCopySuccess = blnSuccess AndAlso blnCopySuccess
             End If
             ' These reads take the period calendars from gobjGlobalData.CurrentCompany, not from
             ' rlngPKCompany. Each read reassigns blnSuccess, and the insert chain below sets it
-            ' again. So whether the transaction commits is decided by the period, user company and
-            ' EOY inserts, not by the steps above.
+            ' again. The result of the steps above is kept in blnCopySuccess, so the transaction
+            ' commits only when those steps and the period, user company and EOY inserts succeed.
             rrstCompanyMonths = New CYRITO.clsCompanyMonths
             blnSuccess = gobjCYRITO.TorteTecSelectCompanyMonthsForCompany(gobjGlobalData.CurrentCompany.PKCompany, rrstCompanyMonths)
 
@@ -1463,7 +1480,7 @@ PROC_ERR:
                                     strMessage = "EOY Totals could not be inserted"
                                     blnSuccess = False
                                 Else
-                                    blnSuccess = True
+                                    blnSuccess = blnCopySuccess
                                 End If
                             Else
                                 strMessage = "User Companies could not be inserted"
@@ -1497,6 +1514,7 @@ PROC_ERR:
                     blnSuccess = False
                 End If
             End If
+            blnInTransaction = False
 
             ' Additions and deductions are copied only after the transaction above has been
             ' committed, so they run outside it. A failed insert here cannot roll back the new
@@ -1557,8 +1575,15 @@ PROC_ERR:
         If UCase(objBL.Source) = "GALNETEC" Then
             objBL.Source = mstr_MODULE_NAME & ".DuplicateCompany"
         End If
+        Dim lngErrNumber As Integer = objBL.Number
+        Dim strErrSource As String = objBL.Source
+        Dim strErrDescription As String = objBL.Description
+        If blnInTransaction Then
+            blnInTransaction = False
+            gobjCYRITO.TorteTecRollbackTransaction()
+        End If
         'display the error message
-        objBL.Raise(objBL.Number, objBL.Source, objBL.Description)
+        objBL.Raise(lngErrNumber, strErrSource, strErrDescription)
         objBL = Nothing
 
         GoTo PROC_EXIT
