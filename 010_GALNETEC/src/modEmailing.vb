@@ -100,6 +100,8 @@ Module modEmailing
                 '// Return error message for user to understand
                 gobjMessage.DisplayExceptionError(ex)
 
+                blnResult = False
+
             End If
 
         End Try
@@ -201,6 +203,13 @@ Module modEmailing
             '// Return error message for user to understand
             gobjMessage.DisplayExceptionError(ex)
 
+            blnResult = False
+
+        Finally
+
+            objMailMessage.Dispose()
+            objSmtpClient.Dispose()
+
         End Try
 
         Return blnResult
@@ -242,7 +251,7 @@ Module modEmailing
             tnNode = tvwCompany.SelectedNode
 
             '// Check tree node type selected
-            If objMainForm Is Nothing Then
+            If objMainForm Is Nothing OrElse objMainForm.tvwCompany.SelectedNode Is Nothing Then
             Else : strPayFrequency = objMainForm.tvwCompany.SelectedNode.Name
             End If
 
@@ -327,6 +336,8 @@ Module modEmailing
             '// Return error message for user to understand
             gobjMessage.DisplayExceptionError(ex)
 
+            gblnSuccess = False
+
         End Try
 
         Return gblnSuccess
@@ -367,13 +378,15 @@ Module modEmailing
             '// Save the PDF over the top of the unsecured original
             objOutputDoc.Save(vstrPDFLocation)
 
+            blnSuccess = True
+
         Catch ex As Exception
 
             gobjMessage.DisplayExceptionError(ex)
 
         End Try
 
-        Return True
+        Return blnSuccess
 
     End Function
 
@@ -443,7 +456,7 @@ Module modEmailing
         GeneratePDFExport(strPDF, vintReportID, GalneRen.Payroll.clsPayFrequency.GetPayFrequencyDescriptionFromEnum(venmPayFrequency), _
                           vlngTaxPeriodStart, vlngTaxPeriodEnd, dtCompany(0).lngPKCompany, vlngPKEmployee, True)
         If Not System.IO.File.Exists(strPDF) Then Return False
-        If dtEmployee(0).strEmailPassword <> "" Then PasswordProtectPDF(strPDF, dtEmployee(0).strEmailPassword)
+        If dtEmployee(0).strEmailPassword <> "" AndAlso Not PasswordProtectPDF(strPDF, dtEmployee(0).strEmailPassword) Then Return False
 
         With dtCompany(0)
             If .lngEmailDeliveryMethodEnum = VALRAVAN.clsEnum.enmEmailDeliveryMethod.Desktop Then
