@@ -623,7 +623,7 @@ PROC_ERR:
 			objLUVPDBName = Nothing
 		Next i
 		If rlngPKLUVPDBName = -1 Then
-			IdentifyLUVPDBNameRecord = True
+			IdentifyLUVPDBNameRecord = False
 		End If
 
 PROC_EXIT:
@@ -693,7 +693,7 @@ PROC_ERR:
 			objCompany = Nothing
 		Next i
 		If rlngPKCompanyId = -1 Then
-			IdentifyCompanyRecordByVPCompanyRef = True
+			IdentifyCompanyRecordByVPCompanyRef = False
 		End If
 
 PROC_EXIT:
