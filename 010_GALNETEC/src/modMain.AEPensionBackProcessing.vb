@@ -210,7 +210,7 @@ Partial Module modMain
                                                         If mobjPayPensionFund.AEPension Then
                                                             ' If several pay pension funds are auto-enrol, the
                                                             ' last one in the collection wins.
-                                                            mlngPayPensionFundPK = mobjPayPensionFund.PKPayPensionFund
+                                                            mlngPayPensionFundPK = mobjPayPensionFund.FKPensionFund
                                                         End If
                                                     Next
                                                 End If
@@ -237,7 +237,9 @@ Partial Module modMain
                                                 End If
                                                 mobjPensionFund = New clsPensionFunds
 
-                                                If gobjCYRITO.TorteTecSelectEntity("PensionFund", CInt(mlngPayPensionFundPK), mobjPensionFund) Then
+                                                If Not gobjCYRITO.TorteTecSelectEntity("PensionFund", CInt(mlngPayPensionFundPK), mobjPensionFund) _
+                                                OrElse mobjPensionFund.Count = 0 Then
+                                                    Exit For
                                                 End If
                                                 mobjEmployeePensionFund = New CYRITO.clsEmployeePensionFund
                                                 With mobjEmployeePensionFund
