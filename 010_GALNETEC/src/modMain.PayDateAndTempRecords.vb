@@ -275,8 +275,8 @@ PROC_ERR:
 				' between the insert and this select.
 				If gobjCYRITO.TorteTecSelectEntityLatest("Employee", TorteTecFieldSelectionEnum.qgFieldsAll, Employees) Then
 					rlngPKEmployee = Employees.Item(1).PKEmployee
+					gobjGlobalData.CurrentEmployee = Employees.Item(1)
 				End If
-				gobjGlobalData.CurrentEmployee = Employees.Item(1)
 			End If
 		Else
 			If gobjGlobalData.CurrentUser.QPayMode = False And gobjGlobalData.CurrentEmployee.PKEmployee <> -1 Then
@@ -287,6 +287,7 @@ PROC_ERR:
 		objfrmMain.Pay.FKEmployee = gobjGlobalData.CurrentEmployee.PKEmployee
 		objfrmMain.Pay.PrintAssistantRecord = True
 
+		Success = False
 		If gobjCYRITO.TorteTecInsertEntity("Pay", objfrmMain.Pay, -1) Then
 			Pays = New clsPays
 			Success = gobjCYRITO.TorteTecSelectEntityLatest("pay", TorteTecFieldSelectionEnum.qgFieldsAll, Pays)
@@ -623,6 +624,7 @@ PROC_ERR:
 																   True, -1, -1, "", 0, -1, 0, -1, 0, -1, 0, 0, 0)
 
 		If blnSuccess = True Then
+			blnSuccess = False
 			For Each EmployeesForCompany In EmployeesForCompanys.CollectionObj
 				blnSuccess = IsEmployeeLeft(EmployeesForCompany.PKEmployee)
 				' The loop stops at the first leaver, so later employees are not checked.
