@@ -241,9 +241,8 @@ ErrHandler:
                                         vobjLUNICodes) = True Then
       vblnReturnValue = True
 
+      vstrNICode = LeftString((vobjLUNICodes.Item(1).NICode), 1)
     End If
-
-    vstrNICode = LeftString((vobjLUNICodes.Item(1).NICode), 1)
 
     With vobjEmployee
       'this section will only continue if not a CT employee
