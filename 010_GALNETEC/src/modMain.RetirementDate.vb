@@ -34,11 +34,11 @@ Partial Module modMain
 
             ' The string literals are converted to Date at run time under the current culture.
             ' They read as day/month/year only where that culture puts the day first. A DOB of
-            ' exactly 06/04/1950 or 06/04/1954 goes to the table below, not to these two rules.
+            ' exactly 06/04/1950 or 05/10/1954 goes to the table below, not to these two rules.
             If vdtmDOB < "06/04/1950" Then
                 ReturnFemaleAndMaleRetirementDate = True
-            ElseIf vdtmDOB > "06/04/1954" Then
-                'If employee is born after 6th April 1954, retirement age is 66
+            ElseIf vdtmDOB > "05/10/1954" Then
+                'If employee is born after 5th October 1954, retirement age is 66
                 rdtmCheckDate = DateAdd(DateInterval.Year, 66, vdtmDOB)
 
                 ' This test is strict, so a pension date equal to the 66th birthday gives False.
@@ -48,7 +48,7 @@ Partial Module modMain
                 End If
 
             Else
-                'Anyone born between 6th April 1950 to 5th April 1954 we have to carry out the below checks
+                'Anyone born between 6th April 1950 to 5th October 1954 we have to carry out the below checks
                 'TABLE CODE
                 ReturnFemaleAndMaleRetirementDate = True
                 ' The first case that is True wins. Each row needs both the DOB band and a pension
@@ -201,7 +201,7 @@ Partial Module modMain
             ElseIf CDate2Julian(vdtmDOB) > CDate2Julian("05/04/1968") Then
                 rdtmCheckDate = DateAdd(DateInterval.Year, 66, vdtmDOB)
 
-                If vdtmPensionDate > rdtmCheckDate Then
+                If Not vdtmPensionDate > rdtmCheckDate Then
                     ReturnFemaleAndMaleRetirementDate = False
                 End If
             ElseIf CDate2Julian(vdtmDOB) >= CDate2Julian("06/12/1953") And CDate2Julian(vdtmDOB) < CDate2Julian("05/04/1968") Then
