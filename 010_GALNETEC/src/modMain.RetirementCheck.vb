@@ -27,8 +27,8 @@ Partial Module modMain
         ' string literal below that cannot be turned into a Date.
         On Error GoTo ErrHandler
 
-        ' This is the default result. Women born after 05/10/1954 match no Case below, so they
-        ' keep this False.
+        ' This is the default result. Women born after 05/10/1954 fall to the Case Else below,
+        ' which uses the age 66 rule.
         IsRetired = False
 
         '//Women: 04/06/1950 to 06/04/1953-established through Sex Discrimination legal case
@@ -423,8 +423,8 @@ Partial Module modMain
                         Case Else
                             IsRetired = False
                     End Select
-                ' This is the last band for women. There is no Case Else, so a woman born on or
-                ' after 06/10/1954 returns False for every pension date.
+                ' This is the last band for women. A woman born on or after 06/10/1954 falls to
+                ' the Case Else and uses the age 66 rule, with the same 29 February handling.
                 Case "06/09/1954" To "05/10/1954"
                     IsRetired = True
                     Select Case vdtmPensionDate
@@ -432,6 +432,12 @@ Partial Module modMain
                         Case Else
                             IsRetired = False
                     End Select
+                Case Else
+                    IsRetired = True
+                    If Left(vdtmDOB, 5) = "29/02" Then vdtmDOB = DateAdd(DateInterval.Day, 1, vdtmDOB)
+                    If CDate2Julian(vdtmPensionDate) <= CDate2Julian(DateAdd(DateInterval.Year, 66, vdtmDOB)) Then
+                        IsRetired = False
+                    End If
             End Select
         End If
 
@@ -516,10 +522,13 @@ Partial Module modMain
                             Case Else
                                 IsRetired = False
                         End Select
-                    ' A man born from 06/10/1954 up to 04/04/1968 matches no band here and returns
-                    ' False for every pension date.
+                    ' A man born from 06/10/1954 up to 04/04/1968 matches no band here and uses
+                    ' the age 66 rule, with the same 29 February handling.
                     Case Else
-                        IsRetired = False
+                        If Left(vdtmDOB, 5) = "29/02" Then vdtmDOB = DateAdd(DateInterval.Day, 1, vdtmDOB)
+                        If CDate2Julian(vdtmPensionDate) <= CDate2Julian(DateAdd(DateInterval.Year, 66, vdtmDOB)) Then
+                            IsRetired = False
+                        End If
                 End Select
             Else
                 ' Men born on or after 05/04/1968 use the age 66 rule, with the same 29 February
