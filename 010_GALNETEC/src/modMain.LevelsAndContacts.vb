@@ -186,7 +186,8 @@ PROC_ERR:
                 ' so the form's objects now carry that FKPay.
                 objPayNI.FKPay = vlngPKPay
 
-                If gobjCYRITO.TorteTecInsertEntity("PayNI", objPayNI, -1) Then
+                If Not gobjCYRITO.TorteTecInsertEntity("PayNI", objPayNI, -1) Then
+                    Exit Function
 
                 End If
 
