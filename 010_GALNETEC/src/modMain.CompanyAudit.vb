@@ -190,7 +190,7 @@ Module modMain
                         (strAuditAction = "UPDATE" And
                         vobjCompany.VPCompanyRef <> objOldCompany.VPCompanyRef) Then
 
-                    blnOK = InsertCompanyDetails("GLCodeEventPosition", vobjCompany, objOldCompany.GLCodeEventPosition)
+                    blnOK = InsertCompanyDetails("VPCompanyRef", vobjCompany, objOldCompany.VPCompanyRef)
                 End If
 
                 If strAuditAction = "INSERT" Or
@@ -539,7 +539,7 @@ Module modMain
                 End If
                 'Additional Audit company field
 
-                If strAuditAction = "UPDATE" Or
+                If strAuditAction = "INSERT" Or
                         (strAuditAction = "UPDATE" And
                          vobjCompany.AllowTalmevikToAssessWorkers <> objOldCompany.AllowTalmevikToAssessWorkers) Then
 
