@@ -1193,6 +1193,8 @@ Partial Module modMain
 
           End If
 
+          rsCompanys.Close()
+
 
         End If
 
