@@ -47,20 +47,24 @@ Partial Module modMain
                 End If
             Case "FKTaxDistrict"
                 objTaxDistrict = New CYRITO.clsTaxDistricts
-                ' The lookup result is assigned to the return value, but the next line replaces
-                ' it. The value returned is the audit insert's result.
+                ' The lookup result is assigned to the return value. When it is True, the audit
+                ' insert's result replaces it. Otherwise the function returns False.
                 InsertCompanyDetails = gobjCYRITO.TorteTecSelectEntity("TaxDistrict", vobjCompany.FKTaxDistrict, objTaxDistrict)
-                ' The readable value is the district code and its description joined by one space.
-                InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Tax District", vstrOldValue, _
-                                                        objTaxDistrict.Item(1).TaxDistrict & " " & objTaxDistrict.Item(1).Description, gobjGlobalData.CurrentUser.UserName, False)
+                If InsertCompanyDetails Then
+                    ' The readable value is the district code and its description joined by one space.
+                    InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Tax District", vstrOldValue, _
+                                                            objTaxDistrict.Item(1).TaxDistrict & " " & objTaxDistrict.Item(1).Description, gobjGlobalData.CurrentUser.UserName, False)
+                End If
             Case "FKLUPayFrequency"
                 objLUPayFrequencys = New CYRITO.clsLUPayFrequencys
                 ' As with tax district, the return value is replaced by the audit insert's result
-                ' on the next line.
+                ' only when the lookup returns True.
                 InsertCompanyDetails = gobjCYRITO.TorteTecSelectEntity("LUPayFrequency", vobjCompany.FKLUPayFrequency, objLUPayFrequencys)
-                ' Only the pay frequency text is recorded, not its key.
-                InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Pay Frequency", vstrOldValue, _
-                                                            objLUPayFrequencys.Item(1).PayFrequency, gobjGlobalData.CurrentUser.UserName, False)
+                If InsertCompanyDetails Then
+                    ' Only the pay frequency text is recorded, not its key.
+                    InsertCompanyDetails = InsertAuditRecord(vobjCompany.PKCompany, -1, "Pay Frequency", vstrOldValue, _
+                                                                objLUPayFrequencys.Item(1).PayFrequency, gobjGlobalData.CurrentUser.UserName, False)
+                End If
             Case "FKLUBACSFileFormat"
                 objLUBACSFileFormat = New CYRITO.clsLUBACSFileFormats
                 ' The record is written only when the format lookup returns True. Otherwise the
