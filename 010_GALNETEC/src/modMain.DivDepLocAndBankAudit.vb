@@ -109,13 +109,12 @@ Partial Module modMain
             ' non-numeric value raises an error and goes to the handler. For a key of 0 or less an
             ' update writes nothing.
             If vlngPKEmployee > 0 Then
-                objLUBankTo = New clsLUBanks : blnOK = gobjCYRITO.TorteTecSelectEntity("LUBank", vobjBankAccount.FKLUBank, objLUBankTo)
-    
                 colBankAccs = New clsBankAccounts
                 ' The old values come from the account that gobjGlobalData.CurrentEmployee points
                 ' at, not from vlngPKEmployee. CurrentEmployee must therefore be the employee
                 ' being edited and must still hold the stored account when this runs.
                 blnOK = gobjCYRITO.TorteTecSelectEntity("BankAccount", gobjGlobalData.CurrentEmployee.FKBankAccount, colBankAccs)
+                objLUBankTo = New clsLUBanks : blnOK = gobjCYRITO.TorteTecSelectEntity("LUBank", colBankAccs(1).FKLUBank, objLUBankTo)
             
                 ' Each changed field is appended to both strings, joined by " , " once something
                 ' is already there. For example, with name and number changed, From reads "Bank
