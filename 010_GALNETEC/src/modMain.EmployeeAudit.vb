@@ -163,7 +163,7 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.FKPayrollGroup <> lobjOldEmployee.FKPayrollGroup Then
                     'Employee
 
-                    If lboPayrollGroup.GetPayrollGroupRow(vobjEmployee.FKPayrollGroup, lstrPayrollGroupFromDB) = True Then
+                    If lboPayrollGroup.GetPayrollGroupRow(lobjOldEmployee.FKPayrollGroup, lstrPayrollGroupFromDB) = True Then
 
                         ' The typed DataTable is read from row 0, whereas the entity collections
                         ' are read from index 1.
@@ -522,8 +522,8 @@ Partial Module modMain
                     ' Employee
                     lblnRetVal = InsertEmployeeDetails("LastTaxWM", vobjCompany, vobjEmployee, lobjOldEmployee.LastTaxWM)
                 End If
-                ' Only codes 1 to 7 have a Case. A value of 0 or anything else leaves the earlier
-                ' text in place, and that text is written.
+                ' Only codes 1 to 7 have a label. A value of 0 or anything else is written as its
+                ' number.
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.LastPayStatus <> lobjOldEmployee.LastPayStatus Then
                     ' Employee
                     Select Case lobjOldEmployee.LastPayStatus
@@ -541,6 +541,8 @@ Partial Module modMain
                             lstrNewGender = "Saved and employee pay frequency changed"
                         Case 7
                             lstrNewGender = "Saved and employee pay parameters changed"
+                        Case Else
+                            lstrNewGender = CStr(lobjOldEmployee.LastPayStatus)
                     End Select
                     lblnRetVal = InsertEmployeeDetails("LastPayStatus", vobjCompany, vobjEmployee, lstrNewGender)
                 End If
