@@ -529,19 +529,10 @@ Partial Module modMain
                                 gobjGlobalData.CurrentUser.UserName, False)
 
             Case "ProRataCalculationType"
-                If vobjEmployee.CalculationType = enumCalculationTypes.Gross2Net Then
-                    strSendMessage = "Gross to Net"
-                ElseIf vobjEmployee.CalculationType = enumCalculationTypes.Net2Gross Then
-                    strSendMessage = "Net to Gross"
-                ElseIf vobjEmployee.CalculationType = enumCalculationTypes.P45Check Then
-                    strSendMessage = "P45 Check"
-                ElseIf vobjEmployee.CalculationType = enumCalculationTypes.Wheeler Then
-                    strSendMessage = "Umbrella"
-                End If
                 blnRes = InsertAuditRecord(vobjCompany.PKCompany, _
                                  vobjEmployee.PKEmployee, "Pro Rata Calculation Type", _
                                   vstrOldValue, _
-                               strSendMessage, _
+                               vobjEmployee.ProRataCalculationType, _
                              gobjGlobalData.CurrentUser.UserName, False)
 
 
