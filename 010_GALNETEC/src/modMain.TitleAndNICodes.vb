@@ -19,7 +19,7 @@ Partial Module modMain
                 gobjGlobalData.CurrentVariant.ApplicationTitle = gobjGlobalData.ApplicationTitle
 
                 frmMDI.Text = gobjGlobalData.CurrentVariant.ApplicationTitle
-            Case 9010, 9050, 9100, 9250, 9500, 9599, 9014, 9054, 9104, 9254, 9504, 9694, 9016, 9056, 9106, 9256, 9506, 9696, Is = Right(gobjGlobalData.RegistrationDetails.RegistrationPINGroup3, 1) = 3, Is = Right(gobjGlobalData.RegistrationDetails.RegistrationPINGroup3, 1) = 3, 9012, 9052, 9102, 9252, 9502, 9599, 9604, 9606  'ALL CA variants Pastel = 3
+            Case 9010, 9050, 9100, 9250, 9500, 9599, 9014, 9054, 9104, 9254, 9504, 9694, 9016, 9056, 9106, 9256, 9506, 9696, 9012, 9052, 9102, 9252, 9502, 9599, 9604, 9606  'ALL CA variants Pastel = 3
                 Select Case gobjGlobalData.CurrentVariant.VariantType
                     Case enumVariantType.iEmployeesOnlyVariant
                         gobjGlobalData.ApplicationTitle = "TALMEVIK Payroll Manager 2018-2019"
