@@ -256,6 +256,8 @@ ErrTrap:
             PopDeptDivLocForRptVal = True
         End With
 
+        Exit Function
+
 ErrTrap:
         With Err
             If UCase(.Source) = "GALNETEC" Then
@@ -327,6 +329,7 @@ ErrTrap:
         If lblnOK Then
             ' rlngBatchNumber keeps its incoming value when the selection fails.
             rlngBatchNumber = CInt(lclsBatchNumbers.Item(1).BatchNumber)
+            ReturnBatchNumber = True
         End If
 
         Exit Function
