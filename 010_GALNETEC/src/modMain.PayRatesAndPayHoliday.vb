@@ -187,8 +187,8 @@ CheckRateExists_Error:
                         ' rates starting 1 Jan and 1 Mar qualify and 1 Mar wins.
                         If .StartDate < dtmMostRecentPayDate Then
                             ' dtmCurrentRatePD starts as the zero Date, so the first qualifying
-                            ' record seeds it.
-                            If dtmCurrentRatePD = CDate("00:00:00") Then dtmCurrentRatePD = .StartDate
+                            ' record not on the deleted list seeds it.
+                            If dtmCurrentRatePD = CDate("00:00:00") And Not strDeletedPKPayHistory.Contains(CStr(vcolPayHistorys(lngLoopCounter).PKPayHistory)) Then dtmCurrentRatePD = .StartDate
                             ' The exclusion test is a substring match on the PK's text, so a list
                             ' of "112" skips PKs 1, 11, 12 and 112 alike. Among records with equal
                             ' start dates, the later one in collection order wins because of >=.
@@ -291,10 +291,10 @@ ReturnBlankFKBankAccount_Error:
         colPays = New CYRITO.clsPays
         UpdatePrintAssistantRecord = gobjCYRITO.TorteTecSelectPayForEmployee(vlngPKEmployee, colPays)
         If colPays.Count > 0 Then
-            ' Only the first pay's status is tested, but the flag is written to whichever pay
-            ' frmMain reports as the latest period.
-            If colPays(1).PayStatus <> modTypes.Paystatus.PrintAssistantArchived Then
-                objPay = objMainForm.GetLatestPayPeriodObject(colPays)
+            ' The flag is written to the latest pay that frmMain finds, which skips archived pays.
+            ' When every pay is archived nothing is written.
+            objPay = objMainForm.GetLatestPayPeriodObject(colPays)
+            If Not objPay Is Nothing Then
                 objPay.PrintAssistantRecord = vblnPrintAssistantRecordValue
                 gobjCYRITO.TorteTecUpdateEntity("Pay", objPay)
             End If
