@@ -128,6 +128,10 @@ ProcExit:
         Exit Function
 
 ProcError:
+        If Not frmProgress Is Nothing Then
+            frmProgress.Dispose()
+            frmProgress = Nothing
+        End If
         With Err
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "modMain.FixCompanyWeeks"
@@ -169,6 +173,8 @@ ProcError:
 
             DisplayErrorMessage(Err)
         End With
+
+        Return True
 
     End Function
 
