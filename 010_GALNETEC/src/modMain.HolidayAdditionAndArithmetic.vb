@@ -254,7 +254,7 @@ ErrorHandler:
             ElseIf strPayFreq = "Monthly" Then
                 rlngPayFreqMultiplier = 1
             ElseIf strPayFreq = "Quarterly" Then
-                rlngPayFreqMultiplier = 4
+                rlngPayFreqMultiplier = 3
             ElseIf strPayFreq = "Half-Yearly" Then
                 rlngPayFreqMultiplier = 6
             ElseIf strPayFreq = "Annual" Then
@@ -377,7 +377,7 @@ ErrorHandler:
         gobjCYRITO.TorteTecSelectEntities("Configuration", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, objConfigurations, Nothing, clsQTACBL.TorteTecSortOrderEnum.qgAscending)
         objConfiguration = objConfigurations(1)
         objConfiguration.TaxBillInProgress = False
-        blnResult = gobjCYRITO.TorteTecUpdateConfiguration(gobjGlobalData.CurrentConfiguration, clsQTACBL.enmConfigurationUpdateFields.TaxBillInProgress, lngTaxYear)
+        blnResult = gobjCYRITO.TorteTecUpdateConfiguration(objConfiguration, clsQTACBL.enmConfigurationUpdateFields.TaxBillInProgress, lngTaxYear)
 
         'force hidden global to reflect latest changes
         If Not gobjGlobalData.CurrentConfiguration Is Nothing Then
@@ -393,6 +393,10 @@ ErrorHandler:
 
 ErrorHandler:
 
+        If Not frmProgress Is Nothing Then
+            frmProgress.Hide()
+            frmProgress = Nothing
+        End If
         With Err()
             If UCase$(.Source) = "GALNETEC" Then .Source = "modMain.UnlockAllRecords"
             DisplayErrorMessage(Err)
