@@ -67,6 +67,8 @@ Partial Module modMain
         Dim mintPurgedAnomaliesCount As Integer
         Dim mblnNIThresholdExceeded As Boolean
         Dim mlngTimeEmployeeProcessingStarted As Single
+        Dim mblnPayAllRequested As Boolean = vblnPayAll
+        Dim mblnCloseAllRequested As Boolean = vblnCloseAll
 
         mstrMessage = ""
         mstrApplyEmployeeName = ""
@@ -697,6 +699,8 @@ Partial Module modMain
                                             If mintEmployeeClosurePayPeriodCount > 0 Then
                                                 rlngAnomaliesCount = rlngAnomaliesCount + mintEmployeeClosurePayPeriodCount
                                                 mintEmployeeClosurePayPeriodCount = 0
+                                                vblnPayAll = mblnPayAllRequested
+                                                vblnCloseAll = mblnCloseAllRequested
                                                 Exit For
                                             End If
 
@@ -727,7 +731,7 @@ skip:
 
                 ' The abort flag is checked after every employee, so the current employee finishes
                 ' first.
-                If mfrmMain.AbortBulkProcess Then
+                If mfrmMain.AbortBulkProcess Or mblnProcessAborted Then
                     mblnProcessAborted = True
                     Exit For  'Leave the Code for the Company and move to the next company
                 End If
