@@ -70,7 +70,7 @@ PayHistoryChange_Error:
       collEmployeeAdditionDeductions = New clsEmployeeAdditionDeductions
       objAdditionDeductions = New clsAdditionDeductions
 
-      Call gobjCYRITO.TorteTecSelectEmployeeAdditions(gobjGlobalData.CurrentEmployee.PKEmployee, collEmployeeAdditionDeductions)
+      Call gobjCYRITO.TorteTecSelectEmployeeAdditions(vlngPKEmployee, collEmployeeAdditionDeductions)
 
       If collEmployeeAdditionDeductions.Count > 0 Then
          For Each objEmployeeAdditionDeduction In collEmployeeAdditionDeductions.CollectionObj
@@ -189,13 +189,13 @@ EnableCompanyIndex_Error:
       ' Select Case True runs the first Case whose comparison is True. Any other frequency passes
       ' with True.
       Select Case blnValidateWeeklyTaxPeriod
-         Case vlngPayFrequency = qgPayFrequency.qgTwoWeekly
-            ' Two-weekly accepts any week from 1 to 53.
+         Case vlngPayFrequency = qgPayFrequency.qgWeekly
+            ' Weekly accepts any week from 1 to 53.
             If vlngTaxWeek < 1 Or vlngTaxWeek > 53 Then
                Call DisplayValidationMessage("The Tax week must be between 1 and 53")
                ValidateWeeklyTaxPeriod = False
             End If
-         Case vlngPayFrequency = qgPayFrequency.qgFourWeekly
+         Case vlngPayFrequency = qgPayFrequency.qgTwoWeekly
             If vlngTaxWeek < 2 Or vlngTaxWeek > 54 Then
                Call DisplayValidationMessage("The Tax week must be between 2 and 54")
                ValidateWeeklyTaxPeriod = False
@@ -203,7 +203,7 @@ EnableCompanyIndex_Error:
                Call DisplayValidationMessage("The Tax week must be between 2 and 54 in 2 week increments")
                ValidateWeeklyTaxPeriod = False
             End If
-         Case vlngPayFrequency = qgPayFrequency.qgMonthly
+         Case vlngPayFrequency = qgPayFrequency.qgFourWeekly
             If vlngTaxWeek < 4 Or vlngTaxWeek > 56 Then
                Call DisplayValidationMessage("The Tax week must be between 4 and 56")
                ValidateWeeklyTaxPeriod = False
