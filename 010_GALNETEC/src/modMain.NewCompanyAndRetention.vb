@@ -210,6 +210,7 @@ SetCostingsVbErr:
                If Left(lrstStoredProc.Fields("Text").Value, 2) = "GO" Then Exit While
                ' A row holding "NOT in (SELECT" is not searched for a new start, so a subquery is
                ' not taken as the beginning of the text.
+               lintPosition = 0
                If InStr(1, lrstStoredProc.Fields("Text").Value, "NOT in (SELECT") = 0 Then
                   ' "SELECT qry" is tried first so its position wins over any earlier plain
                   ' "SELECT " on the same row.
