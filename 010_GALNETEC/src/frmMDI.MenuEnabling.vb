@@ -349,9 +349,9 @@ Partial Friend Class frmMDI
                 mnuEmployeeMaintenance(11).Visible = True
                 ToolStripMenuItem1.Visible = True
                 SecondPaymentToolStripMenuItem.Visible = True
-                ' CurrentEmployee must be set on this path. Pay status 3 is the only value that
-                ' enables the second-payment items.
-                If gobjGlobalData.CurrentEmployee.LastPayStatus = 3 Then
+                ' CurrentEmployee may be Nothing. Pay status 3 is the only value that enables the
+                ' second-payment items.
+                If gobjGlobalData.CurrentEmployee IsNot Nothing AndAlso gobjGlobalData.CurrentEmployee.LastPayStatus = 3 Then
                     mnuEmployeeMaintenance(11).Enabled = True
                     SecondPaymentToolStripMenuItem.Enabled = True
                 Else
