@@ -278,7 +278,8 @@ Public Class frmNESTRetrieveCeasedContributions
 
 
             Catch ex As Exception
-                Call gobjMessage.DisplayExceptionError(ex)
+                e.Cancel = True
+                mlsBLLMessage.Add(New clsBLLMessage(ex.Message, VALRAVAN.clsEnum.enmMessageType.Information))
             End Try
 
         End If
@@ -315,7 +316,7 @@ Public Class frmNESTRetrieveCeasedContributions
             ElseIf e.Error IsNot Nothing Then
                 ' There was an error during the operation.
                 Me.LoadingPanel.processFailed("Submission Failed")
-                mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString + " - " + e.Error.InnerException.ToString, VALRAVAN.clsEnum.enmMessageType.Information))
+                mlsBLLMessage.Add(New clsBLLMessage(e.Error.Message.ToString + " - " + If(e.Error.InnerException Is Nothing, "", e.Error.InnerException.ToString), VALRAVAN.clsEnum.enmMessageType.Information))
                 Me.LoadingPanel.ErrorList = mlsBLLMessage
             Else
 
