@@ -414,7 +414,7 @@ Public Class frmDocumentUpload
 
 
     Catch ex As Exception
-      gobjMessage.DisplayExceptionError(ex)
+      mlsBLLError.Add(New VALRAVAN.clsBLLMessage(ex.Message, enmMessageType.Critical))
     End Try
   End Sub
 
@@ -499,7 +499,7 @@ Public Class frmDocumentUpload
           objReportService.SubmitReportDto(objReportDtoPayload, gobjGlobalData.CurrentUser.PKUser, mlsBLLError)
         Next
       Catch ex As Exception
-        gobjMessage.DisplayExceptionError(ex)
+        mlsBLLError.Add(New VALRAVAN.clsBLLMessage(ex.Message, enmMessageType.Critical))
       End Try
     End If
 
