@@ -170,6 +170,8 @@ Namespace GALNETEC
                 Sub(frmScreen)
                     frmScreen.txtNewPassword.Text = "Payroll1"
                     frmScreen.txtConfirmPassword.Text = "Payroll1"
+                    ' The old password's box is left last, as when it is typed after the new one, and is checked.
+                    frmScreen.ValidateChildren()
                     frmScreen.cmdSave.PerformClick()
                 End Sub)
             Assert.Contains("Password change successful.", mcolMessages)

@@ -93,8 +93,9 @@ Namespace GALNETEC
 
                     Assert.Equal(2, colResults.Count)
                     Assert.All(colResults, Sub(strResult) Assert.Matches("^Global RTI (One|Two): The FPS has been accepted by HMRC \(correlation id \S+\)\.$", strResult))
-                    ' The current company is back, and its log holds the accepted FPS.
+                    ' The current company is back, the all-companies flag is off again, and its log holds the accepted FPS.
                     Assert.Equal("Global RTI Two", gobjGlobalData.CurrentCompany.CompanyName)
+                    Assert.False(gobjGlobalData.PayAllCompanies)
                     Dim strCorrelationID As String = CStr(Execute("SELECT strRTICorrelationID FROM tblRTILog WHERE strStatus = 'S' AND lngFKCompany = " & intPKCompanies(1)))
                     OnScreen(Of frmViewFBIResponses)(Sub() objMDI._mnuFBI_11.PerformClick(),
                         Sub(frmScreen)

@@ -124,10 +124,15 @@ Namespace GALNETEC
                                                     frmDialog.cmdCalculate.PerformClick()
                                                 End Sub)
                     colShown.AddRange(mcolMessages)
+                    ' An end period left at the start period calculates that one period.
+                    mcolMessages.Clear()
+                    OnDialog(Of frmMultiPeriod)(Sub() objMain.cmdMultiPeriod.PerformClick(), Sub(frmDialog) frmDialog.cmdCalculate.PerformClick())
+                    colShown.AddRange(mcolMessages)
                 End Sub)
             Assert.Equal({"Error -2147221503 in frmMain.GetNationalMinimumWage" & vbNewLine & vbNewLine & "Error 1 occured in PAYE1819.DLL",
                           "2018-2019", "Monthly", "1185L", "150.00", "10.00",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL", "False",
+                          "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL"}, colShown)
 
             ' The pay that the engine would have calculated and saved, closed from the toolbar.
