@@ -150,6 +150,38 @@ Namespace GALNETEC
             UsingPayrollDatabase(Sub() Assert.Equal("3 3", CStr(Execute("SELECT CAST(lngPayStatus AS varchar(9)) + ' ' + CAST(lngLastPayStatus AS varchar(9)) FROM tblPay INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee WHERE lngPKEmployee = " & intPKEmployee))))
         End Sub
 
+        ' An employee with no NI code is refused by Open and Pay, which gives the employee's lock back; and a pay period
+        ' whose employee was not paid is not closed, with the message that says so.
+        <Fact>
+        Public Sub OpenAndPayReleasesTheLockOfAnEmployeeWithNoNICode_AndCloseRefusesAnUnpaidPeriod()
+            Dim colShown As New List(Of String)
+            Dim intPKPay, intLastPayStatus As Integer
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(Sub() intLastPayStatus = CInt(Execute("SELECT MAX(lngLastPayStatus) FROM tblEmployee")))
+            UsingPayrollDatabase(Sub() intPKPay = CInt(Execute("UPDATE tblEmployee SET lngFKLUNICode = 0, lngLastPayStatus = 1",
+                                                               "INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUNICode, lngTaxWM, lngPayWM, dtmPayDate, lngPayStatus) SELECT MAX(lngPKEmployee), 1, 1, 1, 1, '20180430', 1 FROM tblEmployee",
+                                                               "SELECT MAX(lngPKPay) FROM tblPay")))
+            Try
+                RunProgram(
+                    Sub(objMDI, objMain)
+                        objMDI.optQPay.PerformClick()
+                        ClickEmployee(objMain)
+                        mcolMessages.Clear()
+                        objMDI.tbrMain_OpenandPayEmployee.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                        colShown.Add(CStr(Execute("SELECT CAST(blnLocked AS varchar(9)) FROM tblEmployee WHERE lngPKEmployee = (SELECT MAX(lngPKEmployee) FROM tblEmployee)")))
+                        mcolMessages.Clear()
+                        objMDI.tbrMain_CloseEmployee.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                    End Sub)
+            Finally
+                UsingPayrollDatabase(Sub() Execute("UPDATE tblEmployee SET lngFKLUNICode = 1, blnLocked = 0, lngLastPayStatus = " & intLastPayStatus, "DELETE FROM tblPay WHERE lngPKPay = " & intPKPay))
+            End Try
+            Assert.Equal({"Final payment after leaving should be entered in the first pay period of the following tax year", "0",
+                          "The pay period can not be closed because the employee has not been paid" & vbCrLf & vbCrLf & " Please use the Open and Pay facility."}, colShown)
+        End Sub
+
         ' Runs vClick and, once its dialog of type T is shown, vWork on it.
         Private Sub OnDialog(Of T As Form)(ByVal vClick As Action, ByVal vWork As Action(Of T))
             Dim frmShown As T = Nothing
