@@ -770,8 +770,8 @@ Show_LostFocus_Error:
          If UCase(.Source) = "GALNETEC" Then
             .Source = "frmMain.txtP45CheckTaxWM_LostFocus"
          End If
-         ' Errors here are raised again to the caller instead of being shown.
-         .Raise(Err.Number, .Source, Err.Description)
+         ' Errors here are shown to the user.
+         DisplayErrorMessage(Err)
       End With
 
    End Sub
