@@ -235,7 +235,7 @@ EventExitSub:
         End If
 
         'IR Fault 5579.
-        If (txtThisEmpTaxableGross.Text.IndexOf(".") > 0 And CStr(e.KeyChar) = ".") Then
+        If (txtThisEmpTaxableGross.Text.IndexOf(".") >= 0 And CStr(e.KeyChar) = ".") Then
             strWarn = "Only one decimal place may be entered."
             DisplayValidationMessage(strWarn)
             e.Handled = True
@@ -307,7 +307,7 @@ EventExitSub:
             e.Handled = True
         End If
 
-        If (txtThisEmpTaxPaid.Text.IndexOf(".") > 0 And CStr(e.KeyChar) = ".") Then
+        If (txtThisEmpTaxPaid.Text.IndexOf(".") >= 0 And CStr(e.KeyChar) = ".") Then
             strWarn = "Only one decimal place may be entered."
             DisplayValidationMessage(strWarn)
             e.Handled = True
