@@ -111,6 +111,12 @@ Namespace GALNETEC
                     objMDI.tbrMain_OpenandPayEmployee.PerformClick()
                     colShown.AddRange(mcolMessages)
                     colShown.AddRange({objMDI.cboTaxYear.Text, objMDI.cboPayFrequency.Text, objMain.txtTaxCode.Text, objMain.lblAdditions.Text, objMain.lblDeductions.Text})
+                    ' Hours that are not a number are reported when the box is left, and the program goes on.
+                    mcolMessages.Clear()
+                    objMain.txtBasicHours.Text = "abc"
+                    GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objMain.txtBasicHours, {New System.ComponentModel.CancelEventArgs()})
+                    objMain.txtBasicHours.Text = "0.00"
+                    colShown.AddRange(mcolMessages)
                     mcolMessages.Clear()
                     objMain.txtBasicPay.Text = "2000.00"
                     objMain.cmdCalculate.PerformClick()
@@ -131,22 +137,29 @@ Namespace GALNETEC
                 End Sub)
             Assert.Equal({"Error -2147221503 in frmMain.GetNationalMinimumWage" & vbNewLine & vbNewLine & "Error 1 occured in PAYE1819.DLL",
                           "2018-2019", "Monthly", "1185L", "150.00", "10.00",
+                          "Error 13 in Microsoft.VisualBasic" & vbNewLine & vbNewLine & "Conversion from string ""abc"" to type 'Double' is not valid.",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL", "False",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL"}, colShown)
 
-            ' The pay that the engine would have calculated and saved, closed from the toolbar.
+            ' The pay that the engine would have calculated and saved, with an absence and an auto-enrolment history
+            ' row, loaded and saved again, then closed from the toolbar.
             UsingPayrollDatabase(Sub() Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUNICode, lngTaxWM, lngPayWM, dtmPayDate, dblBasicPay, dblGrossPay, dblTax, dblNetPay, lngPayStatus) VALUES (" & intPKEmployee & ", 1, 1, 1, 1, '20180430', 2000, 2150, 263.2, 1725.52, 2)",
+                                               "INSERT INTO tblPayAbsence (lngFKPay, dtmAbsenceStartDate, dtmAbsenceEndDate, lngAbsenceHours, strAbsenceDescription) SELECT MAX(lngPKPay), '20180410', '20180410', 8, 'Dentist' FROM tblPay",
+                                               "INSERT INTO tblAutoEnrolHistory (lngFKEmployee, lngFKpay, dtmTypeDate, lngAutoEnrolType) SELECT " & intPKEmployee & ", MAX(lngPKPay), '20180401', 1 FROM tblPay",
                                                "UPDATE tblEmployee SET lngLastPayStatus = 2, lngLastPayWM = 1, lngLastTaxWM = 1 WHERE lngPKEmployee = " & intPKEmployee))
             RunProgram(
                 Sub(objMDI, objMain)
                     objMDI.optQPay.PerformClick()
                     ClickEmployee(objMain)
+                    objMDI.tbrMain_LoadEmployee.PerformClick()
+                    colShown = New List(Of String) From {CStr(objMain.SavePay(qgPayStatus.qgPayStatusCalculated))}
                     mcolMessages.Clear()
                     objMDI.tbrMain_CloseEmployee.PerformClick()
-                    colShown = New List(Of String)(mcolMessages)
+                    colShown.AddRange(mcolMessages)
                 End Sub)
-            Assert.Empty(colShown)
+            Assert.Equal({"True"}, colShown)
+            UsingPayrollDatabase(Sub() Assert.Equal("1 1", CStr(Execute("SELECT CAST((SELECT COUNT(*) FROM tblPayAbsence WHERE lngFKPay = lngPKPay) AS varchar(9)) + ' ' + CAST((SELECT COUNT(*) FROM tblAutoEnrolHistory WHERE lngFKpay = lngPKPay) AS varchar(9)) FROM tblPay WHERE lngFKEmployee = " & intPKEmployee))))
             UsingPayrollDatabase(Sub() Assert.Equal("3 3", CStr(Execute("SELECT CAST(lngPayStatus AS varchar(9)) + ' ' + CAST(lngLastPayStatus AS varchar(9)) FROM tblPay INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee WHERE lngPKEmployee = " & intPKEmployee))))
         End Sub
 
