@@ -257,6 +257,46 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub PayWeek_LeavesAFourWeeklyTaxWeekAboveIt()
+            Dim strTaxWeek As String = ""
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Weeks Ltd", "WK01")
+                    AddEmployee(objMain, "W4", "Brown")
+                    Execute("UPDATE tblEmployee SET lngFKLUPayFrequency = (SELECT lngPKLUPayFrequency FROM tblLUPayFrequency WHERE strPayFrequency = '4-weekly') WHERE strStaffNo = 'W4'")
+                    objMDI.cboPayFrequency.Text = "4-weekly"
+                    ClickEmployee(objMain, "Brown")
+                    ' Pay week 8 is compared with tax week 12 as a number, not as text.
+                    objMain.txtPayAtWM.Text = "8"
+                    objMain.txtTaxAtWM.Text = "12"
+                    GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objMain.txtPayAtWM, {New System.ComponentModel.CancelEventArgs()})
+                    strTaxWeek = objMain.txtTaxAtWM.Text
+                End Sub)
+            Assert.Equal("12", strTaxWeek)
+            Assert.Empty(mcolMessages)
+        End Sub
+
+        <Fact>
+        Public Sub CalculatorMode_OpensASavedP45CheckCalculationAsAP45Check()
+            Dim strCalcType As String = ""
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Check Ltd", "CHK01")
+                    ' The calculation as the calculator saves it for the user; the engine that would calculate it first is unlicensed here.
+                    Execute("INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, strStaffNo, strNINumber, strCurTaxCode, dtmDOB, dtmJoinDate, lngFKLUPayFrequency, lngFKLUPayrollStatus, lngFKLUNICode, blnQPayMode, lngCalculationType) " &
+                            "SELECT lngPKCompany, 'Ann', 'Check', 'K3', 'AB123456C', '1185L', '19800101', '20150401', 1, 1, 1, 0, 3 FROM tblCompany WHERE strCompanyName = 'Check Ltd'")
+                    Execute("INSERT INTO tblUserEmployee (lngFKUser, lngFKEmployee) SELECT 1, MAX(lngPKEmployee) FROM tblEmployee")
+                    objMDI.optCyneTec.PerformClick()
+                    ClickEmployee(objMain, "Check")
+                    strCalcType = objMDI.cboCalcType.Text
+                End Sub)
+            Assert.Equal("P45 Check", strCalcType)
+            Assert.Empty(mcolMessages)
+        End Sub
+
+        <Fact>
         Public Sub DuplicateEmployee_KeepsThePayrollIDWhenAsked_AndDeleteRemovesTheCopy()
             Dim colShown As New List(Of String)
 
