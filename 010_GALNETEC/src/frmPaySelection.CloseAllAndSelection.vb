@@ -83,6 +83,7 @@ Partial Friend Class frmPaySelection
                         mecEndDate.Focus()
                     End If
                 End If
+                e.Cancel = Not blnValid
             Else
                 DisplayInformationMessage("You must enter a Start date.")
                 blnValid = False
