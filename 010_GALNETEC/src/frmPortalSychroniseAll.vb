@@ -220,6 +220,8 @@ Public Class frmPortalSychroniseAll
             bwNewRecords.ReportProgress(100)
 
         Catch ex As Exception
+            _strNewRecordsResult = ex.Message
+            e.Cancel = True
             gobjMessage.DisplayExceptionError(ex)
 
         End Try
