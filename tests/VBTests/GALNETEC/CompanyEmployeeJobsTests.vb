@@ -330,6 +330,54 @@ Namespace GALNETEC
             Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblEmployee WHERE strStaffNo = 'C1'")))
         End Sub
 
+        ' With BF figures added, the copy's closed pay row takes its payment method from the original's last pay.
+        <Fact>
+        Public Sub DuplicateEmployee_WithBFFigures_CopiesThePaymentMethodOfTheLastPay()
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Method Ltd", "METH1")
+                    AddEmployee(objMain, "M1", "Baker")
+                    ' A monthly pay paid by BACS (payment method 6).
+                    Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUTaxYear, lngFKLUNICode, lngFKLUPaymentMethod, lngFKDivision, lngFKDepartment, lngFKLocation, lngTaxWM, lngPayWM, dtmPayDate) " &
+                            "SELECT lngPKEmployee, 1, 1, 1, 6, lngFKDivision, lngFKDepartment, lngFKLocation, 1, 1, '20180425' FROM tblEmployee WHERE strSurname = 'Baker'")
+                    ClickEmployee(objMain, "Baker")
+                    OnDialog(Of frmDuplicateEmployeePayrollID)(Sub(frm) frm.cmdOK.PerformClick())
+                    objMDI.mnuEmployeeMaintenance_Click(objMDI.mnuEmployeeMaintenance(14), EventArgs.Empty)
+                End Sub, DialogResult.Yes)
+            Dim intPaymentMethod As Integer = CInt(Execute("SELECT lngFKLUPaymentMethod FROM tblPay INNER JOIN tblEmployee ON lngFKEmployee = lngPKEmployee WHERE strSurname = 'Baker (Duplicate)'"))
+            ' The pays go again, as a later start would show them in its tax check.
+            Execute("DELETE FROM tblPay WHERE lngFKEmployee IN (SELECT lngPKEmployee FROM tblEmployee WHERE strStaffNo = 'M1')")
+            Assert.Equal(6, intPaymentMethod)
+        End Sub
+
+        ' An employee paid weekly and monthly in the eight weeks before the pay date is paid irregularly, so no
+        ' average weekly earnings are worked out from the pays (as for statutory maternity pay).
+        <Fact>
+        Public Sub AverageWeeklyEarnings_OfAnEmployeePaidWeeklyAndMonthly_AreNotWorkedOut()
+            Dim dblEarnings As Double
+            Dim blnWorkedOut As Boolean = True
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Sick Pay Ltd", "SICK1")
+                    AddEmployee(objMain, "Y1", "Young")
+                    ClickEmployee(objMain, "Young")
+                    For Each strPay As String In {"2, '20180504'", "1, '20180511'", "2, '20180525'", "2, '20180629'"}
+                        Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUTaxYear, lngFKLUPayFrequency, dtmPayDate, dblGrossPay) SELECT lngPKEmployee, 1, " & strPay & ", 500 FROM tblEmployee WHERE strStaffNo = 'Y1'")
+                        Execute("INSERT INTO tblPayNI (lngFKPay, dblNIGrs) SELECT MAX(lngPKPay), 500 FROM tblPay")
+                    Next
+                    Try
+                        blnWorkedOut = CalculateAverageWeeklyEarnings(dblEarnings, #6/29/2018#, CInt(Execute("SELECT lngPKEmployee FROM tblEmployee WHERE strStaffNo = 'Y1'")), 3, 0)
+                    Finally
+                        ' The pays go again, as a later start would show them in its tax check.
+                        Execute("DELETE FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay FROM tblPay INNER JOIN tblEmployee ON lngFKEmployee = lngPKEmployee WHERE strStaffNo = 'Y1')",
+                                "DELETE FROM tblPay WHERE lngFKEmployee IN (SELECT lngPKEmployee FROM tblEmployee WHERE strStaffNo = 'Y1')")
+                    End Try
+                End Sub)
+            Assert.False(blnWorkedOut)
+            Assert.Equal(0, dblEarnings)
+        End Sub
+
         <Fact>
         Public Sub EmployeeCsvImport_CreatesTheEmployeesOfEmployeeCsv_InTheCurrentCompany()
             Dim strFile As String = Path.Combine(Path.GetTempPath(), "employeecsv-" & Guid.NewGuid().ToString("N"), "Employee.csv")
