@@ -99,11 +99,12 @@ Module modEnums
         pfFourWeekly = qgPayFrequency4Weekly
     End Enum
 
+    ' The same stored codes, as ValidateWeeklyTaxPeriod is handed gobjGlobalData.PayFrequency.
     Public Enum qgPayFrequency
-        qgWeekly = 0
-        qgTwoWeekly = 1
-        qgFourWeekly = 2
-        qgMonthly = 3
+        qgWeekly = qgPayFrequencyEnum.qgPayFrequencyWeekly
+        qgTwoWeekly = qgPayFrequencyEnum.qgPayFrequency2Weekly
+        qgFourWeekly = qgPayFrequencyEnum.qgPayFrequency4Weekly
+        qgMonthly = qgPayFrequencyEnum.qgPayFrequencyMonthly
     End Enum
 
     Public Enum PayFrequency
