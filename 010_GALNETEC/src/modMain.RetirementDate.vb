@@ -213,8 +213,7 @@ Partial Module modMain
                 'This will allow us to check ranges without duplicating code!
                 Select Case blnSwitch
                     ' These rows repeat the women's rows for DOBs from 06/12/1953 to 05/10/1954. A
-                    ' later DOB in this range, up to 05/04/1968, matches no row and so always
-                    ' returns False.
+                    ' later DOB in this range, up to 05/04/1968, uses the 66 year rule.
                     Case (vdtmDOB >= "06/12/1953") And (vdtmDOB <= "05/01/1954") And (vdtmPensionDate >= "06/03/2019")
                         rdtmCheckDate = "06/03/2019"
                     Case (vdtmDOB >= "06/01/1954") And (vdtmDOB <= "05/02/1954") And (vdtmPensionDate >= "06/05/2019")
@@ -236,6 +235,9 @@ Partial Module modMain
                         rdtmCheckDate = "06/07/2020"
                     Case (vdtmDOB >= "06/09/1954") And (vdtmDOB <= "05/10/1954") And (vdtmPensionDate >= "06/09/2020")
                         rdtmCheckDate = "06/09/2020"
+                    Case vdtmDOB > "05/10/1954"
+                        rdtmCheckDate = DateAdd(DateInterval.Year, 66, vdtmDOB)
+                        If Not vdtmPensionDate > rdtmCheckDate Then ReturnFemaleAndMaleRetirementDate = False
                     Case Else
                         'The person has to pass one of the above tests otherwise return false
                         ReturnFemaleAndMaleRetirementDate = False
