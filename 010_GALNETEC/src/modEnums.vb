@@ -107,11 +107,12 @@ Module modEnums
         qgMonthly = qgPayFrequencyEnum.qgPayFrequencyMonthly
     End Enum
 
+    ' The same stored codes, as frmMain compares them with gobjGlobalData.PayFrequency.
     Public Enum PayFrequency
-        pyfWeekly = 0
-        pyfTwoWeekly = 1
-        pyfFourWeekly = 2
-        pyfMonthly = 3
+        pyfWeekly = qgPayFrequencyEnum.qgPayFrequencyWeekly
+        pyfTwoWeekly = qgPayFrequencyEnum.qgPayFrequency2Weekly
+        pyfFourWeekly = qgPayFrequencyEnum.qgPayFrequency4Weekly
+        pyfMonthly = qgPayFrequencyEnum.qgPayFrequencyMonthly
     End Enum
 
     Public Enum qgControlTypeEnum
