@@ -200,16 +200,24 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
-        Public Sub AdminUnlockAll_UnlocksTheCompaniesAndEmployees_AndAuditsEach()
+        Public Sub AdminUnlockAll_UnlocksTheCompaniesAndEmployees_AuditsEach_AndClearsATaxBillLeftInProgress()
             Dim objMDI As New frmMDI
 
+            ' A Quarterly Tax Bill that stopped before the end left its flag set, as the program also holds it.
             UsingPayrollDatabase(Sub() Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection, blnLocked, strLockedBy) VALUES ('Locked Ltd', 1, 1, 'ANN')",
-                                               "INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, blnLocked, strLockedBy) SELECT MAX(lngPKCompany), 'Ann', 'Smith', 1, 'ANN' FROM tblCompany"))
-            OnScreen(Of Form)(Sub() objMDI.mnuAdmin(7).PerformClick(), Nothing)
+                                               "INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, blnLocked, strLockedBy) SELECT MAX(lngPKCompany), 'Ann', 'Smith', 1, 'ANN' FROM tblCompany",
+                                               "UPDATE tblConfiguration SET blnTaxBillInProgress = 1"))
+            OnScreen(Of Form)(Sub()
+                                  Dim colConfigurations As New Global.CYRITO.clsConfigurations
+                                  gobjCYRITO.TorteTecSelectEntities("Configuration", Global.CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colConfigurations)
+                                  gobjGlobalData.CurrentConfiguration = colConfigurations(1)
+                                  objMDI.mnuAdmin(7).PerformClick()
+                              End Sub, Nothing)
             Assert.Contains("All Records Unlocked", mcolMessages)
             UsingPayrollDatabase(
                 Sub()
                     Assert.Equal(0, CInt(Execute("SELECT COUNT(*) FROM tblCompany WHERE blnLocked = 1")) + CInt(Execute("SELECT COUNT(*) FROM tblEmployee WHERE blnLocked = 1")))
+                    Assert.Equal(0, CInt(Execute("SELECT COUNT(*) FROM tblConfiguration WHERE blnTaxBillInProgress = 1")))
                     Assert.Equal(2, CInt(Execute("SELECT COUNT(*) FROM tblAudit WHERE strChangeDescription IN ('Company Locked - User Name : SVR', 'Employee Locked - User Name : SVR')")))
                 End Sub)
             objMDI.Dispose()

@@ -67,6 +67,27 @@ Namespace GALNETEC
             Assert.StartsWith("Your licence has expired.", mcolMessages(0))
         End Sub
 
+        <Fact>
+        Public Sub TaxWeek_TakesAnyWeeklyWeek_AndTwoWeeklyWeek54_ButNotAnOddTwoWeeklyWeek()
+            Dim objMain As frmMain = ShowPayScreen()
+            Dim colRefused As New List(Of String)
+            Dim LeaveTaxWeek As Action(Of qgPayFrequencyEnum, String) =
+                Sub(venmPayFrequency, vstrTaxWeek)
+                    ' The pay frequency box sets the global as the user picks a frequency.
+                    gobjGlobalData.PayFrequency = venmPayFrequency
+                    objMain.txtTaxAtWM.Text = vstrTaxWeek
+                    Dim objLeaving As New System.ComponentModel.CancelEventArgs
+                    RunAnswering(Sub() GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objMain.txtTaxAtWM, {objLeaving}))
+                    If objLeaving.Cancel Then colRefused.Add(vstrTaxWeek)
+                End Sub
+
+            LeaveTaxWeek(qgPayFrequencyEnum.qgPayFrequencyWeekly, "5")
+            LeaveTaxWeek(qgPayFrequencyEnum.qgPayFrequency2Weekly, "54")
+            LeaveTaxWeek(qgPayFrequencyEnum.qgPayFrequency2Weekly, "53")
+            Assert.Equal({"53"}, colRefused)
+            Assert.Equal({"The Tax week must be between 2 and 54 in 2 week increments"}, mcolMessages)
+        End Sub
+
     End Class
 
 End Namespace

@@ -270,6 +270,28 @@ Namespace GALNETEC
             Assert.Equal({"Report 0 is not set up in this payroll database."}, colShown)
         End Sub
 
+        <Fact>
+        Public Sub PayrollLabels_ForTheDivisionSelectedInTheTree_ReachTheReportRunner()
+            Dim colShown As New List(Of String)
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(Sub() Execute("UPDATE tblCompany SET lngViewByDivision = 1"))
+            Try
+                RunProgram(
+                    Sub(objMDI, objMain)
+                        objMDI.optQPay.PerformClick()
+                        objMain.tvwCompany.SelectedNode = objMain.tvwCompany.Nodes(0).Nodes(0)
+                        colShown.Add(objMain.tvwCompany.SelectedNode.Name.Substring(0, 6))
+                        mcolMessages.Clear()
+                        objMDI.mnuReportsEmployeePayrolllabels38mm.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                    End Sub)
+            Finally
+                UsingPayrollDatabase(Sub() Execute("UPDATE tblCompany SET lngViewByDivision = 0"))
+            End Try
+            Assert.Equal({"Level1", "Report 77 is not set up in this payroll database."}, colShown)
+        End Sub
+
         ' The menu items that the trial leaves enabled, under the menus it leaves enabled.
         Private Shared Function EnabledItems(ByVal vcolItems As ToolStripItemCollection) As IEnumerable(Of ToolStripItem)
             Return vcolItems.Cast(Of ToolStripItem)().Where(Function(objItem) TypeOf objItem Is ToolStripMenuItem AndAlso objItem.Available AndAlso objItem.Enabled).
