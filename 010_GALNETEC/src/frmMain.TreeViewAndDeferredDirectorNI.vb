@@ -635,8 +635,8 @@ ErrorHandler:
             e.Handled = True
         End If
 
-        ' A second point is refused when the text already holds one past its first character.
-        If txtP45TaxableGross.Text.IndexOf(".") > 0 And CStr(e.KeyChar) = "." Then
+        ' A second point is refused when the text already holds one.
+        If txtP45TaxableGross.Text.IndexOf(".") >= 0 And CStr(e.KeyChar) = "." Then
             strMessage = "Only one decimal place may be entered."
             Call DisplayValidationMessage(strMessage)
             e.Handled = True
@@ -706,7 +706,7 @@ ErrorHandler:
         End If
 
         ' Same rule as the taxable gross box: a second point is refused.
-        If txtP45TaxPaid.Text.IndexOf(".") > 0 And CStr(e.KeyChar) = "." Then
+        If txtP45TaxPaid.Text.IndexOf(".") >= 0 And CStr(e.KeyChar) = "." Then
             strMessage = "Only one decimal place may be entered."
             Call DisplayValidationMessage(strMessage)
             e.Handled = True
