@@ -197,7 +197,7 @@ Partial Friend Class frmMain
 
             mObjPay.OSPP = mObjPay.SPP
             mObjPay.BFOSPP = mObjPay.BFSPP
-            mObjPay.OSPPReclaim = mObjPay.OSPPReclaim
+            mObjPay.OSPPReclaim = mObjPay.SPPReclaim
 
             If gobjCYRITO.TorteTecUpdateEntity("Pay", mObjPay) = False Then
                 lblnRecordsUpdatedOK = False
@@ -225,7 +225,7 @@ Partial Friend Class frmMain
             'full value again - mod 31/12/02
             mObjPay.OSPP = mObjPay.SPP
             mObjPay.BFOSPP = mObjPay.BFSPP
-            mObjPay.OSPPReclaim = mObjPay.OSPPReclaim
+            mObjPay.OSPPReclaim = mObjPay.SPPReclaim
 
             'Need to reset the bacs reference since this will now cause the import file
             'to error 1/4/2007
