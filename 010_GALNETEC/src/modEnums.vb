@@ -99,18 +99,20 @@ Module modEnums
         pfFourWeekly = qgPayFrequency4Weekly
     End Enum
 
+    ' The same stored codes, as ValidateWeeklyTaxPeriod is handed gobjGlobalData.PayFrequency.
     Public Enum qgPayFrequency
-        qgWeekly = 0
-        qgTwoWeekly = 1
-        qgFourWeekly = 2
-        qgMonthly = 3
+        qgWeekly = qgPayFrequencyEnum.qgPayFrequencyWeekly
+        qgTwoWeekly = qgPayFrequencyEnum.qgPayFrequency2Weekly
+        qgFourWeekly = qgPayFrequencyEnum.qgPayFrequency4Weekly
+        qgMonthly = qgPayFrequencyEnum.qgPayFrequencyMonthly
     End Enum
 
+    ' The same stored codes, as frmMain compares them with gobjGlobalData.PayFrequency.
     Public Enum PayFrequency
-        pyfWeekly = 0
-        pyfTwoWeekly = 1
-        pyfFourWeekly = 2
-        pyfMonthly = 3
+        pyfWeekly = qgPayFrequencyEnum.qgPayFrequencyWeekly
+        pyfTwoWeekly = qgPayFrequencyEnum.qgPayFrequency2Weekly
+        pyfFourWeekly = qgPayFrequencyEnum.qgPayFrequency4Weekly
+        pyfMonthly = qgPayFrequencyEnum.qgPayFrequencyMonthly
     End Enum
 
     Public Enum qgControlTypeEnum

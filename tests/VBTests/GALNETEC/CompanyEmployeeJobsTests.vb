@@ -257,6 +257,46 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub PayWeek_LeavesAFourWeeklyTaxWeekAboveIt()
+            Dim strTaxWeek As String = ""
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Weeks Ltd", "WK01")
+                    AddEmployee(objMain, "W4", "Brown")
+                    Execute("UPDATE tblEmployee SET lngFKLUPayFrequency = (SELECT lngPKLUPayFrequency FROM tblLUPayFrequency WHERE strPayFrequency = '4-weekly') WHERE strStaffNo = 'W4'")
+                    objMDI.cboPayFrequency.Text = "4-weekly"
+                    ClickEmployee(objMain, "Brown")
+                    ' Pay week 8 is compared with tax week 12 as a number, not as text.
+                    objMain.txtPayAtWM.Text = "8"
+                    objMain.txtTaxAtWM.Text = "12"
+                    GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objMain.txtPayAtWM, {New System.ComponentModel.CancelEventArgs()})
+                    strTaxWeek = objMain.txtTaxAtWM.Text
+                End Sub)
+            Assert.Equal("12", strTaxWeek)
+            Assert.Empty(mcolMessages)
+        End Sub
+
+        <Fact>
+        Public Sub CalculatorMode_OpensASavedP45CheckCalculationAsAP45Check()
+            Dim strCalcType As String = ""
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Check Ltd", "CHK01")
+                    ' The calculation as the calculator saves it for the user; the engine that would calculate it first is unlicensed here.
+                    Execute("INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, strStaffNo, strNINumber, strCurTaxCode, dtmDOB, dtmJoinDate, lngFKLUPayFrequency, lngFKLUPayrollStatus, lngFKLUNICode, blnQPayMode, lngCalculationType) " &
+                            "SELECT lngPKCompany, 'Ann', 'Check', 'K3', 'AB123456C', '1185L', '19800101', '20150401', 1, 1, 1, 0, 3 FROM tblCompany WHERE strCompanyName = 'Check Ltd'")
+                    Execute("INSERT INTO tblUserEmployee (lngFKUser, lngFKEmployee) SELECT 1, MAX(lngPKEmployee) FROM tblEmployee")
+                    objMDI.optCyneTec.PerformClick()
+                    ClickEmployee(objMain, "Check")
+                    strCalcType = objMDI.cboCalcType.Text
+                End Sub)
+            Assert.Equal("P45 Check", strCalcType)
+            Assert.Empty(mcolMessages)
+        End Sub
+
+        <Fact>
         Public Sub DuplicateEmployee_KeepsThePayrollIDWhenAsked_AndDeleteRemovesTheCopy()
             Dim colShown As New List(Of String)
 
@@ -288,6 +328,54 @@ Namespace GALNETEC
             ' default company makes it, so the brought-forward figures are added: the copy starts in period 1.
             Assert.Equal({"(M00) Brown, A. (C1)", "(M01) Brown (Duplicate), A. (C1)", "True", "1", "(M00) Brown, A. (C1)"}, colShown)
             Assert.Equal(1, CInt(Execute("SELECT COUNT(*) FROM tblEmployee WHERE strStaffNo = 'C1'")))
+        End Sub
+
+        ' With BF figures added, the copy's closed pay row takes its payment method from the original's last pay.
+        <Fact>
+        Public Sub DuplicateEmployee_WithBFFigures_CopiesThePaymentMethodOfTheLastPay()
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Method Ltd", "METH1")
+                    AddEmployee(objMain, "M1", "Baker")
+                    ' A monthly pay paid by BACS (payment method 6).
+                    Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUTaxYear, lngFKLUNICode, lngFKLUPaymentMethod, lngFKDivision, lngFKDepartment, lngFKLocation, lngTaxWM, lngPayWM, dtmPayDate) " &
+                            "SELECT lngPKEmployee, 1, 1, 1, 6, lngFKDivision, lngFKDepartment, lngFKLocation, 1, 1, '20180425' FROM tblEmployee WHERE strSurname = 'Baker'")
+                    ClickEmployee(objMain, "Baker")
+                    OnDialog(Of frmDuplicateEmployeePayrollID)(Sub(frm) frm.cmdOK.PerformClick())
+                    objMDI.mnuEmployeeMaintenance_Click(objMDI.mnuEmployeeMaintenance(14), EventArgs.Empty)
+                End Sub, DialogResult.Yes)
+            Dim intPaymentMethod As Integer = CInt(Execute("SELECT lngFKLUPaymentMethod FROM tblPay INNER JOIN tblEmployee ON lngFKEmployee = lngPKEmployee WHERE strSurname = 'Baker (Duplicate)'"))
+            ' The pays go again, as a later start would show them in its tax check.
+            Execute("DELETE FROM tblPay WHERE lngFKEmployee IN (SELECT lngPKEmployee FROM tblEmployee WHERE strStaffNo = 'M1')")
+            Assert.Equal(6, intPaymentMethod)
+        End Sub
+
+        ' An employee paid weekly and monthly in the eight weeks before the pay date is paid irregularly, so no
+        ' average weekly earnings are worked out from the pays (as for statutory maternity pay).
+        <Fact>
+        Public Sub AverageWeeklyEarnings_OfAnEmployeePaidWeeklyAndMonthly_AreNotWorkedOut()
+            Dim dblEarnings As Double
+            Dim blnWorkedOut As Boolean = True
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Sick Pay Ltd", "SICK1")
+                    AddEmployee(objMain, "Y1", "Young")
+                    ClickEmployee(objMain, "Young")
+                    For Each strPay As String In {"2, '20180504'", "1, '20180511'", "2, '20180525'", "2, '20180629'"}
+                        Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUTaxYear, lngFKLUPayFrequency, dtmPayDate, dblGrossPay) SELECT lngPKEmployee, 1, " & strPay & ", 500 FROM tblEmployee WHERE strStaffNo = 'Y1'")
+                        Execute("INSERT INTO tblPayNI (lngFKPay, dblNIGrs) SELECT MAX(lngPKPay), 500 FROM tblPay")
+                    Next
+                    Try
+                        blnWorkedOut = CalculateAverageWeeklyEarnings(dblEarnings, #6/29/2018#, CInt(Execute("SELECT lngPKEmployee FROM tblEmployee WHERE strStaffNo = 'Y1'")), 3, 0)
+                    Finally
+                        ' The pays go again, as a later start would show them in its tax check.
+                        Execute("DELETE FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay FROM tblPay INNER JOIN tblEmployee ON lngFKEmployee = lngPKEmployee WHERE strStaffNo = 'Y1')",
+                                "DELETE FROM tblPay WHERE lngFKEmployee IN (SELECT lngPKEmployee FROM tblEmployee WHERE strStaffNo = 'Y1')")
+                    End Try
+                End Sub)
+            Assert.False(blnWorkedOut)
+            Assert.Equal(0, dblEarnings)
         End Sub
 
         <Fact>

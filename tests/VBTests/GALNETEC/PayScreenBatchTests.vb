@@ -111,6 +111,12 @@ Namespace GALNETEC
                     objMDI.tbrMain_OpenandPayEmployee.PerformClick()
                     colShown.AddRange(mcolMessages)
                     colShown.AddRange({objMDI.cboTaxYear.Text, objMDI.cboPayFrequency.Text, objMain.txtTaxCode.Text, objMain.lblAdditions.Text, objMain.lblDeductions.Text})
+                    ' Hours that are not a number are reported when the box is left, and the program goes on.
+                    mcolMessages.Clear()
+                    objMain.txtBasicHours.Text = "abc"
+                    GetType(Control).GetMethod("OnValidating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(objMain.txtBasicHours, {New System.ComponentModel.CancelEventArgs()})
+                    objMain.txtBasicHours.Text = "0.00"
+                    colShown.AddRange(mcolMessages)
                     mcolMessages.Clear()
                     objMain.txtBasicPay.Text = "2000.00"
                     objMain.cmdCalculate.PerformClick()
@@ -124,25 +130,69 @@ Namespace GALNETEC
                                                     frmDialog.cmdCalculate.PerformClick()
                                                 End Sub)
                     colShown.AddRange(mcolMessages)
+                    ' An end period left at the start period calculates that one period.
+                    mcolMessages.Clear()
+                    OnDialog(Of frmMultiPeriod)(Sub() objMain.cmdMultiPeriod.PerformClick(), Sub(frmDialog) frmDialog.cmdCalculate.PerformClick())
+                    colShown.AddRange(mcolMessages)
                 End Sub)
             Assert.Equal({"Error -2147221503 in frmMain.GetNationalMinimumWage" & vbNewLine & vbNewLine & "Error 1 occured in PAYE1819.DLL",
                           "2018-2019", "Monthly", "1185L", "150.00", "10.00",
+                          "Error 13 in Microsoft.VisualBasic" & vbNewLine & vbNewLine & "Conversion from string ""abc"" to type 'Double' is not valid.",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL", "False",
+                          "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL",
                           "Error 1 - The PAYE calculation licence (PIN) is not valid occurred in PAYE DLL"}, colShown)
 
-            ' The pay that the engine would have calculated and saved, closed from the toolbar.
+            ' The pay that the engine would have calculated and saved, with an absence and an auto-enrolment history
+            ' row, loaded and saved again, then closed from the toolbar.
             UsingPayrollDatabase(Sub() Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUNICode, lngTaxWM, lngPayWM, dtmPayDate, dblBasicPay, dblGrossPay, dblTax, dblNetPay, lngPayStatus) VALUES (" & intPKEmployee & ", 1, 1, 1, 1, '20180430', 2000, 2150, 263.2, 1725.52, 2)",
+                                               "INSERT INTO tblPayAbsence (lngFKPay, dtmAbsenceStartDate, dtmAbsenceEndDate, lngAbsenceHours, strAbsenceDescription) SELECT MAX(lngPKPay), '20180410', '20180410', 8, 'Dentist' FROM tblPay",
+                                               "INSERT INTO tblAutoEnrolHistory (lngFKEmployee, lngFKpay, dtmTypeDate, lngAutoEnrolType) SELECT " & intPKEmployee & ", MAX(lngPKPay), '20180401', 1 FROM tblPay",
                                                "UPDATE tblEmployee SET lngLastPayStatus = 2, lngLastPayWM = 1, lngLastTaxWM = 1 WHERE lngPKEmployee = " & intPKEmployee))
             RunProgram(
                 Sub(objMDI, objMain)
                     objMDI.optQPay.PerformClick()
                     ClickEmployee(objMain)
+                    objMDI.tbrMain_LoadEmployee.PerformClick()
+                    colShown = New List(Of String) From {CStr(objMain.SavePay(qgPayStatus.qgPayStatusCalculated))}
                     mcolMessages.Clear()
                     objMDI.tbrMain_CloseEmployee.PerformClick()
-                    colShown = New List(Of String)(mcolMessages)
+                    colShown.AddRange(mcolMessages)
                 End Sub)
-            Assert.Empty(colShown)
+            Assert.Equal({"True"}, colShown)
+            UsingPayrollDatabase(Sub() Assert.Equal("1 1", CStr(Execute("SELECT CAST((SELECT COUNT(*) FROM tblPayAbsence WHERE lngFKPay = lngPKPay) AS varchar(9)) + ' ' + CAST((SELECT COUNT(*) FROM tblAutoEnrolHistory WHERE lngFKpay = lngPKPay) AS varchar(9)) FROM tblPay WHERE lngFKEmployee = " & intPKEmployee))))
             UsingPayrollDatabase(Sub() Assert.Equal("3 3", CStr(Execute("SELECT CAST(lngPayStatus AS varchar(9)) + ' ' + CAST(lngLastPayStatus AS varchar(9)) FROM tblPay INNER JOIN tblEmployee ON lngPKEmployee = lngFKEmployee WHERE lngPKEmployee = " & intPKEmployee))))
+        End Sub
+
+        ' An employee with no NI code is refused by Open and Pay, which gives the employee's lock back; and a pay period
+        ' whose employee was not paid is not closed, with the message that says so.
+        <Fact>
+        Public Sub OpenAndPayReleasesTheLockOfAnEmployeeWithNoNICode_AndCloseRefusesAnUnpaidPeriod()
+            Dim colShown As New List(Of String)
+            Dim intPKPay, intLastPayStatus As Integer
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(Sub() intLastPayStatus = CInt(Execute("SELECT MAX(lngLastPayStatus) FROM tblEmployee")))
+            UsingPayrollDatabase(Sub() intPKPay = CInt(Execute("UPDATE tblEmployee SET lngFKLUNICode = 0, lngLastPayStatus = 1",
+                                                               "INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngFKLUNICode, lngTaxWM, lngPayWM, dtmPayDate, lngPayStatus) SELECT MAX(lngPKEmployee), 1, 1, 1, 1, '20180430', 1 FROM tblEmployee",
+                                                               "SELECT MAX(lngPKPay) FROM tblPay")))
+            Try
+                RunProgram(
+                    Sub(objMDI, objMain)
+                        objMDI.optQPay.PerformClick()
+                        ClickEmployee(objMain)
+                        mcolMessages.Clear()
+                        objMDI.tbrMain_OpenandPayEmployee.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                        colShown.Add(CStr(Execute("SELECT CAST(blnLocked AS varchar(9)) FROM tblEmployee WHERE lngPKEmployee = (SELECT MAX(lngPKEmployee) FROM tblEmployee)")))
+                        mcolMessages.Clear()
+                        objMDI.tbrMain_CloseEmployee.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                    End Sub)
+            Finally
+                UsingPayrollDatabase(Sub() Execute("UPDATE tblEmployee SET lngFKLUNICode = 1, blnLocked = 0, lngLastPayStatus = " & intLastPayStatus, "DELETE FROM tblPay WHERE lngPKPay = " & intPKPay))
+            End Try
+            Assert.Equal({"Final payment after leaving should be entered in the first pay period of the following tax year", "0",
+                          "The pay period can not be closed because the employee has not been paid" & vbCrLf & vbCrLf & " Please use the Open and Pay facility."}, colShown)
         End Sub
 
         ' Runs vClick and, once its dialog of type T is shown, vWork on it.
@@ -218,6 +268,28 @@ Namespace GALNETEC
                 End Sub)
             ' The company has no payslip layout, so no report is chosen and the report runner says so.
             Assert.Equal({"Report 0 is not set up in this payroll database."}, colShown)
+        End Sub
+
+        <Fact>
+        Public Sub PayrollLabels_ForTheDivisionSelectedInTheTree_ReachTheReportRunner()
+            Dim colShown As New List(Of String)
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(Sub() Execute("UPDATE tblCompany SET lngViewByDivision = 1"))
+            Try
+                RunProgram(
+                    Sub(objMDI, objMain)
+                        objMDI.optQPay.PerformClick()
+                        objMain.tvwCompany.SelectedNode = objMain.tvwCompany.Nodes(0).Nodes(0)
+                        colShown.Add(objMain.tvwCompany.SelectedNode.Name.Substring(0, 6))
+                        mcolMessages.Clear()
+                        objMDI.mnuReportsEmployeePayrolllabels38mm.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                    End Sub)
+            Finally
+                UsingPayrollDatabase(Sub() Execute("UPDATE tblCompany SET lngViewByDivision = 0"))
+            End Try
+            Assert.Equal({"Level1", "Report 77 is not set up in this payroll database."}, colShown)
         End Sub
 
         ' The menu items that the trial leaves enabled, under the menus it leaves enabled.
