@@ -95,20 +95,13 @@ ErrLabel:
         Dim intPositionInCollection As Integer
         Dim objPayPension As Object
 
-        Dim colAEPositions As New Collection
-        Dim intIndex As Integer
+        For intPositionInCollection = mcolPayPensionFunds.Count To 1 Step -1
 
-        For Each objPayPension In mcolPayPensionFunds.CollectionObj
-
-            intPositionInCollection = intPositionInCollection + 1
+            objPayPension = mcolPayPensionFunds.Item(intPositionInCollection)
             If objPayPension.AEPension = True Then
-                colAEPositions.Add(intPositionInCollection)
+                mcolPayPensionFunds.Remove(intPositionInCollection)
             End If
 
-        Next
-
-        For intIndex = colAEPositions.Count To 1 Step -1
-            mcolPayPensionFunds.Remove(CInt(colAEPositions(intIndex)))
         Next
         Exit Sub
 
