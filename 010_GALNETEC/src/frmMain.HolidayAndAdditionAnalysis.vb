@@ -268,13 +268,11 @@ ProcessHolidayDeductions_Error:
                     If lblnHolidayFound Then
 
                         If lobjPayAddition.Hours Then
-                            If mlngOriginalNoPayWksAdd = 0 Then
-                                mlngOriginalNoPayWksAdd = 1
-                            End If
                             ' Hours are first divided by the weeks recorded in
-                            ' mlngOriginalNoPayWksAdd before the loop, with 0 treated as 1 to avoid division by
-                            ' zero. They are then multiplied by NoWksPay, and the field is set to
-                            ' NoWksPay. With 1 stored and NoWksPay 3, 10 hours become 30.
+                            ' mlngOriginalNoPayWksAdd before the loop, with 0 treated as 1 to
+                            ' avoid division by zero. They are then multiplied by NoWksPay, and the
+                            ' field is set to NoWksPay. With 1 stored and NoWksPay 3, 10 hours
+                            ' become 30.
                             lobjPayAddition.NumberOfHours = lobjPayAddition.NumberOfHours / llngOriginalWks
                             mlngOriginalNoPayWksAdd = mObjPay.NoWksPay
                             lobjPayAddition.NumberOfHours = lobjPayAddition.NumberOfHours * mObjPay.NoWksPay
@@ -282,9 +280,6 @@ ProcessHolidayDeductions_Error:
                             ' amount matches the hours figure used elsewhere.
                             lobjPayAddition.Amount = lobjPayAddition.NumberOfHours * CDbl(Format(lobjPayAddition.Rate, "###################0.0000"))
                         Else
-                            If mlngOriginalNoPayWksAdd = 0 Then
-                                mlngOriginalNoPayWksAdd = 1
-                            End If
                             ' Same scaling as for hours. With 1 stored and NoWksPay 3, 100.00
                             ' becomes 300.00, and the field then holds 3.
                             lobjPayAddition.Amount = lobjPayAddition.Amount / llngOriginalWks
