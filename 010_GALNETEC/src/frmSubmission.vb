@@ -1598,8 +1598,6 @@ ErrLabel:
                 If objCompany.Count = 0 Then
                     DisplayWarningMessage("Company does not exist for this XMl file.")
                     RunSubmission = False
-                    frmMain.Dispose()
-                    frmBlank.Dispose()
                     Exit Function
                 End If
 
@@ -1640,15 +1638,6 @@ ErrLabel:
 
                 End With
                 objCompany = Nothing
-
-                If frmMain Is Nothing = False Then
-                    frmMain.Dispose()
-                End If
-
-
-                If frmBlank Is Nothing = False Then
-                    frmBlank.Dispose()
-                End If
             End If
 
             If objRegistration Is Nothing Then
@@ -1687,6 +1676,12 @@ ErrLabel:
 
             Err.Clear()
 
+            RunSubmission = False
+
+        Finally
+
+            ' Both forms are released on every path: after the send, on an early exit and after
+            ' a failure.
             If frmMain Is Nothing = False Then
                 frmMain.Dispose()
             End If
@@ -1694,8 +1689,6 @@ ErrLabel:
             If frmBlank Is Nothing = False Then
                 frmBlank.Dispose()
             End If
-
-            RunSubmission = False
 
         End Try
 
