@@ -458,7 +458,7 @@ Partial Module modMain
                 If CDate2Julian(vdtmPensionDate) <= CDate2Julian(DateAdd(DateInterval.Year, 65, vdtmDOB)) Then
                     IsRetired = False
                 End If
-            ElseIf CDate2Julian(vdtmDOB) >= CDate2Julian("06/12/1953") And CDate2Julian(vdtmDOB) < CDate2Julian("05/04/1968") Then
+            ElseIf CDate2Julian(vdtmDOB) >= CDate2Julian("06/12/1953") And CDate2Julian(vdtmDOB) < CDate2Julian("06/10/1954") Then
                 ' This table uses the same bands and thresholds as the women's table for these
                 ' birth dates. The threshold date itself counts as retired.
                 Select Case vdtmDOB
@@ -522,16 +522,9 @@ Partial Module modMain
                             Case Else
                                 IsRetired = False
                         End Select
-                    ' A man born from 06/10/1954 up to 04/04/1968 matches no band here and uses
-                    ' the age 66 rule, with the same 29 February handling.
-                    Case Else
-                        If Left(vdtmDOB, 5) = "29/02" Then vdtmDOB = DateAdd(DateInterval.Day, 1, vdtmDOB)
-                        If CDate2Julian(vdtmPensionDate) <= CDate2Julian(DateAdd(DateInterval.Year, 66, vdtmDOB)) Then
-                            IsRetired = False
-                        End If
                 End Select
             Else
-                ' Men born on or after 05/04/1968 use the age 66 rule, with the same 29 February
+                ' Men born on or after 06/10/1954 use the age 66 rule, with the same 29 February
                 ' handling as above.
                 If Left(vdtmDOB, 5) = "29/02" Then vdtmDOB = DateAdd(DateInterval.Day, 1, vdtmDOB)
                 ' Again the 66th birthday itself returns False. For example, DOB 15/06/1970 gives
