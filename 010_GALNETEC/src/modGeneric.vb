@@ -1052,16 +1052,16 @@ Module modGeneric
                 .PayDate = 1
             Else
                 ' The pay date as the day of the tax year (6 April is day 1), from the company's
-                ' calendar for the period.
+                ' calendar for the period; none for a P45 with no last pay period.
                 Select Case vstrPayFreq
                     Case "Monthly"
                         objCompanyMonths = New CYRITO.clsCompanyMonths
-                        If gobjCYRITO.TorteTecSelectCompanyMonthsForCompany(CInt(vlngPKCompany), objCompanyMonths) Then
+                        If gobjCYRITO.TorteTecSelectCompanyMonthsForCompany(CInt(vlngPKCompany), objCompanyMonths) AndAlso .TaxWM > 0 Then
                             lngPayDate = CInt(objCompanyMonths.Item(.TaxWM).PayDate.ToOADate - dtmTaxYearStart.ToOADate + 1)
                         End If
                     Case "Weekly"
                         objCompanyWeeks = New CYRITO.clsCompanyWeeks
-                        If gobjCYRITO.TorteTecSelectCompanyWeeksForCompany(CInt(vlngPKCompany), objCompanyWeeks) Then
+                        If gobjCYRITO.TorteTecSelectCompanyWeeksForCompany(CInt(vlngPKCompany), objCompanyWeeks) AndAlso .TaxWM > 0 Then
                             lngPayDate = CInt(objCompanyWeeks.Item(.TaxWM).PayDate.ToOADate - dtmTaxYearStart.ToOADate + 1)
                         End If
                 End Select

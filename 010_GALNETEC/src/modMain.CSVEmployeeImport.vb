@@ -335,6 +335,17 @@ Partial Module modMain
                         blnInsertPreviousEmployment = False
                         blnEmpError = False
                         strReceivedP46 = ""
+                        blnDeleteNewTaxCode = False
+                        strTaxDistrictStr = ""
+                        dtmLeaveDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING
+                        strTaxCode = ""
+                        blnCumuTaxBasis = False
+                        blnStudentLoan = False
+                        strTaxRef = ""
+                        blnWeekly = False
+                        strP45PayFrequency = "Monthly"
+                        blnNoPayUntilApril = False
+                        lngLastPayPeriod = 0
 
                         ' The first line is always taken as column headings and discarded.
                         If blnFirst = True Then
@@ -1144,12 +1155,12 @@ Partial Module modMain
                                             ' The stored director date is tested here, not the
                                             ' file value. A stored date outside the range
                                             ' bounded by these two literals is reset, and the
-                                            ' file value is then ignored. The first literal is
+                                            ' file value is then applied. The first literal is
                                             ' parsed in the current culture's date order, and
                                             ' the second is ISO.
                                             If CDate2Julian(cEmployee.DirectorDate) < CDate2Julian(CDate("06/04/2018")) Or CDate2Julian(cEmployee.DirectorDate) > CDate2Julian(CDate("2019-04-05")) Then
                                                 cEmployee.DirectorDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING
-                                            Else
+                                            End If
                                                 ' CInt(True) is -1 in Visual Basic, so this tests
                                                 ' that field 19 was not "0".
                                                 If vblnMamut = True And CInt(blnDirector) = 0 Then
@@ -1173,7 +1184,6 @@ Partial Module modMain
                                                     End If
 
                                                 End If
-                                            End If
                                             ' Reset so that the next line starts unflagged.
                                             blnDirector = False
 
@@ -1361,7 +1371,6 @@ Partial Module modMain
                                                     ' strAudit.
                                                     If ChangeAgeRelatedNICodes(strEmployeeId, intCurrentNICode, cEmployee.DOB, qgNICodeAgeCheckOperation.qgMember65, "", strNICChangeNotes, #1/1/1800#, False, #1/1/1800#) = True Then
                                                         cEmployee.FKLUNICode = intCurrentNICode
-                                                        blnEmpError = False
                                                         blnWarning = False
                                                         strAudit = strNICChangeNotes
                                                     End If
@@ -1613,8 +1622,8 @@ Partial Module modMain
                                                                         For Each cTaxDistrict In cTaxDistricts.CollectionObj
 
                                                                             If cTaxDistrict.Description = "(None)" Then
-                                                                                cPreviousEmployments.Item(1).FKTaxDistrict = cTaxDistricts.Item(1).PKTaxDistrict
-                                                                                lngPKTaxDistrict = cTaxDistricts.Item(1).PKTaxDistrict
+                                                                                cPreviousEmployments.Item(1).FKTaxDistrict = cTaxDistrict.PKTaxDistrict
+                                                                                lngPKTaxDistrict = cTaxDistrict.PKTaxDistrict
                                                                                 Exit For
                                                                             End If
 
@@ -1675,8 +1684,8 @@ Partial Module modMain
                                                                     If gobjCYRITO.TorteTecSelectEntities("TaxDistrict", clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, cTaxDistricts) = True Then
                                                                         For Each cTaxDistrict In cTaxDistricts.CollectionObj
                                                                             If cTaxDistrict.Description = "(None)" Then
-                                                                                cPreviousEmployments.Item(1).FKTaxDistrict = cTaxDistricts.Item(1).PKTaxDistrict
-                                                                                lngPKTaxDistrict = cTaxDistricts.Item(1).PKTaxDistrict
+                                                                                cPreviousEmployments.Item(1).FKTaxDistrict = cTaxDistrict.PKTaxDistrict
+                                                                                lngPKTaxDistrict = cTaxDistrict.PKTaxDistrict
                                                                                 Exit For
                                                                             End If
                                                                         Next
@@ -1841,6 +1850,8 @@ Partial Module modMain
                                                     strBOBSAutopayNo = strEmployeeId
                                                 End If
                                             End If
+
+                                            intPKLUBank = 0
 
                                             ' All bank columns are applied here because field 43
                                             ' is the last of them. The bank lookup runs only
@@ -3822,10 +3833,10 @@ Partial Module modMain
 
                         rprgEmployeeImport.Value = rprgEmployeeImport.Value + 1
 
-                        ' Only the pay values below, and the P45 amounts and P46 value at the
-                        ' top of the loop, are reset per line. Other per-line locals keep the
-                        ' previous line's value when a later line does not set them. These
-                        ' include the bank fields, the P45 details from fields 78 to 86, and
+                        ' Only the pay values below, and the P45 amounts, P45 details from
+                        ' fields 78 to 86 and P46 value at the top of the loop, are reset per
+                        ' line. Other per-line locals keep the previous line's value when a
+                        ' later line does not set them. These include the bank fields and
                         ' strPayFrequency.
                         strEmployeeLine = strLine
 
@@ -3924,6 +3935,10 @@ Partial Module modMain
             End If
 
             rprgEmployeeImport.Visible = False
+
+            If objFile IsNot Nothing Then
+                objFile.Close()
+            End If
 
             dstPayrollGroup.Dispose()
 
