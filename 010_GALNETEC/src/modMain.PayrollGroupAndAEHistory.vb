@@ -34,8 +34,9 @@ Partial Module modMain
             End If
 
         Catch ex As Exception
-            ' rstrErrorMsg is left unchanged when an exception is caught.
+            ' rstrErrorMsg is set to the exception message when an exception is caught.
             InsertNewPayrollGroup = False
+            rstrErrorMsg = ex.Message
         Finally
 
         End Try
@@ -243,11 +244,11 @@ Partial Module modMain
             If blnOK Then
                 If blnRecordExists Then
                     ' A failed save only clears rblnCommitTransaction, and this function never
-                    ' sets it True, so the caller decides on rollback. The return value itself is
-                    ' never assigned.
-                    If Not (gobjCYRITO.TorteTecUpdateEntity("AutoEnrolHistory", objClsAutoEnrolHistory)) Then rblnCommitTransaction = False
+                    ' sets it True, so the caller decides on rollback. A successful save returns
+                    ' True.
+                    If Not (gobjCYRITO.TorteTecUpdateEntity("AutoEnrolHistory", objClsAutoEnrolHistory)) Then rblnCommitTransaction = False Else SetAutoEnrolHistory = True
                 Else
-                    If Not (gobjCYRITO.TorteTecInsertEntity("AutoEnrolHistory", objClsAutoEnrolHistory, -1)) Then rblnCommitTransaction = False
+                    If Not (gobjCYRITO.TorteTecInsertEntity("AutoEnrolHistory", objClsAutoEnrolHistory, -1)) Then rblnCommitTransaction = False Else SetAutoEnrolHistory = True
                 End If
             End If
 
@@ -386,6 +387,7 @@ PROC_ERR:
         On Error GoTo PROC_ERR
 
         blnOK = gobjCYRITO.TorteTecExecuteStoredProcedure("usp_updatestats", "galnetec")
+        UpdateStatistics = blnOK
 
 PROC_EXIT:
         Exit Function
@@ -539,12 +541,12 @@ PROC_ERR:
                 Else
                     ViewCompanyLogo = False
                 End If
-                rstBinary.Close()
 
             End If
+            If rstBinary.State = ADODB.ObjectStateEnum.adStateOpen Then rstBinary.Close()
         End If
 
-        stmImage.Close()
+        If stmImage.State = ADODB.ObjectStateEnum.adStateOpen Then stmImage.Close()
         stmImage = Nothing
         rstBinary = Nothing
 
@@ -553,6 +555,7 @@ PROC_EXIT:
 
 PROC_ERR:
         If UCase$(Err.Source) = "GALNETEC" Then Err.Source = PROCEDURE_NAME
+        If Not rstBinary Is Nothing AndAlso rstBinary.State = ADODB.ObjectStateEnum.adStateOpen Then rstBinary.Close()
         Err.Raise(Err.Number, Err.Source, Err.Description)
     End Function
     Public Function GetUserID(ByRef rstrUserID As String, _
@@ -622,11 +625,12 @@ PROC_ERR:
 
         frmMDIForm.optCyneTec.Checked = True
 
-        ' This line and the next two need frmMain open. Otherwise the handler shows the error and
-        ' the function returns False.
-        frmMainForm.lblMode.Text = "Calculator Mode"
-        frmMainForm.lblModeDescription.Text = "You are in Calculator Mode where only saved calculations can be accessed. To process employee information select Payroll Mode."
-        frmMainForm.cmdViewNote.Visible = False
+        ' These three lines need frmMain open, so they are skipped when it is not.
+        If Not frmMainForm Is Nothing Then
+            frmMainForm.lblMode.Text = "Calculator Mode"
+            frmMainForm.lblModeDescription.Text = "You are in Calculator Mode where only saved calculations can be accessed. To process employee information select Payroll Mode."
+            frmMainForm.cmdViewNote.Visible = False
+        End If
 
         If Not DoesCompanyExist() Then
             DisplayInformationMessage("No Companies have been defined" & vbCrLf & vbCrLf & "Please create a company before proceeding")
