@@ -29,6 +29,7 @@ Partial Module modMain
         Try
 
             strUserApplicationDataFolder = My.Computer.FileSystem.GetParentPath(strTemporaryFileName)
+            File.Delete(strTemporaryFileName)
 
             strUserFolder = ""
             For lngIdx = 0 To strUserApplicationDataFolder.Length - 1
@@ -66,8 +67,8 @@ Partial Module modMain
             MsgBox("The SQL service " & vstrService & " status is currently set to: " & sercon.Status)
         End If
 
-        ' The result is assigned only inside this branch, so for any status other than Stopped the
-        ' function returns False.
+        ' The result is True unless the start attempted inside this branch fails.
+        StartServiceIfStopped = blnStarted
         If sercon.Status = ServiceControllerStatus.Stopped Then
 
             If Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
@@ -101,13 +102,14 @@ Partial Module modMain
                 'Messages usually displayed during the Beta testing
                 If Directory.Exists(My.Application.Info.DirectoryPath & "\TALMEVIK DEV MSG") Then
                     MsgBox("Could not start the " & vstrService & " service.")
-                    MsgBox(ex.Message.ToString & ex.InnerException.ToString)
+                    MsgBox(ex.Message.ToString & If(ex.InnerException Is Nothing, "", ex.InnerException.ToString))
                 End If
             Finally
                 StartServiceIfStopped = blnStarted
             End Try
 
         End If
+        sercon.Dispose()
     End Function
 
     Public Sub test()
@@ -135,6 +137,7 @@ Partial Module modMain
                 strMessage = My.Application.Info.DirectoryPath & "\ReportViewer.exe could not be run"
                 DisplayWarningMessage(strMessage)
             End If
+            objProcess.Dispose()
 
             ' True once the process is launched, even if it was not responding; False only when
             ' the file is missing.
@@ -165,10 +168,15 @@ ErrorHandler:
         Dim lngClientNumber As Integer = 0
         Dim strTable As String = "Configuration"
         Dim strFailureMessage As String = ""
+        Dim blnTransactionOpen As Boolean = False
+        Dim lngErrNumber As Integer
+        Dim strErrSource As String
+        Dim strErrDescription As String
 
         On Error GoTo ErrorHandler
 
         UpdateTheArchiveDate = gobjCYRITO.TorteTecBeginTransaction
+        blnTransactionOpen = UpdateTheArchiveDate
         If UpdateTheArchiveDate Then
 
             ' Reloads the configuration inside the transaction so only the archive date differs
@@ -185,7 +193,9 @@ ErrorHandler:
                     strFailureMessage = "Failed to commit transaction"
                     UpdateTheArchiveDate = False
                 End If
+                blnTransactionOpen = False
             Else
+                blnTransactionOpen = False
                 'Rollback the transaction
                 If gobjCYRITO.TorteTecRollbackTransaction = False Then
                     strFailureMessage = "Failed to rollback the transaction"
@@ -210,7 +220,11 @@ ErrorHandler:
             If UCase(.Source) = "GALNETEC" Then
                 .Source = "modMain.UpdateTheArchiveDate"
             End If
-            .Raise(Err.Number, .Source, Err.Description)
+            lngErrNumber = .Number
+            strErrSource = .Source
+            strErrDescription = .Description
+            If blnTransactionOpen Then gobjCYRITO.TorteTecRollbackTransaction()
+            .Raise(lngErrNumber, strErrSource, strErrDescription)
         End With
 
     End Function
