@@ -179,11 +179,13 @@ Partial Module modMain
                         str_sql_instance = "MSSQLSERVER"
                     Else
                         ' A local data source without a backslash, such as "." or "(local)", is
-                        ' passed to StartServiceIfStopped as it stands.
+                        ' the default instance.
                         If strDatasource.Contains("\") Then
                             lng_pos_of_slash = strDatasource.IndexOf("\")
                             str_instance_name = strDatasource.Substring(lng_pos_of_slash + 1)
                             str_sql_instance = "MSSQL$" & str_instance_name
+                        Else
+                            str_sql_instance = "MSSQLSERVER"
                         End If
                     End If
 
@@ -195,7 +197,7 @@ Partial Module modMain
                 End If
 
                 ' Try to connect
-                If gobjCYRITO.TorteTecOpenConnection(strDatabaseName, strDatabasePath, strDatabasePassword, strDatabaseProvider, strDatasource, strConnectString, strUserID, gobjGlobalData.ConnectionTimeout, False) = False Then
+                If gobjCYRITO.TorteTecOpenConnection(strDatabaseName, strDatabasePath, strDatabasePassword, strDatabaseProvider, strDatasource, strConnectString, strUserID, gobjGlobalData.ConnectionTimeout, blnWindowsAuthentication) = False Then
                     ' The handler tests for this number to offer the help page and close the
                     ' application, so keep both in step.
                     Err.Raise(vbObjectError + 513, "modMain.ConnectToDatabase", "Can't connect to database: " & strDatabasePath & strDatabaseName)
@@ -359,7 +361,7 @@ ConnectToDatabase_Error:
                 End If
 
                 ' Try to connect
-                If gobjCYRITO.TorteTecOpenConnection(strDatabaseName, strDatabasePath, strDatabasePassword, strDatabaseProvider, strDatasource, strConnectString, strUserID, gobjGlobalData.ConnectionTimeout, False) = False Then
+                If gobjCYRITO.OpenSQLConnection(strDatabaseName, strDatabasePath, strDatabasePassword, strDatabaseProvider, strDatasource, strConnectString, strUserID, gobjGlobalData.ConnectionTimeout, False) = False Then
                     Err.Raise(vbObjectError + 513, "modMain.SQLConnectToDB", "Can't connect to database: " & strDatabasePath & strDatabaseName)
                 End If
             End If
