@@ -1093,8 +1093,9 @@ Partial Module modMain
                                     Else
 
                                         Dim Phist As New clsPays
+                                        Dim lblnLeaveStartFound As Boolean = False
 
-                                        If gobjCYRITO.TorteTecSelectPayForEmployee(gobjGlobalData.CurrentEmployee.PKEmployee, Phist) Then
+                                        If gobjCYRITO.TorteTecSelectPayForEmployee(lrecEmployee.PKEmployee, Phist) Then
 
                                             ' Walks the pay records from the last item back and
                                             ' stops at the first with PayStatus 3. That record's
@@ -1107,6 +1108,7 @@ Partial Module modMain
                                                     If gobjCYRITO.TorteTecSelectEntity("LUPayFrequency", lrecEmployee.FKLUPayFrequency, lseqlufrequency) Then
 
                                                         RetrieveLeaveStartDate(ldtmLeaveStartDate, lrecEmployee.LastPayWM, lseqlufrequency(1).PayFrequency, ldtmMinimum)
+                                                        lblnLeaveStartFound = True
                                                         Exit For
                                                     End If
                                                 End If
@@ -1120,7 +1122,7 @@ Partial Module modMain
                                         ' date after the computed leave start marks the employee
                                         ' Left; a leave date on or before it marks them Due to
                                         ' Leave.
-                                        If ldtmLeaveDate < ldtmLeaveDateinFile Then
+                                        If lblnLeaveStartFound AndAlso ldtmLeaveDate < ldtmLeaveDateinFile Then
 
                                             If IdentifyLUPayrollStatusRecord("Left", lseqLUPayrollStatuss, lintPFKLUPayrollStatus) Then
 
@@ -1832,6 +1834,11 @@ GetOut:
                 Resume Next
 
             End If
+
+            If MyStream IsNot Nothing Then
+                MyStream.Close()
+            End If
+            Cursor.Current = Cursors.Arrow
 
             .Raise(Err.Number, .Source, Err.Description)
 
