@@ -70,7 +70,7 @@ Partial Module modMain
                     ' comparison date. An empty current letter also passes the Contains test,
                     ' because every string contains "", but it matches no Case, so nothing
                     ' changes. A, J and M can be left as they are here (e.g. A aged 22 with no
-                    ' running apprenticeship). D and L always move.
+                    ' running apprenticeship). D and L move only under 21.
                     Select Case Left(vstrCurrentNICodeLetter, 1)
 
                         'If the employee has an A code they need to become an H code while they are
@@ -146,26 +146,30 @@ Partial Module modMain
 
                         Case "D"
 
-                            ' D and L change whatever the apprenticeship state and whichever side
-                            ' of 21 the employee is.
-                            strNewNICodeLetter = "I"
-                            IdentifyLUNICodeRecord(strNewNICodeLetter, objLUNICodes, lngLUNICode)
-                            rlngFKLUNICodeNew = lngLUNICode
-                            blnUpdateNICodeLetter = True
+                            ' D and L change whatever the apprenticeship state, but only while
+                            ' the employee is under 21.
+                            If Age(vdtmDOB, vdtmComparisonDate, 0) < 21 Then
+                                strNewNICodeLetter = "I"
+                                IdentifyLUNICodeRecord(strNewNICodeLetter, objLUNICodes, lngLUNICode)
+                                rlngFKLUNICodeNew = lngLUNICode
+                                blnUpdateNICodeLetter = True
+                            End If
 
                         Case "L"
 
-                            strNewNICodeLetter = "K"
-                            IdentifyLUNICodeRecord(strNewNICodeLetter, objLUNICodes, lngLUNICode)
-                            rlngFKLUNICodeNew = lngLUNICode
-                            blnUpdateNICodeLetter = True
+                            If Age(vdtmDOB, vdtmComparisonDate, 0) < 21 Then
+                                strNewNICodeLetter = "K"
+                                IdentifyLUNICodeRecord(strNewNICodeLetter, objLUNICodes, lngLUNICode)
+                                rlngFKLUNICodeNew = lngLUNICode
+                                blnUpdateNICodeLetter = True
+                            End If
                     End Select
 
                     ' Because one of the above situations has occurred, 
                     ' we need to prepare the warning message
                     Select Case vintNICodeAgeCheckOperation
                         Case qgNICodeAgeCheckOperation.qgOpenAndPay
-                            If blnApprenticeshipHasEnded = True And vdtmApprenticeshipEndDate > vdtmComparisonDate Then
+                            If strNewNICodeLetter = "H" Then
                                 strNICodeChangeMsg = "Employee is part of a government recognised apprenticeship scheme and under 25 years of age. Their NI Code letter has been changed to " & strNewNICodeLetter & "."
                             Else
                                 If Age(vdtmDOB, vdtmComparisonDate, 0) >= 21 Then
@@ -178,7 +182,7 @@ Partial Module modMain
                             'If an employee has been changed to an apprentice msg 1 then come into effect
                             ' If a user from the employee screen is changing a Nicode letter and the employee is not an
                             'apprentice when they are processed use the age limit to trigger their age related NI Code
-                            If blnApprenticeshipHasEnded = True And vdtmApprenticeshipEndDate > vdtmComparisonDate Then
+                            If strNewNICodeLetter = "H" Then
                                 strNICodeChangeMsg = "This employee's current NI code letter is " & vstrCurrentNICodeLetter & ". Employee's should be on NI code letter " & strNewNICodeLetter & " when they are part of a government recognised apprenticeship scheme and under 25 years of age on their pay date."
                             Else
                                 If Age(vdtmDOB, vdtmComparisonDate, 0) >= 21 Then
@@ -191,7 +195,7 @@ Partial Module modMain
                             'If an employee has been changed to an apprentice msg 1 then come into effect
                             ' If a user from the employee screen is changing a Nicode letter and the employee is not an
                             'apprentice when they are processed use the age limit to trigger their age related NI Code
-                            If blnApprenticeshipHasEnded = True And vdtmApprenticeshipEndDate > vdtmComparisonDate Then
+                            If strNewNICodeLetter = "H" Then
                                 strNICodeChangeMsg = "Employee is part of a government recognised apprenticeship scheme and under 25 years of age. Their NI Code letter has been changed to " & strNewNICodeLetter
                             Else
                                 If Age(vdtmDOB, vdtmComparisonDate, 0) >= 21 Then
