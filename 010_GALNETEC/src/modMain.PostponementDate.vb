@@ -295,10 +295,10 @@ Partial Module modMain
 
                             End Select
 
-                            ' Only staging with a duty start before the cut-off literal walks the
-                            ' week calendar. Other types keep lintWeeks at 0 and go straight to
-                            ' the period lookup.
-                            If CDate2Julian(vobjCompany.DutyStart) < CDate2Julian(CDate("01/04/2018")) And vlngPostponementType = qgPostponementType.qgStaging Then
+                            ' Only types other than eligible jobholders, with a duty start before
+                            ' the cut-off literal, walk the week calendar. Eligible jobholders keep
+                            ' lintWeeks at 0 and go straight to the period lookup.
+                            If CDate2Julian(vobjCompany.DutyStart) < CDate2Julian(CDate("01/04/2018")) And vlngPostponementType <> qgPostponementType.qgEligibleJobHolder Then
 
                                 'Returning the end date of the postponed tax week or month period
                                 If vblnPRPalignedToTaxperiod = True Then
