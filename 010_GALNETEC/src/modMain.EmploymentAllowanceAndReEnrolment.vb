@@ -111,7 +111,7 @@ Module modMain
                                 End If
 
                                 objPayroll = New CYRITO.clsEmployees
-                                If gobjCYRITO.TorteTecSelectEntityByFK("Employee", "Company", gobjGlobalData.CurrentCompany.PKCompany, objPayroll, strMessage) Then
+                                If gobjGlobalData.CurrentCompany.PKCompany = udtPTRow.lngPKCompany AndAlso gobjCYRITO.TorteTecSelectEntityByFK("Employee", "Company", gobjGlobalData.CurrentCompany.PKCompany, objPayroll, strMessage) Then
                                     ' The first employee's pay frequency and last pay period stand
                                     ' for the whole company, and that period is passed as both the
                                     ' start and the end of the resubmission.
@@ -155,6 +155,10 @@ Module modMain
                 End If
             End If
         Catch ex As Exception
+            If frmProgress IsNot Nothing Then
+                frmProgress.Dispose()
+                gobjGlobalData.CurrentCompany = objCurrentCompany
+            End If
             gobjMessage.DisplayExceptionError(ex)
         End Try
 
@@ -376,10 +380,12 @@ ErrLabel:
                 intNoOfEmployees = dtsPayCheckTax.Rows.Count
                 If dtsPayCheckTax.Rows.Count > 0 Then
                     objFrmTaxCheck.ShowDialog()
+                    objFrmTaxCheck.Dispose()
                 End If
             End If
         End If
 
+        vblnSuccess = True
         Return vblnSuccess
 
 ErrLabel:
