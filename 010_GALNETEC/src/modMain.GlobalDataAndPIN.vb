@@ -120,7 +120,7 @@ Partial Module modMain
                     End Select
                 End If
                 'SDM 28/07/00 SR5337
-                If gobjGlobalData.CurrentEmployee.PKEmployee = -1 Then
+                If gobjGlobalData.CurrentEmployee.PKEmployee <> -1 Then
                     gobjGlobalData.PayFrequency = ReturnPayFrequency(gobjGlobalData.CurrentEmployee.PKEmployee)
                 Else
                     gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyMonthly
