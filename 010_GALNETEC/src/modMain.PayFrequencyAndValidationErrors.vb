@@ -562,6 +562,7 @@ Public Function PopulateCompanyCombo(ByRef rcboCompany As ComboBox) As Boolean
   rcolCompanys = New clsCompanys
   
   vblnSuccess = ReturnCompaniesUserCanView(rcolCompanys)
+  PopulateCompanyCombo = True
 
   'Clear the combo in order to populate it with the appropriate companys
   With rcboCompany
