@@ -32,6 +32,7 @@ Partial Module modMain
                 .ShowDialog()
             End With
 
+            lobjFrm.Dispose()
             lobjFrm = Nothing
 
 
@@ -73,6 +74,7 @@ Partial Module modMain
 TidyUpAndExit:
         Exit Function
 PROC_ERR:
+        gobjGlobalData.SkipBackup = False
         WriteEventLogEntry(Err)
         ErrCode = GenericErrorHandler(Err, "modMain.DataConversionYearEnd")
         DisplayInternalErrorMessage(ErrCode, Err.Source)
