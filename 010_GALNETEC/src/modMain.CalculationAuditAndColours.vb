@@ -33,6 +33,8 @@ Partial Module modMain
         Dim lngPKEmployee As Integer
         Dim ds As DataSet
         Dim blnOK As Boolean = True
+        Dim blnCleanUp As Boolean
+        Dim blnFailed As Boolean
 
         On Error GoTo ErrHandler
 
@@ -206,6 +208,8 @@ Partial Module modMain
 
         ' Everything from here runs even when blnOK is False, so temporary records are still
         ' removed when no report was printed.
+CleanUp:
+        blnCleanUp = True
         objReportValues = Nothing
 
         'Delete the temporary records.
@@ -228,9 +232,9 @@ Partial Module modMain
             gobjGlobalData.LoadedAssistant = True
         End If
 
-        ' The error path jumps to ErrHandler before this line. It then skips the deletion and
-        ' assistant restore steps, and leaves the return value unset.
-        PrintCalculationAuditReport = True
+        ' An error raised before the deletion and assistant restore steps resumes at CleanUp, and
+        ' the return value is then False.
+        PrintCalculationAuditReport = Not blnFailed
 
 ExitProc:
 
@@ -247,6 +251,9 @@ ErrHandler:
             End If
             DisplayErrorMessage(Err)
         End With
+        blnFailed = True
+        If Not blnCleanUp Then Resume CleanUp
+        Resume ExitProc
 
     End Function
 
