@@ -39,7 +39,9 @@ Friend Class frmFolders
                 ' to the drive root. The Path assignments below then restore the chosen folder, so
                 ' this step must come first.
                 If VB.Left(drvSelection.Drive, 1) <> VB.Left(mstrFolder, 1) Then
+                    Dim strChosen As String = mstrFolder
                     drvSelection.Drive = VB.Left(mstrFolder, 1)
+                    mstrFolder = strChosen
                 End If
             End If
 
@@ -192,8 +194,10 @@ ErrorHandler:
                 End If
                 ' This uses the raw INI value, not SourceDBFile, so the DDPAY rename above does
                 ' not change AppVariant. The value needs a 0 or 1 after its first character;
-                ' otherwise intPos is -1 and Substring raises.
-                gobjGlobalData.AppVariant = strINISource.Substring(0, intPos).ToString.ToUpper
+                ' otherwise intPos is -1 and AppVariant keeps its earlier value.
+                If intPos >= 0 Then
+                    gobjGlobalData.AppVariant = strINISource.Substring(0, intPos).ToString.ToUpper
+                End If
 
                 blnResult = GetConnectString(strConnectString,
                                                 "payroll.ini",
