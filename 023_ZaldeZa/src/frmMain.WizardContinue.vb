@@ -92,10 +92,6 @@ Partial Friend Class frmMain
                 ' This result and the next two are overwritten. Only the company listing or
                 ' connection test further down decides whether the frame advances.
                 blnValid = gobjQTACBLTarget.TorteTecSelectEntities("Configuration", CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgAllFields, clsConfigurations, Nothing, 0)
-                clsConfigurations(1).MigrationPath = gobjGlobalData.SourceFolder
-
-                UpdateConfigurationRecord(clsConfigurations(1))
-
                 gobjGlobalData.SourceINIFolder = txtSourceFolder.Text
                 ' Adds a trailing backslash so later concatenations such as SourceINIFolder &
                 ' "payroll.ini" form a path. Empty folder text makes Substring throw, which
@@ -104,6 +100,9 @@ Partial Friend Class frmMain
                     gobjGlobalData.SourceINIFolder = gobjGlobalData.SourceINIFolder & "\"
                 End If
                 gobjGlobalData.SourceFolder = gobjGlobalData.SourceINIFolder
+                clsConfigurations(1).MigrationPath = gobjGlobalData.SourceFolder
+
+                UpdateConfigurationRecord(clsConfigurations(1))
                 blnValid = GetDataSource(strDataSource, "payroll.ini", gobjGlobalData.SourceINIFolder)
                 gobjGlobalData.SourceDataSource = strDataSource
                 blnValid = GetConnectString(strConnectString, "payroll.ini", gobjGlobalData.SourceINIFolder)
@@ -301,6 +300,9 @@ Partial Friend Class frmMain
                             End
                         End If
                     End If
+
+                    If rstTorteTec.State = ObjectStateEnum.adStateOpen Then rstTorteTec.Close()
+                    CloseSourceConnection()
 
                     lblMessage.Text = "Note that all  Week1 / Month1 tax code settings will be reset. " & vbNewLine & vbNewLine & "Employees with deferred NI code letters will remain unchanged but will need their NI code letter changed if they have not obtained a deferment  notice for the new year. " & vbNewLine & vbNewLine & "These employees are reported in the migration comments file which can be viewed after the process has completed"
 
