@@ -85,6 +85,7 @@ ErrLabel:
 
             .Filename = strComments
             .ShowDialog()
+            .Dispose()
 
         End With
 
@@ -203,6 +204,7 @@ ErrLabel:
             End If
 
         End If
+        If (rsTemp.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rsTemp.Close()
 
         ' A negative section is clamped to 0 before companies are selected.
         If mlngSection < 0 Then mlngSection = 0
@@ -212,10 +214,14 @@ ErrLabel:
         lngCount = mcolCompanys.Count
 
         ' The collection is 1-based, and the first company's section replaces the one read from
-        ' the database. If the collection is empty this raises, and the error goes to the caller.
-        With mcolCompanys(1)
-            lngSection_L = .FKSection
-        End With
+        ' the database. If the collection is empty, the section read from the database is kept.
+        If lngCount > 0 Then
+            With mcolCompanys(1)
+                lngSection_L = .FKSection
+            End With
+        Else
+            lngSection_L = mlngSection
+        End If
         mlngSection = lngSection_L
 
         PopulateSections(lngSection_L)
@@ -342,6 +348,8 @@ ErrLabel:
         Else
             msg2 += "No Year-End Migration comments were made."
         End If
+
+        MsgBox(msg2, MsgBoxStyle.Information, gobjGlobalData.ApplicationTitle)
 
         Exit Sub
 ErrLabel:
@@ -584,7 +592,7 @@ ErrLabel:
         End If
         ' The parentheses around mcolCompanys pass a copy of the reference, so ProcessCompanies
         ' cannot replace this field, though it can still change the collection's contents. Its
-        ' result becomes the return value unless the bureau contact insert below overwrites it.
+        ' result becomes the return value, and a failed bureau contact insert below makes it False.
         MigrateTorteTec2Data = ProcessCompanies((mcolCompanys), rblnCancelled, strPayFrequency, blnSP1)
 
         ProcessFBIRegistration()
@@ -596,6 +604,7 @@ ErrLabel:
         ' The bureau contact is copied from the source only when the target select returns False.
         ' If the source has no bureau contact, intContact stays 0 and that id is requested.
         If Not gobjQTACBLTarget.TorteTecSelectRecordset(strSql_L, rsTemp, 1) Then
+            If (rsTemp.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rsTemp.Close()
             rsTemp = New ADODB.Recordset
             If gobjQTACBLSource.TorteTecSelectRecordset(strSql_L, rsTemp, 1) Then
                 If Not (rsTemp.BOF And rsTemp.EOF) Then
@@ -606,12 +615,13 @@ ErrLabel:
                 If gobjQTACBLSource.TorteTecSelectEntity("Contact", intContact, clsContacts_L) Then
                     Dim clsContact As New CYRITO.clsContact
                     CopySourceToTargetContact(clsContacts_L(1), clsContact)
-                    ' A successful or failed insert here replaces the result of ProcessCompanies
-                    ' as the function's return value.
-                    MigrateTorteTec2Data = gobjQTACBLTarget.TorteTecInsertEntity("Contact", clsContact, -1)
+                    ' A failed insert here makes the function's return value False; a successful
+                    ' one keeps the result of ProcessCompanies.
+                    MigrateTorteTec2Data = MigrateTorteTec2Data And gobjQTACBLTarget.TorteTecInsertEntity("Contact", clsContact, -1)
                 End If
             End If
         End If
+        If (rsTemp.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then rsTemp.Close()
 
         ' The company collection is emptied once companies are migrated and before the defaults
         ' are processed.
