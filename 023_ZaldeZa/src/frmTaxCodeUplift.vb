@@ -86,8 +86,10 @@ PROC_ERR:
 				strSourceTaxYear = "2004-2005"
 			Case 2005
 				strSourceTaxYear = "2005-2006"
-			Case 2007
+			Case 2006
 				strSourceTaxYear = "2006-2007"
+			Case 2007
+				strSourceTaxYear = "2007-2008"
 			Case Else
 				' Out of bounds
 				Err.Raise(vbObjectError, "PopulateControls", "Unexpected value of GalneRen.Payroll.clsConstTaxYear.clsDates.intPreviousTaxYear.")
