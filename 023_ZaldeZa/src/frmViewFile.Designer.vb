@@ -64,7 +64,7 @@
         'cmdSendToNotePad
         '
         Me.cmdSendToNotePad.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
-        Me.CancelButton = Me.cmdSendToNotePad
+        Me.CancelButton = Me.cmdClose
         Me.cmdSendToNotePad.Text = "&Send to Notepad"
         Me.cmdSendToNotePad.Size = New System.Drawing.Size(69, 29)
         Me.cmdSendToNotePad.Location = New System.Drawing.Point(592, 344)
