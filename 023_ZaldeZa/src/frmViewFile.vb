@@ -154,9 +154,9 @@ ErrLabel:
         Dim sCmd As String
         Dim sglReturnID As Double
 
-        ' Opens the run's log file in datafiles next to the exe. The quotes keep paths that
+        ' Opens the file being viewed (set in Filename). The quotes keep paths that
         ' contain spaces intact.
-        sCmd = "Notepad.exe " & Chr(34) & My.Application.Info.DirectoryPath & "\datafiles\" & gobjGlobalData.LogFileName & Chr(34)
+        sCmd = "Notepad.exe " & Chr(34) & mstrFilename & Chr(34)
 
         ' Style 3 opens Notepad maximized with focus. Shell returns at once without waiting for
         ' Notepad to close.
