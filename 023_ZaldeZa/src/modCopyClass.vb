@@ -470,7 +470,7 @@ PROC_ERR:
             .BasicPayAdjustment = vobjSourceDefaultCompany.BasicPayAdjustment
             .CalcAuditNINetRebate = vobjSourceDefaultCompany.CalcAuditNINetRebate
             .CalculationType = vobjSourceDefaultCompany.CalculationType
-            .CHAPSAdviceIndicator = vobjSourceDefaultCompany.CalculationType <> 0
+            .CHAPSAdviceIndicator = vobjSourceDefaultCompany.CHAPSAdviceIndicator
             .CompanyGLCode = vobjSourceDefaultCompany.CompanyGLCode
             .DateOfEachMonth = vobjSourceDefaultCompany.DateOfEachMonth
 
