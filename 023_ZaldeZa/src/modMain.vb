@@ -754,7 +754,7 @@ ERR_TRAP:
 					End If
 SKIP_THIS_COMPANY:
 				Next
-				.SelectedIndex = 0
+				If .Items.Count > 0 Then .SelectedIndex = 0
 			Else
 			End If
 		End With
@@ -801,12 +801,12 @@ ERR_TRAP:
 				' Without a C:\ drive, each ready fixed drive with free space is offered in turn.
 				' The first Yes ends the search; if all are declined, the original name is used.
 				For Each leacDriveInfo In System.IO.DriveInfo.GetDrives
-					If leacDriveInfo.DriveType = System.IO.DriveType.Fixed And leacDriveInfo.Name <> "C" Then
+					If leacDriveInfo.DriveType = System.IO.DriveType.Fixed And leacDriveInfo.Name <> "C:\" Then
 						If leacDriveInfo.IsReady And leacDriveInfo.TotalFreeSpace > 0 Then
 							intResponse = MsgBox("There is no C:\ drive on this machine. Do you want to use " & leacDriveInfo.Name & " instead?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, gobjGlobalData.ApplicationTitle)
 							If intResponse = vbYes Then
 								lstrTemp = lstrFileName
-								lstrTemp = lstrTemp.Replace("C:\", leacDriveInfo.Name & ":\")
+								lstrTemp = leacDriveInfo.Name & lstrTemp.Substring(Path.GetPathRoot(lstrTemp).Length)
 								lstrFileName = lstrTemp
 								Exit For
 							End If
