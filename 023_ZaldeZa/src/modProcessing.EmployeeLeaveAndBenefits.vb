@@ -23,8 +23,8 @@ Partial Module modProcessing
 
 		'Get Source Collection
 		objSourceCollection = New QTAC1718BLEOY.clsEmployeeSMPs
-		' The result is overwritten by each insert, so the caller sees the last insert's result,
-		' or the select's result when no record qualifies.
+		' The result starts as the select's result and becomes False if any insert fails, so the
+		' caller sees the select's result when no record qualifies.
 		ProcessEmployeeSMPs = gobjQTACBLSource.TorteTecSelectEntityByFK("EmployeeSMP", "Employee", vlngSourcePKEmployee, objSourceCollection, "")
 
 
@@ -46,7 +46,7 @@ Partial Module modProcessing
 						objTargetItem.FKEmployee = vlngTargetPKEmployee
 
 						'call PKEmployeeSMP is -1
-						ProcessEmployeeSMPs = InsertEmployeeSMPRecord(objTargetItem)
+						ProcessEmployeeSMPs = InsertEmployeeSMPRecord(objTargetItem) And ProcessEmployeeSMPs
 
 
 					End With
@@ -125,10 +125,11 @@ DISPOSE_OF_OBJECTS:
 				'nb PK employee will always be 0 from the calling sub but do not put in a parameter to say that.....
 				lngReturnID = 0
 
+				colMessages.Clear()
 				objTarget.InsertRow(objTargetItem, lngReturnID, colMessages)
 
 				' colMessages is shared by all rows of this employee, and only its first message
-				' is written. Once it holds a message, this check stays true for each later row.
+				' is written. It is cleared before each row, so a message here belongs to this row.
 				If colMessages.Count > 0 Then
 					WriteToFile("Employee Holiday Insert failed " & colMessages.Item(0).MessageDescription, _
 									False, _
@@ -199,6 +200,7 @@ ERROR_HANDLER:
 					'nb PK employee will always be 0 from the calling sub but do not put in a parameter to say that.....
 					lngReturnID = 0
 
+					colMessages.Clear()
 					objTarget.InsertRow(objTargetItem, lngReturnID, colMessages)
 
 					If colMessages.Count > 0 Then
@@ -264,6 +266,7 @@ ERROR_HANDLER:
 					'nb PK employee will always be 0 from the calling sub but do not put in a parameter to say that.....
 					lngReturnID = 0
 
+					colMessages.Clear()
 					objTarget.InsertRow(objTargetItem, lngReturnID, colMessages)
 
 					If colMessages.Count > 0 Then
@@ -326,6 +329,7 @@ ERROR_HANDLER:
 					'nb PK employee will always be 0 from the calling sub but do not put in a parameter to say that.....
 					lngReturnID = 0
 
+					colMessages.Clear()
 					objTarget.InsertRow(objTargetItem, lngReturnID, colMessages)
 
 					If colMessages.Count > 0 Then
@@ -391,6 +395,7 @@ ERROR_HANDLER:
 				'nb PK employee will always be 0 from the calling sub but do not put in a parameter to say that.....
 				lngReturnID = 0
 
+				colMessages.Clear()
 				objTarget.InsertRow(objTargetItem, lngReturnID, colMessages)
 
 				If colMessages.Count > 0 Then
@@ -455,7 +460,7 @@ ERROR_HANDLER:
 						objTargetItem.FKEmployee = vlngTargetPKEmployee
 
 						'call PKEmployeeSPP is -1
-						ProcessEmployeeSPPs = InsertEmployeeSPPRecord(objTargetItem)
+						ProcessEmployeeSPPs = InsertEmployeeSPPRecord(objTargetItem) And ProcessEmployeeSPPs
 
 
 					End With
