@@ -311,6 +311,7 @@ ProcError:
               ' is used instead.
               If lngFKLUPaymentMethod = -1 Then _
                 lngFKLUPaymentMethod = vlngFKLUPaymentMethod
+              pobjEmployeeAddDed.FKLUPaymentMethod = lngFKLUPaymentMethod
 
               'Get the source general ledger
               pobjGeneralLedgers = New QTAC1718BLEOY.clsGeneralLedgers
