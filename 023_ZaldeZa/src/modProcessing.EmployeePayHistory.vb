@@ -422,6 +422,10 @@ ProcessPayHistory_ERROR:
 
                         Dim intPreviousPK As Integer = -1
                         strErrorMessage = ""
+                        dblTotalNumberOfWeeks = 0
+                        intWaitingDays = 0
+                        blnSSPNotDue = False
+                        dblQualifyingEarnings = 0
 
                         'TFS107769 Additional bit to set default
                         'TFS71133 needs swapping as per spec
@@ -479,9 +483,9 @@ ProcessPayHistory_ERROR:
                                             ' Amounts are assigned, not added, so with several
                                             ' salary exchange lines of the same kind the last one
                                             ' enumerated is kept.
-                                            objTargetLastYearPay.OptOutEeSalSac = objSourcePayAdditionDeduction.Amount
-                                        Else
                                             objTargetLastYearPay.OptOutSalSacAVC = objSourcePayAdditionDeduction.Amount
+                                        Else
+                                            objTargetLastYearPay.OptOutEeSalSac = objSourcePayAdditionDeduction.Amount
                                         End If
                                     End If
                                 End If
@@ -758,6 +762,7 @@ ProcessLUTitles_ERROR:
             If rsLUVPDBNames.Rows.Count = 0 Then
                 CopySourceToTargetLUVPDBName(objPreviousLUVPDBName, objTargetLUVPDBName)
                 InsertLUVPDBNameRecord(objTargetLUVPDBName)
+                blnOK = True
             End If
 
             'Tidy up
