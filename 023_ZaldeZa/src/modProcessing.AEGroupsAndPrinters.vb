@@ -107,6 +107,7 @@ ErrorHandler:
 		' A "(None)" group is only added when the company has none, so a rerun does not add a
 		' second one.
 		If Not lblnFound Then
+			lobjTargetAEGroup = New clsAEGroup
 			lobjTargetAEGroup.AEGroup = "(None)"
 			lobjTargetAEGroup.FKCompany = vlngTargetPKCompany
 			If IsSourceVersionAvailable(2018, 169) Then
@@ -460,6 +461,8 @@ ErrorHandler:
 				For Each lobjSourcePrinterReport In lcolSourcePrinterReports.CollectionObj
 					ldtbPrinter = New IXVENOR.Datasets.Standard.dstPrinter.tblPrinterDataTable
 					ldtbReport = New IXVENOR.Datasets.Standard.dstReport.tblReportDataTable
+					llngPrinter = 0
+					llngReport = 0
 
 					' The previous-year printer and report keys are resolved through the new
 					' year's FK...PreviousYear links. Only the first matching row is used.
