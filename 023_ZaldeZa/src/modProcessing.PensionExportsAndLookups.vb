@@ -113,7 +113,7 @@ ProcessPensionExports_Exit:
         If vcolSourcePensionExportFields.Count > 0 Then
             For Each objSourcePensionExportField In vcolSourcePensionExportFields.CollectionObj
                 With objSourcePensionExportField
-                    IdentifyTargetPensionExportDetailPK(.PKPensionExportField, lngTargetPensionExportDetailPK)
+                    IdentifyTargetPensionExportFieldPK(.PKPensionExportField, lngTargetPensionExportDetailPK)
                     ' Rows that already have a target copy are left alone. Only unmatched rows are
                     ' inserted with a fresh key.
                     If lngTargetPensionExportDetailPK < 1 Then
@@ -173,7 +173,7 @@ ProcessPensionExportFields_Exit:
         If vcolSourcePensionExportGroups.Count > 0 Then
             For Each objSourcePensionExportGroup In vcolSourcePensionExportGroups.CollectionObj
                 With objSourcePensionExportGroup
-                    IdentifyTargetPensionExportDetailPK(.PKPensionExportGroup, lngTargetPensionExportDetailPK)
+                    IdentifyTargetPensionExportGroupPK(.PKPensionExportGroup, lngTargetPensionExportDetailPK)
                     ' Only a source row with no target key found is inserted.
                     If lngTargetPensionExportDetailPK < 1 Then
                         CopySourceToTargetPensionExportGroup(objSourcePensionExportGroup, objTargetPensionExportGroup)
