@@ -323,9 +323,6 @@ Partial Module modProcessing
                 .IRPRNumber = GenerateRandomString(8, True)
             End If
 
-            ' The P38S declaration is cleared for every target employee.
-            .P38Sdeclaration = False
-
             ' 20201-22 VM-760 If on hold, then set irregular payment to TRUE
             Dim lobjBLLLUPayrollStatus As New VALRAVAN.clsLUPayrollStatus
             Dim ldtLUPayrollStatus As New IXVENOR.Datasets.Standard.dstLUPayrollStatus.tblLUPayrollStatusDataTable
@@ -388,6 +385,9 @@ Partial Module modProcessing
                 WriteToFile("Set to " & .CurTaxCode & " from NT", False, "[" & MakeSourceEmployeeIdentification(vobjEmployee) & "]")
             End If
 
+            ' The P38S declaration is cleared for every target employee.
+            .P38Sdeclaration = False
+
             ' Dispose of rowset in memory
             ldtLUPayrollStatus.Dispose()
 
@@ -407,8 +407,12 @@ Partial Module modProcessing
         lblnInsertOK = InsertEmployeeRecord(lobjTargetEmployee)
         ' PKEmployee is read back from the target object after the insert, and every child-table
         ' copy below is keyed by this target key together with the source key. The insert
-        ' therefore has to come before all of them. The child copies run whether or not
+        ' therefore has to come before all of them. The child copies run only when
         ' lblnInsertOK is True.
+        If Not lblnInsertOK Then
+            ProcessEmployee = False
+            Exit Function
+        End If
         llngTargetPKEmployee = lobjTargetEmployee.PKEmployee
 
         '**************************************************************************************************************************************
