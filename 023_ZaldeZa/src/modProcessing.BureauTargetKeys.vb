@@ -398,6 +398,7 @@ ErrorTrap:
                     rlngTargetPKTeam = ldrwTeam.lngPKTeam
                     blnSuccess = True
                     WriteToFile("Identify Target Team Previous Year Key", True, "[" & vlngSourcePKTeam & "]")
+                    Exit For
                 End If
             Next ldrwTeam
         End If
