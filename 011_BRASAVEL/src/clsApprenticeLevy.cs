@@ -16,7 +16,7 @@ namespace BRASAVEL
         /// <summary>
         /// A company whose NI gross pay bill is above 3,000,000 pays the apprenticeship levy.
         /// </summary>
-        public bool IsCompanyLiableForApprenticeLevy(float dblNIGrs)
+        public bool IsCompanyLiableForApprenticeLevy(double dblNIGrs)
         {
             return dblNIGrs > 3000000;
         }

@@ -179,10 +179,9 @@ ErrLabel:
         ' When no rows come back, or the company is not liable, result keeps the enum's default
         ' zero value. It is not set to NO explicitly, unlike in SetApprenticeLevyUsingDynamicSQl.
         Dim result As GalneRen.Payroll.Enums.ApprenticeLevyClaimStatus = Nothing
-        ' dblNIGrs is a Single, which holds about 7 significant digits, and Option Strict Off lets
-        ' the narrowing pass silently. A sum of 3,000,000.01 is stored as 3,000,000, so the pence
-        ' are lost before IsCompanyLiableForApprenticeLevy sees the value.
-        Dim dblNIGrs As Single
+        ' dblNIGrs is a Double, so a sum of 3,000,000.01 keeps its pence when it is passed to
+        ' IsCompanyLiableForApprenticeLevy.
+        Dim dblNIGrs As Double
         objApprenticeLevy = New BRASAVEL.clsApprenticeLevy()
         objDataset = New DORVAVO.Datasets.Extended.dstxApprenticeLevyNIGrsByCompany.vwApprenticeLevyNIGrsByCompanyDataTable()
 
