@@ -654,6 +654,7 @@ ErrHandler:
         Call IdentifyTargetLUPayFrequencyPK(robjCompany.FKLUPayFrequency, pintPKLUPayFrequency)
 
         robjCompany.FKLUPayFrequency = pintPKLUPayFrequency
+        ProcessCompanyPayFrequency = True
 
         Exit Function
 
