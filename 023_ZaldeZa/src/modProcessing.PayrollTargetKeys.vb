@@ -332,7 +332,7 @@ ErrLabel:
 
 					blnFound = True
 
-					If dtTargetAdditionDeductions(0).blnAddition Then
+					If rowTargetAdditionDeduction.blnAddition Then
 
 						strType = "Identify Target Addition"
 					Else
