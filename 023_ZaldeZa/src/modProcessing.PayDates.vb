@@ -94,6 +94,9 @@ Partial Module modProcessing
         End If
 
 TidyUpAndExit:
+        If Not objRecordset Is Nothing Then
+            If (objRecordset.State And ADODB.ObjectStateEnum.adStateOpen) <> 0 Then objRecordset.Close()
+        End If
         Exit Function
 
 ErrHandler:
@@ -395,6 +398,14 @@ ErrHandler:
 
                 Case "Weekly", "2-weekly", "4-weekly"
 
+                    If strPayFrequency = "Weekly" Then
+                        intPeriodNumber = 1
+                    ElseIf strPayFrequency = "2-weekly" Then
+                        intPeriodNumber = 2
+                    ElseIf strPayFrequency = "4-weekly" Then
+                        intPeriodNumber = 4
+                    End If
+
                     ' Get Period Weeks
                     colPeriodWeeks = New CYRITO.clsPeriodWeeks
                     blnOK = gobjQTACBLTarget.TorteTecSelectPeriodWeeksForTaxYear(vlngFKLUTaxYear, colPeriodWeeks)
@@ -408,6 +419,16 @@ ErrHandler:
                     End If
 
                 Case Else
+
+                    If strPayFrequency = "Monthly" Then
+                        intPeriodNumber = 1
+                    ElseIf strPayFrequency = "Quarterly" Then
+                        intPeriodNumber = 3
+                    ElseIf strPayFrequency = "Half-Yearly" Then
+                        intPeriodNumber = 6
+                    ElseIf strPayFrequency = "Annual" Then
+                        intPeriodNumber = 12
+                    End If
 
                     ' Get Period Months
                     colPeriodMonths = New CYRITO.clsPeriodMonths
@@ -539,6 +560,7 @@ ErrHandler:
         Dim objTargetCompanyAutomatedReport As New CYRITO.clsCompanyAutomatedReport
         Dim objTargetCompanyAutomatedReports As New CYRITO.clsCompanyAutomatedReports
         Dim blnMigrated As Boolean = False
+        Dim blnInsertFailed As Boolean = False
         Dim dtblTarget As New System.Data.DataTable
         Dim objTargetMetaData As New VALRAVAN.clsMetaData
         Dim objSourceCompanyAutomatedReportDataSet As DORVAVO.Datasets.Standard.dstCompanyAutomatedReport.tblCompanyAutomatedReportDataTable
@@ -564,9 +586,10 @@ ErrHandler:
                     ' Lookup FKs by migrated reconciliation
                     objTargetCompanyAutomatedReport.FKCompany = vlngTargetPKCompany
 
-                    ' lngSourcePKPayrollGroup is not reset between rows, so a row whose lookup is
-                    ' skipped or finds nothing keeps the previous row's value. On the first row
-                    ' that value is 0.
+                    ' lngSourcePKPayrollGroup is reset for each row, so a row whose lookup is
+                    ' skipped or finds nothing uses 0.
+                    lngSourcePKPayrollGroup = 0
+                    intTargetPKPayrollGroup = 0
                     If IsSourceVersionAvailable(2018, 187) Then
                         objSourceCompanyAutomatedReport = New BRASAVEL.clsCompanyAutomatedReport
                         objSourceCompanyAutomatedReportDataSet = New DORVAVO.Datasets.Standard.dstCompanyAutomatedReport.tblCompanyAutomatedReportDataTable
@@ -582,7 +605,7 @@ ErrHandler:
 
                     ' With the source at version (2018, 185), the source payroll group is mapped
                     ' to its target key. Otherwise the target company's "None" payroll group is
-                    ' used. intTargetPKPayrollGroup also carries over between rows when neither
+                    ' used. intTargetPKPayrollGroup stays 0 when neither
                     ' lookup sets it.
                     If IsSourceVersionAvailable(2018, 185) Then
                         IdentifyTargetPayrollGroupPK(lngSourcePKPayrollGroup, intTargetPKPayrollGroup, vlngTargetPKCompany)
@@ -597,6 +620,7 @@ ErrHandler:
 
                     ' Insert Company Automated Report
                     blnOK = modTarget.InsertCompanyAutomatedReportRecord(objTargetCompanyAutomatedReport)
+                    If blnOK = False Then blnInsertFailed = True
 
                 Next
 
@@ -604,9 +628,9 @@ ErrHandler:
 
         End If
 
-        ' This is the result of the last insert. With no source rows it is the result of the
-        ' target select, and it is False when the metadata lookup fails.
-        ProcessCompanyAutomatedReport = blnOK
+        ' This is False if any insert failed, else the result of the last insert. With no source
+        ' rows it is the result of the target select, and it is False when the metadata lookup fails.
+        ProcessCompanyAutomatedReport = blnOK And Not blnInsertFailed
 
 TidyUpAndExit:
 
