@@ -58,6 +58,7 @@ Partial Module modProcessing
                 rcolTargetCompanyMonths = New CYRITO.clsCompanyMonths
             End If
 
+            ProcessCompanyMonths = True
             For vlngMonthNumber = 1 To 12
 
                 vobjTargetCompanyMonth = rcolTargetCompanyMonths.Add("")
@@ -82,8 +83,8 @@ Partial Module modProcessing
                     .MonthStartDate = clsDate.GetMonthStartDateFromMonthEndDate(.MonthEndDate)
                     .PayDate = DateAdd(Microsoft.VisualBasic.DateInterval.Year, 1, vcolSourceCompanyMonths(vlngMonthNumber).PayDate)
 
-                    ' Overwritten on each pass, so only the month 12 insert result is returned.
-                    ProcessCompanyMonths = InsertCompanyMonthRecord(vobjTargetCompanyMonth)
+                    ' Any failed month insert makes the result False.
+                    If Not InsertCompanyMonthRecord(vobjTargetCompanyMonth) Then ProcessCompanyMonths = False
                 End With
             Next vlngMonthNumber
 
@@ -159,6 +160,7 @@ ProcessCompanyMonths_Error:
 
             blnFirstTime = True
 
+            ProcessCompanyWeeks = True
             ' Always builds 53 weeks, however many source weeks there are.
             For vlngWeekNumber = 1 To 53
 
@@ -215,8 +217,8 @@ ProcessCompanyMonths_Error:
                             .PayDate = CDate(vtrgPayDate)
                         End If
                     End If
-                    ' Overwritten on each pass, so only the week 53 insert result is returned.
-                    ProcessCompanyWeeks = InsertCompanyWeekRecord(vobjSourceCompanyWeek)
+                    ' Any failed week insert makes the result False.
+                    If Not InsertCompanyWeekRecord(vobjSourceCompanyWeek) Then ProcessCompanyWeeks = False
                 End With
             Next vlngWeekNumber
 
@@ -263,8 +265,8 @@ ProcessCompanyWeeks_Error:
         On Error GoTo ProcessCompanyDepartments_Error
 
         objDepartments = New QTAC1718BLEOY.clsDepartments
-        ' With no departments, this select result is what gets returned. Otherwise each insert
-        ' overwrites it, and the last insert decides.
+        ' This select result is what gets returned, unless a department insert fails, which
+        ' makes it False.
         ProcessCompanyDepartments = gobjQTACBLSource.TorteTecSelectDepartmentsForCompany(vlngSourcePKCompany, objDepartments)
 
         If objDepartments.Count > 0 Then
@@ -289,7 +291,7 @@ ProcessCompanyWeeks_Error:
                         .FKCompany = vlngTargetPKCompany
                         ' Runs after the copy, so "(None)" replaces whatever name was copied.
                         SanitizeDepartmentName(objDepartment, objNewDepartment)
-                        ProcessCompanyDepartments = InsertDepartmentRecord(objNewDepartment)
+                        If Not InsertDepartmentRecord(objNewDepartment) Then ProcessCompanyDepartments = False
                     End With
                 End If
 
