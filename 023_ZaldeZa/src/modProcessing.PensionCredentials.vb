@@ -479,7 +479,7 @@ ProcessAccountCompany_Error:
 
                         If objMetaData.GetTable(objTable, "tblPerson") Then
                             tblTargetPerson = New IXVENOR.Datasets.Standard.dstPerson.tblPersonDataTable
-                            If objTargetPerson.GetRowsByFKCompany(vlngSourcePKCompany, tblTargetPerson) Then
+                            If objTargetPerson.GetRowsByFKCompany(vlngTargetPKCompany, tblTargetPerson) Then
                                 If tblTargetPerson.Count > 0 Then
                                     For Each rdrTargetPerson In tblTargetPerson.Rows
                                         ' Surname and forenames must both be equal for a match.
