@@ -79,7 +79,7 @@ Partial Module modProcessing
                                 ' Periods are copied only after the parent insert reported no
                                 ' message, because they must point at the new target key. They are
                                 ' read by the source key.
-                                blnReturnValue = ProcessPlannedPeriod(objSourcePlannedResourceRow.lngPKPlannedResource, lngTargetPKPlannedResource)
+                                blnReturnValue = ProcessPlannedPeriod(objSourcePlannedResourceRow.lngPKPlannedResource, lngTargetPKPlannedResource) And blnReturnValue
                             End If ' If ValidationMessages.Count > 0 Then
                         Next
                     End If
@@ -335,13 +335,16 @@ ProcessPlannedPeriod_ERROR:
             ' Returns True when this bureau has no accounts, and False only when the fetch fails.
             If objAccountBus.GetRowsByBureau(vlngPKBureauSource, objSourceDataset) = True Then
                 If objSourceDataset.Count > 0 Then
-                    ' Only row 0 of the accounts returned for the bureau is used below.
+                    ' Each account returned for the bureau is copied below.
+                    For intAccountIndex As Integer = 0 To objSourceDataset.Count - 1
                     objTargetAccountBureauRow = objTargetDataset.NewRow()
                     objTargetAccountBureauRow.lngPKAccountBureau = -1
 
                     ' Insert new Account Record
-                    objAccountBus.GetAccountRow(objSourceDataset(0).lngPKAccount, objSourceAccountDataset)
-                    objCredentialBus.GetCredentialRow(objSourceDataset(0).lngPKCredential, objSourceCredentialDataset)
+                    objSourceAccountDataset.Clear()
+                    objSourceCredentialDataset.Clear()
+                    objAccountBus.GetAccountRow(objSourceDataset(intAccountIndex).lngPKAccount, objSourceAccountDataset)
+                    objCredentialBus.GetCredentialRow(objSourceDataset(intAccountIndex).lngPKCredential, objSourceCredentialDataset)
                     ' The credential is inserted before the account because the value returned in
                     ' objSourceCredentialLookup is passed into InsertAccountRecord.
                     modTarget.InsertCredentialRecord(objSourceCredentialDataset, objSourceCredentialLookup)
@@ -351,7 +354,7 @@ ProcessPlannedPeriod_ERROR:
 
                     ' Stores the source account key, which links the new row back to the source
                     ' year.
-                    objTargetAccountBureauRow.lngFKAccountBureauPreviousYear = objSourceDataset(0).lngPKAccount
+                    objTargetAccountBureauRow.lngFKAccountBureauPreviousYear = objSourceDataset(intAccountIndex).lngPKAccount
 
                     objTargetAccountBureauRow.lngFKBureau = vlngPKBureauTarget
 
@@ -363,10 +366,11 @@ ProcessPlannedPeriod_ERROR:
                     If arrValidationMessages.Count > 0 Then
                         WriteToFile("Insert AccountBureau failed " & arrValidationMessages.Item(0).MessageDescription _
                                     , False _
-                                    , "[ for Source lngPKAccount = " & objSourceDataset(0).lngPKAccount & "]")
+                                    , "[ for Source lngPKAccount = " & objSourceDataset(intAccountIndex).lngPKAccount & "]")
                         blnReturnValue = False
 
                     End If ' If arrValidationMessages.Count > 0 Then
+                    Next
 
                 End If '     If objSourceDataset.Count > 0 Then
 
@@ -604,13 +608,16 @@ ProcessSectionActivity_ERROR:
 
                             blnReturnValue = objActivityBusTarget.InsertRow(objTargetActivityRow, lngTargetPKActivity, ValidationMessages)
 
+                            If blnReturnValue AndAlso ValidationMessages.Count = 0 Then
                             ' copy the detail rows
                             rlngPKTargetActivity = lngTargetPKActivity
 
-                            blnReturnValue = True
                             ' Details are read under the source activity key and written under the
                             ' new target key.
                             ProcessActivityDetail(vlngFKActivity, rlngPKTargetActivity)
+                            Else
+                                blnReturnValue = False
+                            End If
                         End If
                     Next
 
@@ -685,6 +692,7 @@ ProcessActivity_ERROR:
             If objActivityDetailBusSource.GetRowsByFKActivity(vlngFKActivity, objSourceActivityDetailDataset) = True Then
 
                 If objSourceActivityDetailDataset.Count > 0 Then
+                    blnReturnValue = True
                     For Each objSourceActivityDetailRow In objSourceActivityDetailDataset.Rows
                         objTargetActivityDetailRow = objTargetActivityDetailDataset.NewRow()
 
@@ -698,8 +706,12 @@ ProcessActivity_ERROR:
                         ' as on the activity.
                         IdentifyTargetUserPK(objSourceActivityDetailRow.lngFKAssignedTo, lngFKTargetAssignedto)
                         objTargetActivityDetailRow.lngFKAssignedTo = lngFKTargetAssignedto
-                        blnReturnValue = objActivityDetailBusTarget.InsertRow(objTargetActivityDetailRow, lngTargetPKActivityDetail, ValidationMessages)
-                        blnReturnValue = True
+                        If Not objActivityDetailBusTarget.InsertRow(objTargetActivityDetailRow, lngTargetPKActivityDetail, ValidationMessages) OrElse ValidationMessages.Count > 0 Then
+                            WriteToFile("Activity Detail Insert failed " & If(ValidationMessages.Count > 0, ValidationMessages.Item(0).MessageDescription, "") _
+                                        , False _
+                                        , "[ for Source lngFKActivity = " & vlngFKActivity & "]")
+                            blnReturnValue = False
+                        End If
 
                     Next
 
