@@ -299,6 +299,11 @@ ErrorHandler:
 					'anything changed
 					blnOK = modTarget.InsertGLRecord(objNextYearTargetGL)
 
+				Else
+					'already in target - load the source values and the target PK
+					modCopyClass.CopySourceToTargetGeneralLedger(objTorteTecSource, objNextYearTargetGL)
+					objNextYearTargetGL.PKGeneralLedger = lngTargetPKID
+
 				End If
 
 				'get PK of NONE - if not already loaded - need PK if NO FK GL in system
@@ -350,6 +355,7 @@ ErrorHandler:
 		Dim lngTargetPKIDGL As Integer
 		Dim lngTargetPKIDDept As Integer
 		Dim lngTargetPKIDDeptNone As Long
+		Dim blnInsertFailed As Boolean
 		Dim objNextYearTargetAddDed As New CYRITO.clsAdditionDeduction
 		Dim objNextYearTargetDepts As CYRITO.clsDepartments
 		Dim objNextYearTargetGL As New CYRITO.clsGeneralLedger
@@ -380,7 +386,10 @@ ErrorHandler:
 					'check if GL exists first
 					objTorteTecGLSource = New QTAC1718BLEOY.clsGeneralLedgers
 					blnOK = gobjQTACBLSource.TorteTecSelectEntity("GeneralLedger", CInt(.FKGeneralLedger), objTorteTecGLSource)
-					Call IdentifyTargetGLRecordPK(objTorteTecGLSource(1).PKGeneralLedger, vlngTargetPKCompany, lngTargetPKIDGL)
+					lngTargetPKIDGL = 0
+					If objTorteTecGLSource.Count > 0 Then
+						Call IdentifyTargetGLRecordPK(objTorteTecGLSource(1).PKGeneralLedger, vlngTargetPKCompany, lngTargetPKIDGL)
+					End If
 
 					'The GL must exist - if not set to none/default GL
 					If lngTargetPKIDGL < 1 Then
@@ -438,6 +447,7 @@ ErrorHandler:
 						'anything changed
 						If Not InsertAddDedRecord(objNextYearTargetAddDed) Then
 							blnOK = False
+							blnInsertFailed = True
 
 							'003 - 31/12/2018
 							Call WriteToFile("Target Company Addition Deduction " & objTorteTecSource.Description & " failed to insert ", False, "[ for Company = " & vstrCompanyName & "]")
@@ -449,6 +459,10 @@ ErrorHandler:
 			Next
 		End If
 
+
+		If blnInsertFailed Then
+			blnOK = False
+		End If
 
 		objSourceAddDeds = Nothing
 		objSourceDeds = Nothing
@@ -581,7 +595,10 @@ ErrorHandler:
 
 						'check to use Foreign Gold code for General Ledger 
 						'BOE:010802:Mapping General Ledger
-						Call IdentifyTargetGLRecordPK(objSourceGLs.Item(1).PKGeneralLedger, vlngTargetPKCompany, lngTargetPKIDGL)
+						lngTargetPKIDGL = 0
+						If objSourceGLs.Count > 0 Then
+							Call IdentifyTargetGLRecordPK(objSourceGLs.Item(1).PKGeneralLedger, vlngTargetPKCompany, lngTargetPKIDGL)
+						End If
 
 						'The GL must exist - if not set to none/default GL
 						If lngTargetPKIDGL < 1 Then
