@@ -154,7 +154,7 @@ Partial Module modProcessing
             blnCompanyMigratedOK = False
             ' Reset company migration flag to false.
             blnIsCompanyMigrated = False
-            gobjGlobalData.CompanyCount = gobjGlobalData.CompanyCount - 1
+            If blnRecordsExists = False Then gobjGlobalData.CompanyCount = gobjGlobalData.CompanyCount - 1
         End If
 
         ' When company record hasn't been altered (blnCompanyAlreadyExist = False)
@@ -567,6 +567,7 @@ Partial Module modProcessing
 
                         End If
                     End If
+                    If rstEmployeePensionFund.State = ObjectStateEnum.adStateOpen Then rstEmployeePensionFund.Close()
                     strQKL = "SELECT tblEmployeePensionFund.lngPKEmployeePensionFund, " & _
                            "tblEmployeePensionFund.lngFKPensionFund, " & _
                            "tblEmployee.lngFKCompany, " & _
@@ -589,6 +590,7 @@ Partial Module modProcessing
 
                         End If
                     End If
+                    If rstEmployeePensionFund.State = ObjectStateEnum.adStateOpen Then rstEmployeePensionFund.Close()
                     ' Note that intEmployeePensionLimitsCountEQZero is number of records having between LEL and UEL set as 1 where pensionfund of source and target are same
                     ' and intEmployeePensionLimitsCountNotEQZero is number of records having between LEL and UEL set as 0  or some other value except 1 where pensionfund of source and target are same
 
@@ -687,6 +689,7 @@ Partial Module modProcessing
 
                         End If
                     End If
+                    If rstEmployeePensionFund.State = ObjectStateEnum.adStateOpen Then rstEmployeePensionFund.Close()
                     strQKL = "SELECT tblEmployeePensionFund.lngPKEmployeePensionFund, " & _
                            "tblEmployeePensionFund.lngFKPensionFund, " & _
                            "tblEmployee.lngFKCompany, " & _
@@ -709,6 +712,7 @@ Partial Module modProcessing
 
                         End If
                     End If
+                    If rstEmployeePensionFund.State = ObjectStateEnum.adStateOpen Then rstEmployeePensionFund.Close()
 
                     Select Case True
                         Case ((intEmployerPensionLimitsCountEQZero > 0) _
@@ -908,6 +912,7 @@ Partial Module modProcessing
 
 ProcessCompany_Error:
 
+        If cnnSQL IsNot Nothing Then cnnSQL.Close()
         With Err
             ' Only errors tagged with the application title are relabelled with this function's
             ' name. Others keep their own source. The error is then raised again with the same
