@@ -238,6 +238,7 @@ ErrHandler:
 		Dim blnOK As Boolean
 		Dim objSections As QTAC1718BLEOY.clsSections
         Dim lngDirection As Long
+        Dim lngStartSection As Long
         Dim objConfigs As QTAC1718BLEOY.clsConfigurations
 
         On Error GoTo ErrHandler
@@ -292,10 +293,20 @@ ErrHandler:
                 ' The loop stops only when a section yields companies or the section number
                 ' reaches 0. When the first section query already found companies the loop does
                 ' not run, so lngDirection, still 0 in that case, is never applied.
+                lngStartSection = vlngSection
                 Do Until (rcolSourceCompanys.Count > 0 Or vlngSection = 0)
                     vlngSection += lngDirection
                     ' Each pass queries into the same collection without clearing it first.
                     blnOK = gobjQTACBLSource.TorteTecSelectCompaniesbyClientCodeBySection(rcolSourceCompanys, vlngSection)
+                    ' When stepping upward past the last section, search downward from the start.
+                    If lngDirection = 1 And rcolSourceCompanys.Count = 0 Then
+                        objSections = New QTAC1718BLEOY.clsSections
+                        gobjQTACBLSource.TorteTecSelectEntitiesAbovePK("Section", QTAC1718BLEOY.clsQTACBL.TorteTecFieldSelectionEnum.TORTETEC_ALL_FIELD_SELECTION, objSections, vlngSection)
+                        If objSections.Count = 0 Then
+                            lngDirection = -1
+                            vlngSection = lngStartSection
+                        End If
+                    End If
                 Loop
             End If
 
