@@ -2106,8 +2106,10 @@ ErrLabel:
 		On Error GoTo ErrLabel
 		
 		InsertPayHistoryRecord = gobjQTACBLTarget.TorteTecInsertEntity("PayHistory", robjPayHistory, llngPrimaryKey)
-		WriteToFile("Insert Pay History record", True, "")
-		robjPayHistory.PKPayHistory = llngPrimaryKey
+		WriteToFile("Insert Pay History record", InsertPayHistoryRecord, "")
+		If InsertPayHistoryRecord Then
+			robjPayHistory.PKPayHistory = llngPrimaryKey
+		End If
 		
 		Exit Function
 		
