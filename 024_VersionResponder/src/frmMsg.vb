@@ -42,10 +42,13 @@ Public Class frmMsg
     Private Sub cmdView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdView.Click
 
         If Me.BulletinPath.Length > 0 Then
-            Call OpenDocument(Me.BulletinPath)
-            Dim blnView As Boolean
-            blnView = True
-            Call CloseApp(blnView)
+            If OpenDocument(Me.BulletinPath) Then
+                Dim blnView As Boolean
+                blnView = True
+                Call CloseApp(blnView)
+            Else
+                MsgBox("Unable to open the bulletin document." & ControlChars.CrLf & Me.BulletinPath)
+            End If
         End If
 
     End Sub
@@ -87,6 +90,7 @@ Public Class frmMsg
                     If blnRet Then Exit For
                 Next
 
+                Try
                 myCMD = New SqlClient.SqlCommand
                 With myCMD
                     .CommandText = "Update tblUser set lngBulletinNumber = @BulletinNumber Where lngPKUSER = @PKUser"
@@ -109,7 +113,9 @@ Public Class frmMsg
                     .Connection = cnLocal
                 End With
                 lngRowsaffected = myCMD.ExecuteNonQuery
-                cnLocal.Close()
+                Finally
+                    If cnLocal IsNot Nothing Then cnLocal.Close()
+                End Try
 
             End If
 
