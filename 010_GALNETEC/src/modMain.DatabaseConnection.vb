@@ -353,6 +353,8 @@ ConnectToDatabase_Error:
                             lng_pos_of_slash = strDatasource.IndexOf("\")
                             str_instance_name = strDatasource.Substring(lng_pos_of_slash + 1)
                             str_sql_instance = "MSSQL$" & str_instance_name
+                        Else
+                            str_sql_instance = "MSSQLSERVER"
                         End If
                     End If
 
