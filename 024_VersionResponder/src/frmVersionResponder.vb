@@ -327,11 +327,10 @@ Public Class frmVersionResponder
                 rblnHideBulletin = CBool(drTemp.Item("blnHideBulletinMsg"))
             End While
 
-            myConnection.Close()
-
         Catch ex As Exception
             MsgBox("Error in " & PROCEDURE_NAME & vbNewLine & ex.Message)
         Finally
+            If myConnection IsNot Nothing Then myConnection.Close()
             ReturnLatestBulletinNumber = True
         End Try
 
@@ -485,7 +484,6 @@ Public Class frmVersionResponder
                     End If
 
                 End If
-                myConnection.Close()
             End If
 
             mblnClosing = True
@@ -499,6 +497,8 @@ Public Class frmVersionResponder
 
                 MsgBox("Error in cmdYes" & vbNewLine & ex.Message & " Error Code : " & ichar)
             End If
+        Finally
+            If myConnection IsNot Nothing Then myConnection.Close()
         End Try
     End Sub
     Private Sub cmdNo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdNo.Click
