@@ -154,6 +154,28 @@ Namespace VersionResponder
             Assert.Equal(Today.AddDays(7), colConfigurations(1).VersionReminder)
             Assert.Equal(strDownloaded, colConfigurations(1).LatestDownloadedVersion)
         End Sub
+
+        ' View on the bulletin where no program can open it (no opener on the PATH): a child process (the step ends
+        ' the program) clicks it on the bulletin prompt; the user is told, and the bulletin is not recorded as read.
+        <Fact>
+        Public Sub ViewThatCannotOpenTheBulletinTellsTheUserAndLeavesItUnread()
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("UPDATE tblUser SET lngBulletinNumber = 0 WHERE lngPKUser = 1")
+            Dim strOutput As String = ""
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    Dim strFolder As String = Path.GetDirectoryName(GetType(VersionResponderChild).Assembly.Location)
+                    Dim strCode As String = "var d = System.AppDomain.CreateDomain(""child"", null, new System.AppDomainSetup { ApplicationBase = """ & strFolder & """ }); " &
+                                            "d.SetData(""argument"", """ & Path.Combine(mstrData, "1819", "Bulletin3.html") & """); d.DoCallBack(VBTests.VersionResponder.VersionResponderChild.ViewBulletin);"
+                    Dim objStart As New ProcessStartInfo("csharp", "-r:""" & Path.Combine(strFolder, "VBTests.dll") & """ -e '" & strCode & "'") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+                    objStart.EnvironmentVariables("PATH") = mstrData
+                    Using objProcess As Process = Process.Start(objStart)
+                        strOutput = objProcess.StandardOutput.ReadToEnd()
+                        Assert.True(objProcess.WaitForExit(60000))
+                    End Using
+                End Sub)
+            Assert.Contains("Unable to open the bulletin document.", strOutput)
+            Assert.Equal(0, CInt(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT lngBulletinNumber FROM tblUser WHERE lngPKUser = 1")))
+        End Sub
     End Class
 
     ' The step of the program that ends it, run by NoStoresTheReminderAndTheDownloadedFileInTheConfigurationRow in a
@@ -163,6 +185,14 @@ Namespace VersionResponder
             Dim frmWindow As New Global.VersionResponder.frmVersionResponder
             GetType(Global.VersionResponder.frmVersionResponder).GetField("mstrDownLoadPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frmWindow, AppDomain.CurrentDomain.GetData("argument"))
             GetType(Global.VersionResponder.frmVersionResponder).GetMethod("cmdNo_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmWindow, {frmWindow.Controls("cmdNo"), EventArgs.Empty})
+        End Sub
+
+        ' View on the bulletin prompt for the bulletin that the argument names (user 1, bulletin 3); the messages shown are written out.
+        Public Shared Sub ViewBulletin()
+            Dim frmBulletin As New Global.VersionResponder.frmMsg With {.PKUser = 1, .BulletinNumber = 3, .BulletinPath = CStr(AppDomain.CurrentDomain.GetData("argument"))}
+            Dim colMessages As New List(Of String)
+            Global.VBTests.GALNETEC.Answering.RunAnswering(Sub() GetType(Global.VersionResponder.frmMsg).GetMethod("cmdView_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frmBulletin, {frmBulletin.Controls("cmdView"), EventArgs.Empty}), colMessages)
+            Console.Write(String.Join(vbLf, colMessages))
         End Sub
     End Class
 End Namespace
