@@ -166,6 +166,7 @@ ErrorHandler:
 		' A "(None)" payment source is only added when the company has none. When the source
 		' version allows it, the new row is linked to the previous year's "(None)".
 		If Not lblnFound Then
+			lobjTargetPaymentSource = New clsPaymentSource
 			lobjTargetPaymentSource.PaymentSource = "(None)"
 			lobjTargetPaymentSource.FKCompany = vlngTargetPKCompany
 			If IsSourceVersionAvailable(2018, 169) Then
