@@ -47,6 +47,9 @@ Namespace ZaldeZa
             ' Its "None" general ledger code, which its pension fund posts to.
             Dim intLedger As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblGeneralLedger (lngFKCompany, strGLCode, strGLDescription) VALUES (" & intCompany & ", 'None', 'None'); SELECT SCOPE_IDENTITY()"))
             Execute("PAYROLL1718", "INSERT INTO tblPensionFund (lngFKCompany, lngFKGeneralLedger, strPensionFundName) VALUES (" & intCompany & ", " & intLedger & ", 'Joinery Workplace Pension')")
+            ' And a fund and an addition that name no ledger, which still come over.
+            Execute("PAYROLL1718", "INSERT INTO tblPensionFund (lngFKCompany, strPensionFundName) VALUES (" & intCompany & ", 'Joinery Stakeholder Pension')")
+            Execute("PAYROLL1718", "INSERT INTO tblAdditionDeduction (lngFKCompany, strDescription, blnAddition) VALUES (" & intCompany & ", 'Bonus', 1)")
             Execute("PAYROLL1718", "INSERT INTO tblAutoEnrolHistory (lngFKEmployee, dtmTypeDate, lngAutoEnrolType) VALUES (" & intEmployee & ", '20171101', 2)")
             Execute("PAYROLL1718", "INSERT INTO tblEmployeeAbsence (lngFKEmployee, lngenmAbsenceType, dtmAbsenceStartDate, dtmAbsenceEndDate, strAbsenceDescription) VALUES (" & intEmployee & ", 1, '20180312', '20180316', 'Flu')")
             Dim intUser As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblUser (strUserName, strPassword) VALUES ('Bookkeeper', 'ledger'); SELECT SCOPE_IDENTITY()"))
@@ -158,6 +161,10 @@ Namespace ZaldeZa
                 Dim colPensionFunds As New Global.CYRITO.clsPensionFunds
                 Assert.True(objQTACBL.TorteTecSelectEntityByFK("PensionFund", "Company", objCompany.PKCompany, colPensionFunds))
                 Assert.Contains("Joinery Workplace Pension", Items(Of Global.CYRITO.clsPensionFund)(colPensionFunds).Select(Function(p) p.PensionFundName))
+                Assert.Contains("Joinery Stakeholder Pension", Items(Of Global.CYRITO.clsPensionFund)(colPensionFunds).Select(Function(p) p.PensionFundName))
+                Dim colAdditions As New Global.CYRITO.clsAdditionDeductions
+                Assert.True(objQTACBL.TorteTecSelectEntityByFK("AdditionDeduction", "Company", objCompany.PKCompany, colAdditions))
+                Assert.Equal("Bonus", Items(Of Global.CYRITO.clsAdditionDeduction)(colAdditions).Single().Description)
                 Dim colHistory As New Global.CYRITO.clsAutoEnrolHistorys
                 Assert.True(objQTACBL.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", objEmployee.PKEmployee, colHistory))
                 Assert.Equal(#11/1/2017#, Items(Of Global.CYRITO.clsAutoEnrolHistory)(colHistory).Single().TypeDate)
