@@ -188,6 +188,14 @@ Namespace ZaldeZa
             End Try
         End Sub
 
+        ' The new year's default company takes last year's CHAPS advice setting as it stood, not one read from its calculation type.
+        <Fact>
+        Public Sub CopyDefaultCompany_KeepsLastYearsCHAPSAdviceSetting()
+            Dim objTarget As New Global.CYRITO.clsDefaultCompany
+            modCopyClass.CopySourceToTargetDefaultCompany(New Global.QTAC1718BLEOY.clsDefaultCompany With {.CHAPSAdviceIndicator = True, .CalculationType = 0}, objTarget)
+            Assert.True(objTarget.CHAPSAdviceIndicator)
+        End Sub
+
     End Class
 
 End Namespace
