@@ -1042,14 +1042,13 @@ Partial Friend Class frmCompanyUpdate
                                         End If
                                     End If
 
-                                    ' The field value is considered only while the employee's
-                                    ' stored director date lies inside the fixed window in this
-                                    ' condition. Otherwise the director date is reset to the
-                                    ' default, whatever the file says.
+                                    ' A stored director date outside the fixed window in this
+                                    ' condition is reset to the default, and the field value is
+                                    ' then applied.
                                     If CDate2Julian(objEmployee.DirectorDate) < CDate2Julian("06/04/2018") _
                                         Or CDate2Julian(objEmployee.DirectorDate) > CDate2Julian("2019-04-05") Then
                                         objEmployee.DirectorDate = clsDefaultColumnValues.dtm_DEFAULT_VALUE_SETTING
-                                    Else
+                                    End If
                                         ' When vblnMamut is set, only a field value of 0 (which
                                         ' sets bTaxCodeConvert) lets the value be used. Any other
                                         ' value clears the director date.
@@ -1075,7 +1074,6 @@ Partial Friend Class frmCompanyUpdate
 
                                         End If
 
-                                    End If
                                     ' Cleared here so that the 0 marker from field 19 cannot carry
                                     ' into the next row.
                                     bTaxCodeConvert = False
