@@ -3230,6 +3230,9 @@ ErrorHandler:
         If UCase(eCaught.Source) = "GALNETEC" Then
             eCaught.Source = "frmCompanyUpdate.CSVEmployeeImportSimplicity"
         End If
+        If objReader IsNot Nothing Then
+            objReader.Close()
+        End If
         eCaught.Raise(Err().Number, eCaught.Source, Err().Description)
         eCaught = Nothing
 
