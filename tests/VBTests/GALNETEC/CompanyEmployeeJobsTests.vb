@@ -404,6 +404,77 @@ Namespace GALNETEC
                                                                                   "FROM tblEmployee INNER JOIN tblCompany ON lngFKCompany = lngPKCompany INNER JOIN tblLUPayFrequency ON tblEmployee.lngFKLUPayFrequency = lngPKLUPayFrequency WHERE strStaffNo = 'I1'")))
         End Sub
 
+        ' A line with an account number but no sort code, and without the P45 fields 78 to 86, after a line that had
+        ' them: its account is not put at the other line's bank, nor the other line's P45 tax code into its own P45.
+        <Fact>
+        Public Sub EmployeeCsvImport_ALineWithoutSortCodeOrP45Details_TakesNoneFromTheLineBefore()
+            Dim strFile As String = Path.Combine(Path.GetTempPath(), "employeecsv-" & Guid.NewGuid().ToString("N"), "Employee.csv")
+            Dim strFirst(85) As String
+            Dim strSecond(49) As String
+
+            For Each strLine() As String In {strFirst, strSecond}
+                For intField As Integer = 0 To strLine.Length - 1
+                    strLine(intField) = ""
+                Next
+                Array.Copy({"Mr", "", "", "", "M", "", "1 Bank Road", "", "", "", "AB1 4GH", "", "", "15/03/1985", "01/05/2018", "", "N", "", "1185L", "Y", "", "", "A", "0", "Y", "24000"}, 0, strLine, 1, 26)
+                strLine(47) = "1"
+            Next
+            strFirst(0) = "CB1" : strFirst(2) = "Brown" : strFirst(3) = "Paul" : strFirst(22) = "AB123461C"
+            strFirst(33) = "1000" : strFirst(37) = "12-34-56" : strFirst(39) = "12345678" : strFirst(79) = "500L" : strFirst(83) = "NO" : strFirst(85) = "1"
+            strSecond(0) = "CB2" : strSecond(2) = "Black" : strSecond(3) = "Anne" : strSecond(22) = "AB123462C"
+            strSecond(33) = "2000" : strSecond(39) = "87654321"
+            Directory.CreateDirectory(Path.GetDirectoryName(strFile))
+            File.WriteAllLines(strFile, {"StaffNo,Title,Surname,...", String.Join(",", strFirst), String.Join(",", strSecond)})
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Bank Import Ltd", "IMP2")
+                    Using frm As New frmCSVEmployeeImport With {.EmployeeImport = True}
+                        frm.Show()
+                        frm.txtFile.Text = strFile
+                        frm.cmdOK.PerformClick()
+                    End Using
+                End Sub)
+            Dim intBank As Integer = CInt(Execute("SELECT lngFKLUBank FROM tblBankAccount INNER JOIN tblEmployee ON lngFKBankAccount = lngPKBankAccount WHERE strStaffNo = 'CB1'"))
+            Assert.Equal(0, CInt(Execute("SELECT COUNT(*) FROM tblBankAccount WHERE strBankAccountNo = '87654321' AND lngFKLUBank = " & intBank)))
+            Assert.Equal("", CStr(Execute("SELECT strTaxCode FROM tblPreviousEmployment INNER JOIN tblEmployee ON lngFKEmployee = lngPKEmployee WHERE strStaffNo = 'CB2'")))
+        End Sub
+
+        ' An employee of 22 on letter D keeps it (I is the under-21 letter of D, which goes back to D at 21).
+        <Fact>
+        Public Sub ChangeAgeRelatedNICodes_LeavesLetterDOfAnEmployeeAged22()
+            Dim blnChanged As Boolean = True
+            Dim strLetter As String = Nothing
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    blnChanged = ChangeAgeRelatedNICodes("D", 0, #1/1/1996#, qgNICodeAgeCheckOperation.qgPayRun, strLetter, "", #6/1/2018#)
+                End Sub)
+            Assert.False(blnChanged)
+            Assert.Equal("", strLetter)
+        End Sub
+
+        ' The global data that the main window is built on takes the pay frequency of the user's last employee.
+        <Fact>
+        Public Sub InitialiseGlobalDataClass_TakesThePayFrequencyOfTheUsersEmployee()
+            Dim enmPayFrequency As qgPayFrequencyEnum
+
+            RunProgram(
+                Sub(objMDI, objMain)
+                    AddCompany(objMDI, "Weekly Ltd", "WEEK1")
+                    Execute("INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, strStaffNo, strNINumber, strCurTaxCode, dtmDOB, dtmJoinDate, lngFKLUPayFrequency, lngFKLUPayrollStatus, lngFKLUNICode, blnQPayMode) " &
+                            "SELECT lngPKCompany, 'Wyn', 'Weekly', 'W7', 'AB123463C', '1185L', '19800101', '20150401', 2, 1, 1, 1 FROM tblCompany WHERE strCompanyName = 'Weekly Ltd'")
+                    Dim intPKEmployee As Integer = CInt(Execute("SELECT lngFKEmployee FROM tblUser WHERE lngPKUser = " & gobjGlobalData.CurrentUser.PKUser))
+                    Execute("UPDATE tblUser SET lngFKEmployee = " & CInt(Execute("SELECT MAX(lngPKEmployee) FROM tblEmployee")) & " WHERE lngPKUser = " & gobjGlobalData.CurrentUser.PKUser)
+                    Try
+                        InitialiseGlobalDataClass()
+                        enmPayFrequency = gobjGlobalData.PayFrequency
+                    Finally
+                        Execute("UPDATE tblUser SET lngFKEmployee = " & intPKEmployee & " WHERE lngPKUser = " & gobjGlobalData.CurrentUser.PKUser)
+                    End Try
+                End Sub)
+            Assert.Equal(qgPayFrequencyEnum.qgPayFrequencyWeekly, enmPayFrequency)
+        End Sub
+
         ' Admin > Data Conversion > Company CSV Export opens the company export (frmCompanyUpdate), whose Export writes the
         ' current company's CSV files into the company's folder under the datafiles folder; a second export, Yes to the
         ' folder question, deletes the first one's folder and files and writes them again.
