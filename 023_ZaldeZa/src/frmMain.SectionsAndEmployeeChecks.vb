@@ -644,6 +644,7 @@ ErrHandler:
 
     If rsEmployeeData.State = ADODB.ObjectStateEnum.adStateOpen Then rsEmployeeData.Close()
     rsEmployeeData = Nothing
+    CloseSourceConnection()
 
     lblMessage.Text = "Note that all  Week1 / Month1 tax code settings will be reset. " + vbNewLine + vbNewLine +
                       "Employees with deferred NI code letters will remain unchanged but will need their NI code letter changed if they have not obtained a deferment  notice for the new year. " + vbNewLine + vbNewLine +
