@@ -211,6 +211,53 @@ Namespace ZaldeZa
             Assert.Contains("Last Year Ltd", gfrmMainObject.lstCompanies.Items.Cast(Of Object).Select(Function(o) o.ToString()))
         End Sub
 
+        ' Last year's database where no company is open: its only new company is closed, in a section below an
+        ' empty one. The search for a populated section ends, and the company list stays empty with Continue off.
+        <Fact>
+        Public Sub ListCompanies_WhenNoSectionHasAnOpenCompany_EndsTheSearch_AndListsNone()
+            WriteIni(mstrSourceFolder, "PAYROLL1718")
+            StartLikeMain()
+            gobjGlobalData.LogFileTextStream = gobjGlobalData.FileSystem_Renamed.CreateTextFile(Path.Combine(mstrSourceFolder, "log.txt"), True, False)
+            gobjGlobalData.SourceINIFolder = mstrSourceFolder & "\"
+            gobjGlobalData.SourceFolder = gobjGlobalData.SourceINIFolder
+            gobjGlobalData.SourceDBFile = "PAYROLL1718"
+            gobjGlobalData.SourceDBProvider = "Microsoft.Jet.OLEDB.4.0"
+            Dim blnScanned As Boolean = True
+
+            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                Sub()
+                    Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
+                        cnn.Open()
+                        GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
+                        frmUpgrade.UpdateSQL(cnn)
+                        Dim Execute As Func(Of String, Object) = Function(strSQL) New System.Data.SqlClient.SqlCommand(strSQL, cnn).ExecuteScalar()
+                        ' The other tests' open companies are closed for this test and opened again after it.
+                        Dim colOpen As New List(Of Integer)
+                        Using rdrOpen As System.Data.SqlClient.SqlDataReader = New System.Data.SqlClient.SqlCommand("SELECT lngPKCompany FROM tblCompany WHERE blnClosed = 0", cnn).ExecuteReader()
+                            While rdrOpen.Read() : colOpen.Add(rdrOpen.GetInt32(0)) : End While
+                        End Using
+                        Dim intSection As Integer = CInt(Execute("INSERT INTO tblSection (strSection) VALUES ('Bureau clients'); SELECT SCOPE_IDENTITY()"))
+                        Dim intEmptySection As Integer = CInt(Execute("INSERT INTO tblSection (strSection) VALUES ('New clients'); SELECT SCOPE_IDENTITY()"))
+                        Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection, blnClosed) VALUES ('Closed Ltd', " & intSection & ", 1); UPDATE tblCompany SET blnClosed = 1")
+                        Try
+                            gobjGlobalData.SourceDataSource = Text.RegularExpressions.Regex.Match(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString(), "localhost,\d+").Value
+                            Assert.True(OpenSourceConnection())
+                            Dim tskSearch As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() SelectSourceCompanies(New QTAC1718BLEOY.clsCompanys, intSection, True))
+                            Assert.True(tskSearch.Wait(TimeSpan.FromSeconds(60)), "The search for a section with companies goes on past the last section.")
+                            RunAnswering(Sub() blnScanned = CBool(CallPrivate(gfrmMainObject, "ScanSource")))
+                        Finally
+                            CloseSourceConnection()
+                            Execute("DELETE FROM tblCompany WHERE strCompanyName = 'Closed Ltd'; DELETE FROM tblSection WHERE lngPKSection IN (" & intSection & ", " & intEmptySection & ")")
+                            If colOpen.Count > 0 Then Execute("UPDATE tblCompany SET blnClosed = 0 WHERE lngPKCompany IN (" & String.Join(", ", colOpen) & ")")
+                        End Try
+                    End Using
+                End Sub)
+
+            Assert.False(blnScanned)
+            Assert.Equal(0, gfrmMainObject.lstCompanies.Items.Count)
+            Assert.False(gfrmMainObject._cmdContinue_2.Enabled)
+        End Sub
+
         <Fact>
         Public Sub SourceDatabaseName_NotOfThisInstallation_EndsTheProgram()
             Dim strShown As String = RunChild("CheckDatabaseName", "PAYROLL1718")
