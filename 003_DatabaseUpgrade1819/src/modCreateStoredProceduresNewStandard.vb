@@ -9729,6 +9729,14 @@ SELECT * FROM [tblPaySPP] WHERE [lngPKPaySPP] = @lngPK",
     @lngFK int
 AS
 SELECT * FROM [tblPaySPP] WHERE [lngFKPay] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPaySAPByPay]
+    @lngFK int
+AS
+SELECT * FROM [tblPaySAP] WHERE [lngFKPay] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelectByFKForPaySharedPLByPay]
+    @lngFK int
+AS
+SELECT * FROM [tblPaySharedPL] WHERE [lngFKPay] = @lngFK",
 "CREATE PROCEDURE [dbo].[spInsertPaySPP]
     @lngFKPay int,
     @dtmSPPStartDate datetime,
@@ -11908,6 +11916,10 @@ WHERE [strTaxDistrict] = @strTaxDistrict",
     @lngFK int
 AS
 SELECT * FROM [tblTaxDistrict] WHERE [lngFKTaxDistrictPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelect1TaxDistrict]
+    @lngPK int
+AS
+SELECT * FROM [tblTaxDistrict] WHERE [lngPKTaxDistrict] = @lngPK",
 "CREATE PROCEDURE [dbo].[spxSelectAllTeamOrderByTeamName]
 AS
 SELECT * FROM [tblTeam]
