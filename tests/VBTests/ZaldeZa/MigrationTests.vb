@@ -23,7 +23,7 @@ Namespace ZaldeZa
         End Function
 
         ' Last year's database: the script's, upgraded by 003 as the README has it, with a company, its employee,
-        ' pension fund, AE history and absence, and a user; its company's key comes back.
+        ' pension fund, AE history, last pay and absence, and a user; its company's key comes back.
         Private Shared Function MakeLastYearsDatabase() As Integer
             Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
                 cnn.Open()
@@ -51,6 +51,9 @@ Namespace ZaldeZa
             Execute("PAYROLL1718", "INSERT INTO tblPensionFund (lngFKCompany, strPensionFundName) VALUES (" & intCompany & ", 'Joinery Stakeholder Pension')")
             Execute("PAYROLL1718", "INSERT INTO tblAdditionDeduction (lngFKCompany, strDescription, blnAddition) VALUES (" & intCompany & ", 'Bonus', 1)")
             Execute("PAYROLL1718", "INSERT INTO tblAutoEnrolHistory (lngFKEmployee, dtmTypeDate, lngAutoEnrolType) VALUES (" & intEmployee & ", '20171101', 2)")
+            ' Its last pay of the year, on adoption pay.
+            Dim intPay As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngTaxWM, dtmPayDate) VALUES (" & intEmployee & ", 1, 12, '20180328'); SELECT SCOPE_IDENTITY()"))
+            Execute("PAYROLL1718", "INSERT INTO tblPaySAP (lngFKPay, dblSAPAmount) VALUES (" & intPay & ", 145.18)")
             Execute("PAYROLL1718", "INSERT INTO tblEmployeeAbsence (lngFKEmployee, lngenmAbsenceType, dtmAbsenceStartDate, dtmAbsenceEndDate, strAbsenceDescription) VALUES (" & intEmployee & ", 1, '20180312', '20180316', 'Flu')")
             Dim intUser As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblUser (strUserName, strPassword) VALUES ('Bookkeeper', 'ledger'); SELECT SCOPE_IDENTITY()"))
             ' The users who may work on the company and its employee: the installation's supervisor and the new user.
@@ -168,6 +171,12 @@ Namespace ZaldeZa
                 Dim colHistory As New Global.CYRITO.clsAutoEnrolHistorys
                 Assert.True(objQTACBL.TorteTecSelectEntityByFK("AutoEnrolHistory", "Employee", objEmployee.PKEmployee, colHistory))
                 Assert.Equal(#11/1/2017#, Items(Of Global.CYRITO.clsAutoEnrolHistory)(colHistory).Single().TypeDate)
+                ' Last year's pay comes over with the statutory absence of its final period.
+                Dim colLastYearPays As New Global.CYRITO.clsLastYearPays
+                Assert.True(objQTACBL.TorteTecSelectEntityByFK("LastYearPay", "Employee", objEmployee.PKEmployee, colLastYearPays))
+                Dim objLastYearPay As Global.CYRITO.clsLastYearPay = Items(Of Global.CYRITO.clsLastYearPay)(colLastYearPays).Single()
+                Assert.Equal({12L, CLng(Global.GalneRen.Payroll.Enums.AbsenceType.AdoptionPay)}, {objLastYearPay.TaxWM, objLastYearPay.enmStatutoryAbsenceInFinalPeriod})
+                Assert.Equal(#3/28/2018#, objLastYearPay.PayDate)
                 ' The absences through VALRAVAN, which reads the payroll.ini beside it.
                 Dim tblAbsences As New Global.IXVENOR.Datasets.Standard.dstEmployeeAbsence.tblEmployeeAbsenceDataTable
                 Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(Sub() Assert.True(New Global.VALRAVAN.clsEmployeeAbsence().GetRowsByFKEmployee(CInt(objEmployee.PKEmployee), tblAbsences)))
