@@ -2968,6 +2968,10 @@ WHERE [tblPay].[lngPayStatus] = 3
   AND (@lngFKDepartment = 0 OR [tblPay].[lngFKDepartment] = @lngFKDepartment)
   AND (@lngFKLocation = 0 OR [tblPay].[lngFKLocation] = @lngFKLocation)
 ORDER BY [tblCompany].[strCompanyName], [tblPay].[lngPayWM], [tblEmployee].[lngPKEmployee]",
+"CREATE PROCEDURE [dbo].[spSelect1CompanyAutomatedReport]
+    @lngPK int
+AS
+SELECT * FROM [tblCompanyAutomatedReport] WHERE [lngPKCompanyAutomatedReport] = @lngPK",
 "CREATE PROCEDURE [dbo].[spSelect1CompanyAELetters]
     @lngPK int
 AS
@@ -10099,6 +10103,22 @@ SELECT * FROM [tblPensionExportField] WHERE [lngFKPensionExportFieldPreviousYear
     @lngFK int
 AS
 SELECT * FROM [tblPensionExportGroup] WHERE [lngFKPensionExportGroupPreviousYear] = @lngFK",
+"CREATE PROCEDURE [dbo].[spSelect1PensionExport]
+    @lngPK int
+AS
+SELECT * FROM [tblPensionExport] WHERE [lngPKPensionExport] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelect1PensionExportDetail]
+    @lngPK int
+AS
+SELECT * FROM [tblPensionExportDetail] WHERE [lngPKPensionExportDetail] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelect1PensionExportField]
+    @lngPK int
+AS
+SELECT * FROM [tblPensionExportField] WHERE [lngPKPensionExportField] = @lngPK",
+"CREATE PROCEDURE [dbo].[spSelect1PensionExportGroup]
+    @lngPK int
+AS
+SELECT * FROM [tblPensionExportGroup] WHERE [lngPKPensionExportGroup] = @lngPK",
 "CREATE PROCEDURE [dbo].[spSelect1PensionFund]
     @lngPK int
 AS
