@@ -54,6 +54,13 @@ Namespace ZaldeZa
             ' Its last pay of the year, on adoption pay.
             Dim intPay As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngTaxWM, dtmPayDate) VALUES (" & intEmployee & ", 1, 12, '20180328'); SELECT SCOPE_IDENTITY()"))
             Execute("PAYROLL1718", "INSERT INTO tblPaySAP (lngFKPay, dblSAPAmount) VALUES (" & intPay & ", 145.18)")
+            ' An automated report of the company.
+            Execute("PAYROLL1718", "INSERT INTO tblCompanyAutomatedReport (lngFKCompany, lngReportNumber, lngFKLUPayFrequency) VALUES (" & intCompany & ", 5, 1)")
+            ' A pension export definition: its row group, field, file and the file's one column.
+            Dim strGroup As String = CStr(Execute("PAYROLL1718", "INSERT INTO tblPensionExportGroup (strRowGroup, lngRowOrder) VALUES ('Detail', 1); SELECT SCOPE_IDENTITY()"))
+            Dim strField As String = CStr(Execute("PAYROLL1718", "INSERT INTO tblPensionExportField (strFieldDescription, strFieldName, strTable) VALUES ('Surname', 'strSurname', 'tblEmployee'); SELECT SCOPE_IDENTITY()"))
+            Dim strExport As String = CStr(Execute("PAYROLL1718", "INSERT INTO tblPensionExport (strFileDefinitionName) VALUES ('Joinery Contributions'); SELECT SCOPE_IDENTITY()"))
+            Execute("PAYROLL1718", "INSERT INTO tblPensionExportDetail (lngFKPensionExport, lngFKPensionExportField, lngFKPensionExportGroup, strColumnName) VALUES (" & strExport & ", " & strField & ", " & strGroup & ", 'Surname')")
             Execute("PAYROLL1718", "INSERT INTO tblEmployeeAbsence (lngFKEmployee, lngenmAbsenceType, dtmAbsenceStartDate, dtmAbsenceEndDate, strAbsenceDescription) VALUES (" & intEmployee & ", 1, '20180312', '20180316', 'Flu')")
             Dim intUser As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblUser (strUserName, strPassword) VALUES ('Bookkeeper', 'ledger'); SELECT SCOPE_IDENTITY()"))
             ' The users who may work on the company and its employee: the installation's supervisor and the new user.
@@ -181,6 +188,9 @@ Namespace ZaldeZa
                 Dim tblAbsences As New Global.IXVENOR.Datasets.Standard.dstEmployeeAbsence.tblEmployeeAbsenceDataTable
                 Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(Sub() Assert.True(New Global.VALRAVAN.clsEmployeeAbsence().GetRowsByFKEmployee(CInt(objEmployee.PKEmployee), tblAbsences)))
                 Assert.Equal("Flu", tblAbsences.Single().strAbsenceDescription)
+                Assert.Equal(5, CInt(Execute("PAYROLL1819", "SELECT lngReportNumber FROM tblCompanyAutomatedReport WHERE lngFKCompany = " & objCompany.PKCompany)))
+                ' The pension export definition comes over with its column.
+                Assert.Equal("Surname", Execute("PAYROLL1819", "SELECT d.strColumnName FROM tblPensionExportDetail d INNER JOIN tblPensionExport e ON e.lngPKPensionExport = d.lngFKPensionExport WHERE e.strFileDefinitionName = 'Joinery Contributions'"))
                 Dim colUsers As New Global.CYRITO.clsUsers
                 Assert.True(objQTACBL.TorteTecSelectEntities("User", Global.CYRITO.clsQTACBL.TorteTecFieldSelectionEnum.qgFieldsAll, colUsers))
                 ' The users who may work on the company are this year's supervisor and the migrated user.
