@@ -294,12 +294,27 @@ ErrHandler:
         ' hyphens.
         strPayFrequency = colLUPayFrequencys(1).PayFrequency
 
+        ' The first period of each frequency: week 1, 2 or 4, or month 1 (Monthly), 3 (Quarterly),
+        ' 6 (Half-Yearly) or 12 (Annual).
+        Select Case strPayFrequency
+            Case "Weekly", "Monthly"
+                intPeriodNumber = 1
+            Case "2-weekly"
+                intPeriodNumber = 2
+            Case "Quarterly"
+                intPeriodNumber = 3
+            Case "4-weekly"
+                intPeriodNumber = 4
+            Case "Half-Yearly"
+                intPeriodNumber = 6
+            Case "Annual"
+                intPeriodNumber = 12
+        End Select
+
         If vlngTargetPKCompany <> -1 And strPayFrequency <> "" Then
 
             Select Case strPayFrequency
                 Case "Weekly"
-
-                    intPeriodNumber = 1
 
                     'get company pay period
                     colCompanyWeeks = New CYRITO.clsCompanyWeeks
@@ -316,7 +331,6 @@ ErrHandler:
                 Case "2-weekly"
 
                     ' 2-weekly starts from week 2, with week 3 as the fallback.
-                    intPeriodNumber = 2
 
                     'get company pay period
                     colCompanyTwoWeeks = New CYRITO.clsCompanyTwoWeeks
@@ -346,7 +360,6 @@ ErrHandler:
                     ' 4-weekly tries weeks 4, 5, 6 and 7 in that order and stops at the first one
                     ' with a real pay date. For example, if weeks 4 and 5 are unset and week 6 is
                     ' set, week 6's date is returned.
-                    intPeriodNumber = 4
 
                     'get company pay period
                     colCompanyFourWeeks = New CYRITO.clsCompanyFourWeeks
@@ -368,18 +381,6 @@ ErrHandler:
 
                 Case Else
 
-                    ' Monthly is month 1, Quarterly month 3, Half-Yearly month 6 and Annual month
-                    ' 12.
-                    If strPayFrequency = "Monthly" Then
-                        intPeriodNumber = 1
-                    ElseIf strPayFrequency = "Quarterly" Then
-                        intPeriodNumber = 3
-                    ElseIf strPayFrequency = "Half-Yearly" Then
-                        intPeriodNumber = 6
-                    ElseIf strPayFrequency = "Annual" Then
-                        intPeriodNumber = 12
-                    End If
-
                     'get company pay period
                     colCompanyMonths = New CYRITO.clsCompanyMonths
                     blnOK = gobjQTACBLTarget.TorteTecSelectCompanyMonthsForCompany(vlngTargetPKCompany, colCompanyMonths)
@@ -398,14 +399,6 @@ ErrHandler:
 
                 Case "Weekly", "2-weekly", "4-weekly"
 
-                    If strPayFrequency = "Weekly" Then
-                        intPeriodNumber = 1
-                    ElseIf strPayFrequency = "2-weekly" Then
-                        intPeriodNumber = 2
-                    ElseIf strPayFrequency = "4-weekly" Then
-                        intPeriodNumber = 4
-                    End If
-
                     ' Get Period Weeks
                     colPeriodWeeks = New CYRITO.clsPeriodWeeks
                     blnOK = gobjQTACBLTarget.TorteTecSelectPeriodWeeksForTaxYear(vlngFKLUTaxYear, colPeriodWeeks)
@@ -419,16 +412,6 @@ ErrHandler:
                     End If
 
                 Case Else
-
-                    If strPayFrequency = "Monthly" Then
-                        intPeriodNumber = 1
-                    ElseIf strPayFrequency = "Quarterly" Then
-                        intPeriodNumber = 3
-                    ElseIf strPayFrequency = "Half-Yearly" Then
-                        intPeriodNumber = 6
-                    ElseIf strPayFrequency = "Annual" Then
-                        intPeriodNumber = 12
-                    End If
 
                     ' Get Period Months
                     colPeriodMonths = New CYRITO.clsPeriodMonths
