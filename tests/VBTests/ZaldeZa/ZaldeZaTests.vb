@@ -183,8 +183,8 @@ Namespace ZaldeZa
             End Using
         End Function
 
-        <Fact>
-        Public Sub ListCompanies_ListsLastYearsCompaniesFromItsDatabase()
+        ' Starts as Sub Main does, with last year's PAYROLL1718, named by the payroll.ini of the test's folder, as the source.
+        Private Sub StartOnLastYearsDatabase()
             WriteIni(mstrSourceFolder, "PAYROLL1718")
             StartLikeMain()
             gobjGlobalData.LogFileTextStream = gobjGlobalData.FileSystem_Renamed.CreateTextFile(Path.Combine(mstrSourceFolder, "log.txt"), True, False)
@@ -192,15 +192,27 @@ Namespace ZaldeZa
             gobjGlobalData.SourceFolder = gobjGlobalData.SourceINIFolder
             gobjGlobalData.SourceDBFile = "PAYROLL1718"
             gobjGlobalData.SourceDBProvider = "Microsoft.Jet.OLEDB.4.0"
+        End Sub
+
+        ' Last year's database, made as this year's is (the script, then the upgrade's procedures), opened.
+        Private Shared Function OpenLastYearsDatabase() As System.Data.SqlClient.SqlConnection
+            Dim cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718"))
+            cnn.Open()
+            Using frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
+                GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
+                frmUpgrade.UpdateSQL(cnn)
+            End Using
+            Return cnn
+        End Function
+
+        <Fact>
+        Public Sub ListCompanies_ListsLastYearsCompaniesFromItsDatabase()
+            StartOnLastYearsDatabase()
             Dim blnListed As Boolean = False
 
             Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
                 Sub()
-                    ' Last year's database is made as this year's is: the script, then the upgrade's procedures.
-                    Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
-                        cnn.Open()
-                        GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
-                        frmUpgrade.UpdateSQL(cnn)
+                    Using cnn As System.Data.SqlClient.SqlConnection = OpenLastYearsDatabase()
                         Call New System.Data.SqlClient.SqlCommand("INSERT INTO tblCompany (strCompanyName) VALUES ('Last Year Ltd')", cnn).ExecuteNonQuery()
                     End Using
                     gobjGlobalData.SourceDataSource = Text.RegularExpressions.Regex.Match(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString(), "localhost,\d+").Value
@@ -215,21 +227,12 @@ Namespace ZaldeZa
         ' empty one. The search for a populated section ends, and the company list stays empty with Continue off.
         <Fact>
         Public Sub ListCompanies_WhenNoSectionHasAnOpenCompany_EndsTheSearch_AndListsNone()
-            WriteIni(mstrSourceFolder, "PAYROLL1718")
-            StartLikeMain()
-            gobjGlobalData.LogFileTextStream = gobjGlobalData.FileSystem_Renamed.CreateTextFile(Path.Combine(mstrSourceFolder, "log.txt"), True, False)
-            gobjGlobalData.SourceINIFolder = mstrSourceFolder & "\"
-            gobjGlobalData.SourceFolder = gobjGlobalData.SourceINIFolder
-            gobjGlobalData.SourceDBFile = "PAYROLL1718"
-            gobjGlobalData.SourceDBProvider = "Microsoft.Jet.OLEDB.4.0"
+            StartOnLastYearsDatabase()
             Dim blnScanned As Boolean = True
 
             Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
                 Sub()
-                    Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
-                        cnn.Open()
-                        GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
-                        frmUpgrade.UpdateSQL(cnn)
+                    Using cnn As System.Data.SqlClient.SqlConnection = OpenLastYearsDatabase()
                         Dim Execute As Func(Of String, Object) = Function(strSQL) New System.Data.SqlClient.SqlCommand(strSQL, cnn).ExecuteScalar()
                         ' The other tests' open companies are closed for this test and opened again after it.
                         Dim colOpen As New List(Of Integer)
