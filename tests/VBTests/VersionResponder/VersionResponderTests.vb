@@ -136,14 +136,7 @@ Namespace VersionResponder
         Public Sub NoStoresTheReminderAndTheDownloadedFileInTheConfigurationRow()
             Dim strDownloaded As String = Path.Combine(mstrData, "Downloads", "Setup1819.exe")
             Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
-                Sub()
-                    Dim strFolder As String = Path.GetDirectoryName(GetType(VersionResponderChild).Assembly.Location)
-                    Dim strCode As String = "var d = System.AppDomain.CreateDomain(""child"", null, new System.AppDomainSetup { ApplicationBase = """ & strFolder & """ }); " &
-                                            "d.SetData(""argument"", """ & strDownloaded & """); d.DoCallBack(VBTests.VersionResponder.VersionResponderChild.PostponeUpdate);"
-                    Using objProcess As Process = Process.Start(New ProcessStartInfo("csharp", "-r:""" & Path.Combine(strFolder, "VBTests.dll") & """ -e '" & strCode & "'") With {.UseShellExecute = False})
-                        Assert.True(objProcess.WaitForExit(60000))
-                    End Using
-                End Sub)
+                Sub() RunChild("PostponeUpdate", strDownloaded))
 
             Dim objQTACBL As New Global.CYRITO.clsQTACBL With {.TorteTecDatabaseType = 1}
             Dim colConfigurations As New Global.CYRITO.clsConfigurations
@@ -155,6 +148,21 @@ Namespace VersionResponder
             Assert.Equal(strDownloaded, colConfigurations(1).LatestDownloadedVersion)
         End Sub
 
+        ' Runs a VersionResponderChild step in a process of its own, since the step ends the program, in an application domain
+        ' on this folder as the test runner's is, with the PATH given where one is; returns what the step wrote.
+        Private Function RunChild(ByVal vstrStep As String, ByVal vstrArgument As String, Optional ByVal vstrPath As String = Nothing) As String
+            Dim strFolder As String = Path.GetDirectoryName(GetType(VersionResponderChild).Assembly.Location)
+            Dim strCode As String = "var d = System.AppDomain.CreateDomain(""child"", null, new System.AppDomainSetup { ApplicationBase = """ & strFolder & """ }); " &
+                                    "d.SetData(""argument"", """ & vstrArgument & """); d.DoCallBack(VBTests.VersionResponder.VersionResponderChild." & vstrStep & ");"
+            Dim objStart As New ProcessStartInfo("csharp", "-r:""" & Path.Combine(strFolder, "VBTests.dll") & """ -e '" & strCode & "'") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            If vstrPath IsNot Nothing Then objStart.EnvironmentVariables("PATH") = vstrPath
+            Using objProcess As Process = Process.Start(objStart)
+                Dim strOutput As String = objProcess.StandardOutput.ReadToEnd()
+                Assert.True(objProcess.WaitForExit(60000))
+                Return strOutput
+            End Using
+        End Function
+
         ' View on the bulletin where no program can open it (no opener on the PATH): a child process (the step ends
         ' the program) clicks it on the bulletin prompt; the user is told, and the bulletin is not recorded as read.
         <Fact>
@@ -162,17 +170,7 @@ Namespace VersionResponder
             Global.VBTests.GALNETEC.PayrollDatabase.Execute("UPDATE tblUser SET lngBulletinNumber = 0 WHERE lngPKUser = 1")
             Dim strOutput As String = ""
             Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
-                Sub()
-                    Dim strFolder As String = Path.GetDirectoryName(GetType(VersionResponderChild).Assembly.Location)
-                    Dim strCode As String = "var d = System.AppDomain.CreateDomain(""child"", null, new System.AppDomainSetup { ApplicationBase = """ & strFolder & """ }); " &
-                                            "d.SetData(""argument"", """ & Path.Combine(mstrData, "1819", "Bulletin3.html") & """); d.DoCallBack(VBTests.VersionResponder.VersionResponderChild.ViewBulletin);"
-                    Dim objStart As New ProcessStartInfo("csharp", "-r:""" & Path.Combine(strFolder, "VBTests.dll") & """ -e '" & strCode & "'") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                    objStart.EnvironmentVariables("PATH") = mstrData
-                    Using objProcess As Process = Process.Start(objStart)
-                        strOutput = objProcess.StandardOutput.ReadToEnd()
-                        Assert.True(objProcess.WaitForExit(60000))
-                    End Using
-                End Sub)
+                Sub() strOutput = RunChild("ViewBulletin", Path.Combine(mstrData, "1819", "Bulletin3.html"), mstrData))
             Assert.Contains("Unable to open the bulletin document.", strOutput)
             Assert.Equal(0, CInt(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT lngBulletinNumber FROM tblUser WHERE lngPKUser = 1")))
         End Sub
