@@ -322,7 +322,7 @@ ErrLabel:
                     .PayDate = lstrNewPayPeriodEndDate
                 End If
                 ' A pay date on or before 5 April of the tax year's first year is moved forward one week.
-                If .PayDate <= DateSerial(Year(CDate(mcolCompanyMonths.Item(1).MonthEndDate)), 4, 5) Then
+                If .PayDate <= DateSerial(Year(mcolCompanyMonths.Item(1).MonthEndDate), 4, 5) Then
                     .PayDate = DateAdd(DateInterval.Day, 7, .PayDate)
                     DisplayInformationMessage("Payslip Date for April has been moved forward 1 week," & vbNewLine & "to make it within this tax year.")
                 End If
@@ -376,7 +376,7 @@ ErrLabel:
 
 
                 ' A start date on or before 5 April of the tax year's first year is moved forward one week.
-                If .MonthStartDate <= DateSerial(Year(CDate(mcolCompanyMonths.Item(1).MonthEndDate)), 4, 5) Then
+                If .MonthStartDate <= DateSerial(Year(mcolCompanyMonths.Item(1).MonthEndDate), 4, 5) Then
                     .MonthStartDate = DateAdd(DateInterval.Day, 7, .MonthStartDate)
                 End If
             End With
