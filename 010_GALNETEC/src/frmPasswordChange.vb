@@ -326,7 +326,7 @@ ErrorHandler:
 			' The status is set first because the same field tells GetPasswordByEncryptionStatus
 			' which form to store the password in. mobjUser gets its old values back if the
 			' update below does not succeed.
-			.enmPasswordStatus = 1
+			.enmPasswordStatus = GalneRen.Payroll.Enums.PasswordEncryption.Encrypted
 			.Password = VALRAVAN.clsUser.GetPasswordByEncryptionStatus(txtNewPassword.Text, .enmPasswordStatus)
 			.PasswordLastChanged = Date.Now
 		End With
