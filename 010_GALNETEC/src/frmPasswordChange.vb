@@ -318,9 +318,9 @@ ErrorHandler:
 
 		Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
 
-		Dim objOldPassword As Object = mobjUser.Password
-		Dim objOldStatus As Object = mobjUser.enmPasswordStatus
-		Dim objOldLastChanged As Object = mobjUser.PasswordLastChanged
+		Dim strOldPassword As String = mobjUser.Password
+		Dim lngOldPasswordStatus As Long = mobjUser.enmPasswordStatus
+		Dim dtmOldPasswordLastChanged As Date = mobjUser.PasswordLastChanged
 
 		With mobjUser
 			' The status is set first because the same field tells GetPasswordByEncryptionStatus
@@ -338,9 +338,9 @@ ErrorHandler:
 			gobjGlobalData.UserPassword = txtNewPassword.Text
 		Else
 			With mobjUser
-				.enmPasswordStatus = objOldStatus
-				.Password = objOldPassword
-				.PasswordLastChanged = objOldLastChanged
+				.enmPasswordStatus = lngOldPasswordStatus
+				.Password = strOldPassword
+				.PasswordLastChanged = dtmOldPasswordLastChanged
 			End With
 		End If
 			
