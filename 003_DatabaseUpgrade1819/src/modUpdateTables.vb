@@ -819,7 +819,7 @@ Module modUpdateTables
            ") = 0  " &
            "ALTER TABLE [tblUser] " &
            " ADD [dtmPasswordLastChanged] [DATETIME] DEFAULT '01/01/1800' NOT NULL"
-      ' Here the default is a quoted string, so it is parsed as a date rather than as arithmetic.
+      ' The default is a quoted string, so it is parsed as a date rather than as arithmetic.
       ' Day and month are both 01, so the session date format cannot swap them.
       sqlCmd.CommandText = strSQL
       sqlCmd.ExecuteNonQuery()
