@@ -101,7 +101,7 @@ ProcessPensionExports_Exit:
         '---------------------------------------------------------------------
 
         Dim blnReturn As Boolean
-        Dim lngTargetPensionExportDetailPK As Long
+        Dim lngTargetPensionExportFieldPK As Long
         Dim objSourcePensionExportField As clsPensionExportField
         Dim objTargetPensionExportField As New CYRITO.clsPensionExportField
 
@@ -113,10 +113,10 @@ ProcessPensionExports_Exit:
         If vcolSourcePensionExportFields.Count > 0 Then
             For Each objSourcePensionExportField In vcolSourcePensionExportFields.CollectionObj
                 With objSourcePensionExportField
-                    IdentifyTargetPensionExportFieldPK(.PKPensionExportField, lngTargetPensionExportDetailPK)
+                    IdentifyTargetPensionExportFieldPK(.PKPensionExportField, lngTargetPensionExportFieldPK)
                     ' Rows that already have a target copy are left alone. Only unmatched rows are
                     ' inserted with a fresh key.
-                    If lngTargetPensionExportDetailPK < 1 Then
+                    If lngTargetPensionExportFieldPK < 1 Then
                         CopySourceToTargetPensionExportField(objSourcePensionExportField, objTargetPensionExportField)
                         ' Set after the copy, so the copy cannot leave a key on the row being
                         ' inserted.
@@ -161,7 +161,7 @@ ProcessPensionExportFields_Exit:
         '---------------------------------------------------------------------
 
         Dim blnReturn As Boolean
-        Dim lngTargetPensionExportDetailPK As Long
+        Dim lngTargetPensionExportGroupPK As Long
         Dim objSourcePensionExportGroup As clsPensionExportGroup
         Dim objTargetPensionExportGroup As New CYRITO.clsPensionExportGroup
 
@@ -173,9 +173,9 @@ ProcessPensionExportFields_Exit:
         If vcolSourcePensionExportGroups.Count > 0 Then
             For Each objSourcePensionExportGroup In vcolSourcePensionExportGroups.CollectionObj
                 With objSourcePensionExportGroup
-                    IdentifyTargetPensionExportGroupPK(.PKPensionExportGroup, lngTargetPensionExportDetailPK)
+                    IdentifyTargetPensionExportGroupPK(.PKPensionExportGroup, lngTargetPensionExportGroupPK)
                     ' Only a source row with no target key found is inserted.
-                    If lngTargetPensionExportDetailPK < 1 Then
+                    If lngTargetPensionExportGroupPK < 1 Then
                         CopySourceToTargetPensionExportGroup(objSourcePensionExportGroup, objTargetPensionExportGroup)
                         ' Set after the copy, so no key from the copy stays on the row being
                         ' inserted.
