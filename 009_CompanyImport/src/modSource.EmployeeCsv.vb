@@ -1089,7 +1089,7 @@ Partial Module modSource
                                 'Fault 8040<Start
                                 '8040 Originally replaced due to problems funding P45 leavers.
                                 ' Last pay period may be not present when field not used and still be OK
-                                If CType(.P45GP, String).Trim.Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
+                                If .P45GP.Trim.Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
                                     WriteToFile("Last Pay period not entered when P45GP figure is present. - " & .StaffNo & " " & .Surname & " , " & strField, False, "")
                                 End If
                                 'Fault 8040 End>
