@@ -58,7 +58,7 @@ CDate2Julian_error:
                 .strPayrollGroupName = vstrPayrollGroup
                 ' The new group is written with portal status 0. On failure, the first
                 ' business-layer message is passed back through rstrErrorMsg.
-                If pobjPayrollGroup.InsertRow(CType(objNewPayrollGroupRow, IXVENOR.Datasets.Standard.dstPayrollGroup.tblPayrollGroupRow),
+                If pobjPayrollGroup.InsertRow(objNewPayrollGroupRow,
                                         plngPKJustInserted, pcolBLLMessages) = False Then
                     InsertNewPayrollGroup = False
                     If pcolBLLMessages.Count > 0 Then
