@@ -77,9 +77,9 @@ Namespace GALNETEC
                     frmScreen.txtFolder.Text = strFolder
                     frmScreen.cmdOK.PerformClick()
                 End Sub, mcolMessages)
-            Dim colLines As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(strFolder).Single())
-            Assert.StartsWith("STAFF NO,SURNAME,FORENAMES,DIVISION,PAY WM,", colLines(0))
-            Assert.StartsWith("S1,Payee,Pat,North,1,", colLines(1))
+            Dim strLines As String() = IO.File.ReadAllLines(IO.Directory.GetFiles(strFolder).Single())
+            Assert.StartsWith("STAFF NO,SURNAME,FORENAMES,DIVISION,PAY WM,", strLines(0))
+            Assert.StartsWith("S1,Payee,Pat,North,1,", strLines(1))
             IO.Directory.Delete(strFolder, True)
             objMDI.Dispose()
         End Sub
