@@ -92,12 +92,12 @@ Namespace GALNETEC
                 End Sub)
         End Sub
 
-        ' The default import (customer type 0) and the Simplicity import (2) each keep an updated company's values.
+        ' The default import (no customer type) and the Simplicity import each keep an updated company's values.
         <Theory>
-        <InlineData(0, "Bank Ltd", "BANK1")>
-        <InlineData(2, "Simple Ltd", "SIMP1")>
-        Public Sub CompanyUpdateImport_AnUpdateKeepsTheCompanysPayFrequencyAndBankAccount_WhereTheFileLeavesOutThePayFrequencyOrTheSortCode(ByVal intCustomerType As Integer, ByVal strName As String, ByVal strClientNumber As String)
-            gobjGlobalData.CurrentConfiguration.CustomerTypeEnum = intCustomerType
+        <InlineData(Global.GalneRen.Generic.Enums.CustomerType.None, "Bank Ltd", "BANK1")>
+        <InlineData(Global.GalneRen.Generic.Enums.CustomerType.Simplicity, "Simple Ltd", "SIMP1")>
+        Public Sub CompanyUpdateImport_AnUpdateKeepsTheCompanysPayFrequencyAndBankAccount_WhereTheFileLeavesOutThePayFrequencyOrTheSortCode(ByVal enmCustomerType As Global.GalneRen.Generic.Enums.CustomerType, ByVal strName As String, ByVal strClientNumber As String)
+            gobjGlobalData.CurrentConfiguration.CustomerTypeEnum = enmCustomerType
             UsingPayrollDatabase(
                 Sub()
                     Assert.True(ConnectToDatabase())
