@@ -176,9 +176,9 @@ Namespace VersionResponder
         End Sub
     End Class
 
-    ' The step of the program that ends it, run by NoStoresTheReminderAndTheDownloadedFileInTheConfigurationRow in a
-    ' process of its own: No on the program's window once the file named by the argument is downloaded.
+    ' Steps of the program that can end it, each run by a test through RunChild in a process of its own.
     Public Class VersionResponderChild
+        ' No on the program's window once the file named by the argument is downloaded.
         Public Shared Sub PostponeUpdate()
             Dim frmWindow As New Global.VersionResponder.frmVersionResponder
             GetType(Global.VersionResponder.frmVersionResponder).GetField("mstrDownLoadPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frmWindow, AppDomain.CurrentDomain.GetData("argument"))
