@@ -167,10 +167,10 @@ Public Class clsQTACDA
 		
 ErrLabel: 
 		Dim lngAttempts, lngTimeLoops As Integer
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
 		' Keeps Err so its Source can be rewritten before raising it again.
-		strError = Err
+		objError = Err
 
 		' Waits 300000 sleeps of at least 1 ms each, so 300 seconds or more, then Resume runs the
 		' failing statement again.
@@ -213,13 +213,13 @@ ErrLabel:
 		
 		' Only errors raised from this application get this method's name as Source. Provider
 		' errors keep their own source.
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacOpenConnection"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacOpenConnection"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -254,9 +254,9 @@ ErrLabel:
 		
 ErrLabel: 
 		Dim lngAttempts, lngTimeLoops As Integer
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
 	If InStr(Err.Description, "A server cursor cannot be opened on the given statement or statements") > 0 Then
 			
@@ -295,13 +295,13 @@ ErrLabel:
 			
 		End If
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "OpenSQLConnection"
+			objError.Source = mstr_MODULE_NAME & "." & "OpenSQLConnection"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -322,17 +322,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacCloseConnection"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacCloseConnection"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -367,17 +367,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacGetRecordset"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacGetRecordset"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 
@@ -411,17 +411,17 @@ ErrLabel:
       Exit Function
 
 ErrLabel:
-      Dim strError As ErrObject
+      Dim objError As ErrObject
 
-      strError = Err
+      objError = Err
 
-      If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+      If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 
-         strError.Source = mstr_MODULE_NAME & "." & "QtacGetRecordset"
+         objError.Source = mstr_MODULE_NAME & "." & "QtacGetRecordset"
 
       End If
 
-      Call strError.Raise(Err.Number, strError.Source, Err.Description)
+      Call objError.Raise(Err.Number, objError.Source, Err.Description)
 
       End Function
 	
@@ -456,14 +456,14 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		Dim lngAttempts As Integer
 		
-		strError = Err
+		objError = Err
 		
-		rstrError = CStr(strError.Description)
+		rstrError = CStr(objError.Description)
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
 			' Errors raised from this application that mention "locked" rerun the Execute with no
 			' attempt count.
@@ -473,15 +473,15 @@ ErrLabel:
 				
 			End If
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacExecuteCommand"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacExecuteCommand"
 			
-			Call strError.Raise(Err.Number, strError.Source, Err.Description)
+			Call objError.Raise(Err.Number, objError.Source, Err.Description)
 			
 		Else
 			
 			' Only Jet errors reach this branch. Errors from any other source are neither raised
 			' again nor reported, and the function returns False.
-			If UCase(strError.Source) = "MICROSOFT JET DATABASE ENGINE" Then
+			If UCase(objError.Source) = "MICROSOFT JET DATABASE ENGINE" Then
 				
 				lngAttempts = lngAttempts + 1
 				
@@ -489,7 +489,7 @@ ErrLabel:
 				' retrying.
 				If lngAttempts = 30 Then
 					
-					MsgBox(strError.Source & " ." & Err.Description, MsgBoxStyle.Information)
+					MsgBox(objError.Source & " ." & Err.Description, MsgBoxStyle.Information)
 					
 					QtacExecuteCommand = False
 					Exit Function
@@ -504,7 +504,7 @@ ErrLabel:
 					
 				End If
 				
-				MsgBox(strError.Source & " ." & Err.Description, MsgBoxStyle.Information)
+				MsgBox(objError.Source & " ." & Err.Description, MsgBoxStyle.Information)
 				
 				QtacExecuteCommand = False
 				Exit Function
@@ -532,17 +532,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacBeginTransaction"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacBeginTransaction"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -569,17 +569,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacRollbackTransaction"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacRollbackTransaction"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -605,17 +605,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacCommitTransaction"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacCommitTransaction"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -636,17 +636,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacRollbackTransactions"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacRollbackTransactions"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -667,17 +667,17 @@ ErrLabel:
 		Exit Function
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "QtacCommitTransactions"
+			objError.Source = mstr_MODULE_NAME & "." & "QtacCommitTransactions"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Function
 	
@@ -690,17 +690,17 @@ ErrLabel:
 		Exit Sub
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "Class_Initialize"
+			objError.Source = mstr_MODULE_NAME & "." & "Class_Initialize"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Sub
 	
@@ -728,17 +728,17 @@ ErrLabel:
 		Exit Sub
 		
 ErrLabel: 
-		Dim strError As ErrObject
+		Dim objError As ErrObject
 		
-		strError = Err
+		objError = Err
 		
-		If UCase(strError.Source) = UCase(My.Application.Info.Title) Then
+		If UCase(objError.Source) = UCase(My.Application.Info.Title) Then
 			
-			strError.Source = mstr_MODULE_NAME & "." & "Class_Terminate"
+			objError.Source = mstr_MODULE_NAME & "." & "Class_Terminate"
 			
 		End If
 		
-		Call strError.Raise(Err.Number, strError.Source, Err.Description)
+		Call objError.Raise(Err.Number, objError.Source, Err.Description)
 		
 	End Sub
 End Class
