@@ -230,7 +230,7 @@ Module modEmailing
         '// Note that this function overrides the default export functionality by intercepting
         '// after report generation and before export initialisation
 
-        Dim gblnSuccess As Boolean = True
+        Dim blnSuccess As Boolean = True
         Dim objCompanys As CYRITO.clsCompanys
         Dim objCompany As CYRITO.clsCompany
         Dim dsReportOutput As New DataSet
@@ -327,7 +327,7 @@ Module modEmailing
             If vintReportID >= 163 Then
                 Call RunReportDll(vintReportID, dsReportOutput, False, Nothing)
             Else
-                gblnSuccess = InitReport(gObjReportValues, Nothing)
+                blnSuccess = InitReport(gObjReportValues, Nothing)
             End If
 
 
@@ -336,11 +336,11 @@ Module modEmailing
             '// Return error message for user to understand
             gobjMessage.DisplayExceptionError(ex)
 
-            gblnSuccess = False
+            blnSuccess = False
 
         End Try
 
-        Return gblnSuccess
+        Return blnSuccess
 
     End Function
 
