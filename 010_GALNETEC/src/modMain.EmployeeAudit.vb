@@ -42,10 +42,10 @@ Partial Module modMain
         Dim larrNumbers(6) As Integer
         Dim llngValue As Integer
         Dim lobjOldEmployee As CYRITO.clsEmployee
-        ' lstrNewGender is the shared buffer for the formatted old value of every mapped field
-        ' below, not only gender. Each block assigns it before use. Where a mapping has no branch
+        ' lstrOldValue is the shared buffer for the formatted old value of every mapped field
+        ' below. Each block assigns it before use. Where a mapping has no branch
         ' for a value, the text from an earlier block is carried into the entry.
-        Dim lstrNewGender As String = ""
+        Dim lstrOldValue As String = ""
         Dim lboPayrollGroup As VALRAVAN.clsPayrollGroup
 
         ' The payroll group table and business object are created once, before error handling
@@ -215,22 +215,22 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.RecLock <> lobjOldEmployee.RecLock Then
                     'Employee
                     If lobjOldEmployee.RecLock = True Then
-                        lstrNewGender = "Record Locked"
+                        lstrOldValue = "Record Locked"
                     Else
-                        lstrNewGender = "Record Not Locked"
+                        lstrOldValue = "Record Not Locked"
                     End If
-                    lblnRetVal = InsertEmployeeDetails("RecLock", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("RecLock", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 ' True is recorded as "QPay Mode" and any other value as "Assistant Mode".
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.QPayMode <> lobjOldEmployee.QPayMode Then
                     'Employee
                     If lobjOldEmployee.QPayMode = True Then
-                        lstrNewGender = "QPay Mode"
+                        lstrOldValue = "QPay Mode"
                     Else
-                        lstrNewGender = "Assistant Mode"
+                        lstrOldValue = "Assistant Mode"
                     End If
-                    lblnRetVal = InsertEmployeeDetails("QPayMode", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("QPayMode", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.StaffNo <> lobjOldEmployee.StaffNo Then
@@ -276,11 +276,11 @@ Partial Module modMain
 
                     ' Employee
                     If lobjOldEmployee.Gender = 0 Then
-                        lstrNewGender = "Male"
+                        lstrOldValue = "Male"
                     Else
-                        lstrNewGender = "Female"
+                        lstrOldValue = "Female"
                     End If
-                    lblnRetVal = InsertEmployeeDetails("Gender", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("Gender", vobjCompany, vobjEmployee, lstrOldValue)
 
                 End If
 
@@ -324,21 +324,21 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.MaritalStatus <> lobjOldEmployee.MaritalStatus Then
                     'Employee
                     If lobjOldEmployee.MaritalStatus = 3 Then
-                        lstrNewGender = "Divorced"
+                        lstrOldValue = "Divorced"
                     Else
                         If lobjOldEmployee.MaritalStatus = 1 Then
-                            lstrNewGender = "Married"
+                            lstrOldValue = "Married"
                         Else
                             If lobjOldEmployee.MaritalStatus = 0 Then
-                                lstrNewGender = "Single"
+                                lstrOldValue = "Single"
                             Else
                                 If lobjOldEmployee.MaritalStatus = 2 Then
-                                    lstrNewGender = "Widowed"
+                                    lstrOldValue = "Widowed"
                                 End If
                             End If
                         End If
                     End If
-                    lblnRetVal = InsertEmployeeDetails("MaritalStatus", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("MaritalStatus", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 ' Dates at or before clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING are treated
@@ -348,31 +348,31 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.DOB <> lobjOldEmployee.DOB Then
                     ' Employee
                     If lobjOldEmployee.DOB <= clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
-                        lstrNewGender = ""
+                        lstrOldValue = ""
                     Else
-                        lstrNewGender = CStr(lobjOldEmployee.DOB)
+                        lstrOldValue = CStr(lobjOldEmployee.DOB)
                     End If
-                    lblnRetVal = InsertEmployeeDetails("DOB", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("DOB", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.JoinDate <> lobjOldEmployee.JoinDate Then
                     ' Employee
                     If lobjOldEmployee.JoinDate <= clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
-                        lstrNewGender = ""
+                        lstrOldValue = ""
                     Else
-                        lstrNewGender = CStr(lobjOldEmployee.JoinDate)
+                        lstrOldValue = CStr(lobjOldEmployee.JoinDate)
                     End If
-                    lblnRetVal = InsertEmployeeDetails("JoinDate", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("JoinDate", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.LeaveDate <> lobjOldEmployee.LeaveDate Then
                     ' Employee
                     If lobjOldEmployee.LeaveDate <= clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
-                        lstrNewGender = ""
+                        lstrOldValue = ""
                     Else
-                        lstrNewGender = CStr(lobjOldEmployee.LeaveDate)
+                        lstrOldValue = CStr(lobjOldEmployee.LeaveDate)
                     End If
-                    lblnRetVal = InsertEmployeeDetails("LeaveDate", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("LeaveDate", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.Director <> lobjOldEmployee.Director Then
@@ -383,11 +383,11 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.DirectorDate <> lobjOldEmployee.DirectorDate Then
                     ' Employee
                     If lobjOldEmployee.DirectorDate <= clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
-                        lstrNewGender = ""
+                        lstrOldValue = ""
                     Else
-                        lstrNewGender = CStr(lobjOldEmployee.DirectorDate)
+                        lstrOldValue = CStr(lobjOldEmployee.DirectorDate)
                     End If
-                    lblnRetVal = InsertEmployeeDetails("DirectorDate", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("DirectorDate", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.ApplyDirectorNIRules <> lobjOldEmployee.ApplyDirectorNIRules Then
@@ -415,21 +415,21 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.CalculationType <> lobjOldEmployee.CalculationType Then
                     ' Employee
                     If lobjOldEmployee.CalculationType = 0 Then
-                        lstrNewGender = "Gross to Net"
+                        lstrOldValue = "Gross to Net"
                     Else
                         If lobjOldEmployee.CalculationType = 1 Then
-                            lstrNewGender = "Net to Gross"
+                            lstrOldValue = "Net to Gross"
                         Else
                             If lobjOldEmployee.CalculationType = 2 Then
-                                lstrNewGender = "Umbrella"
+                                lstrOldValue = "Umbrella"
                             Else
                                 If lobjOldEmployee.CalculationType = 3 Then
-                                    lstrNewGender = "P45 Check"
+                                    lstrOldValue = "P45 Check"
                                 End If
                             End If
                         End If
                     End If
-                    lblnRetVal = InsertEmployeeDetails("CalculationType", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("CalculationType", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
 
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.NINumber <> lobjOldEmployee.NINumber Then
@@ -528,23 +528,23 @@ Partial Module modMain
                     ' Employee
                     Select Case lobjOldEmployee.LastPayStatus
                         Case 1
-                            lstrNewGender = "Opened"
+                            lstrOldValue = "Opened"
                         Case 2
-                            lstrNewGender = "Open and Paid"
+                            lstrOldValue = "Open and Paid"
                         Case 3
-                            lstrNewGender = "Closed"
+                            lstrOldValue = "Closed"
                         Case 4
-                            lstrNewGender = "Superceded"
+                            lstrOldValue = "Superceded"
                         Case 5
-                            lstrNewGender = "Saved and employee changed"
+                            lstrOldValue = "Saved and employee changed"
                         Case 6
-                            lstrNewGender = "Saved and employee pay frequency changed"
+                            lstrOldValue = "Saved and employee pay frequency changed"
                         Case 7
-                            lstrNewGender = "Saved and employee pay parameters changed"
+                            lstrOldValue = "Saved and employee pay parameters changed"
                         Case Else
-                            lstrNewGender = CStr(lobjOldEmployee.LastPayStatus)
+                            lstrOldValue = CStr(lobjOldEmployee.LastPayStatus)
                     End Select
-                    lblnRetVal = InsertEmployeeDetails("LastPayStatus", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("LastPayStatus", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.SSPAllowed <> lobjOldEmployee.SSPAllowed Then
                     ' Employee
@@ -553,11 +553,11 @@ Partial Module modMain
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.SSPStartDate <> lobjOldEmployee.SSPStartDate Then
                     ' Employee
                     If lobjOldEmployee.SSPStartDate <= clsDefaultColumnValues.dtm_DEFAULT_VALUE_CHECKING Then
-                        lstrNewGender = ""
+                        lstrOldValue = ""
                     Else
-                        lstrNewGender = CStr(lobjOldEmployee.SSPStartDate)
+                        lstrOldValue = CStr(lobjOldEmployee.SSPStartDate)
                     End If
-                    lblnRetVal = InsertEmployeeDetails("SSPStartDate", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("SSPStartDate", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
                 ' The comparison is on the whole integer, so any change to the day set writes one
                 ' entry listing all the old days.
@@ -583,30 +583,30 @@ Partial Module modMain
                         End If
                     Next
                     ' extract the named days with a 1 in the relevant bit.
-                    lstrNewGender = ""
+                    lstrOldValue = ""
                     ' Reading from bit 0 upward lists the days Sunday first, whatever order the
                     ' bits were found in.
                     For lvntIndex = 0 To 6
                         If larrNumbers(lvntIndex) = 1 Then
                             Select Case lvntIndex
                                 Case 0
-                                    lstrNewGender += "Sun "
+                                    lstrOldValue += "Sun "
                                 Case 1
-                                    lstrNewGender += "Mon "
+                                    lstrOldValue += "Mon "
                                 Case 2
-                                    lstrNewGender += "Tue "
+                                    lstrOldValue += "Tue "
                                 Case 3
-                                    lstrNewGender += "Wed "
+                                    lstrOldValue += "Wed "
                                 Case 4
-                                    lstrNewGender += "Thu "
+                                    lstrOldValue += "Thu "
                                 Case 5
-                                    lstrNewGender += "Fri "
+                                    lstrOldValue += "Fri "
                                 Case 6
-                                    lstrNewGender += "Sat "
+                                    lstrOldValue += "Sat "
                             End Select
                         End If
                     Next
-                    lblnRetVal = InsertEmployeeDetails("SSPQualifyingDays", vobjCompany, vobjEmployee, lstrNewGender)
+                    lblnRetVal = InsertEmployeeDetails("SSPQualifyingDays", vobjCompany, vobjEmployee, lstrOldValue)
                 End If
                 If strAuditAction = "INSERT" Or strAuditAction = "UPDATE" And vobjEmployee.HolidayHours <> lobjOldEmployee.HolidayHours Then
                     ' Employee
