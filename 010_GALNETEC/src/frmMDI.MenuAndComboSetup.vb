@@ -220,34 +220,34 @@ PROC_ERR:
 
                         Case "MONTHLY"
                             .Items.Add(New DataItem(1, objPayFrequency.PayFrequency))
-                            If gobjGlobalData.PayFrequency = 1 Then intSelectedIndex = .Items.Count - 1
+                            If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyMonthly Then intSelectedIndex = .Items.Count - 1
                         Case "WEEKLY"
                             .Items.Add(New DataItem(2, objPayFrequency.PayFrequency))
-                            If gobjGlobalData.PayFrequency = 2 Then intSelectedIndex = .Items.Count - 1
+                            If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyWeekly Then intSelectedIndex = .Items.Count - 1
                         Case "2-WEEKLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(3, objPayFrequency.PayFrequency))
-                                If gobjGlobalData.PayFrequency = 3 Then intSelectedIndex = .Items.Count - 1
+                                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequency2Weekly Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "4-WEEKLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(4, objPayFrequency.PayFrequency))
-                                If gobjGlobalData.PayFrequency = 4 Then intSelectedIndex = .Items.Count - 1
+                                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequency4Weekly Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "QUARTERLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(5, objPayFrequency.PayFrequency))
-                                If gobjGlobalData.PayFrequency = 5 Then intSelectedIndex = .Items.Count - 1
+                                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyQuarterly Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "HALF-YEARLY"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(6, objPayFrequency.PayFrequency))
-                                If gobjGlobalData.PayFrequency = 6 Then intSelectedIndex = .Items.Count - 1
+                                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyHalfYearly Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case "ANNUAL"
                             If Not vblnP45Check Then
                                 .Items.Add(New DataItem(7, objPayFrequency.PayFrequency))
-                                If gobjGlobalData.PayFrequency = 7 Then intSelectedIndex = .Items.Count - 1
+                                If gobjGlobalData.PayFrequency = qgPayFrequencyEnum.qgPayFrequencyAnnually Then intSelectedIndex = .Items.Count - 1
                             End If
                         Case Else
                             ' An unrecognised name still takes a slot, as a blank item with value
