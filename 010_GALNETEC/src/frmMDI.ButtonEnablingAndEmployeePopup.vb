@@ -206,7 +206,7 @@ TidyUpError:
 
         Dim lblnOK As Boolean
         Dim treeCurrentNode As New TreeView
-        Dim stringNodeValue As String
+        Dim strNodeValue As String
         Dim ds As New DataSet
 
         On Error GoTo LocalErr
@@ -217,7 +217,7 @@ TidyUpError:
         End With
         ' Read only for a non-global report, where a tree node must be selected.
         If vblnGlobalReport = False Then
-            stringNodeValue = treeCurrentNode.SelectedNode.Name
+            strNodeValue = treeCurrentNode.SelectedNode.Name
         End If
 
         Dim objReportValues As New clsReportValues
@@ -229,12 +229,12 @@ TidyUpError:
                 ' employee plus company, "Level" for department, division or location. A name
                 ' shorter than 3 characters, or one shorter than 5 that is neither Com nor Emp,
                 ' makes Substring throw.
-                If stringNodeValue.Substring(0, 3) = "Com" Then  ' For company node
+                If strNodeValue.Substring(0, 3) = "Com" Then  ' For company node
                     .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-                ElseIf stringNodeValue.Substring(0, 3) = "Emp" Then  ' For employee node
+                ElseIf strNodeValue.Substring(0, 3) = "Emp" Then  ' For employee node
                     .EmployeeId = gobjGlobalData.CurrentEmployee.PKEmployee
                     .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
-                ElseIf stringNodeValue.Substring(0, 5) = "Level" Then
+                ElseIf strNodeValue.Substring(0, 5) = "Level" Then
                     PopDeptDivLocForRptVal(objReportValues)
                 End If
             End If
