@@ -205,7 +205,7 @@ TidyUpError:
 
 
         Dim lblnOK As Boolean
-        Dim treeCurrentNode As New TreeView
+        Dim tvwCompany As New TreeView
         Dim strNodeValue As String
         Dim ds As New DataSet
 
@@ -213,11 +213,11 @@ TidyUpError:
 
         '' stores tree node to the string
         With System.Windows.Forms.Application.OpenForms
-            treeCurrentNode = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
+            tvwCompany = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
         End With
         ' Read only for a non-global report, where a tree node must be selected.
         If vblnGlobalReport = False Then
-            strNodeValue = treeCurrentNode.SelectedNode.Name
+            strNodeValue = tvwCompany.SelectedNode.Name
         End If
 
         Dim objReportValues As New clsReportValues
@@ -544,17 +544,17 @@ LocalErr:
     End Function
 
     Private Sub mnuBureauReportsRetention()
-        Dim treeCurrentNode As New TreeView
+        Dim tvwCompany As New TreeView
         Dim strNodeValue As String
 
         On Error GoTo LocalErr
 
         Dim objReportValues As New clsReportValues
         With System.Windows.Forms.Application.OpenForms
-            treeCurrentNode = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
+            tvwCompany = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
         End With
 
-        strNodeValue = treeCurrentNode.SelectedNode.Name
+        strNodeValue = tvwCompany.SelectedNode.Name
         objReportValues.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         objReportValues.ReportId = 136
         ' Guards Substring(0, 5) against node names shorter than 5 characters. CompanyId is always
@@ -577,17 +577,17 @@ LocalErr:
 
     End Sub
     Private Sub mnuBureauReportsRetentionSummary()
-        Dim treeCurrentNode As New TreeView
+        Dim tvwCompany As New TreeView
         Dim strNodeValue As String
 
         On Error GoTo LocalErr
 
         Dim objReportValues As New clsReportValues
         With System.Windows.Forms.Application.OpenForms
-            treeCurrentNode = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
+            tvwCompany = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
         End With
 
-        strNodeValue = treeCurrentNode.SelectedNode.Name
+        strNodeValue = tvwCompany.SelectedNode.Name
         objReportValues.CompanyId = gobjGlobalData.CurrentCompany.PKCompany
         objReportValues.ReportId = 137
         If strNodeValue.Length > 4 Then
@@ -608,16 +608,16 @@ LocalErr:
 
     End Sub
     Private Sub mnuBureauReportsDetailedRetention()
-        Dim treeCurrentNode As New TreeView
+        Dim tvwCompany As New TreeView
         Dim strNodeValue As String
 
         On Error GoTo LocalErr
 
         With System.Windows.Forms.Application.OpenForms
-            treeCurrentNode = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
+            tvwCompany = .Item("frmMain").Controls("fraTreeView").Controls("tvwCompany")
         End With
 
-        strNodeValue = treeCurrentNode.SelectedNode.Name
+        strNodeValue = tvwCompany.SelectedNode.Name
         Dim objReportValues As New clsReportValues
         With objReportValues
             .CompanyId = gobjGlobalData.CurrentCompany.PKCompany
