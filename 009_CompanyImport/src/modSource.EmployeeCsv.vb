@@ -1006,7 +1006,7 @@ Partial Module modSource
                                 ' numeric, so only a positive figure from the file triggers this
                                 ' log entry. Default_take_on_P45GP is scoped to this case, so the
                                 ' variable of the same name in column 84 is a separate one.
-                                If CType(.P45GP, String).Trim.Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
+                                If .P45GP.Trim.Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
                                     Default_take_on_P45GP = True
                                 Else
                                     Default_take_on_P45GP = False
@@ -1055,7 +1055,7 @@ Partial Module modSource
 
                                 Dim Default_take_on_P45GP As Boolean
 
-                                If CType(.P45GP, String).Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
+                                If .P45GP.Length > 0 AndAlso IsNumeric(.P45GP) AndAlso CDbl(.P45GP) > 0 Then
                                     Default_take_on_P45GP = True
                                 Else
                                     Default_take_on_P45GP = False
