@@ -25,11 +25,7 @@ Namespace ZaldeZa
         ' Last year's database: the script's, upgraded by 003 as the README has it, with a company, its employee,
         ' pension fund, AE history, last pay and absence, and a user; its company's key comes back.
         Private Shared Function MakeLastYearsDatabase() As Integer
-            Using cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718")), frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
-                cnn.Open()
-                GetType(Global.DatabaseUpgrade1819.frmDBUpgrade).GetMethod("frmDBUpgrade_Load", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frmUpgrade, {frmUpgrade, EventArgs.Empty})
-                frmUpgrade.UpdateSQL(cnn)
-            End Using
+            ZaldeZaTests.OpenLastYearsDatabase().Dispose()
             ' The upgrade writes this year's version; last year's database holds last year's build, which the migration reads.
             Execute("PAYROLL1718", "UPDATE tblConfiguration SET strVersion = '2018.187.0'")
             Dim intCompany As Integer = CInt(Execute("PAYROLL1718", "INSERT INTO tblCompany (strCompanyName, lngFKSection, lngFKLUPayFrequency, strTaxRef) VALUES ('Hollins Joinery Ltd', 1, 1, '123/H456'); SELECT SCOPE_IDENTITY()"))

@@ -195,7 +195,7 @@ Namespace ZaldeZa
         End Sub
 
         ' Last year's database, made as this year's is (the script, then the upgrade's procedures), opened.
-        Private Shared Function OpenLastYearsDatabase() As System.Data.SqlClient.SqlConnection
+        Friend Shared Function OpenLastYearsDatabase() As System.Data.SqlClient.SqlConnection
             Dim cnn As New System.Data.SqlClient.SqlConnection(Global.VBTests.GALNETEC.PayrollDatabase.ConnectionString().Replace("PAYROLL1819", "PAYROLL1718"))
             cnn.Open()
             Using frmUpgrade As New Global.DatabaseUpgrade1819.frmDBUpgrade
