@@ -157,5 +157,22 @@ Namespace DatabaseUpgrade1819
             Global.VBTests.GALNETEC.PayrollDatabase.Execute("DELETE FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay FROM tblPay WHERE lngFKEmployee = 990001)",
                 "DELETE FROM tblPay WHERE lngFKEmployee = 990001", "DELETE FROM tblEmployeeBFNI WHERE lngFKEmployee = 990001")
         End Sub
+
+        ' The P14/P60 NI unions total the NI of every company's employees, closed pays included.
+        <Fact>
+        Public Sub P14P60NIUnionsTotalEveryEmployeesNI()
+            Dim objPKEmployee As Object = Global.VBTests.GALNETEC.PayrollDatabase.Execute("INSERT INTO tblCompany (strCompanyName) VALUES ('Union Ltd')",
+                "INSERT INTO tblEmployee (lngFKCompany, strSurname, blnQPayMode) SELECT MAX(lngPKCompany), 'Union', 1 FROM tblCompany",
+                "INSERT INTO tblPay (lngFKEmployee, lngPayStatus) SELECT MAX(lngPKEmployee), 5 FROM tblEmployee",
+                "INSERT INTO tblPayNI (lngFKPay, lngFKLUNICode, dblNIEE) SELECT MAX(lngPKPay), 1, 12.5 FROM tblPay",
+                "SELECT MAX(lngPKEmployee) FROM tblEmployee")
+
+            For Each strFunction As String In {"qryReportP14P60NIUnion1", "qryReportP60NIUNION1"}
+                Assert.Equal(12.5, CDbl(Global.VBTests.GALNETEC.PayrollDatabase.Execute("SELECT SumOfdblNIEE FROM dbo." & strFunction & "() WHERE lngFKEmployee = " & CStr(objPKEmployee))))
+            Next
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("DELETE FROM tblPayNI WHERE lngFKPay IN (SELECT lngPKPay FROM tblPay WHERE lngFKEmployee = " & CStr(objPKEmployee) & ")",
+                "DELETE FROM tblPay WHERE lngFKEmployee = " & CStr(objPKEmployee), "DELETE FROM tblEmployee WHERE lngPKEmployee = " & CStr(objPKEmployee),
+                "DELETE FROM tblCompany WHERE strCompanyName = 'Union Ltd'")
+        End Sub
     End Class
 End Namespace
