@@ -236,6 +236,21 @@ Partial Public Class clsQTACBL
                 End With
             End If
 
+            colNICodes = New clsLUNICodes
+            ' Collection of NICodes used for validations.
+            blnSuccess = TorteTecSelectEntitiesLookup("LUNICode", TorteTecFieldSelectionEnum.FullTable, colNICodes, False, False)
+
+            ' Find the NI Code being used by the employee
+            blnMWRRate = False
+
+            For Each objNICode In colNICodes.CollectionObj
+
+                If .FKLUNICode = objNICode.PKLUNICode And InStr(objNICode.NICode, Left("B|E|G -", 1)) > 0 Then
+                    blnMWRRate = True
+                    Exit For
+                End If
+            Next objNICode
+
             ' Check to see that the NICode is compatible with
             ' the employees gender and marital status
             If blnMWRRate Then
@@ -286,21 +301,6 @@ Partial Public Class clsQTACBL
                 End With
             End If
 
-
-            colNICodes = New clsLUNICodes
-            ' Collection of NICodes used for validations.
-            blnSuccess = TorteTecSelectEntitiesLookup("LUNICode", TorteTecFieldSelectionEnum.FullTable, colNICodes, False, False)
-
-            ' Find the NI Code being used by the employee
-            blnMWRRate = False
-
-            For Each objNICode In colNICodes.CollectionObj
-
-                If .FKLUNICode = objNICode.PKLUNICode And InStr(objNICode.NICode, Left("B|E|G -", 1)) > 0 Then
-                    blnMWRRate = True
-                    Exit For
-                End If
-            Next objNICode
 
             colPensionSchemeType = New clsLUPensionSchemeTypes
             blnSuccess = TorteTecSelectEntitiesLookup("LUPensionSchemeType", TorteTecFieldSelectionEnum.FullTable _

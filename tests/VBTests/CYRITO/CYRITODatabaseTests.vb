@@ -67,6 +67,27 @@ Namespace CYRITO
             Assert.Equal(lngPKDivision, colEmployees(1).FKDivision)
         End Sub
 
+        ' A male or an unmarried employee on the married woman's reduced rate NI code is reported; a married woman is not.
+        <Fact>
+        Public Sub MarriedWomansReducedRateNICodeNeedsAMarriedWoman()
+            Dim objBL As New clsQTACBL
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Dim colEmployees As New clsEmployees
+            Assert.True(objBL.TorteTecSelectEntity("Employee", CInt(Execute("INSERT INTO tblEmployee (strSurname, strForenames, strCurTaxCode, lngFKLUNICode) SELECT 'Reduced', 'Jo', '1185L', lngPKLUNICode FROM tblLUNICode WHERE strNICode = 'B'",
+                                                                          "SELECT MAX(lngPKEmployee) FROM tblEmployee")), colEmployees))
+            For Each objCase As Tuple(Of clsQTACBL.TorteTecGenderEnum, clsQTACBL.TorteTecMaritalStatusEnum, Boolean) In
+                    {Tuple.Create(clsQTACBL.TorteTecGenderEnum.qgGenderMale, clsQTACBL.TorteTecMaritalStatusEnum.qgMaritalMarried, True),
+                     Tuple.Create(clsQTACBL.TorteTecGenderEnum.qgGenderFemale, clsQTACBL.TorteTecMaritalStatusEnum.qgMaritalSingle, True),
+                     Tuple.Create(clsQTACBL.TorteTecGenderEnum.qgGenderFemale, clsQTACBL.TorteTecMaritalStatusEnum.qgMaritalMarried, False)}
+                colEmployees(1).Gender = objCase.Item1
+                colEmployees(1).MaritalStatus = objCase.Item2
+                Dim colErrors As New clsQTACErrors
+                objBL.TorteTecValidateEmployee(colEmployees(1), colErrors, 0)
+                Assert.Equal(objCase.Item3, colErrors.CollectionObj.Cast(Of clsQTACError)().Any(Function(e) e.ErrorPropertyName = "FKLUNICode" AndAlso e.ErrorDescription.Contains("Married Woman's Reduced rate")))
+            Next
+        End Sub
+
     End Class
 
 End Namespace
