@@ -699,6 +699,7 @@ PROC_ERR:
             mobjQtacDA.QtacCommitTransaction()
 
         End If
+        TorteTecLockUnlockUser = rblnOK
 
 PROC_EXIT:
         Exit Function

@@ -88,6 +88,21 @@ Namespace CYRITO
             Next
         End Sub
 
+        ' A user is locked and unlocked once: each change reports success, and unlocking an unlocked user fails.
+        <Fact>
+        Public Sub LockingAndUnlockingAUserReportsWhetherItChanged()
+            Dim objBL As New clsQTACBL
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Dim intPKUser As Integer = CInt(Execute("INSERT INTO tblUser (strUserName, strPassword) VALUES ('Locker', 'x')", "SELECT MAX(lngPKUser) FROM tblUser"))
+
+            Assert.True(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecLock))
+            Assert.True(CBool(Execute("SELECT blnLocked FROM tblUser WHERE lngPKUser = " & intPKUser)))
+            Assert.True(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecUnlock))
+            Assert.False(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecUnlock))
+            Execute("DELETE FROM tblUser WHERE lngPKUser = " & intPKUser)
+        End Sub
+
     End Class
 
 End Namespace
