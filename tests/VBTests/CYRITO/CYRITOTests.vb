@@ -152,6 +152,29 @@ Namespace CYRITO
             Assert.False(objBL.ValidateName("Smith2", "ABCDEFGHIJKLMNOQPRSTUVWXYZ'-"))
         End Sub
 
+        ' A collection taken from CollectionObj keeps its records after its wrapper is dropped and finalized.
+        <Fact>
+        Public Sub ACollectionTakenFromItsWrapperOutlivesTheWrapper()
+            Dim colRemittances As Collection = Nothing
+            Dim colUserCompanys As Collection = Nothing
+            Dim thrWrappers As New Threading.Thread(
+                Sub()
+                    Dim objRemittances As New clsReportIRRemittances
+                    objRemittances.Add()
+                    colRemittances = objRemittances.CollectionObj
+                    Dim objUserCompanys As New clsUserCompanys
+                    objUserCompanys.Add()
+                    colUserCompanys = objUserCompanys.CollectionObj
+                End Sub)
+            thrWrappers.Start()
+            thrWrappers.Join()
+            GC.Collect()
+            GC.WaitForPendingFinalizers()
+
+            Assert.Equal(1, colRemittances.Count)
+            Assert.Equal(1, colUserCompanys.Count)
+        End Sub
+
     End Class
 
 End Namespace
