@@ -88,7 +88,6 @@ Add_Error:
     Class_Initialize_Renamed()
   End Sub
   Private Sub Class_Terminate_Renamed()
-    Call Clear()
     mcolEOYValidation = Nothing
   End Sub
   Protected Overrides Sub Finalize()

@@ -86,10 +86,9 @@ Add_Error:
     Class_Initialize_Renamed()
   End Sub
   ''' <summary>
-  ''' Also runs from Finalize, emptying the collection before the reference is dropped.
+  ''' Also runs from Finalize, dropping only this wrapper's reference to the collection.
   ''' </summary>
   Private Sub Class_Terminate_Renamed()
-    Call Clear()
     mcolErrorLog = Nothing
   End Sub
   Protected Overrides Sub Finalize()

@@ -90,11 +90,10 @@ Add_Error:
     Class_Initialize_Renamed()
   End Sub
   Private Sub Class_Terminate_Renamed()
-    Call Clear()
     mcolFBIRegistration = Nothing
   End Sub
   ''' <summary>
-  ''' Runs at garbage collection, emptying the collection before the base finalizer.
+  ''' Runs at garbage collection, dropping this wrapper's reference before the base finalizer.
   ''' </summary>
   Protected Overrides Sub Finalize()
     Class_Terminate_Renamed()

@@ -84,11 +84,9 @@ Add_Err:
     End Sub
 
     Private Sub Class_Terminate_Renamed()
-        ' Remove each object explicitly before removing the
-        ' collection. This guarantees that the Class_Terminate
-        ' event for each object is raised.
+        ' Only this wrapper's reference is dropped; a caller holding
+        ' CollectionObj keeps its records.
         '
-        Call Me.Clear()
         'UPGRADE_NOTE: Object mcolGeneralLedger may not be destroyed until it is garbage collected. Click for more: 'ms-help://MS.VSCC.v10.0/dv_commoner/local/redirect.htm?keyword="6E35BFF6-CD74-4B09-9689-3E1A43DF8969"'
         mcolGeneralLedger = Nothing
     End Sub

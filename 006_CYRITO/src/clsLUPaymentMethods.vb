@@ -99,7 +99,6 @@ ErrHandler:
 
   Private Sub Class_Terminate_Renamed()
 
-    Clear()
     mcolLUPaymentMethod = Nothing
 
   End Sub

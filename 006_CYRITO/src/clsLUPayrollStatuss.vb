@@ -97,7 +97,6 @@ ErrHandler:
 
   Private Sub Class_Terminate_Renamed()
 
-    Clear()
     mcolLUPayrollStatus = Nothing
 
   End Sub

@@ -100,7 +100,6 @@ ErrHandler:
 
   Private Sub Class_Terminate_Renamed()
 
-    Clear()
     mcolLUPensionSchemeType = Nothing
 
   End Sub

@@ -96,7 +96,6 @@ ErrHandler:
 
   Private Sub Class_Terminate_Renamed()
 
-    Clear()
     mcolLUSender = Nothing
 
   End Sub

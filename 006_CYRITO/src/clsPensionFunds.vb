@@ -91,7 +91,6 @@ ErrorTrap:
 
 	Private Sub Class_Terminate_Renamed()
 
-		Clear()
 
 		mcolPensionFund = Nothing
 

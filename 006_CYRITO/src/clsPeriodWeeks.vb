@@ -92,7 +92,6 @@ ErrorTrap:
 
 	Private Sub Class_Terminate_Renamed()
 
-		Clear()
 
 		mcolPeriodWeek = Nothing
 

@@ -90,7 +90,6 @@ ErrorTrap:
 
 	Private Sub Class_Terminate_Renamed()
 
-		Clear()
 
 		mcolPersonalRep = Nothing
 

@@ -111,8 +111,7 @@ PROC_ERR:
 	
 	Private Sub Class_Terminate_Renamed()
 
-		'destroys collection when this class is terminated
-		Clear()
+		'drops this wrapper's reference to the collection; a caller holding CollectionObj keeps its records
         mcolReportDeptDivLoc = Nothing
 
 	End Sub

@@ -92,7 +92,6 @@ ErrLabel:
 
 	Private Sub Class_Terminate_Renamed()
 
-		Clear()
 		mcolTempBulkPayment = Nothing
 
 	End Sub

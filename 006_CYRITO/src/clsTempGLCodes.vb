@@ -90,7 +90,6 @@ ErrLabel:
 
 	Private Sub Class_Terminate_Renamed()
 
-		Clear()
 		mcolTempGLCode = Nothing
 
 	End Sub

@@ -89,7 +89,6 @@ ErrLabel:
 
 	Private Sub Class_Terminate_Renamed()
 
-		Clear()
 		mcolTempHolMaint = Nothing
 
 	End Sub

@@ -138,11 +138,10 @@ ErrLabel:
 
     Private Sub Class_Terminate_Renamed()
         '---------------------------------------------------------------------
-        ' Comments   : Destroys the collection when this class is terminated
+        ' Comments   : Drops this wrapper's reference to the collection; a caller holding CollectionObj keeps its records
         ' Parameters : None
         '---------------------------------------------------------------------
 
-        Clear()
         mcolTempQPortalUpdate = Nothing
     End Sub
 
