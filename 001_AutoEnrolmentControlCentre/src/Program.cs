@@ -31,6 +31,8 @@ namespace AutoEnrolmentControlCentre
                     string[] arrTemp = args[0].Split(',');
                     string strUserName = arrTemp[0];
                     string strPassword = arrTemp[1];
+                    // 010 leaves the password field empty and writes the password to standard input.
+                    if (strPassword.Length == 0) strPassword = Console.In.ReadLine();
                     blnRetVal = objUser.GetUserRowsByUsernameAndPassword(strUserName, strPassword, ref gdtUser);
 
                     if (blnRetVal == true)

@@ -399,11 +399,16 @@ ErrorHandler:
             Dim objProcess As System.Diagnostics.Process = New System.Diagnostics.Process()
 
             objProcess.StartInfo = New System.Diagnostics.ProcessStartInfo(IO.Path.Combine(My.Application.Info.DirectoryPath, "AutoEnrolmentControlCentre1819.exe"))
-            ' The argument string is "user,password". Spaces in the user name become slashes so it
-            ' stays a single command-line token, e.g. "A B" is passed as "A/B". A comma is the
-            ' only separator between the two values.
-            objProcess.StartInfo.Arguments = gobjGlobalData.CurrentUser.UserName.Replace(" ", "/") & "," & gobjGlobalData.UserPassword
+            ' The argument string is "user,": the password field stays empty and the password is
+            ' written to the program's standard input, where other users' process listings can't
+            ' read it. Spaces in the user name become slashes so it stays a single command-line
+            ' token, e.g. "A B" is passed as "A/B".
+            objProcess.StartInfo.Arguments = gobjGlobalData.CurrentUser.UserName.Replace(" ", "/") & ","
+            objProcess.StartInfo.UseShellExecute = False
+            objProcess.StartInfo.RedirectStandardInput = True
             objProcess.Start()
+            objProcess.StandardInput.WriteLine(gobjGlobalData.UserPassword)
+            objProcess.StandardInput.Close()
 
             ' HasExited is read straight after Start returns, so it reflects only the new
             ' process's first moment (Mono's Responding is always False). Start itself throws if

@@ -89,8 +89,11 @@ namespace CSharpTests.AECC
             {
                 List<List<string>> lsWindowGridCompanies = new List<List<string>>();
 
-                // The new installation's user, whose password is empty.
-                Assert.Empty(RunProgram(new[] { "SVR," }, lsWindowGridCompanies));
+                // The new installation's user, whose password is empty, written to standard input as 010 does.
+                System.IO.TextReader objIn = Console.In;
+                Console.SetIn(new System.IO.StringReader(Environment.NewLine));
+                try { Assert.Empty(RunProgram(new[] { "SVR," }, lsWindowGridCompanies)); }
+                finally { Console.SetIn(objIn); }
                 Assert.Contains("Staged Ltd", lsWindowGridCompanies[0]);
                 Assert.NotNull(CurrentUserDisplayName());
             });

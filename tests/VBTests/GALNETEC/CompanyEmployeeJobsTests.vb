@@ -576,12 +576,20 @@ Namespace GALNETEC
             Dim strArguments() As String = Nothing
             Dim strUser As String = Nothing
 
+            ' The user signed on with a password: the control centre logs on with it from its standard input, and its
+            ' command line holds only the user.
             RunProgram(
                 Sub(objMDI, objMain)
                     strFolder = ProgramFolder()
-                    strUser = gobjGlobalData.CurrentUser.UserName & "," & gobjGlobalData.UserPassword
-                    objMDI.mnuAutoEnrolmentControlCentre.PerformClick()
-                    strArguments = StartedWithWindow(Path.Combine(strFolder, "AutoEnrolmentControlCentre1819.exe"), "Auto Enrolment Control Centre")
+                    Execute("UPDATE tblUser SET strPassword = 'Secret1' WHERE lngPKUser = " & gobjGlobalData.CurrentUser.PKUser)
+                    gobjGlobalData.UserPassword = "Secret1"
+                    strUser = gobjGlobalData.CurrentUser.UserName & ","
+                    Try
+                        objMDI.mnuAutoEnrolmentControlCentre.PerformClick()
+                        strArguments = StartedWithWindow(Path.Combine(strFolder, "AutoEnrolmentControlCentre1819.exe"), "Auto Enrolment Control Centre")
+                    Finally
+                        Execute("UPDATE tblUser SET strPassword = '' WHERE lngPKUser = " & gobjGlobalData.CurrentUser.PKUser)
+                    End Try
                 End Sub)
             Assert.True(File.Exists(Path.Combine(strFolder, "GALNETEC.exe")))
             Assert.Equal({strUser}, strArguments)
