@@ -1273,10 +1273,11 @@ Partial Module modMain
         If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe") Then
 
           ' The fields are joined with commas and no escaping. A comma inside any value, such as
-          ' the password, shifts every later position. The tenth field is empty here and
-          ' "BULLETIN" in the second request.
+          ' the user name, shifts every later position. The tenth field is empty here and
+          ' "BULLETIN" in the second request. The password field is left empty: the password is
+          ' written to the program's standard input, where other users' process listings can't read it.
           strVersionResponseString = strRegistrationNumber & "," & strRegistrationPINNumber & "," _
-                                      & strUsername & "," & strPassword & "," & strDomain & "," & strIPAddress & "," & strEXEversion _
+                                      & strUsername & ",," & strDomain & "," & strIPAddress & "," & strEXEversion _
                                       & ",1819," & strApplicationTitle _
                                       & ",," & gobjGlobalData.CurrentUser.PKUser
 
@@ -1284,7 +1285,9 @@ Partial Module modMain
           objVersionResponder = New Process()
           ' Path.Combine, as for the upgrade: Mono gives a started program the folder of the path as written.
 
-          objVersionResponder = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "VersionResponder1819.exe"), strVersionResponseString)
+          objVersionResponder = Process.Start(New ProcessStartInfo(Path.Combine(My.Application.Info.DirectoryPath, "VersionResponder1819.exe"), strVersionResponseString) With {.UseShellExecute = False, .RedirectStandardInput = True})
+          objVersionResponder.StandardInput.WriteLine(strPassword)
+          objVersionResponder.StandardInput.Close()
 
           If objVersionResponder.Responding = False Then
             System.Windows.Forms.Application.DoEvents()
@@ -1300,13 +1303,15 @@ Partial Module modMain
         If System.IO.File.Exists(My.Application.Info.DirectoryPath & "\VersionResponder1819.exe") Then
 
           strVersionResponseString = strRegistrationNumber & "," & strRegistrationPINNumber & "," _
-                                      & strUsername & "," & strPassword & "," & strDomain & "," & strIPAddress & "," & strEXEversion _
+                                      & strUsername & ",," & strDomain & "," & strIPAddress & "," & strEXEversion _
                                       & ",1819," & strApplicationTitle _
                                       & ",BULLETIN," & gobjGlobalData.CurrentUser.PKUser
 
           objVersionResponderNewBulletin = New Process()
 
-          objVersionResponderNewBulletin = Process.Start(Path.Combine(My.Application.Info.DirectoryPath, "VersionResponder1819.exe"), strVersionResponseString)
+          objVersionResponderNewBulletin = Process.Start(New ProcessStartInfo(Path.Combine(My.Application.Info.DirectoryPath, "VersionResponder1819.exe"), strVersionResponseString) With {.UseShellExecute = False, .RedirectStandardInput = True})
+          objVersionResponderNewBulletin.StandardInput.WriteLine(strPassword)
+          objVersionResponderNewBulletin.StandardInput.Close()
 
           If objVersionResponderNewBulletin.Responding = False Then
 

@@ -79,6 +79,8 @@ Public Class frmVersionResponder
             strCommand = strCommand.Substring(n1 + 1, strCommand.Length - n1 - 1)
 
             If strProxyUsername.Length > 0 Then
+                ' 010 leaves the password field empty and writes the password to standard input.
+                If strProxyPassword.Length = 0 Then strProxyPassword = Console.In.ReadLine()
                 ntCredentials = New System.Net.NetworkCredential(strProxyUsername, strProxyPassword, strProxyDomain)
                 wpCredentials = New System.Net.WebProxy(strProxyAddress, 80)
                 wpCredentials.Credentials = ntCredentials

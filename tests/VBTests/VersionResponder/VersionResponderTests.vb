@@ -106,28 +106,42 @@ Namespace VersionResponder
             Assert.Equal("", Requests())
         End Sub
 
-        ' Ends the processes of the program that the payroll program started (the bulletin check waits for its user).
-        Private Shared Sub EndStarted(ByVal vstrProgram As String)
+        ' Ends the processes of the program that the payroll program started (the bulletin check waits for its user);
+        ' returns their command lines.
+        Private Shared Function EndStarted(ByVal vstrProgram As String) As String
+            Dim strCommandLines As String = ""
             For Each strProcess As String In Directory.GetDirectories("/proc")
                 Try
-                    If File.ReadAllText(strProcess & "/cmdline").Contains(vstrProgram) Then Process.GetProcessById(CInt(Path.GetFileName(strProcess))).Kill()
+                    Dim strCommandLine As String = File.ReadAllText(strProcess & "/cmdline")
+                    If strCommandLine.Contains(vstrProgram) Then
+                        strCommandLines &= strCommandLine & vbLf
+                        Process.GetProcessById(CInt(Path.GetFileName(strProcess))).Kill()
+                    End If
                 Catch ex As Exception
                 End Try
             Next
-        End Sub
+            Return strCommandLines
+        End Function
 
-        ' The payroll program's start, with its version reminder due, starts the check and the bulletin from its own folder.
+        ' The payroll program's start, with its version reminder due, starts the check and the bulletin from its own folder,
+        ' with the stored proxy account; its password goes to their standard input, not onto their command lines.
         <Fact>
         Public Sub PayrollProgramsStart_StartsTheVersionCheckAndTheBulletin()
-            Global.VBTests.GALNETEC.PayrollDatabase.Execute("UPDATE tblConfiguration SET dtmVersionReminder = '2018-04-06' WHERE lngPKConfiguration = 1")
+            Global.VBTests.GALNETEC.PayrollDatabase.Execute("UPDATE tblConfiguration SET dtmVersionReminder = '2018-04-06', strUserName = 'proxyuser', strPassword = 'Secret1', strIPAddress = '127.0.0.1' WHERE lngPKConfiguration = 1")
 
-            Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
-                Sub()
-                    Global.VBTests.GALNETEC.ProgramStart.StartAsANewUser()
-                    Assert.True(WaitForRequest("FilenameAndWriteToDB 1819 NoRegN " & Environment.MachineName))
-                    Assert.True(WaitForRequest("BulletinSubject 1819"))
-                    EndStarted(Path.Combine(mstrProgramFolder, "VersionResponder1819.exe"))
-                End Sub)
+            Try
+                Global.VBTests.GALNETEC.PayrollDatabase.UsingPayrollDatabase(
+                    Sub()
+                        Global.VBTests.GALNETEC.ProgramStart.StartAsANewUser()
+                        Assert.True(WaitForRequest("FilenameAndWriteToDB 1819 NoRegN " & Environment.MachineName))
+                        Assert.True(WaitForRequest("BulletinSubject 1819"))
+                        Dim strCommandLines As String = EndStarted(Path.Combine(mstrProgramFolder, "VersionResponder1819.exe"))
+                        Assert.Contains(",proxyuser,,", strCommandLines)
+                        Assert.DoesNotContain("Secret1", strCommandLines)
+                    End Sub)
+            Finally
+                Global.VBTests.GALNETEC.PayrollDatabase.Execute("UPDATE tblConfiguration SET strUserName = '', strPassword = '', strIPAddress = '' WHERE lngPKConfiguration = 1")
+            End Try
         End Sub
 
         ' No, once the update is downloaded, postpones it: a child process (the step ends the program) clicks it on
