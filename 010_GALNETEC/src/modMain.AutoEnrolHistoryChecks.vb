@@ -566,56 +566,58 @@ LocalErr:
 
         strFolderPath = strBaseFolderPath
 
+        ' The machine's users group may read, write and delete in the data folders, as the program
+        ' does for each of its users, but may not change a folder's permissions or take its ownership.
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "Backups"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "BACS"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "Company Import"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "Downloads"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "Journals"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "Pay Imports"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "PDF"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         strFolderPath = strBaseFolderPath & "XML"
 
         If System.IO.Directory.Exists(strFolderPath) Then
-            AddDirectorySecurity(strFolderPath, "Everyone", FileSystemRights.FullControl, AccessControlType.Allow)
+            AddDirectorySecurity(strFolderPath, "Users", FileSystemRights.Modify Or FileSystemRights.DeleteSubdirectoriesAndFiles, AccessControlType.Allow)
         End If
 
         SetPermissions = True
