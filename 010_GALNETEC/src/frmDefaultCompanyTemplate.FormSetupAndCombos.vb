@@ -582,14 +582,12 @@ PopulateFixedValueCombosError:
 
         On Error GoTo PopulateNIMethodComboError
 
-        With Me.cboCoCalcMeth
+        With Me.cboNIMethod
             .Items.Clear()
             .Items.Insert(0, "Exact")
             .Items.Insert(1, "Table")
 
         End With
-        ' The NI method takes the same two choices (0 Exact, 1 Table).
-        cboNIMethod.Items.AddRange(New Object() {"Exact", "Table"})
 
         Cursor.Current = myCursor
         Exit Sub
