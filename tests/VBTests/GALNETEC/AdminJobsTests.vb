@@ -188,13 +188,17 @@ Namespace GALNETEC
         <Fact>
         Public Sub AdminDefaultCompany_SavesTheTemplateThatNewCompaniesTake()
             Dim objMDI As New frmMDI
+            Dim colNIMethods As New List(Of String)
 
             OnScreen(Of frmDefaultCompanyTemplate)(Sub() objMDI.mnuAdmin(6).PerformClick(),
                 Sub(frmScreen)
                     frmScreen.txtRounding.Text = "5"
                     frmScreen.cmdSave.PerformClick()
+                    ' The save fills the form again; the NI method combo keeps its own two choices.
+                    colNIMethods.AddRange(frmScreen.cboNIMethod.Items.Cast(Of String)())
                 End Sub)
             Assert.Equal(New String() {}, mcolMessages)
+            Assert.Equal({"Exact", "Table"}, colNIMethods)
             UsingPayrollDatabase(Sub() Assert.Equal(5, CInt(Execute("SELECT dblRounding FROM tblDefaultCompany"))))
             objMDI.Dispose()
         End Sub
