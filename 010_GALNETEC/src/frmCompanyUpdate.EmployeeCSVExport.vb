@@ -276,6 +276,8 @@ Partial Friend Class frmCompanyUpdate
                     ' A six-character sort code is split into pairs, so "123456" is written as
                     ' "12-34-56".
                     strBankSortCode = LeftString(rsEmployees.Fields("strBankSortCode").Value, 2) & "-" & Mid(rsEmployees.Fields("strBankSortCode").Value, 3, 2) & "-" & RightString(rsEmployees.Fields("strBankSortCode").Value, 2)
+                Else
+                    strBankSortCode = ""
                 End If
 
                 ' Set Payroll Status.
