@@ -295,6 +295,8 @@ Partial Friend Class frmCompanyUpdate
                             Else
                                 If rsEmployees.Fields("strPayrollStatus").Value = "Deceased" Then
                                     strPayrollSatus1 = "D"
+                                ElseIf rsEmployees.Fields("strPayrollStatus").Value = "Trade Dispute" Then
+                                    strPayrollSatus1 = "T"
                                 End If
                             End If
                         End If
