@@ -131,7 +131,11 @@ Namespace GALNETEC
                     Assert.True(ConnectToDatabase())
                     ImportCompanyCsv("Acme/Export Ltd", "ACMEEXP")
                     gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.PKCompany = CInt(Execute("SELECT lngPKCompany FROM tblCompany WHERE strCompanyName = 'Acme/Export Ltd'")), .CompanyName = "Acme/Export Ltd"}
-                    Execute("INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strForenames, strSurname) VALUES (" & gobjGlobalData.CurrentCompany.PKCompany & ", 'E001', 'John', 'Smith')")
+                    ' An active employee paid into a bank account, then one on trade dispute with none.
+                    Execute("INSERT INTO tblLUBank (strBankName, strBankSortCode) VALUES ('Acme Bank', '123456')",
+                            "INSERT INTO tblBankAccount (lngFKLUBank, strBankAccountNo) SELECT MAX(lngPKLUBank), '12345678' FROM tblLUBank",
+                            "INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strForenames, strSurname, lngFKBankAccount, lngFKLUPayrollStatus) SELECT " & gobjGlobalData.CurrentCompany.PKCompany & ", 'E001', 'John', 'Smith', MAX(lngPKBankAccount), 1 FROM tblBankAccount",
+                            "INSERT INTO tblEmployee (lngFKCompany, strStaffNo, strForenames, strSurname, lngFKLUPayrollStatus) SELECT " & gobjGlobalData.CurrentCompany.PKCompany & ", 'E002', 'Jane', 'Smith', lngPKLUPayrollStatus FROM tblLUPayrollStatus WHERE strPayrollStatus = 'Trade Dispute'")
                     mcolMessages.Clear()
 
                     ' The company name loses "/", "\" and ":" and names the folder under the saved export path.
@@ -147,7 +151,11 @@ Namespace GALNETEC
                     Dim strCompany() As String = File.ReadAllLines(Path.Combine(strExport, "AcmeExport Ltd", "Company.csv"))
                     Assert.StartsWith("CompanyName,Address1,Address2,Address3,Address4,Postcode,", strCompany(0))
                     Assert.StartsWith("Acme/Export Ltd,1 High Street,,,,AB1 2CD,", strCompany(1))
-                    Assert.StartsWith("E001,,Smith,John,", File.ReadAllLines(Path.Combine(strExport, "AcmeExport Ltd", "Employee.csv"))(1))
+                    Dim strEmployees() As String = File.ReadAllLines(Path.Combine(strExport, "AcmeExport Ltd", "Employee.csv"))
+                    Assert.StartsWith("E001,,Smith,John,", strEmployees(1))
+                    ' Each employee's own sort code and payroll status, none taken from the row before.
+                    Dim strHeader() As String = strEmployees(0).Split(","c)
+                    Assert.Equal({"12-34-56 A", " T"}, strEmployees.Skip(1).Select(Function(strRow) strRow.Split(","c)(Array.IndexOf(strHeader, "BankSortCode")) & " " & strRow.Split(","c)(Array.IndexOf(strHeader, "PayrollStatus"))))
                 End Sub)
         End Sub
 
