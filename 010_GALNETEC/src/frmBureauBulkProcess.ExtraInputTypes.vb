@@ -765,6 +765,14 @@ Partial Friend Class frmBureauBulkProcess
                             End If
                         Next objPensionFund
 
+                        ' A fund name that matches none of the company's funds is rejected with a
+                        ' message, as an unknown sort code is, and no refund line is added.
+                        If lngBankPKey = 0 Then
+                            rstrMsg = "Pension Fund " & .Value & " does not exist."
+                            ProcessExtraInputType = False
+                            Exit Select
+                        End If
+
                         Dim objSchemetype As New clsLUPensionSchemeTypes
 
                         If gobjCYRITO.TorteTecSelectEntities("LUPensionSchemeType", TorteTecFieldSelectionEnum.qgFieldsAll, objSchemetype, Nothing, Nothing) Then
