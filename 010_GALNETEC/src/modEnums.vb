@@ -655,10 +655,12 @@ Module modEnums
         qgBasicPayAdjustmentPreviousMonth = 2
     End Enum
 
+    ' Batch input types beyond the import's extra input codes (0 to &H17), so that no HOURS,
+    ' HOLHOURS or HOL HOURS line is taken for one of them.
     Public Enum PayInputTypeAllocation
-        PAYMENT_DATE = 1
-        EXTRA_PAYMENT = 2
-        COMBINED_PAYMENT = 3
+        PAYMENT_DATE = &H18
+        EXTRA_PAYMENT = &H19
+        COMBINED_PAYMENT = &H1A
     End Enum
 
     Public Enum BenefitInKindTypes
