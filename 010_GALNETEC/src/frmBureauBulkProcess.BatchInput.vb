@@ -318,7 +318,7 @@ Partial Friend Class frmBureauBulkProcess
                 If (.FKAdditionDeduction <> -1 And .FKAdditionDeduction <> 0 And EmpChangesOnly = False) Or strAO2.Length > 0 Then
                     blnSuccess = ProcessAddDed(vobjTempBatchInput, rlngAnomaliesCount)
                     'TEMPLATES ON THE EMPLOYEE SCREENS
-                ElseIf .BatchExtraInputType <> -1 Then
+                ElseIf .BatchExtraInputType <> -1 And .BatchExtraInputType <> PayInputTypeAllocation.PAYMENT_DATE Then
                     If Not ProcessExtraInputType(vobjTempBatchInput, rblnEmployeeDirty, rdblStdHours, rblnStdHoursChanged, strErrMsg, rdblBasicPay, rblnBasicPayChanged, rblnPayhistory, robjPayHistory) Then
                         rlngAnomaliesCount = rlngAnomaliesCount + 1
                         blnSuccess =
