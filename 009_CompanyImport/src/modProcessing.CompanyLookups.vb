@@ -76,10 +76,10 @@ On Error GoTo CatchAllError
         'if we get here we need to add a new Division entry
         objNewDivision = New clsDivision
         ' This is reached for every unmatched non-blank name, and for a blank name when the
-        ' company has no division. The new division always gets an empty name, so repeating the
-        ' same unmatched name adds another blank division each time.
+        ' company has no division. The new division takes the name looked up, so a repeat of
+        ' that name finds it.
         With objNewDivision
-            .DivisionName = ""
+            .DivisionName = vstrDivision
             .FKCompany = vlngPKCompany
             .PKDivision = -1
         End With

@@ -513,11 +513,11 @@ ERR_RAISE:
         If rlngPKDepartment = -1 Then
             rlngPKDepartment = lngPKDepartment
         End If
-        'if (None) record not found then create it
+        'if neither a match nor a (None) record is found then create one under the name looked up
         If (lngPKDepartment = -1) And ((rlngPKDepartment = -1) Or (rlngPKDepartment = 0)) Then
             objDepartment = New clsDepartment
             With objDepartment
-                .DepartmentName = ""
+                .DepartmentName = vstrDepartment
                 .FKCompany = vlngPKCompany
                 .PKDepartment = -1
             End With
@@ -596,11 +596,11 @@ ERR_RAISE:
             rlngPKLocation = lngPKLocation
         End If
 
-        'if (None) record not found then create it
+        'if neither a match nor a (None) record is found then create one under the name looked up
         If (lngPKLocation = -1) And ((rlngPKLocation = -1) Or (rlngPKLocation = 0)) Then
             objLocation = New clsLocation
             With objLocation
-                .LocationName = ""
+                .LocationName = vstrLocation
                 .FKCompany = vlngPKCompany
                 .PKLocation = -1
             End With

@@ -297,6 +297,18 @@ Namespace CompanyImport
             Assert.Equal(1700.0, CDbl(ImportAndSelect("SELECT dblNIGrs FROM tblPayNI INNER JOIN tblPay ON lngPKPay = lngFKPay INNER JOIN tblEmployee ON lngPKEmployee = tblPay.lngFKEmployee")))
         End Sub
 
+        ' A "code|name" department, division or location is listed for the company under its name
+        ' alone, so the employee's whole field matches none of them: the record then made for the
+        ' employee takes the field as its name.
+        <Fact>
+        Public Sub ImportMakesAnUnmatchedDepartmentDivisionAndLocationUnderTheEmployeesName()
+            WriteGoodCompanyFolder()
+            WriteCsv("Employee", ColumnHeaders.strEmployee, Line(109, 1, "12", 3, "Smith", 4, "Jane", 6, "F", 15, "01/02/1990", 23, "AB123456C", 24, "A", 44, "ACC|Accounts", 45, "SAL|Sales", 46, "LDS|Leeds", 47, "Active", 48, "6", 49, "M", 109, ""))
+            Assert.Equal("ACC|Accounts / SAL|Sales / LDS|Leeds", ImportAndSelect("SELECT strDepartmentName + ' / ' + strDivisionName + ' / ' + strLocationName FROM tblEmployee " &
+                                                                                 "INNER JOIN tblDepartment ON lngPKDepartment = tblEmployee.lngFKDepartment INNER JOIN tblDivision ON lngPKDivision = tblEmployee.lngFKDivision " &
+                                                                                 "INNER JOIN tblLocation ON lngPKLocation = tblEmployee.lngFKLocation"))
+        End Sub
+
         <Fact>
         Public Sub ImportKeepsTheEmployeesHolidayFiguresWhenThereIsNoBroughtForwardFile()
             WriteGoodCompanyFolder()
