@@ -381,7 +381,7 @@ Public Class frmBatchListToProcess
         Try
             ' On a False result nothing is refreshed, and the warning and Clear Locks button stay
             ' visible.
-            If objBatchProcessing.UpdateBatchProcessingBatchStatusByProcessingUser(GalneRen.Payroll.Enums.BatchStatus.Processed, GalneRen.Payroll.Enums.BatchStatus.Locked, gobjGlobalData.CurrentUser.PKUser) = True Then
+            If objBatchProcessing.UpdateBatchProcessingBatchStatusByProcessingUser(GalneRen.Payroll.Enums.BatchStatus.Unprocessed, GalneRen.Payroll.Enums.BatchStatus.Locked, gobjGlobalData.CurrentUser.PKUser) = True Then
                 DisplayInformationMessage("Locks cleared for " & gobjGlobalData.CurrentUser.UserName & ".")
                 ' The list is reloaded so batches freed by clearing the locks can appear.
                 Call PopulateBatchesListbox()
