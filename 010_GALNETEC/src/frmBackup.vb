@@ -348,6 +348,7 @@ LocalErr:
 			gobjGlobalData.CurrentUser.DefaultArchivePath = strArchivePath
 			gobjGlobalData.CurrentConfiguration.DateLastArchived = dtmArchiveDateTime
 			mdtmArchiveDateTime = dtmArchiveDateTime
+			mstrArchiveFileName = strArchivePath
 			mblnDatabaseArchived = True
 		End If
 		
@@ -729,7 +730,7 @@ LocalErr:
 			' known.
 			If (mblnDatabaseArchived) Then
 				If (mstrArchiveFileName <> "") Then
-					' e.g mstrArchiveFileName = "galnetecBACKUP 02.05.2002.rar"
+					' e.g mstrArchiveFileName = "D:\Payroll\Backups\", the folder the backup went to
 					Call WriteAuditArchiveOrRestore(mstrArchiveFileName, "ARCHIVE")
 				End If
 			End If
