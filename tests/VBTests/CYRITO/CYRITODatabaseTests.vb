@@ -67,6 +67,42 @@ Namespace CYRITO
             Assert.Equal(lngPKDivision, colEmployees(1).FKDivision)
         End Sub
 
+        ' A male or an unmarried employee on the married woman's reduced rate NI code is reported; a married woman is not.
+        <Fact>
+        Public Sub MarriedWomansReducedRateNICodeNeedsAMarriedWoman()
+            Dim objBL As New clsQTACBL
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Dim colEmployees As New clsEmployees
+            Assert.True(objBL.TorteTecSelectEntity("Employee", CInt(Execute("INSERT INTO tblEmployee (strSurname, strForenames, strCurTaxCode, lngFKLUNICode) SELECT 'Reduced', 'Jo', '1185L', lngPKLUNICode FROM tblLUNICode WHERE strNICode = 'B'",
+                                                                          "SELECT MAX(lngPKEmployee) FROM tblEmployee")), colEmployees))
+            For Each objCase As Tuple(Of clsQTACBL.TorteTecGenderEnum, clsQTACBL.TorteTecMaritalStatusEnum, Boolean) In
+                    {Tuple.Create(clsQTACBL.TorteTecGenderEnum.qgGenderMale, clsQTACBL.TorteTecMaritalStatusEnum.qgMaritalMarried, True),
+                     Tuple.Create(clsQTACBL.TorteTecGenderEnum.qgGenderFemale, clsQTACBL.TorteTecMaritalStatusEnum.qgMaritalSingle, True),
+                     Tuple.Create(clsQTACBL.TorteTecGenderEnum.qgGenderFemale, clsQTACBL.TorteTecMaritalStatusEnum.qgMaritalMarried, False)}
+                colEmployees(1).Gender = objCase.Item1
+                colEmployees(1).MaritalStatus = objCase.Item2
+                Dim colErrors As New clsQTACErrors
+                objBL.TorteTecValidateEmployee(colEmployees(1), colErrors, 0)
+                Assert.Equal(objCase.Item3, colErrors.CollectionObj.Cast(Of clsQTACError)().Any(Function(e) e.ErrorPropertyName = "FKLUNICode" AndAlso e.ErrorDescription.Contains("Married Woman's Reduced rate")))
+            Next
+        End Sub
+
+        ' A user is locked and unlocked once: each change reports success, and unlocking an unlocked user fails.
+        <Fact>
+        Public Sub LockingAndUnlockingAUserReportsWhetherItChanged()
+            Dim objBL As New clsQTACBL
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Dim intPKUser As Integer = CInt(Execute("INSERT INTO tblUser (strUserName, strPassword) VALUES ('Locker', 'x')", "SELECT MAX(lngPKUser) FROM tblUser"))
+
+            Assert.True(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecLock))
+            Assert.True(CBool(Execute("SELECT blnLocked FROM tblUser WHERE lngPKUser = " & intPKUser)))
+            Assert.True(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecUnlock))
+            Assert.False(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecUnlock))
+            Execute("DELETE FROM tblUser WHERE lngPKUser = " & intPKUser)
+        End Sub
+
     End Class
 
 End Namespace
