@@ -14,15 +14,22 @@ Namespace CYRITO
             DisposeOpenForms()
         End Sub
 
+        ' The business layer connected to the payroll database as the payroll program connects it.
+        Private Shared Function ConnectedBusinessLayer() As clsQTACBL
+            Dim objBL As New clsQTACBL
+            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
+            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Return objBL
+        End Function
+
         <Fact>
         Public Sub ACompanyInsertedAndUpdatedThroughTheLayersIsReadBack()
-            Dim objBL As New clsQTACBL
+            Dim objBL As clsQTACBL
             Dim objCompany As New clsCompany
             Dim lngPKCompany As Long
             Dim colCompanys As New clsCompanys
 
-            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
-            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            objBL = ConnectedBusinessLayer()
 
             objCompany.CompanyName = "Layers Ltd"
             objCompany.TaxRef = "123/L456"
@@ -42,15 +49,14 @@ Namespace CYRITO
         ' The main screen's tree of a payroll (not bureau) user grouped by division: one row per division.
         <Fact>
         Public Sub EmployeesOfAUserGroupedByDivisionGiveOneRowPerDivision()
-            Dim objBL As New clsQTACBL
+            Dim objBL As clsQTACBL
             Dim objCompany As New clsCompany
             Dim objDivision As New clsDivision
             Dim lngPKCompany As Long
             Dim lngPKDivision As Long
             Dim colEmployees As New clsEmployeesForCompanys
 
-            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
-            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            objBL = ConnectedBusinessLayer()
             objCompany.CompanyName = "Levels Ltd"
             Assert.True(objBL.TorteTecInsertEntity("Company", objCompany, lngPKCompany))
             objDivision.FKCompany = lngPKCompany
@@ -70,9 +76,7 @@ Namespace CYRITO
         ' A male or an unmarried employee on the married woman's reduced rate NI code is reported; a married woman is not.
         <Fact>
         Public Sub MarriedWomansReducedRateNICodeNeedsAMarriedWoman()
-            Dim objBL As New clsQTACBL
-            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
-            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Dim objBL As clsQTACBL = ConnectedBusinessLayer()
             Dim colEmployees As New clsEmployees
             Assert.True(objBL.TorteTecSelectEntity("Employee", CInt(Execute("INSERT INTO tblEmployee (strSurname, strForenames, strCurTaxCode, lngFKLUNICode) SELECT 'Reduced', 'Jo', '1185L', lngPKLUNICode FROM tblLUNICode WHERE strNICode = 'B'",
                                                                           "SELECT MAX(lngPKEmployee) FROM tblEmployee")), colEmployees))
@@ -91,9 +95,7 @@ Namespace CYRITO
         ' A user is locked and unlocked once: each change reports success, and unlocking an unlocked user fails.
         <Fact>
         Public Sub LockingAndUnlockingAUserReportsWhetherItChanged()
-            Dim objBL As New clsQTACBL
-            objBL.TorteTecDatabaseType = Global.GALNETECDA.clsQTACDA.QtacDatabaseTypeEnum.qtDBTypeSQLServer
-            Assert.True(objBL.TorteTecOpenConnection("PAYROLL1819.mdf", "", "", "", New SqlConnectionStringBuilder(ConnectionString()).DataSource, "", "sa", "30"))
+            Dim objBL As clsQTACBL = ConnectedBusinessLayer()
             Dim intPKUser As Integer = CInt(Execute("INSERT INTO tblUser (strUserName, strPassword) VALUES ('Locker', 'x')", "SELECT MAX(lngPKUser) FROM tblUser"))
 
             Assert.True(objBL.TorteTecLockUnlockUser(intPKUser, clsQTACBL.TorteTecRecLockEnum.qlngRecLock))
