@@ -410,6 +410,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                                     'invalid email address
                                     InsertAuditRecord(CInt(vdgvR.Cells("lngFKCompany").Value), rowEmployee.lngPKEmployee, "Email Action - Automated Reports - Employee " & objCriteria.strReportName & " - Invalid Employee Email Address " & rowEmployee.strEmailAddress, "", "", gobjGlobalData.CurrentUser.UserName, False)
 
+                                    objBLLMessage = New clsBLLMessage
                                     objBLLMessage.MessageDescription = "Invalid Employee Email Address"
                                     objBLLMessage.MessageType = clsEnum.enmMessageType.Error
                                     rlsBLLError.Add(objBLLMessage)
@@ -421,6 +422,7 @@ Partial Class frmGlobalAutomatedReportsProcess
                                 'no subject or body
                                 InsertAuditRecord(CInt(vdgvR.Cells("lngFKCompany").Value), rowEmployee.lngPKEmployee, "Email Action - Automated Reports - Employee " & objCriteria.strReportName & " -  No subject or body has been provided for email to " & rowEmployee.strEmailAddress, "", "", gobjGlobalData.CurrentUser.UserName, False)
 
+                                objBLLMessage = New clsBLLMessage
                                 objBLLMessage.MessageDescription = "No subject or body has been provided for this email type."
                                 objBLLMessage.MessageType = clsEnum.enmMessageType.Error
                                 rlsBLLError.Add(objBLLMessage)
@@ -439,12 +441,14 @@ Partial Class frmGlobalAutomatedReportsProcess
                     ' count reaches 10 does it add "Successfully Sent" and set it back to True.
                     If lngCount <> tblEmployee.Rows.Count Then
                         If vdgvR.Cells("strReportName").Value.ToString.ToLower.Contains("p45") = False Then 'we email one p45 at a time so suppress this error message for p45s
+                            objBLLMessage = New clsBLLMessage
                             objBLLMessage.MessageDescription = "Processed " & lngCount & " of " & tblEmployee.Rows.Count
                             objBLLMessage.MessageType = clsEnum.enmMessageType.Information
                             rlsBLLError.Add(objBLLMessage)
                             blnSuccessful = False
                         End If
                     Else
+                        objBLLMessage = New clsBLLMessage
                         objBLLMessage.MessageDescription = "Successfully Sent "
                         objBLLMessage.MessageType = clsEnum.enmMessageType.Information
                         rlsBLLError.Add(objBLLMessage)
@@ -474,6 +478,7 @@ Partial Class frmGlobalAutomatedReportsProcess
             If lngEmailCount > 0 Then
                 blnSuccessful = True
             Else
+                objBLLMessage = New clsBLLMessage
                 objBLLMessage.MessageDescription = "Failed to Run Report"
                 objBLLMessage.MessageType = clsEnum.enmMessageType.Error
                 rlsBLLError.Add(objBLLMessage)

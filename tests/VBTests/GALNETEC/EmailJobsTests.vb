@@ -108,6 +108,34 @@ Namespace GALNETEC
             objMDI.Dispose()
         End Sub
 
+        ' Process e-mails the employees' payslips; of two employees, one whose address is not an e-mail address gets
+        ' none, and the failure's details tell of his address as well as of the count processed.
+        <Fact>
+        Public Sub AutomatedReportsProcess_EmailsEachEmployeesPayslipAndListsAnInvalidAddress()
+            Dim objMDI As New frmMDI
+            Dim colDetails As New List(Of String)
+            Dim intPKCompany As Integer = CompanyWithClosedPay("Auto Slip Ltd", 3, 5)
+            UsingPayrollDatabase(
+                Sub()
+                    Dim intPKEmployee As Integer = CInt(Execute("INSERT INTO tblEmployee (lngFKCompany, strSurname, strForenames, strEmailAddress, lngFKLUPayrollStatus, lngFKLUPayFrequency, lngLastPayWM) VALUES (" & intPKCompany & ", 'Noaddress', 'Nat', 'nat at example', 1, 1, 1)", "SELECT MAX(lngPKEmployee) FROM tblEmployee"))
+                    Execute("INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngTaxWM, lngPayWM, dtmPayDate, lngPayStatus, dblTax, dblNIEE, dblNIER) VALUES (" & intPKEmployee & ", 1, 1, 1, '2018-04-27', 3, 200, 100, 120)",
+                            "INSERT INTO tblCompanyAutomatedReport (lngFKCompany, lngReportNumber, lngEnumAction, blnCheckingReport, blnFinalReport, lngFKLUPayFrequency, lngenmRecipient) VALUES (" & intPKCompany & ", 195, 1, 1, 1, 1, 3)")
+                End Sub)
+            ShowPayScreen()
+            OnScreen(Of frmGlobalAutomatedReportsProcess)(Sub() objMDI.mnuReportsPayperiodAutomatedReports.PerformClick(),
+                Sub(frmScreen)
+                    DirectCast(frmScreen.Controls.Find("btnNext", True)(0), Button).PerformClick()
+                    DirectCast(frmScreen.Controls.Find("btnProcessReports", True)(0), Button).PerformClick()
+                    For Each objMessage As Global.VALRAVAN.clsBLLMessage In DirectCast(frmScreen.lnkNotificationDetails.Tag, List(Of Global.VALRAVAN.clsBLLMessage))
+                        colDetails.Add(objMessage.MessageDescription)
+                    Next
+                End Sub, mcolMessages)
+            Assert.Contains("To: pat@example.com", mcolMails.Single())
+            Assert.Contains("Invalid Employee Email Address", colDetails)
+            Assert.Contains("Processed 1 of 2", colDetails)
+            objMDI.Dispose()
+        End Sub
+
         ' The pay screen, open as frmMDI shows it: GeneratePDFExport reads its company tree (what it shows of the
         ' program's other globals, unset here, is left aside).
         Private Sub ShowPayScreen()
