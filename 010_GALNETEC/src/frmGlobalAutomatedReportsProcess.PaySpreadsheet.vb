@@ -49,6 +49,7 @@ Partial Friend Class frmGlobalAutomatedReportsProcess
                 Case "01"
                 Case "02"
                 Case "03", "36", "109"
+                    DerivePayFrequency(lstrPayFrequencyNotes)
                     gObjReportValues.PayFrequency = lstrPayFrequencyNotes
                 Case "04", "59"
                     ' An empty box leaves the previous tax period in place. Non-numeric text makes
