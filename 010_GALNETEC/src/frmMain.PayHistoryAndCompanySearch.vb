@@ -593,7 +593,7 @@ ErrLabel:
 
 		On Error GoTo ErrLabel
 
-		If gobjGlobalData.CompanyClientCode Then
+		If gobjGlobalData.CompanyClientCode AndAlso mlngEmployeeCount <= mcolSearchEmployeesForCompanys.Count Then
 			' This replaces the search results with this one company, so later steps through
 			' results use this one-item list.
 			If Not gobjGlobalData.CurrentCompany.PKCompany = mcolSearchEmployeesForCompanys.Item(mlngEmployeeCount).FKCompany Then

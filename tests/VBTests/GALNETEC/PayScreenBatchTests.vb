@@ -195,6 +195,35 @@ Namespace GALNETEC
                           "The pay period can not be closed because the employee has not been paid" & vbCrLf & vbCrLf & " Please use the Open and Pay facility."}, colShown)
         End Sub
 
+        ' With client codes set, the search runs over every company: one whose only match is in a closed company is passed
+        ' over, and the search ends with the message that says so.
+        <Fact>
+        Public Sub Search_WithClientCodes_PassesOverAMatchInAClosedCompany()
+            Dim colShown As New List(Of String)
+
+            AddCompanyAndEmployee()
+            UsingPayrollDatabase(Sub() Execute("UPDATE tblConfiguration SET blnClientCodeSet = 1",
+                                               "INSERT INTO tblCompany (strCompanyName, blnClosed) VALUES ('Shut Ltd', 1)",
+                                               "INSERT INTO tblEmployee (lngFKCompany, strForenames, strSurname, strStaffNo, lngFKLUPayFrequency, lngFKLUPayrollStatus, lngFKLUNICode, blnQPayMode) " &
+                                               "SELECT MAX(lngPKCompany), 'Bob', 'Jones', 'E2', 1, 1, 1, 1 FROM tblCompany"))
+            Try
+                RunProgram(
+                    Sub(objMDI, objMain)
+                        objMDI.optQPay.PerformClick()
+                        objMain.cboSearchField.Text = "Surname"
+                        objMain.cboSearchComparison.Text = "Equals"
+                        objMain.txtSearchString.Text = "Jones"
+                        mcolMessages.Clear()
+                        objMain.cmdSearch.PerformClick()
+                        colShown.AddRange(mcolMessages)
+                        colShown.Add(objMain.cmdSearch.Text)
+                    End Sub)
+            Finally
+                UsingPayrollDatabase(Sub() Execute("UPDATE tblConfiguration SET blnClientCodeSet = 0", "DELETE FROM tblEmployee WHERE strStaffNo = 'E2'", "DELETE FROM tblCompany WHERE strCompanyName = 'Shut Ltd'"))
+            End Try
+            Assert.Equal({"All employees have been found", "Search"}, colShown)
+        End Sub
+
         ' Runs vClick and, once its dialog of type T is shown, vWork on it.
         Private Sub OnDialog(Of T As Form)(ByVal vClick As Action, ByVal vWork As Action(Of T))
             Dim frmShown As T = Nothing
