@@ -137,8 +137,9 @@ mnuReportsYearendP60HandSeal_click_Error:
 PAGESETUP_ERR:
         If UCase(Err.Source) = "GALNETEC" Then Err.Source = "frmMDI.mnuFilePageSetup_Click"
         ' Error 5 is taken to mean the stored printer settings could not be applied; any other
-        ' error is shown to the user and the dialog is not opened.
-        If Err.Number = 5 Then 'Error 5 = Invalid procedure call or argument
+        ' error, or error 5 on the default printer (none installed), is shown to the user and the
+        ' dialog is not opened.
+        If Err.Number = 5 And Not objPrintDocument.PrinterSettings.IsDefaultPrinter Then 'Error 5 = Invalid procedure call or argument
             'the printer settings stored are not found, use the default settings
             objPrintDocument.PrinterSettings = New System.Drawing.Printing.PrinterSettings
             PageSetupDialog1.PrinterSettings = objPrintDocument.PrinterSettings

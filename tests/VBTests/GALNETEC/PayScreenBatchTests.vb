@@ -331,8 +331,7 @@ Namespace GALNETEC
         ' the screens it opens are closed; an exception out of a click, or one reaching the message loop, ends the
         ' program. Left out: File > Exit and Data Conversion's Convert 1718 to 1819 and Company Import, which start
         ' another program and close this one; the Auto Enrolment Control Centre, another program (tested on its own
-        ' with the Company Import in CompanyEmployeeJobsTests); Page Setup, whose error handler retries for ever with no printer
-        ' installed.
+        ' with the Company Import in CompanyEmployeeJobsTests). Page Setup, with no printer installed, shows the printer error.
         <Fact>
         Public Sub EveryEnabledMenuItem_LeavesTheProgramRunning()
             Dim colEnded As New List(Of String)
@@ -345,7 +344,7 @@ Namespace GALNETEC
             Try
                 RunProgram(
                     Sub(objMDI, objMain)
-                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuFilePageSetup, objMDI.mnuAutoEnrolmentControlCentre}
+                        Dim colSkipped() As ToolStripItem = {objMDI.mnuFileExit, objMDI.mnuAdminDataConversion(1), objMDI.mnuAdminDataConversion(2), objMDI.mnuAutoEnrolmentControlCentre}
                         Dim objTimer As New Timer With {.Interval = 100}
                         Dim blnClosing As Boolean
                         ' Closes the screens and dialogs the click opened, not again while one is closing; Default
