@@ -179,7 +179,7 @@ Public Class frmDocumentUpload
 
   Private Sub btnAction_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAction.Click
 
-    Dim obj As New Object
+    Dim obj As New List(Of VALRAVAN.Classes.WebAPI.Standard.Report)
 
     Try
 
@@ -191,9 +191,13 @@ Public Class frmDocumentUpload
         LoadingPanelImport.Visible = True
         Application.DoEvents()
 
-        ' The worker thread runs bw_Work. The loading panel is shown and painted first, and
+        ' The worker thread runs bw_Work on the reports read here from the grid's rows, as the grid
+        ' may be read only on this thread. The loading panel is shown and painted first, and
         ' pnlStep1 is hidden only afterwards, so the next click on btnAction takes the Else
         ' branch.
+        For Each objDataRow As DataGridViewRow In dgvFileList.Rows
+          obj.Add(CopyDataRowtoReportObject(objDataRow))
+        Next
         bw.RunWorkerAsync(obj)
 
         pnlStep1.Visible = False
@@ -438,15 +442,14 @@ Public Class frmDocumentUpload
       e.Cancel = True
     End If
 
-    For Each objDataRow In dgvFileList.Rows
+    For Each objReport In e.Argument
       ' The list is cleared on each pass, so each CreatePortalReport call carries exactly one
       ' report, one per grid row.
       lstReports.Clear()
-      mstrCurrentProcess = "Uploading " & objDataRow.Cells(0).Value
+      mstrCurrentProcess = "Uploading " & objReport.strDisplayName
       ' The percentage is not used. bw_Progress reads mstrCurrentProcess, so the text must be set
       ' before this call.
       bw.ReportProgress(0)
-      objReport = CopyDataRowtoReportObject(objDataRow)
       lstReports.Add(objReport)
       objPortalReports.CreatePortalReport(lstReports, CInt(gobjGlobalData.CurrentUser.PKUser), mlsBLLError)
     Next
@@ -475,12 +478,10 @@ Public Class frmDocumentUpload
       Try
 
 
-        For Each objDataRow In dgvFileList.Rows
+        For Each objReport In e.Argument
           lstReports.Clear()
-          mstrCurrentProcess = "Uploading " & objDataRow.Cells(0).Value
+          mstrCurrentProcess = "Uploading " & objReport.strDisplayName
           bw.ReportProgress(0)
-
-          objReport = CopyDataRowtoReportObject(objDataRow)
 
           ' A new factory and service are built for each row because the service is constructed
           ' around a single report.
