@@ -21,7 +21,11 @@ Partial Friend Class frmMain
             Me.FinalWage = .FinalWage
             .Dispose()
         End With
-
+        ' Cancelled or closed, the dialog chooses neither kind, and the pay is left as it was.
+        If Not (Me.FinalWage Or Me.BonusArrears) Then
+            mblnFinalPayment = False
+            GoTo ExitHere
+        End If
 
         ' An NT code is kept as it is; every other code becomes 0T for a payment after leaving.
         If gobjGlobalData.CurrentEmployee.CurTaxCode = "NT" Then

@@ -224,6 +224,27 @@ Namespace GALNETEC
             Assert.Equal({"All employees have been found", "Search"}, colShown)
         End Sub
 
+        ' In calculator mode, Pay After Leave's dialog closed or cancelled leaves the calculation as it was: not a final
+        ' payment, the tax code and basis as typed, and the buttons still there to press; confirmed, it marks the final wage.
+        <Fact>
+        Public Sub PayAfterLeave_ClosedOrCancelledLeavesTheCalculationAsItWas_AndConfirmedMarksTheFinalWage()
+            Dim colShown As New List(Of String)
+
+            AddCompanyAndEmployee()
+            RunProgram(
+                Sub(objMDI, objMain)
+                    objMDI.optCyneTec.PerformClick()
+                    objMain.txtTaxCode.Text = "1185L"
+                    OnDialog(Of frmFinalPayment)(Sub() objMain.cmdPayAfterLeave.PerformClick(), Sub(frmDialog) Return)
+                    OnDialog(Of frmFinalPayment)(Sub() objMain.cmdPayAfterLeave.PerformClick(), Sub(frmDialog) frmDialog.cmdCancel.PerformClick())
+                    colShown.AddRange({objMain.txtTaxCode.Text, CStr(objMain.FinalPayment), CStr(objMain.chkW1M1.Checked), CStr(objMain.cmdPayAfterLeave.Enabled), CStr(objMain.cmdMultiPeriod.Enabled), CStr(objMain.lblFP.Visible)})
+                    ' Confirmed, the final wage is paid on 0T, week 1 / month 1.
+                    OnDialog(Of frmFinalPayment)(Sub() objMain.cmdPayAfterLeave.PerformClick(), Sub(frmDialog) frmDialog.cmdOK.PerformClick())
+                    colShown.AddRange({objMain.txtTaxCode.Text, CStr(objMain.FinalPayment), CStr(objMain.chkW1M1.Checked), CStr(objMain.cmdPayAfterLeave.Enabled)})
+                End Sub)
+            Assert.Equal({"1185L", "False", "False", "True", "True", "False", "0T", "True", "True", "False"}, colShown)
+        End Sub
+
         ' Runs vClick and, once its dialog of type T is shown, vWork on it.
         Private Sub OnDialog(Of T As Form)(ByVal vClick As Action, ByVal vWork As Action(Of T))
             Dim frmShown As T = Nothing
