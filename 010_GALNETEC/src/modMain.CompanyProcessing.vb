@@ -568,7 +568,7 @@ Partial Module modMain
                                                                                     mintEmployeeClosurePayPeriodCount = mintEmployeeClosurePayPeriodCount + 1
                                                                                     mblnSuccess = InsertReportPayAnomalyRecord(mstrApplyEmployeeName, mstrApplyEmployeeNo, "A duplicate pay strID has been detected.", gobjGlobalData.CurrentCompany.CompanyName, gobjGlobalData.CurrentCompany.ClientNumber, "")
                                                                                     Exit For
-                                                                                ElseIf menmSavePayError = GalneRen.Payroll.Enums.SaveError.DuplicatePayRecord Then
+                                                                                Else
                                                                                     mintEmployeeClosurePayPeriodCount = mintEmployeeClosurePayPeriodCount + 1
                                                                                     mblnSuccess = InsertReportPayAnomalyRecord(mstrApplyEmployeeName, mstrApplyEmployeeNo, "Record Locked by another user", gobjGlobalData.CurrentCompany.CompanyName, gobjGlobalData.CurrentCompany.ClientNumber, "")
                                                                                     Exit For
