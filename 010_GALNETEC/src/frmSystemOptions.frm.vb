@@ -705,7 +705,7 @@ ErrHand:
                 .FileName = txtDatabase.Text
             End If
             .DefaultExt = ".mdb"
-            .Filter = "*.mdb"
+            .Filter = "Database files (*.mdb)|*.mdb"
             .ShowDialog()
             ' The dialog result is not checked. After a cancel, FileName still holds its previous
             ' value and Dirty is set regardless.
