@@ -188,11 +188,11 @@ CheckRateExists_Error:
                         If .StartDate < dtmMostRecentPayDate Then
                             ' dtmCurrentRatePD starts as the zero Date, so the first qualifying
                             ' record not on the deleted list seeds it.
-                            If dtmCurrentRatePD = CDate("00:00:00") And Not strDeletedPKPayHistory.Contains(CStr(vcolPayHistorys(lngLoopCounter).PKPayHistory)) Then dtmCurrentRatePD = .StartDate
-                            ' The exclusion test is a substring match on the PK's text, so a list
-                            ' of "112" skips PKs 1, 11, 12 and 112 alike. Among records with equal
-                            ' start dates, the later one in collection order wins because of >=.
-                            If .StartDate >= dtmCurrentRatePD And Not strDeletedPKPayHistory.Contains(CStr(vcolPayHistorys(lngLoopCounter).PKPayHistory)) Then
+                            If dtmCurrentRatePD = CDate("00:00:00") And Not System.Text.RegularExpressions.Regex.IsMatch(strDeletedPKPayHistory, "\b" & vcolPayHistorys(lngLoopCounter).PKPayHistory & "\b") Then dtmCurrentRatePD = .StartDate
+                            ' The exclusion test matches whole numbers, so a list of "112" skips
+                            ' PK 112 but not 1, 11 or 12. Among records with equal start dates,
+                            ' the later one in collection order wins because of >=.
+                            If .StartDate >= dtmCurrentRatePD And Not System.Text.RegularExpressions.Regex.IsMatch(strDeletedPKPayHistory, "\b" & vcolPayHistorys(lngLoopCounter).PKPayHistory & "\b") Then
                                 dtmCurrentRatePD = .StartDate
                                 lngPayHistoryPK = vcolPayHistorys(lngLoopCounter).PKPayHistory
                                 rlngPKCurrentPayFreq = vcolPayHistorys(lngLoopCounter).FKPayFrequency

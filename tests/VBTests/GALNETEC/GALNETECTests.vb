@@ -76,6 +76,32 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub CurrentPayRate_IsTheLatestRateBeforeTheLastPay_SkippingOnlyTheDeletedPKs()
+            Dim colPayHistorys As New Global.CYRITO.clsPayHistorys
+            Dim intPKEmployee As Integer
+            Dim intPayFrequency As Integer
+
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    intPKEmployee = CInt(Execute("INSERT INTO tblEmployee (lngFKCompany, strStaffNo) VALUES (1, 'RATE1')",
+                                                 "INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngPayWM, dtmPayDate) SELECT MAX(lngPKEmployee), 1, 1, '20180430' FROM tblEmployee",
+                                                 "SELECT MAX(lngPKEmployee) FROM tblEmployee"))
+                    ' Rates 2 and 3 started before the last pay, 3 the later; deleted 13 is not 3.
+                    With colPayHistorys.Add()
+                        .PKPayHistory = 2
+                        .StartDate = #4/6/2018#
+                    End With
+                    With colPayHistorys.Add()
+                        .PKPayHistory = 3
+                        .StartDate = #4/20/2018#
+                    End With
+                    Assert.Equal(3, ReturnCurrentPayRatePK(intPKEmployee, colPayHistorys, intPayFrequency, False, "13"))
+                    Assert.Equal(2, ReturnCurrentPayRatePK(intPKEmployee, colPayHistorys, intPayFrequency, False, "3,13"))
+                End Sub)
+        End Sub
+
+        <Fact>
         Public Sub PayScreen_ShowsTheTrialDaysLeft_ThenTheEndOfTheTrial_AndAnExpiredLicence()
             Dim objMain As frmMain = Nothing
 
