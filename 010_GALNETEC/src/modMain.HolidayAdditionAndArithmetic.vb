@@ -31,7 +31,8 @@ Partial Module modMain
     ''' <summary>
     ''' Builds one holiday-pay addition for the current company and inserts it. The flags depend on
     ''' the company calculation type, and for the non-accrual row also on whether the employee is a
-    ''' subcontractor. Errors are re-raised to the caller rather than shown here.
+    ''' subcontractor and whether the company allows holiday accrual release. Errors are re-raised to
+    ''' the caller rather than shown here.
     ''' </summary>
     Public Function InsertHolidayAddition(Optional ByVal vblnSubcontractor As Boolean = False) As Boolean
 
@@ -110,7 +111,6 @@ Partial Module modMain
             Else
                 objAddition.HolidayPay = True
             End If
-            objAddition.HolidayPay = True
             objAddition.HolidayCredits = False
             objAddition.Holiday = False
             objAddition.GrossUp = False

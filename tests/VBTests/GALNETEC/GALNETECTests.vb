@@ -102,6 +102,18 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub HolidayAddition_ThatPaysTheAccrualOut_IsNoHolidayPayWhenTheCompanyReleasesTheAccrualFromBatches()
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.CalculationType = 1, .AllowHolAccRelease = True,
+                        .PKCompany = CInt(Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection) VALUES ('Release Ltd', 1)", "SELECT MAX(lngPKCompany) FROM tblCompany"))}
+                    Assert.True(InsertHolidayAddition(False))
+                    Assert.Equal("Accrued Holiday Paid|0", CStr(Execute("SELECT strDescription + '|' + CAST(blnHolidayPay AS varchar(1)) FROM tblAdditionDeduction WHERE lngFKCompany = " & gobjGlobalData.CurrentCompany.PKCompany)))
+                End Sub)
+        End Sub
+
+        <Fact>
         Public Sub PayScreen_ShowsTheTrialDaysLeft_ThenTheEndOfTheTrial_AndAnExpiredLicence()
             Dim objMain As frmMain = Nothing
 
