@@ -53,7 +53,7 @@ PrinterValuesSavedForReportERR:
         vintNumberQualifyingDays = 0
 
         ' Counts the set bits of a weekday mask. For example, 31 (five low bits set) returns 5.
-        For vintWeekDayNumber = 7 To 0 Step -1
+        For vintWeekDayNumber = 7 To 1 Step -1
 
             ' Each pass tests for the highest set bit still left, so the loop must run from the
             ' top bit down. For example, 5 (binary 101) counts at 3 and at 1, giving 2 days.
@@ -67,8 +67,7 @@ PrinterValuesSavedForReportERR:
 
                 vlngBinaryQualifyingDays = vlngBinaryQualifyingDays - 2 ^ (vintWeekDayNumber - 1)
 
-                ' This exit is needed. On the last pass the lower bound of 2 ^ -1 rounds to 0 as
-                ' an Integer, so a mask already at 0 would be counted as one more day.
+                ' Every set bit has been counted once the mask is 0.
                 If vlngBinaryQualifyingDays = 0 Then Exit For
 
             End If

@@ -76,6 +76,12 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub CalculateQualifyingDays_CountsTheDaysOfTheWeekdayMask_AndNoneForAnEmptyMask()
+            Assert.Equal(2, CalculateQualifyingDays(5))
+            Assert.Equal(0, CalculateQualifyingDays(0))
+        End Sub
+
+        <Fact>
         Public Sub CurrentPayRate_IsTheLatestRateBeforeTheLastPay_SkippingOnlyTheDeletedPKs()
             Dim colPayHistorys As New Global.CYRITO.clsPayHistorys
             Dim intPKEmployee As Integer
