@@ -76,6 +76,50 @@ Namespace GALNETEC
         End Sub
 
         <Fact>
+        Public Sub CalculateQualifyingDays_CountsTheDaysOfTheWeekdayMask_AndNoneForAnEmptyMask()
+            Assert.Equal(2, CalculateQualifyingDays(5))
+            Assert.Equal(0, CalculateQualifyingDays(0))
+        End Sub
+
+        <Fact>
+        Public Sub CurrentPayRate_IsTheLatestRateBeforeTheLastPay_SkippingOnlyTheDeletedPKs()
+            Dim colPayHistorys As New Global.CYRITO.clsPayHistorys
+            Dim intPKEmployee As Integer
+            Dim intPayFrequency As Integer
+
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    intPKEmployee = CInt(Execute("INSERT INTO tblEmployee (lngFKCompany, strStaffNo) VALUES (1, 'RATE1')",
+                                                 "INSERT INTO tblPay (lngFKEmployee, lngFKLUPayFrequency, lngPayWM, dtmPayDate) SELECT MAX(lngPKEmployee), 1, 1, '20180430' FROM tblEmployee",
+                                                 "SELECT MAX(lngPKEmployee) FROM tblEmployee"))
+                    ' Rates 2 and 3 started before the last pay, 3 the later; deleted 13 is not 3.
+                    With colPayHistorys.Add()
+                        .PKPayHistory = 2
+                        .StartDate = #4/6/2018#
+                    End With
+                    With colPayHistorys.Add()
+                        .PKPayHistory = 3
+                        .StartDate = #4/20/2018#
+                    End With
+                    Assert.Equal(3, ReturnCurrentPayRatePK(intPKEmployee, colPayHistorys, intPayFrequency, False, "13"))
+                    Assert.Equal(2, ReturnCurrentPayRatePK(intPKEmployee, colPayHistorys, intPayFrequency, False, "3,13"))
+                End Sub)
+        End Sub
+
+        <Fact>
+        Public Sub HolidayAddition_ThatPaysTheAccrualOut_IsNoHolidayPayWhenTheCompanyReleasesTheAccrualFromBatches()
+            UsingPayrollDatabase(
+                Sub()
+                    Assert.True(ConnectToDatabase())
+                    gobjGlobalData.CurrentCompany = New Global.CYRITO.clsCompany With {.CalculationType = 1, .AllowHolAccRelease = True,
+                        .PKCompany = CInt(Execute("INSERT INTO tblCompany (strCompanyName, lngFKSection) VALUES ('Release Ltd', 1)", "SELECT MAX(lngPKCompany) FROM tblCompany"))}
+                    Assert.True(InsertHolidayAddition(False))
+                    Assert.Equal("Accrued Holiday Paid|0", CStr(Execute("SELECT strDescription + '|' + CAST(blnHolidayPay AS varchar(1)) FROM tblAdditionDeduction WHERE lngFKCompany = " & gobjGlobalData.CurrentCompany.PKCompany)))
+                End Sub)
+        End Sub
+
+        <Fact>
         Public Sub PayScreen_ShowsTheTrialDaysLeft_ThenTheEndOfTheTrial_AndAnExpiredLicence()
             Dim objMain As frmMain = Nothing
 
